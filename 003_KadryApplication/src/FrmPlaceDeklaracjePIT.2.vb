@@ -1,0 +1,3 @@
+Partial Public Class FrmPlaceDeklaracjePIT
+    Inherits KadryApplication.Controls.BaseForm
+End Class

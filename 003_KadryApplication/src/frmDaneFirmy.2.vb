@@ -1,0 +1,7 @@
+Partial Public Class frmDaneFirmy
+    Inherits KadryApplication.Controls.BaseFormList
+
+#Region " Zmienne "
+#End Region
+
+End Class

@@ -1,0 +1,69 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmMD_zestawy
+    Inherits KadryApplication.Controls.BaseFormSplit
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents dsname As Lanlerix.Controls.dsTextBox
+    Friend WithEvents lblname As System.Windows.Forms.Label
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.dsname = New Lanlerix.Controls.dsTextBox
+        Me.lblname = New System.Windows.Forms.Label
+        Me.SuspendLayout()
+        '
+        'dsname
+        '
+        Me.dsname.AutoCompleteItems = Nothing
+        Me.dsname.BackColor = System.Drawing.Color.White
+        Me.dsname.BorderColorActive = System.Drawing.Color.Blue
+        Me.dsname.BorderColorInactive = System.Drawing.Color.CornflowerBlue
+        Me.dsname.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.dsname.CommandMode = CType(0, Lanlerix.Controls.dsTextBox.enCommandMode)
+        Me.dsname.DbFieldName = "name"
+        Me.dsname.ErrorMessage = ""
+        Me.dsname.Location = New System.Drawing.Point(130, 30)
+        Me.dsname.MaxLength = 30
+        Me.dsname.Name = "dsname"
+        Me.dsname.ReadOnly = True
+        Me.dsname.Size = New System.Drawing.Size(502, 20)
+        Me.dsname.TabIndex = 1
+        Me.dsname.Text = ""
+        Me.dsname.Type = GetType(String)
+        '
+        'lblname
+        '
+        Me.lblname.BackColor = System.Drawing.Color.Transparent
+        Me.lblname.Location = New System.Drawing.Point(10, 30)
+        Me.lblname.Name = "lblname"
+        Me.lblname.Size = New System.Drawing.Size(120, 20)
+        Me.lblname.TabIndex = 2
+        Me.lblname.Text = "Nazwa:"
+        Me.lblname.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'frmMD_zestawy
+        '
+        Me.Panel1.Controls.AddRange(New System.Windows.Forms.Control() {Me.dsname, Me.lblname})
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(814, 468)
+        Me.DockPadding.Top = 33
+        Me.Name = "frmMD_zestawy"
+        Me.Text = "Zestawy dokumentów - słownik"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,29 @@
+Imports Lanlerix.Common
+Public Class Common : Inherits BaseLogic
+    Sub New(ByVal Server As String, ByVal DatabaseName As String)
+        MyBase.New(Server, DatabaseName)
+    End Sub
+
+    Sub New(ByVal ConnectionString As String)
+        MyBase.New(ConnectionString)
+    End Sub
+
+    Sub New()
+        MyBase.New(Zmienne.DBServerName, Zmienne.DatabaseName)
+    End Sub
+
+    ''' <summary>
+    ''' In VB, Nothing compares equal to "", so an unset export directory also falls back to
+    ''' "export\" under the current directory. A configured directory is returned as it is.
+    ''' </summary>
+    Function GetExportPath() As String
+        Dim Kad As New Kadry
+        Dim ExportHome As String = Kad.ExportDirectory()
+        Dim CurrentDir As String
+        If ExportHome = "" Then : CurrentDir = MyApplication.CurrentDirectory() & "export\"
+        Else : CurrentDir = ExportHome
+        End If
+        Return CurrentDir
+    End Function
+
+End Class

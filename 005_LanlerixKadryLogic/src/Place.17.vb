@@ -1,0 +1,166 @@
+Partial Public Class Place
+    Inherits BaseLogic
+
+    ''' <summary>
+    ''' Only the first member has an explicit value and the rest count up from it, so
+    ''' podatek_prog_5 is 5 and podatek_procent_1 is 6. Inserting or reordering a member
+    ''' renumbers every member after it, so add new members at the end if these numbers are
+    ''' stored.
+    ''' </summary>
+    Public Enum enStaleFinansowe As Integer
+        podatek_prog_1 = 1
+        podatek_prog_2
+        podatek_prog_3
+        podatek_prog_4
+        podatek_prog_5
+        podatek_procent_1
+        podatek_procent_2
+        podatek_procent_3
+        podatek_procent_4
+        podatek_procent_5
+        ulga_podatkowa
+        koszty_uzyskania_przychodu
+        koszty_uzyskania_przychodu_podwyzszone
+        koszty_uzyskania_przychodu_uz
+        ubezpieczenie_emerytalne_procent
+        ubezpieczenie_rentowe_procent
+        ubezpieczenie_chorobowe_procent
+        ubezpieczenie_fundusz_pracy_procent
+        ubezpieczenie_fundusz_gsp_procent
+        ubezpieczenie_zdrowotne_procent
+        ubezpieczenie_zdrowotne_procent_2
+        podstawa_maksymalna
+        podstawa_dla_wlasciciela
+        podstawa_dla_wlasciciela_zdrowotna
+        ubezpieczenie_wypadkowe_procent
+        pogrzebowy
+        wychowawczy
+        wychowawczy_samotnych_matek
+        pielegnacyjny
+        rodzinny
+        rodzinny_3dziecko
+        rodzinny_4dziecko
+        rodzinnydodatek_naukapozamiejscemzamieszkania
+        rodzinnydodatek_naukapozamiejscemzamieszkania_podwyzszone
+        rodzinnydodatek_rehabilitacja
+        rodzinnydodatek_rehabilitacja2
+        rodzinnydodatek_rozpoczecienauki
+        rodzinnydodatek_urodzeniedziecka
+        placa_minimalna
+        ekwiwalent_za_urlop_wsp
+        Obnizanie_chorobowe_dziel
+        podstawa_chorobowa_z_miesiecy
+        podstawa_urlopowa_z_miesiecy
+        podstawa_emerytalno_rentowa_dla_wychowawczego
+        kwota_wolna_od_podatku
+        ekwiwalent_za_urlop_Etat
+        ekwiwalent_za_urlop_Zaokr
+        ZaswiadczeniaOZarobkachMetodaKasowa
+        WynagrodzenieZaUrlopSrednieUwzglednianeMiesiecyWyplaconych
+        ZasilekChorobowySrednieUwzglednianeMiesiecyWyplaconych
+        PodstawaZUSDlaOddelegowanychZagranica
+        StazPracYUwzgledniajUrlopBezplatny
+        StazPracyUwzgledniajUrlopWYchowawczy
+        NaliczWynagrodzeniePrzyDniuPracyi30dniachChorobyWMiesiacu
+        NaliczWynagrodzeniePrzyCalymMiesiacuChorobywLutym
+        KorygujNaleznyUrlopoNieobecnosciUrlopBezplatny
+        WskaznikWaloryzacjiRehabilitacyjnego
+        WartoscPrzychoduPodatkuZryczaltowanego
+        podstawa_emerytalno_rentowa_dla_zdrowotnego
+        ObnizanieKosztowDoWysDochodu
+        liczeniewynzaurlopokolicznzezmiennychzbm
+        PrzecietneMiesieczneWynagrodzeniewPoprzednimKwartale
+        LiczSkladkiFPFPGS5560lat
+        LiczSkladkiFPFPGS5560latOdNastMies
+        ekwiwalent_za_urlop_wylacznie3mies
+        SkladkaFEPproc
+        DomyslnaStawkaVAT
+        PrzecietneMiesWynWPopKwart
+        PodatekNieRezydenciUmowyCywilne
+    End Enum
+
+    Public Enum enTObliczOkres As Integer
+        enWszystkie = 0
+        enPodstawowy = 1
+        enPierwszy = 2
+    End Enum
+
+    ''' <summary>
+    ''' Wszystkie sits next to the two real kinds so the same enum can also be used as an "all
+    ''' kinds" filter.
+    ''' </summary>
+    Public Enum enTypySkladnikow As Integer
+        Definiowane = 0
+        Systemowe = 1
+        Wszystkie = 2
+    End Enum
+
+    ''' <summary>
+    ''' Wszystkie = 0 is the "every type" filter value and not a contract type itself.
+    ''' </summary>
+    Public Enum enUmowaZleceiaTyp As Integer
+        Wszystkie = 0
+        UmowaZlecenie = 1
+        UmowaoDzielo = 2
+        UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich = 3
+        UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych = 4
+        KontraktMenadzerski = 5
+    End Enum
+
+    ''' <summary>
+    ''' The stages run in numeric order from 0 (not yet done) to 3, so a higher value means a
+    ''' later stage.
+    ''' </summary>
+    Public Enum enZusPoliczony As Integer
+        Nie = 0
+        Etap1_skladki = 1
+        Etap2_zdrowotnePodstawa = 2
+        Etap3_zdrowotneSkladki = 3
+    End Enum
+
+    ''' <summary>
+    ''' The Zus, Us and Wyplata year and month pairs are separate fields, so they need not match
+    ''' Rok and Miesiac.
+    ''' </summary>
+    Public Structure structOkres
+        Public ID As Long
+        Public Nazwa As String
+        Public Rok As Integer
+        Public Miesiac As Integer
+        Public ZusRok As Integer
+        Public ZusMiesiac As Integer
+        Public UsRok As Integer
+        Public UsMiesiac As Integer
+        Public WyplataRok As Integer
+        Public WyplataMiesiac As Integer
+        Public WyplataDzien As Integer
+        Public WyplataNumer As Integer
+        Public Podstawowy As Boolean
+        Public Zamkniety As Boolean
+        Public Typ As enOkresTyp
+    End Structure
+
+    Public Structure structPlacePracownikaSkladnik
+        Public Typ As Integer
+        Public Wartosc As Decimal
+    End Structure
+
+    ''' <summary>
+    ''' As a Structure, any Date field left unset holds Date.MinValue rather than Nothing.
+    ''' </summary>
+    Public Structure structUmowaZlecenieRachunek
+        Public ID As Long
+        Public PracID As Long
+        Public Wynagrodzenie As structUmowaZlecenieWynagrodzenie
+        Public Rodzaj As enUmowaZleceiaTyp
+        Public NUMER As String
+        Public TEMAT As String
+        Public DATADokumentu As Date
+        Public DATARozpoczecia As Date
+        Public DATAZakonczenia As Date
+        Public DATAWykonania As Date
+        Public DATAWyplacenia As Date
+        Public FormaPlatnosci As Integer
+        Public OKRES_ID As Long
+    End Structure
+End Class

@@ -4,6 +4,28 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build Kadry.sln -nologo -v:q
+# The database stand-in (stubs/SqlServer): SQL Server on 127.0.0.1 over SQLite files in run/sqldata.
+SQL_PORT="${SQLSTUB_PORT:-14330}" SQL_PASSWORD="${SQLSTUB_PASSWORD:-standin}"
+mkdir -p run
+dotnet stubs/SqlServer/bin/Debug/SqlServer.dll --port "$SQL_PORT" --data "$PWD/run/sqldata" --password "$SQL_PASSWORD" >run/sqlserver.log 2>&1 &
+SQL_PID=$!
+trap 'kill "$SQL_PID" 2>/dev/null || true' EXIT
+for _ in $(seq 100); do (exec 3<>"/dev/tcp/127.0.0.1/$SQL_PORT") 2>/dev/null && break; sleep 0.1; done
+# The program's settings (HKLM\SOFTWARE\Calritix): Mono keeps HKLM as XML under $MONO_REGISTRY_PATH.
+export MONO_REGISTRY_PATH="$PWD/run/registry"
+REG="$MONO_REGISTRY_PATH/LocalMachine/software/calritix"
+mkdir -p "$REG"
+python3 - "$REG/values.xml" "127.0.0.1,$SQL_PORT" "$SQL_PASSWORD" <<'PY'
+import os, sys, xml.etree.ElementTree as ET
+path, server, pwd = sys.argv[1:4]
+root = ET.parse(path).getroot() if os.path.exists(path) else ET.Element("values")
+want = {"ServerName": ("string", server), "Authorization": ("int", "1"), "Login": ("string", "sa"), "Password": ("string", pwd)}
+for v in [v for v in root if v.get("name") in want]:
+    root.remove(v)
+for name, (typ, val) in want.items():
+    ET.SubElement(root, "value", name=name, type=typ).text = val
+ET.ElementTree(root).write(path, encoding="unicode")
+PY
 export MONO_IOMAP=all LANG=pl_PL.UTF-8 LC_ALL=pl_PL.UTF-8
 cd 003_KadryApplication/src/bin/Debug
 if [ -n "${DISPLAY:-}" ]; then mono KadryApplication.exe "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono KadryApplication.exe "$@"; fi

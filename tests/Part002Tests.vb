@@ -8,3 +8,90 @@ Public Class KwotySlownieTests
         Assert.Equal("jeden milion dwieście trzydzieści cztery tysiące pięćset sześćdziesiąt siedem złotych 89/100", k.Slownie(1234567.89D).Trim())
     End Sub
 End Class
+
+Public Class Part002Tests
+    Private Shared Function TempXml(ByVal Text As String) As String
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "part002_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim file As String = IO.Path.Combine(dir, "test.xml")
+        IO.File.WriteAllText(file, Text)
+        Return file
+    End Function
+
+    ' Settings (KadrySettings.xml): a value is read, a new one is written to the file and read back.
+    <Fact>
+    Public Sub VariableInFileReadsAndWritesSettings()
+        Dim file As String = TempXml("<?xml version=""1.0"" encoding=""utf-8""?><sections><section name=""okno""><item key=""width"" value=""800"" /></section></sections>")
+        Dim v As New Lanlerix.Common.Xml.VariableInFile(file)
+        Assert.Equal("800", v.GetVariable("okno", "width"))
+        Assert.Equal("x", v.GetVariable("okno", "brak", "x"))
+        v.SetVariable("okno", "height", "600")
+        v.SetVariable("menu", "prosty", "1")
+        v.Close()
+
+        Dim again As New Lanlerix.Common.Xml.VariableInFile(file)
+        Assert.Equal("800", again.GetVariable("okno", "width"))
+        Assert.Equal("600", again.GetVariable("okno", "height"))
+        Assert.Equal("1", again.GetVariable("menu", "prosty"))
+    End Sub
+
+    ' Main menu (Kadrymenu.xml): the item tree is built under its parents and a click gives the command.
+    <Fact>
+    Public Sub XMLMagicMenuBuildsMenuAndRaisesCommand()
+        Dim file As String = TempXml("<?xml version=""1.0"" encoding=""utf-8""?><sections>" &
+            "<section name=""main"" count=""4"">" &
+            "<item id=""1"" t=""Plik"" C="""" i=""0"" p=""0"" />" &
+            "<item id=""2"" t=""Koniec"" C=""C:exit"" i=""0"" p=""1"" />" &
+            "<item id=""3"" t=""Kadry"" C="""" i=""0"" p=""0"" />" &
+            "<item id=""4"" t=""Pracownicy"" C=""F:pracownicy.dane"" i=""0"" p=""3"" />" &
+            "</section></sections>")
+        Dim mm As New Lanlerix.Controls.Common.XMLMagicMenu(file, "main")
+        Dim clicked As New List(Of String)
+        AddHandler mm.MenuItemClick, Sub(s, c) clicked.Add(c)
+        Dim menu = mm.CreateMenu()
+        Assert.Equal(2, menu.MenuCommands.Count)
+        Assert.Equal("Kadry", menu.MenuCommands(1).Text)
+        Assert.Equal("Koniec", menu.MenuCommands(0).MenuCommands(0).Text)
+        menu.MenuCommands(0).PerformClick()
+        menu.MenuCommands(1).MenuCommands(0).PerformClick()
+        Assert.Equal(New String() {"F:pracownicy.dane"}, clicked.ToArray())
+    End Sub
+
+    ' Dictionary files: a new name gets the next ID, is saved, and shows in the SQL CASE.
+    <Fact>
+    Public Sub DictionaryAddNameSavesNextId()
+        Dim file As String = TempXml("<?xml version=""1.0"" encoding=""utf-8""?><sections><section name=""stan""><item key=""1"" value=""wolny"" /><item key=""2"" value=""żonaty"" /></section></sections>")
+        Dim d As New Lanlerix.Common.Xml.Dictionary(file)
+        d.AddName("stan", "wdowiec")
+        Dim again As New Lanlerix.Common.Xml.Dictionary(file)
+        Assert.Equal("wdowiec", again.GetName("stan", "3"))
+        Assert.Equal("CASE s WHEN 1 THEN 'wolny' WHEN 2 THEN 'żonaty' WHEN 3 THEN 'wdowiec'  END", again.GetCaseString("stan", "s"))
+    End Sub
+
+    ' Rows are saved as SQL text: decimals with a dot, dates month first, booleans as 1/0, under the
+    ' program's culture (pl-PL with dd-MM-yyyy dates).
+    <Fact>
+    Public Sub SqlBuilderFormatsValues()
+        Dim pl As New Globalization.CultureInfo("pl-PL")
+        pl.DateTimeFormat.ShortDatePattern = "dd-MM-yyyy"
+        Threading.Thread.CurrentThread.CurrentCulture = pl
+        Dim t As New DataTable("t")
+        t.Columns.Add("id", GetType(Integer))
+        t.Columns.Add("nazwa", GetType(String))
+        t.Columns.Add("kwota", GetType(Decimal))
+        t.Columns.Add("data", GetType(Date))
+        t.Columns.Add("aktywny", GetType(Boolean))
+        Dim r As DataRow = t.Rows.Add(7, "Jan", 1234.5D, New Date(2024, 3, 5), True)
+        Dim b As New Lanlerix.Common.ADONET.SqlBuilder
+        Assert.Equal("INSERT INTO t (nazwa,kwota,data,aktywny) VALUES ('Jan',1234.5,'3/5/2024',1)", b.GetInsertSql("t", r))
+        Assert.Equal("UPDATE t SET nazwa='Jan',kwota=1234.5,data='3/5/2024',aktywny=1 WHERE id=7", b.GetUpdateSql("t", r, 7))
+    End Sub
+
+    ' Pay amounts round half away from zero.
+    <Fact>
+    Public Sub ZaokrRoundsHalfAwayFromZero()
+        Assert.Equal(2.35D, Lanlerix.Common.Formating.Zaokr(2.345D))
+        Assert.Equal(-2.35D, Lanlerix.Common.Formating.Zaokr(-2.345D))
+        Assert.Equal(3D, Lanlerix.Common.Formating.Zaokr(2.5D, 1D))
+    End Sub
+End Class

@@ -28,7 +28,7 @@ Public Class prCzasPracyKartaStazuPracy
                                      "na rok " & rok}
         g.DrawLine(System.Drawing.Pens.DarkBlue, 0, 0, PageWidth, 0)
         Title(g, sTitles)
-        g.DrawLine(System.Drawing.Pens.DarkBlue, 0, Print(Lanlerix.Kadry.Wydruki.Print.enSections.Title), PageWidth, Print(Lanlerix.Kadry.Wydruki.Print.enSections.Title))
+        g.DrawLine(System.Drawing.Pens.DarkBlue, 0, Me(Lanlerix.Kadry.Wydruki.Print.enSections.Title), PageWidth, Me(Lanlerix.Kadry.Wydruki.Print.enSections.Title))
 
     End Sub
 

@@ -23,9 +23,9 @@ Public Class prCzasPracyListaObecnosci
         ' The detail row is one Reportww high, and the page start reserves two of them for the two
         ' header lines.
         Reportww = 18
-        This(enSections.Title) = 65
-        This(enSections.Detail) = Reportww
-        This(enSections.StartPage) = 2 * Reportww
+        Me(enSections.Title) = 65
+        Me(enSections.Detail) = Reportww
+        Me(enSections.StartPage) = 2 * Reportww
 
     End Sub
 
@@ -91,7 +91,7 @@ Public Class prCzasPracyListaObecnosci
 
         g.DrawLine(System.Drawing.Pens.DarkBlue, 0, 0, Me.PageWidth, 0)
         Me.Title(g, ReportTitles)
-        g.DrawLine(System.Drawing.Pens.DarkBlue, 0, Print(Lanlerix.Kadry.Wydruki.Print.enSections.Title) - 5, Me.PageWidth, Print(Lanlerix.Kadry.Wydruki.Print.enSections.Title) - 5)
+        g.DrawLine(System.Drawing.Pens.DarkBlue, 0, Me(Lanlerix.Kadry.Wydruki.Print.enSections.Title) - 5, Me.PageWidth, Me(Lanlerix.Kadry.Wydruki.Print.enSections.Title) - 5)
 
     End Sub
 

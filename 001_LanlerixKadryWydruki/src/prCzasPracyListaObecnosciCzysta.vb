@@ -55,7 +55,7 @@ Public Class prCzasPracyListaObecnosciCzysta
                                      "dla: " & Parameters("groupidname")}
         g.DrawLine(System.Drawing.Pens.DarkBlue, 0, 0, Me.PageWidth, 0)
         Me.Title(g, sTitles)
-        g.DrawLine(System.Drawing.Pens.DarkBlue, 0, Print(Lanlerix.Kadry.Wydruki.Print.enSections.Title), Me.PageWidth, Print(Lanlerix.Kadry.Wydruki.Print.enSections.Title))
+        g.DrawLine(System.Drawing.Pens.DarkBlue, 0, Me(Lanlerix.Kadry.Wydruki.Print.enSections.Title), Me.PageWidth, Me(Lanlerix.Kadry.Wydruki.Print.enSections.Title))
         ' Numbering restarts each time the title is printed.
         _Nr = 0
     End Sub

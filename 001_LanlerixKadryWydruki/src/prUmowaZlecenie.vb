@@ -99,7 +99,7 @@ Public Class prUmowaZlecenie
         Me.StandardFont = Me.Fonts(Print.enStandardFont.Tekst10)
 
         '------------------------------------------
-        Dim common As New Common
+        Dim common As New Logic.Common
         ' The template file index is the contract type's enum value minus one, so a type whose
         ' value is 1 reads "umowa0.txt" from the templates folder.
         Dim path As String = common.GetDocumentTemplatesPath + "umowa" + CStr(Rodzaj - 1) + ".txt"

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Namespace Common
 Public Class MyApplication
     Public Shared Function CurrentDirectory() As String
         Dim Ass As Assembly
@@ -9,3 +10,4 @@ Public Class MyApplication
         Return Pth
     End Function
 End Class
+End Namespace

@@ -184,7 +184,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Me.dsDataPrzekazaniaZaliczki.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDataPrzekazaniaZaliczki.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDataPrzekazaniaZaliczki.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDataPrzekazaniaZaliczki.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.edit
+        Me.dsDataPrzekazaniaZaliczki.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDataPrzekazaniaZaliczki.EditMode = True
         Me.dsDataPrzekazaniaZaliczki.ErrorMessage = ""
         Me.dsDataPrzekazaniaZaliczki.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -341,7 +341,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Me.txtDataDo.BorderColorActive = System.Drawing.Color.Blue
         Me.txtDataDo.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.txtDataDo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtDataDo.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.edit
+        Me.txtDataDo.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.txtDataDo.EditMode = True
         Me.txtDataDo.ErrorMessage = ""
         Me.txtDataDo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -368,7 +368,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Me.txtDataOd.BorderColorActive = System.Drawing.Color.Blue
         Me.txtDataOd.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.txtDataOd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtDataOd.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.edit
+        Me.txtDataOd.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.txtDataOd.EditMode = True
         Me.txtDataOd.ErrorMessage = ""
         Me.txtDataOd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -395,7 +395,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Me.txtMiesiac.BorderColorActive = System.Drawing.Color.Blue
         Me.txtMiesiac.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.txtMiesiac.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtMiesiac.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.edit
+        Me.txtMiesiac.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.txtMiesiac.EditMode = True
         Me.txtMiesiac.ErrorMessage = ""
         Me.txtMiesiac.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -423,7 +423,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Me.txtRok.BorderColorActive = System.Drawing.Color.Blue
         Me.txtRok.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.txtRok.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtRok.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.edit
+        Me.txtRok.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.txtRok.EditMode = True
         Me.txtRok.ErrorMessage = ""
         Me.txtRok.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -465,7 +465,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Me.txtNazwisko.BorderColorActive = System.Drawing.Color.Blue
         Me.txtNazwisko.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.txtNazwisko.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtNazwisko.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.edit
+        Me.txtNazwisko.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.txtNazwisko.EditMode = True
         Me.txtNazwisko.ErrorMessage = ""
         Me.txtNazwisko.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -491,7 +491,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Me.txtImie.BorderColorActive = System.Drawing.Color.Blue
         Me.txtImie.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.txtImie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.txtImie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.edit
+        Me.txtImie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.txtImie.EditMode = True
         Me.txtImie.ErrorMessage = ""
         Me.txtImie.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -780,7 +780,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Me.XPanelCommand2.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelCommand2.CaptionLeftColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
         Me.XPanelCommand2.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelCommand2.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.CaptionStyle1
+        Me.XPanelCommand2.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelCommand2.CaptionText = "Generuj deklaracje"
         Me.XPanelCommand2.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelCommand2.CurrentIndex = 0

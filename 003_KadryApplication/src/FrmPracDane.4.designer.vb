@@ -222,7 +222,7 @@ Partial Class frmPracDane
         Me.dsNumerKartoteki.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNumerKartoteki.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNumerKartoteki.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNumerKartoteki.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsNumerKartoteki.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNumerKartoteki.DbFieldName = "NUMERKARTOTEKI"
         Me.dsNumerKartoteki.ErrorMessage = ""
         Me.dsNumerKartoteki.Location = New System.Drawing.Point(136, 8)
@@ -254,7 +254,7 @@ Partial Class frmPracDane
         Me.dsNAZWISKO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWISKO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWISKO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWISKO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsNAZWISKO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNAZWISKO.DbFieldName = "NAZWISKO"
         Me.dsNAZWISKO.ErrorMessage = "To pole jest wymagane!"
         Me.dsNAZWISKO.Location = New System.Drawing.Point(136, 40)
@@ -284,7 +284,7 @@ Partial Class frmPracDane
         Me.dsIMIE1.BorderColorActive = System.Drawing.Color.Blue
         Me.dsIMIE1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsIMIE1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsIMIE1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsIMIE1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsIMIE1.DbFieldName = "IMIE1"
         Me.dsIMIE1.ErrorMessage = ""
         Me.dsIMIE1.Location = New System.Drawing.Point(472, 40)
@@ -343,7 +343,7 @@ Partial Class frmPracDane
         Me.dsDATAURODZ.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAURODZ.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAURODZ.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAURODZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsDATAURODZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAURODZ.DbFieldName = "dataurodz"
         Me.dsDATAURODZ.ErrorMessage = ""
         Me.dsDATAURODZ.Location = New System.Drawing.Point(136, 154)
@@ -372,7 +372,7 @@ Partial Class frmPracDane
         Me.dsMIEJSCEURODZ.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMIEJSCEURODZ.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMIEJSCEURODZ.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMIEJSCEURODZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsMIEJSCEURODZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMIEJSCEURODZ.DbFieldName = "MIEJSCEURODZ"
         Me.dsMIEJSCEURODZ.ErrorMessage = ""
         Me.dsMIEJSCEURODZ.Location = New System.Drawing.Point(392, 152)
@@ -400,7 +400,7 @@ Partial Class frmPracDane
         Me.dsPESEL.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPESEL.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPESEL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPESEL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsPESEL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPESEL.DbFieldName = "PESEL"
         Me.dsPESEL.ErrorMessage = ""
         Me.dsPESEL.Location = New System.Drawing.Point(136, 112)
@@ -428,7 +428,7 @@ Partial Class frmPracDane
         Me.dsNIP.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNIP.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNIP.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNIP.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsNIP.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNIP.DbFieldName = "NIP"
         Me.dsNIP.ErrorMessage = ""
         Me.dsNIP.Location = New System.Drawing.Point(392, 112)
@@ -466,7 +466,7 @@ Partial Class frmPracDane
         Me.dsNAZWPANMATKI.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWPANMATKI.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWPANMATKI.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWPANMATKI.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsNAZWPANMATKI.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNAZWPANMATKI.DbFieldName = "NAZWPANMATKI"
         Me.dsNAZWPANMATKI.ErrorMessage = ""
         Me.dsNAZWPANMATKI.Location = New System.Drawing.Point(400, 40)
@@ -484,7 +484,7 @@ Partial Class frmPracDane
         Me.dsIMIE2.BorderColorActive = System.Drawing.Color.Blue
         Me.dsIMIE2.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsIMIE2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsIMIE2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsIMIE2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsIMIE2.DbFieldName = "IMIE2"
         Me.dsIMIE2.ErrorMessage = ""
         Me.dsIMIE2.Location = New System.Drawing.Point(472, 72)
@@ -512,7 +512,7 @@ Partial Class frmPracDane
         Me.dsIMIEOJCA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsIMIEOJCA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsIMIEOJCA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsIMIEOJCA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsIMIEOJCA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsIMIEOJCA.DbFieldName = "IMIEOJCA"
         Me.dsIMIEOJCA.ErrorMessage = ""
         Me.dsIMIEOJCA.Location = New System.Drawing.Point(144, 8)
@@ -540,7 +540,7 @@ Partial Class frmPracDane
         Me.dsIMIEMATKI.BorderColorActive = System.Drawing.Color.Blue
         Me.dsIMIEMATKI.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsIMIEMATKI.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsIMIEMATKI.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsIMIEMATKI.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsIMIEMATKI.DbFieldName = "IMIEMATKI"
         Me.dsIMIEMATKI.ErrorMessage = ""
         Me.dsIMIEMATKI.Location = New System.Drawing.Point(144, 40)
@@ -578,7 +578,7 @@ Partial Class frmPracDane
         Me.dsDOWODWYDANY.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDOWODWYDANY.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDOWODWYDANY.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDOWODWYDANY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsDOWODWYDANY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDOWODWYDANY.DbFieldName = "DOWODWYDANY"
         Me.dsDOWODWYDANY.ErrorMessage = ""
         Me.dsDOWODWYDANY.Location = New System.Drawing.Point(136, 224)
@@ -596,7 +596,7 @@ Partial Class frmPracDane
         Me.dsNAZWISKOPAN.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWISKOPAN.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWISKOPAN.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWISKOPAN.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsNAZWISKOPAN.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNAZWISKOPAN.DbFieldName = "NAZWISKOPAN"
         Me.dsNAZWISKOPAN.ErrorMessage = ""
         Me.dsNAZWISKOPAN.Location = New System.Drawing.Point(136, 72)
@@ -642,7 +642,7 @@ Partial Class frmPracDane
         Me.dsDokNumer.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDokNumer.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDokNumer.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDokNumer.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsDokNumer.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDokNumer.DbFieldName = "DokNumer"
         Me.dsDokNumer.ErrorMessage = ""
         Me.dsDokNumer.Location = New System.Drawing.Point(365, 192)
@@ -708,7 +708,7 @@ Partial Class frmPracDane
         Me.dsDATASLUBU.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATASLUBU.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATASLUBU.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATASLUBU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsDATASLUBU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATASLUBU.DbFieldName = "dataslubu"
         Me.dsDATASLUBU.ErrorMessage = ""
         Me.dsDATASLUBU.Location = New System.Drawing.Point(400, 112)
@@ -736,7 +736,7 @@ Partial Class frmPracDane
         Me.dsNARODOWOSC.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNARODOWOSC.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNARODOWOSC.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNARODOWOSC.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsNARODOWOSC.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNARODOWOSC.DbFieldName = "NARODOWOSC"
         Me.dsNARODOWOSC.DefaultValue = "Polska"
         Me.dsNARODOWOSC.ErrorMessage = ""
@@ -767,7 +767,7 @@ Partial Class frmPracDane
         Me.dsOBYWATELSTWO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOBYWATELSTWO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOBYWATELSTWO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOBYWATELSTWO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsOBYWATELSTWO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOBYWATELSTWO.DbFieldName = "OBYWATELSTWO"
         Me.dsOBYWATELSTWO.DefaultValue = "Polskie"
         Me.dsOBYWATELSTWO.ErrorMessage = ""
@@ -798,7 +798,7 @@ Partial Class frmPracDane
         Me.dsKOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsKOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKOD.DbFieldName = "KOD"
         Me.dsKOD.ErrorMessage = ""
         Me.dsKOD.Location = New System.Drawing.Point(136, 112)
@@ -826,7 +826,7 @@ Partial Class frmPracDane
         Me.dsMIASTO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMIASTO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMIASTO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMIASTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsMIASTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMIASTO.DbFieldName = "MIASTO"
         Me.dsMIASTO.ErrorMessage = ""
         Me.dsMIASTO.Location = New System.Drawing.Point(136, 80)
@@ -854,7 +854,7 @@ Partial Class frmPracDane
         Me.dsGMINADZIELNICA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGMINADZIELNICA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGMINADZIELNICA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGMINADZIELNICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledSelectDialog
+        Me.dsGMINADZIELNICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsGMINADZIELNICA.DbDictionaryName = "Pracownicy"
         Me.dsGMINADZIELNICA.DbFieldName = "GMINADZIELNICA"
         Me.dsGMINADZIELNICA.ErrorMessage = ""
@@ -883,7 +883,7 @@ Partial Class frmPracDane
         Me.dsPOWIAT.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPOWIAT.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPOWIAT.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPOWIAT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledSelectDialog
+        Me.dsPOWIAT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsPOWIAT.DbDictionaryName = "Pracownicy"
         Me.dsPOWIAT.DbFieldName = "POWIAT"
         Me.dsPOWIAT.ErrorMessage = ""
@@ -912,7 +912,7 @@ Partial Class frmPracDane
         Me.dsULICA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsULICA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsULICA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsULICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsULICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsULICA.DbFieldName = "ULICA"
         Me.dsULICA.ErrorMessage = ""
         Me.dsULICA.Location = New System.Drawing.Point(136, 16)
@@ -940,7 +940,7 @@ Partial Class frmPracDane
         Me.dsNRDOMU.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNRDOMU.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNRDOMU.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNRDOMU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EnabledReadOnly
+        Me.dsNRDOMU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         InitializeComponentPart2()
         InitializeComponentPart3()
         InitializeComponentPart4()

@@ -188,7 +188,7 @@ Partial Class KreatorStart
         Me.dsWynZasKwota.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWynZasKwota.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWynZasKwota.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWynZasKwota.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.HasNoCommands
+        Me.dsWynZasKwota.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWynZasKwota.EditMode = True
         Me.dsWynZasKwota.ErrorMessage = ""
         Me.dsWynZasKwota.Location = New System.Drawing.Point(153, 133)
@@ -292,7 +292,7 @@ Partial Class KreatorStart
         Me.dsSkladkaWypadkowa.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSkladkaWypadkowa.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSkladkaWypadkowa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSkladkaWypadkowa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.HasNoCommands
+        Me.dsSkladkaWypadkowa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSkladkaWypadkowa.EditMode = True
         Me.dsSkladkaWypadkowa.ErrorMessage = ""
         Me.dsSkladkaWypadkowa.Location = New System.Drawing.Point(236, 56)

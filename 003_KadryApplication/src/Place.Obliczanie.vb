@@ -541,7 +541,7 @@ Partial Public Class frmPlaceObliczanie
             ' The PracID 0 pass is not logged, so Items(-1) is never read. Column 0 holds the ID
             ' and column 1 the text written to the log.
             If PracID <> Nothing Then
-                LogWrite(Log.enOperationID.PlacaUsunObliczone, CType(Me.PracList.Items(x).item(1) & "; " & fMain.DateTimePicker1.Value.Year & "-" & fMain.DateTimePicker1.Value.Month, String))
+                LogWrite(Log.enOperationID.usunPlace, CType(Me.PracList.Items(x).item(1) & "; " & fMain.DateTimePicker1.Value.Year & "-" & fMain.DateTimePicker1.Value.Month, String))
             End If
             PlaceLogic.PlaceUsunObliczone(PracID, _currentOkres.ID)
         Next

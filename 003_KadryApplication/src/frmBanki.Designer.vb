@@ -63,7 +63,7 @@ Partial Class frmBanki
         Me.dsNAZWA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Fetch
+        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNAZWA.DbFieldName = "NAZWA"
         Me.dsNAZWA.ErrorMessage = ""
         Me.dsNAZWA.Location = New System.Drawing.Point(130, 10)
@@ -93,7 +93,7 @@ Partial Class frmBanki
         Me.dsNUMER_BANKU.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNUMER_BANKU.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNUMER_BANKU.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNUMER_BANKU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Fetch
+        Me.dsNUMER_BANKU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNUMER_BANKU.DbFieldName = "NUMER_BANKU"
         Me.dsNUMER_BANKU.ErrorMessage = ""
         Me.dsNUMER_BANKU.Location = New System.Drawing.Point(130, 40)
@@ -123,7 +123,7 @@ Partial Class frmBanki
         Me.dsULICA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsULICA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsULICA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsULICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Fetch
+        Me.dsULICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsULICA.DbFieldName = "ULICA"
         Me.dsULICA.ErrorMessage = ""
         Me.dsULICA.Location = New System.Drawing.Point(130, 70)
@@ -152,7 +152,7 @@ Partial Class frmBanki
         Me.dsNRDOMU.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNRDOMU.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNRDOMU.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNRDOMU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Fetch
+        Me.dsNRDOMU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNRDOMU.DbFieldName = "NRDOMU"
         Me.dsNRDOMU.ErrorMessage = ""
         Me.dsNRDOMU.Location = New System.Drawing.Point(130, 100)
@@ -181,7 +181,7 @@ Partial Class frmBanki
         Me.dsNRMIESZKANIA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNRMIESZKANIA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNRMIESZKANIA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNRMIESZKANIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Fetch
+        Me.dsNRMIESZKANIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNRMIESZKANIA.DbFieldName = "NRMIESZKANIA"
         Me.dsNRMIESZKANIA.ErrorMessage = ""
         Me.dsNRMIESZKANIA.Location = New System.Drawing.Point(130, 130)
@@ -210,7 +210,7 @@ Partial Class frmBanki
         Me.dsKOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Fetch
+        Me.dsKOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKOD.DbFieldName = "KOD"
         Me.dsKOD.ErrorMessage = ""
         Me.dsKOD.Location = New System.Drawing.Point(130, 160)
@@ -240,7 +240,7 @@ Partial Class frmBanki
         Me.dsGMINADZIELNICA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGMINADZIELNICA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGMINADZIELNICA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGMINADZIELNICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Fetch
+        Me.dsGMINADZIELNICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGMINADZIELNICA.DbFieldName = "GMINADZIELNICA"
         Me.dsGMINADZIELNICA.ErrorMessage = ""
         Me.dsGMINADZIELNICA.Location = New System.Drawing.Point(130, 190)
@@ -269,7 +269,7 @@ Partial Class frmBanki
         Me.dsMIASTO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMIASTO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMIASTO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMIASTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Fetch
+        Me.dsMIASTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMIASTO.DbFieldName = "MIASTO"
         Me.dsMIASTO.ErrorMessage = ""
         Me.dsMIASTO.Location = New System.Drawing.Point(130, 220)

@@ -10,14 +10,14 @@ Public Class frmBanki
         Select Case ProcedureName
             Case "show", "refresh"
                 Select Case ViewMode
-                    Case Controls.BaseFormList.enViewMode.Detail
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.Detail
                         With New CalritixCommon
                             ' CurrentFiltrKey must parse as an integer, because CInt throws on
                             ' non-numeric text. The only filter command added on load uses key
                             ' "0".
                             FillList(.BankiListShort(CInt(CurrentFiltrKey)), False)
                         End With
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
                         With New CalritixCommon
                             DsGridList.Fill(.BankiDataForGrid(CInt(CurrentFiltrKey)))
                         End With

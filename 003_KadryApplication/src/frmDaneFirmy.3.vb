@@ -10,7 +10,7 @@ Partial Public Class frmDaneFirmy
             Case "show", "refresh"
                 ' Checks that the company record exists before the base Show loads it.
                 FirmaLogic.TestIsFirmaCreated()
-                MyBase.Manager.CommandClick(Stale.CommandType.Show)
+                MyBase.Manager.CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
                 RachunkiShow()
                 ' Starts on the first address row, which sets _AdresLastIndex to 0.
                 AdresShow(0)
@@ -24,7 +24,7 @@ Partial Public Class frmDaneFirmy
     Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
-                Case Stale.Allow.Edit
+                Case Lanlerix.Controls.Stale.Allow.Edit
                     Return True
                 Case Else
                     Return False
@@ -48,12 +48,12 @@ ByVal OptionalParameter As String, _
 ByRef Cancel As Boolean)
         ' Flushes the address currently on screen through AdresShow before the main save, so
         ' pending address edits are stored together with the company data.
-        If Command = Stale.CommandType.Save Then Me.AdresShow(Me._AdresLastIndex)
+        If Command = Lanlerix.Controls.Stale.CommandType.OK Then Me.AdresShow(Me._AdresLastIndex)
         ' Read before MyBase.CommandClick runs, so it reflects the field edits that this save is
         ' about to store.
         Dim zmianaDanych As Boolean = Me.IsZmianaDanychIdentyfikacyjnych
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
-        If Command = Stale.CommandType.Save Then
+        If Command = Lanlerix.Controls.Stale.CommandType.OK Then
             Dim TrybZmian As ZusZmiany = New ZusZmiany
             Dim dec As ZUS = New ZUS
 
@@ -202,7 +202,7 @@ ByRef Cancel As Boolean)
         Me.lblAdresTyp.Text = Me.dsgAdresy.Items(Index).Column(0)
         If Me._AdresLastIndex <> -1 Then
             If Not Me._AdresyManager.FieldsEmpty AndAlso Me._AdresyManager.EditMode Then
-                Me._AdresyManager.CommandClick(Stale.CommandType.Save)
+                Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.OK, "", False)
                 Me.FillAdresy()
             End If
         End If
@@ -219,13 +219,13 @@ ByRef Cancel As Boolean)
         ' switched to editing.
         If MyBase.Manager.EditMode Then
             If ID = 0 Then
-                Me._AdresyManager.CommandClick(Stale.CommandType.Create)
+                Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Add, "", False)
             Else
-                Me._AdresyManager.CommandClick(Stale.CommandType.Show)
-                Me._AdresyManager.CommandClick(Stale.CommandType.Edit)
+                Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
+                Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Edit, "", False)
             End If
         Else
-            Me._AdresyManager.CommandClick(Stale.CommandType.Show)
+            Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
         End If
         Me._AdresLastIndex = Index
     End Sub
@@ -235,12 +235,12 @@ ByRef Cancel As Boolean)
             ' Create or Edit is chosen from the ID of the first address row.
             Dim ID As Long = CLng(Me.dsgAdresy.Items(0).Column(2))
             If ID = 0 Then
-                Me._AdresyManager.CommandClick(Stale.CommandType.Create)
+                Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Add, "", False)
             Else
-                Me._AdresyManager.CommandClick(Stale.CommandType.Edit)
+                Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Edit, "", False)
             End If
         Else
-            Me._AdresyManager.CommandClick(Stale.CommandType.ClearFields)
+            Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Cancel, "", False)
         End If
         Me.lblAdresDelete.Enabled = EditMOde
     End Sub
@@ -250,7 +250,7 @@ ByRef Cancel As Boolean)
         ' An ID of 0 has no stored address, so there is nothing to delete.
         If ID > 0 Then
             Dim Cancel As Boolean = False
-            Me._AdresyManager.CommandClick(Stale.CommandType.Delete, Cancel:=Cancel)
+            Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Delete, "", Cancel)
             ' The list is refilled and reshown only when the delete went through.
             If Not Cancel Then
                 Me.FillAdresy()

@@ -68,7 +68,7 @@ Partial Class frmDniZasilkowe
         Me.dschorobowew.BorderColorActive = System.Drawing.Color.Blue
         Me.dschorobowew.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dschorobowew.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dschorobowew.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dschorobowew.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dschorobowew.DbFieldName = "chorobowew"
         Me.dschorobowew.DefaultValue = "0"
         Me.dschorobowew.ErrorMessage = ""
@@ -100,7 +100,7 @@ Partial Class frmDniZasilkowe
         Me.dschorobowez.BorderColorActive = System.Drawing.Color.Blue
         Me.dschorobowez.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dschorobowez.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dschorobowez.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dschorobowez.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dschorobowez.DbFieldName = "chorobowez"
         Me.dschorobowez.DefaultValue = "0"
         Me.dschorobowez.ErrorMessage = ""
@@ -132,7 +132,7 @@ Partial Class frmDniZasilkowe
         Me.dsmacierzynskie.BorderColorActive = System.Drawing.Color.Blue
         Me.dsmacierzynskie.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsmacierzynskie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsmacierzynskie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dsmacierzynskie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsmacierzynskie.DbFieldName = "macierzynskie"
         Me.dsmacierzynskie.DefaultValue = "0"
         Me.dsmacierzynskie.ErrorMessage = ""
@@ -164,7 +164,7 @@ Partial Class frmDniZasilkowe
         Me.dsopiekuncze.BorderColorActive = System.Drawing.Color.Blue
         Me.dsopiekuncze.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsopiekuncze.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsopiekuncze.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dsopiekuncze.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsopiekuncze.DbFieldName = "opiekuncze"
         Me.dsopiekuncze.DefaultValue = "0"
         Me.dsopiekuncze.ErrorMessage = ""
@@ -196,7 +196,7 @@ Partial Class frmDniZasilkowe
         Me.dsrehabilitacyjne.BorderColorActive = System.Drawing.Color.Blue
         Me.dsrehabilitacyjne.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsrehabilitacyjne.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsrehabilitacyjne.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dsrehabilitacyjne.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsrehabilitacyjne.DbFieldName = "rehabilitacyjne"
         Me.dsrehabilitacyjne.DefaultValue = "0"
         Me.dsrehabilitacyjne.ErrorMessage = ""
@@ -228,7 +228,7 @@ Partial Class frmDniZasilkowe
         Me.dswychowawcze.BorderColorActive = System.Drawing.Color.Blue
         Me.dswychowawcze.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dswychowawcze.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dswychowawcze.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dswychowawcze.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dswychowawcze.DbFieldName = "wychowawcze"
         Me.dswychowawcze.DefaultValue = "0"
         Me.dswychowawcze.ErrorMessage = ""
@@ -260,7 +260,7 @@ Partial Class frmDniZasilkowe
         Me.dsMacierzynskieDod.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMacierzynskieDod.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMacierzynskieDod.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMacierzynskieDod.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dsMacierzynskieDod.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMacierzynskieDod.DbFieldName = "macierzynskiedod"
         Me.dsMacierzynskieDod.DefaultValue = "0"
         Me.dsMacierzynskieDod.ErrorMessage = ""
@@ -292,7 +292,7 @@ Partial Class frmDniZasilkowe
         Me.dsMacierzynskieOjcowskie.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMacierzynskieOjcowskie.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMacierzynskieOjcowskie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMacierzynskieOjcowskie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dsMacierzynskieOjcowskie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMacierzynskieOjcowskie.DbFieldName = "macierzynskieojcowskie"
         Me.dsMacierzynskieOjcowskie.DefaultValue = "0"
         Me.dsMacierzynskieOjcowskie.ErrorMessage = ""
@@ -324,7 +324,7 @@ Partial Class frmDniZasilkowe
         Me.dsopiekunczerodz.BorderColorActive = System.Drawing.Color.Blue
         Me.dsopiekunczerodz.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsopiekunczerodz.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsopiekunczerodz.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dsopiekunczerodz.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsopiekunczerodz.DbFieldName = "opiekunczerodz"
         Me.dsopiekunczerodz.DefaultValue = "0"
         Me.dsopiekunczerodz.ErrorMessage = ""
@@ -356,7 +356,7 @@ Partial Class frmDniZasilkowe
         Me.dsrodzicielski.BorderColorActive = System.Drawing.Color.Blue
         Me.dsrodzicielski.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsrodzicielski.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsrodzicielski.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.TextMode
+        Me.dsrodzicielski.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsrodzicielski.DbFieldName = "rodzicielski"
         Me.dsrodzicielski.DefaultValue = "0"
         Me.dsrodzicielski.ErrorMessage = ""

@@ -11,7 +11,7 @@ Public Class frmDniZasilkowe
     Public Overloads Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
-                Case Stale.Allow.Modify
+                Case Stale.Allow.Edit
                     Return True
                 Case Else
                     Return False
@@ -40,7 +40,7 @@ Public Class frmDniZasilkowe
                             ' If the fill finds no row for this employee and year, one is added
                             ' and the refresh repeats. The recursion stops only once
                             ' DniZasilkoweAdd creates a row that @prac_id and @rok then match.
-                            .CommandClick(Stale.CommandType.FillControls, "", False)
+                            .CommandClick(Stale.CommandType.Show, "", False)
                             ' sprwadzenie czy są dane
                             If Not .IsRecord Then
                                 ' dodajemy nowy rekord

@@ -44,7 +44,7 @@ Public Class frmGrupy
     End Sub
 
     Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
-        If (Command = Stale.CommandType.cmndDelete) Then
+        If (Command = Lanlerix.Controls.Stale.CommandType.Delete) Then
             Dim kadr As New Kadry
             ' A group with employees blocks deletion: Cancel is set and the base handler is
             ' skipped.

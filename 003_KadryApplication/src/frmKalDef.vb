@@ -29,10 +29,10 @@ Partial Public Class frmKalDef
                 End If
 
                 Select Case Me.ViewMode
-                    Case Controls.BaseFormList.enViewMode.Detail
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.Detail
                         Dim Czas As New CzasPracy
                         Me.FillList(Czas.KalendarzListShort(CType(Me.CurrentFiltrKey, Integer)), False)
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
                         Dim Czas As New CzasPracy
                         Me.DsGridList.Fill(Czas.KalendarzDataForGrid(CType(Me.CurrentFiltrKey, Integer)))
                 End Select
@@ -58,7 +58,7 @@ Partial Public Class frmKalDef
     Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
         Select Case Command
-            Case Stale.CommandType.cmdNew
+            Case Lanlerix.Controls.Stale.CommandType.Add
                 Me.cmbSchemat.SelectedIndex = 0
                 ' Called directly because setting SelectedIndex to 0 raises no change event when
                 ' the index is already 0.

@@ -44,7 +44,7 @@ Partial Class frmKomornicy
         Me.dsNAZWA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNAZWA.DbFieldName = "NAZWA"
         Me.dsNAZWA.ErrorMessage = ""
         Me.dsNAZWA.Location = New System.Drawing.Point(130, 10)
@@ -73,7 +73,7 @@ Partial Class frmKomornicy
         Me.dsULICA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsULICA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsULICA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsULICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsULICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsULICA.DbFieldName = "ULICA"
         Me.dsULICA.ErrorMessage = ""
         Me.dsULICA.Location = New System.Drawing.Point(130, 40)
@@ -101,7 +101,7 @@ Partial Class frmKomornicy
         Me.dsNRDOMU.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNRDOMU.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNRDOMU.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNRDOMU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsNRDOMU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNRDOMU.DbFieldName = "NRDOMU"
         Me.dsNRDOMU.ErrorMessage = ""
         Me.dsNRDOMU.Location = New System.Drawing.Point(130, 70)
@@ -129,7 +129,7 @@ Partial Class frmKomornicy
         Me.dsNRMIESZKANIA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNRMIESZKANIA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNRMIESZKANIA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNRMIESZKANIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsNRMIESZKANIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNRMIESZKANIA.DbFieldName = "NRMIESZKANIA"
         Me.dsNRMIESZKANIA.ErrorMessage = ""
         Me.dsNRMIESZKANIA.Location = New System.Drawing.Point(130, 100)
@@ -157,7 +157,7 @@ Partial Class frmKomornicy
         Me.dsKOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsKOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKOD.DbFieldName = "KOD"
         Me.dsKOD.ErrorMessage = ""
         Me.dsKOD.Location = New System.Drawing.Point(130, 130)
@@ -186,7 +186,7 @@ Partial Class frmKomornicy
         Me.dsMIASTO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMIASTO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMIASTO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMIASTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsMIASTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMIASTO.DbFieldName = "MIASTO"
         Me.dsMIASTO.ErrorMessage = ""
         Me.dsMIASTO.Location = New System.Drawing.Point(130, 163)
@@ -214,7 +214,7 @@ Partial Class frmKomornicy
         Me.dsKONTO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKONTO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKONTO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKONTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsKONTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKONTO.DbFieldName = "KONTOBANKOWE"
         Me.dsKONTO.ErrorMessage = ""
         Me.dsKONTO.Location = New System.Drawing.Point(130, 203)
@@ -242,7 +242,7 @@ Partial Class frmKomornicy
         Me.dsTelefon.BorderColorActive = System.Drawing.Color.Blue
         Me.dsTelefon.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsTelefon.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsTelefon.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsTelefon.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsTelefon.DbFieldName = "Telefon"
         Me.dsTelefon.ErrorMessage = ""
         Me.dsTelefon.Location = New System.Drawing.Point(130, 243)

@@ -241,7 +241,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dstxtDodatekNazwa.BorderColorActive = System.Drawing.Color.Blue
         Me.dstxtDodatekNazwa.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstxtDodatekNazwa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstxtDodatekNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dstxtDodatekNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstxtDodatekNazwa.Enabled = False
         Me.dstxtDodatekNazwa.ErrorMessage = ""
         Me.dstxtDodatekNazwa.Location = New System.Drawing.Point(160, 196)
@@ -266,7 +266,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dstxtDodatekWartosc.BorderColorActive = System.Drawing.Color.Blue
         Me.dstxtDodatekWartosc.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstxtDodatekWartosc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstxtDodatekWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dstxtDodatekWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstxtDodatekWartosc.Enabled = False
         Me.dstxtDodatekWartosc.ErrorMessage = ""
         Me.dstxtDodatekWartosc.Location = New System.Drawing.Point(160, 164)
@@ -344,7 +344,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dstxtPodstawaNazwa.BorderColorActive = System.Drawing.Color.Blue
         Me.dstxtPodstawaNazwa.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstxtPodstawaNazwa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstxtPodstawaNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dstxtPodstawaNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstxtPodstawaNazwa.Enabled = False
         Me.dstxtPodstawaNazwa.ErrorMessage = ""
         Me.dstxtPodstawaNazwa.Location = New System.Drawing.Point(160, 99)
@@ -361,7 +361,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dstxtPodstawaWartosc.BorderColorActive = System.Drawing.Color.Blue
         Me.dstxtPodstawaWartosc.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstxtPodstawaWartosc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstxtPodstawaWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dstxtPodstawaWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstxtPodstawaWartosc.Enabled = False
         Me.dstxtPodstawaWartosc.ErrorMessage = ""
         Me.dstxtPodstawaWartosc.Location = New System.Drawing.Point(160, 40)
@@ -462,7 +462,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dsNadgodzinyNazwa.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNadgodzinyNazwa.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNadgodzinyNazwa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNadgodzinyNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dsNadgodzinyNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNadgodzinyNazwa.Enabled = False
         Me.dsNadgodzinyNazwa.ErrorMessage = ""
         Me.dsNadgodzinyNazwa.Location = New System.Drawing.Point(168, 198)
@@ -479,7 +479,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dsnadgozinyWartosc.BorderColorActive = System.Drawing.Color.Blue
         Me.dsnadgozinyWartosc.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsnadgozinyWartosc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsnadgozinyWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dsnadgozinyWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsnadgozinyWartosc.Enabled = False
         Me.dsnadgozinyWartosc.ErrorMessage = ""
         Me.dsnadgozinyWartosc.Location = New System.Drawing.Point(168, 166)
@@ -546,7 +546,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dstxtPremiaNazwa.BorderColorActive = System.Drawing.Color.Blue
         Me.dstxtPremiaNazwa.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstxtPremiaNazwa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstxtPremiaNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dstxtPremiaNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstxtPremiaNazwa.Enabled = False
         Me.dstxtPremiaNazwa.ErrorMessage = ""
         Me.dstxtPremiaNazwa.Location = New System.Drawing.Point(168, 75)
@@ -563,7 +563,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dstxtPremiaWartosc.BorderColorActive = System.Drawing.Color.Blue
         Me.dstxtPremiaWartosc.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstxtPremiaWartosc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstxtPremiaWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dstxtPremiaWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstxtPremiaWartosc.Enabled = False
         Me.dstxtPremiaWartosc.ErrorMessage = ""
         Me.dstxtPremiaWartosc.Location = New System.Drawing.Point(168, 43)
@@ -599,7 +599,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dsKwotaOdliczeniaOdPodatku.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKwotaOdliczeniaOdPodatku.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKwotaOdliczeniaOdPodatku.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKwotaOdliczeniaOdPodatku.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dsKwotaOdliczeniaOdPodatku.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKwotaOdliczeniaOdPodatku.EditMode = True
         Me.dsKwotaOdliczeniaOdPodatku.ErrorMessage = ""
         Me.dsKwotaOdliczeniaOdPodatku.Location = New System.Drawing.Point(200, 120)
@@ -942,7 +942,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dsPotraceniaInneNazwa.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPotraceniaInneNazwa.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPotraceniaInneNazwa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPotraceniaInneNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dsPotraceniaInneNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPotraceniaInneNazwa.Enabled = False
         Me.dsPotraceniaInneNazwa.ErrorMessage = ""
         Me.dsPotraceniaInneNazwa.Location = New System.Drawing.Point(168, 168)
@@ -967,7 +967,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dsPotraceniaInneWartosc.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPotraceniaInneWartosc.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPotraceniaInneWartosc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPotraceniaInneWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dsPotraceniaInneWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPotraceniaInneWartosc.Enabled = False
         Me.dsPotraceniaInneWartosc.ErrorMessage = ""
         Me.dsPotraceniaInneWartosc.Location = New System.Drawing.Point(168, 136)
@@ -1016,7 +1016,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dstxtPotracenieNazwa.BorderColorActive = System.Drawing.Color.Blue
         Me.dstxtPotracenieNazwa.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstxtPotracenieNazwa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstxtPotracenieNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dstxtPotracenieNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstxtPotracenieNazwa.Enabled = False
         Me.dstxtPotracenieNazwa.ErrorMessage = ""
         Me.dstxtPotracenieNazwa.Location = New System.Drawing.Point(168, 72)
@@ -1041,7 +1041,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dstxtPotraceniaWartosc.BorderColorActive = System.Drawing.Color.Blue
         Me.dstxtPotraceniaWartosc.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstxtPotraceniaWartosc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstxtPotraceniaWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dstxtPotraceniaWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstxtPotraceniaWartosc.Enabled = False
         Me.dstxtPotraceniaWartosc.ErrorMessage = ""
         Me.dstxtPotraceniaWartosc.Location = New System.Drawing.Point(168, 40)
@@ -1103,7 +1103,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dsRORKwota.BorderColorActive = System.Drawing.Color.Blue
         Me.dsRORKwota.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsRORKwota.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsRORKwota.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dsRORKwota.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsRORKwota.Enabled = False
         Me.dsRORKwota.ErrorMessage = ""
         Me.dsRORKwota.Location = New System.Drawing.Point(200, 40)
@@ -1183,7 +1183,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dsMacierzynskiDodatkowy.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMacierzynskiDodatkowy.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMacierzynskiDodatkowy.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMacierzynskiDodatkowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dsMacierzynskiDodatkowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMacierzynskiDodatkowy.DefaultValue = "1"
         Me.dsMacierzynskiDodatkowy.EditMode = True
         Me.dsMacierzynskiDodatkowy.ErrorMessage = ""
@@ -1355,7 +1355,7 @@ Partial Public Class frmKreatorPlacPrac
         Me.dsRodzicielskiDodatkowy.BorderColorActive = System.Drawing.Color.Blue
         Me.dsRodzicielskiDodatkowy.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsRodzicielskiDodatkowy.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsRodzicielskiDodatkowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.MODE_NEW
+        Me.dsRodzicielskiDodatkowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsRodzicielskiDodatkowy.DefaultValue = "1"
         Me.dsRodzicielskiDodatkowy.EditMode = True
         Me.dsRodzicielskiDodatkowy.ErrorMessage = ""

@@ -34,7 +34,7 @@ Partial Class frmMD_dokumenty
         Me.dsname.BorderColorActive = System.Drawing.Color.Blue
         Me.dsname.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsname.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsname.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Details
+        Me.dsname.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsname.DbFieldName = "name"
         Me.dsname.ErrorMessage = ""
         Me.dsname.Location = New System.Drawing.Point(130, 30)

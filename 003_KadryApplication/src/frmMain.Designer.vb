@@ -195,7 +195,7 @@ Partial Class frmMain
         Me.xpCommand.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.xpCommand.CaptionLeftColor = System.Drawing.Color.White
         Me.xpCommand.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.xpCommand.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.GradientLeftToRight
+        Me.xpCommand.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.xpCommand.CaptionText = "Zadania formularza"
         Me.xpCommand.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.xpCommand.CurrentIndex = 0
@@ -233,7 +233,7 @@ Partial Class frmMain
         Me.XpanelWydruki.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XpanelWydruki.CaptionLeftColor = System.Drawing.Color.White
         Me.XpanelWydruki.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XpanelWydruki.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.GradientLeftToRight
+        Me.XpanelWydruki.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XpanelWydruki.CaptionText = "Wydruki"
         Me.XpanelWydruki.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XpanelWydruki.CurrentIndex = 0
@@ -258,7 +258,7 @@ Partial Class frmMain
         Me.XpanelSeeAlso.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XpanelSeeAlso.CaptionLeftColor = System.Drawing.Color.White
         Me.XpanelSeeAlso.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XpanelSeeAlso.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.GradientLeftToRight
+        Me.XpanelSeeAlso.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XpanelSeeAlso.CaptionText = "Patrz także"
         Me.XpanelSeeAlso.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XpanelSeeAlso.CurrentIndex = 0
@@ -283,7 +283,7 @@ Partial Class frmMain
         Me.XpanelPrzewodnik.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XpanelPrzewodnik.CaptionLeftColor = System.Drawing.Color.White
         Me.XpanelPrzewodnik.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XpanelPrzewodnik.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.GradientLeftToRight
+        Me.XpanelPrzewodnik.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XpanelPrzewodnik.CaptionText = "Przewodnik"
         Me.XpanelPrzewodnik.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XpanelPrzewodnik.CurrentIndex = 0

@@ -885,7 +885,7 @@ Public Class frmMain
                 Dim p As New Kadry()
                 Dim f As String = p.NotepadFile
                 If f <> "" Then
-                    If IO.File.Exists(f) Then
+                    If System.IO.File.Exists(f) Then
                         Process.Start(f)
                     Else
                         MsgBox("Nie znaleziono pliku notatnika: " & f, MsgBoxStyle.Exclamation)
@@ -1106,14 +1106,14 @@ Public Class frmMain
         'Odświeżanie menu
         'Wyłączane są pozycje dla których getko uprawnienia do odczytu
         Me.Mnu.MenuCommands(3).MenuCommands(13).Visible = False
-        Me.Mnu.MenuCommands(1).Visible = User.IsAllowed("kadry")
-        Me.Mnu.MenuCommands(2).Visible = User.IsAllowed("czaspracy")
-        Me.Mnu.MenuCommands(4).Visible = User.IsAllowed("deklaracje")
-        Me.Mnu.MenuCommands(5).Visible = User.IsAllowed("prezentacja")
-        Me.Mnu.MenuCommands(6).Visible = User.IsAllowed("konfiguracja")
+        Me.Mnu.MenuCommands(1).Visible = User.IsAllowed("kadry", GardaLin.SecurityManager.eAccessType.View)
+        Me.Mnu.MenuCommands(2).Visible = User.IsAllowed("czaspracy", GardaLin.SecurityManager.eAccessType.View)
+        Me.Mnu.MenuCommands(4).Visible = User.IsAllowed("deklaracje", GardaLin.SecurityManager.eAccessType.View)
+        Me.Mnu.MenuCommands(5).Visible = User.IsAllowed("prezentacja", GardaLin.SecurityManager.eAccessType.View)
+        Me.Mnu.MenuCommands(6).Visible = User.IsAllowed("konfiguracja", GardaLin.SecurityManager.eAccessType.View)
 
-        Dim isPlace As Boolean = User.IsAllowed("place")
-        Dim isUzlecenia As Boolean = User.IsAllowed("umowyzlecenia")
+        Dim isPlace As Boolean = User.IsAllowed("place", GardaLin.SecurityManager.eAccessType.View)
+        Dim isUzlecenia As Boolean = User.IsAllowed("umowyzlecenia", GardaLin.SecurityManager.eAccessType.View)
 
 
         ' The menu appears if the user has either permission. Items 0-8 and 12-15 need "place",
@@ -1150,25 +1150,25 @@ Public Class frmMain
 
     End Function
 
-    Private Function MenuForUser(ByVal FormName As String, ByVal Command As Stale.CommandType) As Boolean
+    Private Function MenuForUser(ByVal FormName As String, ByVal Command As Lanlerix.Controls.Stale.CommandType) As Boolean
         Dim Grupa As String
         Grupa = GetFormGroupName(FormName)
 
         ' Reports need no check. New needs Full access to the form's group, Edit needs Write and
         ' Delete needs Modify. Every other command is allowed.
-        If Command = Stale.CommandType.Report Then Return True
+        If Command = Lanlerix.Controls.Stale.CommandType.Print Then Return True
         Select Case Command
-            Case Stale.CommandType.CanNew
+            Case Lanlerix.Controls.Stale.CommandType.Add
                 If User.IsAllowed(Grupa, GardaLin.SecurityManager.eAccessType.Full) = False Then
                     MsgBox("Nie posiadasz uprawnień do wykonania tej operacji", MsgBoxStyle.Information, "Zabezpieczenia")
                     Return False
                 End If
-            Case Stale.CommandType.CanEdit
+            Case Lanlerix.Controls.Stale.CommandType.Edit
                 If User.IsAllowed(Grupa, GardaLin.SecurityManager.eAccessType.Write) = False Then
                     MsgBox("Nie posiadasz uprawnień do wykonania tej operacji", MsgBoxStyle.Information, "Zabezpieczenia")
                     Return False
                 End If
-            Case Stale.CommandType.CanDelete
+            Case Lanlerix.Controls.Stale.CommandType.Delete
                 If User.IsAllowed(Grupa, GardaLin.SecurityManager.eAccessType.Modify) = False Then
                     MsgBox("Nie posiadasz uprawnień do wykonania tej operacji", MsgBoxStyle.Information, "Zabezpieczenia")
                     Return False
@@ -1533,13 +1533,13 @@ Public Class frmMain
 
     Private Sub xpCommand_CommandClick(ByVal ExecuteName As String, ByRef Cancel As Boolean) Handles xpCommand.CommandClick
 
-        Dim CommandCode As Stale.CommandType = GetCommandCode(ExecuteName)
+        Dim CommandCode As Lanlerix.Controls.Stale.CommandType = GetCommandCode(ExecuteName)
 
 
         ' With no form open, only Help does anything, and every other command is reported as
         ' cancelled.
         If CurrentForm Is Nothing Then
-            If CommandCode = Stale.CommandType.Help Then
+            If CommandCode = Lanlerix.Controls.Stale.CommandType.Help Then
                 ShowHelp()
             Else
                 Cancel = True
@@ -1547,7 +1547,7 @@ Public Class frmMain
             Exit Sub
         End If
 
-        If CommandCode = Stale.CommandType.Close Then
+        If CommandCode = Lanlerix.Controls.Stale.CommandType.Close Then
             'Zamykanie Taba
             SelectedTabClosed()
             Exit Sub
@@ -1555,9 +1555,9 @@ Public Class frmMain
         End If
 
         Dim ID As Long
-        Dim Mode As Stale.CommandMode
+        Dim Mode As Lanlerix.Controls.Stale.CommandMode
 
-        If CommandCode = Stale.CommandType.Help Then ShowHelp(CurrentForm.FormName) : Exit Sub
+        If CommandCode = Lanlerix.Controls.Stale.CommandType.Help Then ShowHelp(CurrentForm.FormName) : Exit Sub
 
         ' The permission check comes after Close and Help, so closing a tab and reading help never
         ' need rights.
@@ -1577,21 +1577,21 @@ Public Class frmMain
 
             ' na razie tylko ok, cancel z new, edit
             Select Case CommandCode
-                Case Stale.CommandType.CanNew, Stale.CommandType.CanEdit
+                Case Lanlerix.Controls.Stale.CommandType.Add, Lanlerix.Controls.Stale.CommandType.Edit
                     ' kryteria się wyłaczają
                     KryteriaEnabled(False)
-                Case Stale.CommandType.Ok, Stale.CommandType.Cancel
+                Case Lanlerix.Controls.Stale.CommandType.OK, Lanlerix.Controls.Stale.CommandType.Cancel
                     KryteriaEnabled(True)
                     ' Mode is the mode that was in force before Ok or Cancel, so it tells whether
                     ' a new record or an edit was being finished.
                     Select Case Mode
-                        Case Stale.CommandMode.New
+                        Case Lanlerix.Controls.Stale.CommandMode.Add
                             LogWrite(Lanlerix.Kadry.Logic.Log.enOperationID.Add, CurrentForm.FormName & "; ID:" & CurrentForm.CurrentID)
-                        Case Stale.CommandMode.Edit
-                            LogWrite(Lanlerix.Kadry.Logic.Log.enOperationID.Edit, CurrentForm.FormName & "; ID:" & ID)
+                        Case Lanlerix.Controls.Stale.CommandMode.Edit
+                            LogWrite(Lanlerix.Kadry.Logic.Log.enOperationID.Change, CurrentForm.FormName & "; ID:" & ID)
                     End Select
 
-                Case Stale.CommandType.CanDelete
+                Case Lanlerix.Controls.Stale.CommandType.Delete
                     LogWrite(Lanlerix.Kadry.Logic.Log.enOperationID.Delete, CurrentForm.FormName & "; ID:" & ID)
 
             End Select
@@ -1611,14 +1611,14 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub xpCommandChangeState(ByVal newMode As Stale.CommandType)
+    Private Sub xpCommandChangeState(ByVal newMode As Lanlerix.Controls.Stale.CommandType)
 
         Dim EditMode As Boolean
 
         ' New and Edit leave only Ok and Cancel visible. Any other command restores the buttons
         ' the current form allows, so CurrentForm must not be Nothing here.
         Select Case newMode
-            Case Stale.CommandType.CanNew, Stale.CommandType.CanEdit
+            Case Lanlerix.Controls.Stale.CommandType.Add, Lanlerix.Controls.Stale.CommandType.Edit
                 EditMode = True
             Case Else
                 EditMode = False
@@ -1634,9 +1634,9 @@ Public Class frmMain
                 .Commands("cancel").Visible = EditMode
 
             Else
-                .Commands("new").Visible = CurrentForm.GetAllowCommand(Stale.Allow.AllowNew)
-                .Commands("edit").Visible = CurrentForm.GetAllowCommand(Stale.Allow.AllowEdit)
-                .Commands("delete").Visible = CurrentForm.GetAllowCommand(Stale.Allow.AllowDelete)
+                .Commands("new").Visible = CurrentForm.GetAllowCommand(Lanlerix.Controls.Stale.Allow.Add)
+                .Commands("edit").Visible = CurrentForm.GetAllowCommand(Lanlerix.Controls.Stale.Allow.Edit)
+                .Commands("delete").Visible = CurrentForm.GetAllowCommand(Lanlerix.Controls.Stale.Allow.Delete)
                 .Commands("ok").Visible = EditMode
                 .Commands("cancel").Visible = EditMode
 
@@ -1645,16 +1645,16 @@ Public Class frmMain
         End With
     End Sub
 
-    Private Function GetCommandCode(ByVal ExecuteKey As String) As Stale.CommandType
+    Private Function GetCommandCode(ByVal ExecuteKey As String) As Lanlerix.Controls.Stale.CommandType
         Select Case ExecuteKey
             ' Any other key returns the enum's zero value.
-            Case "new" : GetCommandCode = Stale.CommandType.CanNew
-            Case "edit" : GetCommandCode = Stale.CommandType.CanEdit
-            Case "delete" : GetCommandCode = Stale.CommandType.CanDelete
-            Case "ok" : GetCommandCode = Stale.CommandType.Ok
-            Case "cancel" : GetCommandCode = Stale.CommandType.Cancel
-            Case "close" : GetCommandCode = Stale.CommandType.Close
-            Case "help" : GetCommandCode = Stale.CommandType.Help
+            Case "new" : GetCommandCode = Lanlerix.Controls.Stale.CommandType.Add
+            Case "edit" : GetCommandCode = Lanlerix.Controls.Stale.CommandType.Edit
+            Case "delete" : GetCommandCode = Lanlerix.Controls.Stale.CommandType.Delete
+            Case "ok" : GetCommandCode = Lanlerix.Controls.Stale.CommandType.OK
+            Case "cancel" : GetCommandCode = Lanlerix.Controls.Stale.CommandType.Cancel
+            Case "close" : GetCommandCode = Lanlerix.Controls.Stale.CommandType.Close
+            Case "help" : GetCommandCode = Lanlerix.Controls.Stale.CommandType.Help
         End Select
     End Function
 
@@ -1677,22 +1677,22 @@ Public Class frmMain
         If Not frm Is Nothing Then
             ' Ustawianie - commands
             Select Case frm.CurrentCommandMode
-                Case Stale.CommandMode.New, Stale.CommandMode.Edit
+                Case Lanlerix.Controls.Stale.CommandMode.Add, Lanlerix.Controls.Stale.CommandMode.Edit
                     cmd = True
-                Case Stale.CommandMode.Browse
+                Case Lanlerix.Controls.Stale.CommandMode.View
                     cmd = False
             End Select
 
             KryteriaEnabled(Not cmd)
             With xpCommand
                 If Not cmd Then
-                    .Commands("new").Visible = frm.GetAllowCommand(Stale.Allow.AllowNew)
-                    .Commands("edit").Visible = frm.GetAllowCommand(Stale.Allow.AllowEdit)
-                    .Commands("delete").Visible = frm.GetAllowCommand(Stale.Allow.AllowDelete)
+                    .Commands("new").Visible = frm.GetAllowCommand(Lanlerix.Controls.Stale.Allow.Add)
+                    .Commands("edit").Visible = frm.GetAllowCommand(Lanlerix.Controls.Stale.Allow.Edit)
+                    .Commands("delete").Visible = frm.GetAllowCommand(Lanlerix.Controls.Stale.Allow.Delete)
                     .Commands("ok").Visible = False
                     .Commands("cancel").Visible = False
                 Else
-                    xpCommandChangeState(Stale.CommandType.CanEdit)
+                    xpCommandChangeState(Lanlerix.Controls.Stale.CommandType.Edit)
                 End If
 
                 If Not .Commands("close").Visible Then .Commands("close").Visible = True
@@ -1709,7 +1709,7 @@ Public Class frmMain
             If XpanelWydruki.IsExpanded Then sPanel.PanelShowSection(XpanelWydruki, sSart, frm.FormName & ".print")
 
             'Automatyczne odświeżanie danych w głównym formularzu
-            If Me.AutoFormRefresh And frm.CurrentCommandMode = Stale.CommandMode.Browse Then
+            If Me.AutoFormRefresh And frm.CurrentCommandMode = Lanlerix.Controls.Stale.CommandMode.View Then
                 frm.Execute("refresh")
             End If
         Else

@@ -78,7 +78,7 @@ Partial Class frmObecnosc
         Me.dsGodzinyNormalne.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGodzinyNormalne.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGodzinyNormalne.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGodzinyNormalne.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsGodzinyNormalne.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGodzinyNormalne.DbFieldName = "GodzinyNormalne"
         Me.dsGodzinyNormalne.ErrorMessage = ""
         Me.dsGodzinyNormalne.Location = New System.Drawing.Point(248, 48)
@@ -108,7 +108,7 @@ Partial Class frmObecnosc
         Me.dsNadgodziny.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNadgodziny.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNadgodziny.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNadgodziny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsNadgodziny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNadgodziny.DbFieldName = "Nadgodziny1"
         Me.dsNadgodziny.DefaultValue = "0"
         Me.dsNadgodziny.ErrorMessage = ""
@@ -139,7 +139,7 @@ Partial Class frmObecnosc
         Me.dsGodzinyNocne.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGodzinyNocne.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGodzinyNocne.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGodzinyNocne.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsGodzinyNocne.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGodzinyNocne.DbFieldName = "GodzinyNocne"
         Me.dsGodzinyNocne.DefaultValue = "0"
         Me.dsGodzinyNocne.ErrorMessage = ""
@@ -170,7 +170,7 @@ Partial Class frmObecnosc
         Me.dsNadgodziny2.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNadgodziny2.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNadgodziny2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNadgodziny2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsNadgodziny2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNadgodziny2.DbFieldName = "Nadgodziny2"
         Me.dsNadgodziny2.DefaultValue = "0"
         Me.dsNadgodziny2.ErrorMessage = ""
@@ -201,7 +201,7 @@ Partial Class frmObecnosc
         Me.dsGodzinyRazem.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGodzinyRazem.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGodzinyRazem.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGodzinyRazem.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsGodzinyRazem.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGodzinyRazem.DbFieldName = "GodzinyRazem"
         Me.dsGodzinyRazem.ErrorMessage = ""
         Me.dsGodzinyRazem.Location = New System.Drawing.Point(248, 252)
@@ -231,7 +231,7 @@ Partial Class frmObecnosc
         Me.dsDniPrzepracowane.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDniPrzepracowane.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDniPrzepracowane.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDniPrzepracowane.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsDniPrzepracowane.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDniPrzepracowane.DbFieldName = "DniPrzepracowane"
         Me.dsDniPrzepracowane.ErrorMessage = ""
         Me.dsDniPrzepracowane.Location = New System.Drawing.Point(248, 388)
@@ -303,7 +303,7 @@ Partial Class frmObecnosc
         Me.DSNadgodziny3.BorderColorActive = System.Drawing.Color.Blue
         Me.DSNadgodziny3.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DSNadgodziny3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DSNadgodziny3.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.DSNadgodziny3.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DSNadgodziny3.DbFieldName = "Nadgodziny3"
         Me.DSNadgodziny3.DefaultValue = "0"
         Me.DSNadgodziny3.ErrorMessage = ""
@@ -344,7 +344,7 @@ Partial Class frmObecnosc
         Me.dsNadgodziny0.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNadgodziny0.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNadgodziny0.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNadgodziny0.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsNadgodziny0.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNadgodziny0.DbFieldName = "Nadgodziny0"
         Me.dsNadgodziny0.DefaultValue = "0"
         Me.dsNadgodziny0.ErrorMessage = ""
@@ -375,7 +375,7 @@ Partial Class frmObecnosc
         Me.dsNadgodzinyOkres.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNadgodzinyOkres.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNadgodzinyOkres.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNadgodzinyOkres.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsNadgodzinyOkres.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNadgodzinyOkres.DbFieldName = "NadgodzinyOkres"
         Me.dsNadgodzinyOkres.DefaultValue = "0"
         Me.dsNadgodzinyOkres.ErrorMessage = ""
@@ -416,7 +416,7 @@ Partial Class frmObecnosc
         Me.dsodpracowane.BorderColorActive = System.Drawing.Color.Blue
         Me.dsodpracowane.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsodpracowane.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsodpracowane.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Zaznaczony
+        Me.dsodpracowane.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsodpracowane.DbFieldName = "odpracowane"
         Me.dsodpracowane.DefaultValue = "0"
         Me.dsodpracowane.ErrorMessage = ""

@@ -13,7 +13,7 @@ Public Class frmObecnosc
         ' The base class handles the command first and may set Cancel, so the overtime check below
         ' runs only after a save that went through.
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
-        If Command = Lanlerix.Controls.Stale.CommandType.Save And Cancel = False Then
+        If Command = Lanlerix.Controls.Stale.CommandType.OK And Cancel = False Then
             ' The overtime check covers the employee's whole year, not just the month shown.
             CzasPracyLogic.TestNadgodzin(_PracID, _data.Year)
         End If
@@ -25,7 +25,7 @@ Public Class frmObecnosc
     Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
-                Case Lanlerix.Controls.Stale.Allow.DeleteOrSelect
+                Case Lanlerix.Controls.Stale.Allow.Edit
                     Return True
                 Case Else
                     Return False
@@ -52,7 +52,7 @@ Public Class frmObecnosc
                             .ParameterCollection("@prac_id").Value = _PracID
                             .ParameterCollection("@rok").Value = _data.Year
                             .ParameterCollection("@miesiac").Value = _data.Month
-                            .CommandClick(Lanlerix.Controls.Stale.CommandType.Refresh, "", False)
+                            .CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
                             ' If no attendance record exists for that month and the employee was
                             ' employed then, a default record is created and the refresh runs
                             ' again. The nested refresh ends once it finds the new record.

@@ -141,7 +141,7 @@ Partial Class frmObecnoscDetail
         Me.dsOdpracowane.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOdpracowane.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOdpracowane.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOdpracowane.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsOdpracowane.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOdpracowane.EditMode = True
         Me.dsOdpracowane.ErrorMessage = ""
         Me.dsOdpracowane.Location = New System.Drawing.Point(328, 218)
@@ -169,7 +169,7 @@ Partial Class frmObecnoscDetail
         Me.dsGodzinyRazem.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGodzinyRazem.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGodzinyRazem.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGodzinyRazem.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsGodzinyRazem.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGodzinyRazem.EditMode = True
         Me.dsGodzinyRazem.ErrorMessage = ""
         Me.dsGodzinyRazem.Location = New System.Drawing.Point(312, 64)
@@ -187,7 +187,7 @@ Partial Class frmObecnoscDetail
         Me.dsN3.BorderColorActive = System.Drawing.Color.Blue
         Me.dsN3.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsN3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsN3.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsN3.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsN3.EditMode = True
         Me.dsN3.ErrorMessage = ""
         Me.dsN3.Location = New System.Drawing.Point(328, 192)
@@ -205,7 +205,7 @@ Partial Class frmObecnoscDetail
         Me.dsN2.BorderColorActive = System.Drawing.Color.Blue
         Me.dsN2.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsN2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsN2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsN2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsN2.EditMode = True
         Me.dsN2.ErrorMessage = ""
         Me.dsN2.Location = New System.Drawing.Point(328, 168)
@@ -223,7 +223,7 @@ Partial Class frmObecnoscDetail
         Me.dsN1.BorderColorActive = System.Drawing.Color.Blue
         Me.dsN1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsN1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsN1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsN1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsN1.EditMode = True
         Me.dsN1.ErrorMessage = ""
         Me.dsN1.Location = New System.Drawing.Point(328, 144)
@@ -241,7 +241,7 @@ Partial Class frmObecnoscDetail
         Me.dsN0.BorderColorActive = System.Drawing.Color.Blue
         Me.dsN0.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsN0.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsN0.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsN0.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsN0.EditMode = True
         Me.dsN0.ErrorMessage = ""
         Me.dsN0.Location = New System.Drawing.Point(328, 120)
@@ -329,7 +329,7 @@ Partial Class frmObecnoscDetail
         Me.dsGodzinyNocne.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGodzinyNocne.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGodzinyNocne.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGodzinyNocne.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsGodzinyNocne.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGodzinyNocne.EditMode = True
         Me.dsGodzinyNocne.ErrorMessage = ""
         Me.dsGodzinyNocne.Location = New System.Drawing.Point(312, 244)
@@ -347,7 +347,7 @@ Partial Class frmObecnoscDetail
         Me.dsGodzin.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGodzin.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGodzin.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGodzin.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsGodzin.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGodzin.EditMode = True
         Me.dsGodzin.ErrorMessage = ""
         Me.dsGodzin.Location = New System.Drawing.Point(328, 96)

@@ -139,7 +139,7 @@ Partial Class frmOkresObowiazywaniaSkladnika
         Me.dsMiesOd.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMiesOd.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMiesOd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMiesOd.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Default
+        Me.dsMiesOd.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMiesOd.EditMode = True
         Me.dsMiesOd.ErrorMessage = ""
         Me.dsMiesOd.Location = New System.Drawing.Point(144, 80)
@@ -156,7 +156,7 @@ Partial Class frmOkresObowiazywaniaSkladnika
         Me.dsRokOd.BorderColorActive = System.Drawing.Color.Blue
         Me.dsRokOd.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsRokOd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsRokOd.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Default
+        Me.dsRokOd.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsRokOd.EditMode = True
         Me.dsRokOd.ErrorMessage = ""
         Me.dsRokOd.Location = New System.Drawing.Point(144, 112)
@@ -173,7 +173,7 @@ Partial Class frmOkresObowiazywaniaSkladnika
         Me.dsRokDo.BorderColorActive = System.Drawing.Color.Blue
         Me.dsRokDo.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsRokDo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsRokDo.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Default
+        Me.dsRokDo.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsRokDo.EditMode = True
         Me.dsRokDo.ErrorMessage = ""
         Me.dsRokDo.Location = New System.Drawing.Point(144, 216)
@@ -190,7 +190,7 @@ Partial Class frmOkresObowiazywaniaSkladnika
         Me.dsMIesDO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMIesDO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMIesDO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMIesDO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Default
+        Me.dsMIesDO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMIesDO.EditMode = True
         Me.dsMIesDO.ErrorMessage = ""
         Me.dsMIesDO.Location = New System.Drawing.Point(144, 184)

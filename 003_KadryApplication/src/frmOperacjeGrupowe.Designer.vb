@@ -182,7 +182,7 @@ Partial Class frmOperacjeGrupowe
         Me.dsTypZawodowy.BorderColorActive = System.Drawing.Color.Blue
         Me.dsTypZawodowy.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsTypZawodowy.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsTypZawodowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Focus
+        Me.dsTypZawodowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsTypZawodowy.DbDictionaryName = "Pracownicy"
         Me.dsTypZawodowy.DbFieldName = "typzawodowy"
         Me.dsTypZawodowy.EditMode = True

@@ -11,7 +11,7 @@ Public Class frmOperacjeGrupowe
     Private Sub frmOperacjeGrupowe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
-    Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Stale.Allow) As Boolean
+    Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             GetAllowCommand = False
         End Get

@@ -142,12 +142,12 @@ Partial Public Class frmPlaceObliczanie
                     ' Hours are days * 8 * the post fraction, e.g. 20 * 8 * 0.5 = 80, and are
                     ' saved for the month.
                     If PracObecnosci.DniPrzepracowane = 0.0 Then
-                        If (PracNieobecnosci.DniUrlopu + PracNieobecnosci.DniChoroby) < Pracownik(Pracownik.ID).DniRobocze Then
-                            MyInputBox("Pracownik: " & Pracownik.Name & vbNewLine & "Nie znaleziono dni przepracowanych." & vbNewLine & "Możesz je wprowadzić teraz: ", DniDoZmniejszenia, Pracownik(Pracownik.ID).DniRobocze - PracNieobecnosci.DniNieobecnosciRobocze, "Wprowadź liczbę dni przepracowanych")
+                        If (PracNieobecnosci.DniUrlopu + PracNieobecnosci.DniChoroby) < Kalendarz(Pracownik.ID).DniRobocze Then
+                            MyInputBox("Pracownik: " & Pracownik.Name & vbNewLine & "Nie znaleziono dni przepracowanych." & vbNewLine & "Możesz je wprowadzić teraz: ", DniDoZmniejszenia, Kalendarz(Pracownik.ID).DniRobocze - PracNieobecnosci.DniNieobecnosciRobocze, "Wprowadź liczbę dni przepracowanych")
                             PracObecnosci.DniPrzepracowane = DniDoZmniejszenia
                             PracObecnosci.GodzinyRazem = DniDoZmniejszenia * 8 * Pracownik.WymiarEtatu
                             PracObecnosci.GodzinyNormalne = DniDoZmniejszenia * 8 * Pracownik.WymiarEtatu
-                            CzasPracyLogic.ObecnoscSetInMonth(enPracownikID, tmp_objp, _CurrentRok, _CurrentMies, PracObecnosci)
+                            CzasPracyLogic.ObecnoscSetInMonth(Jeden, tmp_objp, _CurrentRok, _CurrentMies, PracObecnosci)
                         End If
                     End If
 
@@ -170,7 +170,7 @@ Partial Public Class frmPlaceObliczanie
 
             ' The ID 0 pass is not logged.
             If Pracownik.ID Then
-                LogWrite(CommandRun,
+                LogWrite(Lanlerix.Kadry.Logic.Log.enOperationID.ObliczPlace,
                                  Pracownik.Name & "; " &
                                  fMain.DateTimePicker1.Value.Year & "-" & fMain.DateTimePicker1.Value.Month
                                  )
@@ -258,7 +258,7 @@ Partial Public Class frmPlaceObliczanie
                             ' days in the month are used as the base instead.
                             baza = StalaGetWartoscEx(enStaleFinansowe.SystemWynagrodzen_Baza)
                             If baza = 0 Then
-                                baza = Pracownik(Pracownik.ID).DniKalendarzowe
+                                baza = Kalendarz(Pracownik.ID).DniKalendarzowe
                             End If
                             tmpsys = Convert.ToBoolean(StalaGetWartoscEx(enStaleFinansowe.SystemWynagrodzen_OdejmowanieChoroby_ETAT))
                             tmppraco = Convert.ToBoolean(StalaGetWartoscEx(enStaleFinansowe.SystemWynagrodzen_OdjemowanieChoroby_Praco))
@@ -266,12 +266,12 @@ Partial Public Class frmPlaceObliczanie
                             ' A month shorter than 30 days that is wholly covered by reducing
                             ' sickness gives zero when the ETAT switch is off, rather than a pro
                             ' rata remainder.
-                            If (Pracownik(Pracownik.ID).DniKalendarzowe < 30) And (PracNieobecnosci.DniChorobyZmniejszajace >= Pracownik(Pracownik.ID).DniKalendarzowe) And (tmpsys = False) Then
+                            If (Kalendarz(Pracownik.ID).DniKalendarzowe < 30) And (PracNieobecnosci.DniChorobyZmniejszajace >= Kalendarz(Pracownik.ID).DniKalendarzowe) And (tmpsys = False) Then
                                 'Zero dla luty i 4l4
                                 szSkladnik.Wartosc = 0
-                            ElseIf Pracownik(Pracownik.ID).DniKalendarzowe = 31 And PracObecnosci.DniPrzepracowane = 1 And PracNieobecnosci.DniChorobyZmniejszajace = 30 And tmppraco = True Then
+                            ElseIf Kalendarz(Pracownik.ID).DniKalendarzowe = 31 And PracObecnosci.DniPrzepracowane = 1 And PracNieobecnosci.DniChorobyZmniejszajace = 30 And tmppraco = True Then
                                 'normalne dla chorego pracownika, który przyszła do pracy tylko 1 dzień w całym miesiącu
-                                szSkladnik.Wartosc = szSkladnik.WartoscNieZmniejszona / Pracownik(Pracownik.ID).DniRobocze
+                                szSkladnik.Wartosc = szSkladnik.WartoscNieZmniejszona / Kalendarz(Pracownik.ID).DniRobocze
                             Else
                                 'z prorata
                                 szSkladnik.Wartosc = (szSkladnik.Wartosc - ((szSkladnik.WartoscNieZmniejszona / baza) * PracNieobecnosci.DniChorobyZmniejszajace))
@@ -285,10 +285,10 @@ Partial Public Class frmPlaceObliczanie
                         ' sickness cut, so both reductions stack. Example: 4000 / 160 h = 25 per
                         ' hour, and 8 unpaid hours take off 200.
                         If row("dec_urlop") = True And (PracNieobecnosci.DniUrlopu > 0 Or PracNieobecnosci.GodzinyWyjscPrywatnych > 0) Then
-                            szSkladnik.Wartosc = szSkladnik.Wartosc - ((szSkladnik.WartoscNieZmniejszona / Pracownik(Pracownik.ID).GodzinyRobocze) * PracNieobecnosci.GodzinyUrlopuZWynagrodzeniem)
+                            szSkladnik.Wartosc = szSkladnik.Wartosc - ((szSkladnik.WartoscNieZmniejszona / Kalendarz(Pracownik.ID).GodzinyRobocze) * PracNieobecnosci.GodzinyUrlopuZWynagrodzeniem)
 
-                            If Pracownik(Pracownik.ID).GodzinyRobocze <> 0 Then
-                                szSkladnik.Wartosc -= ((szSkladnik.WartoscNieZmniejszona / Pracownik(Pracownik.ID).GodzinyRobocze) * PracNieobecnosci.GodzinyUrlopuBezWynagrodzenia)
+                            If Kalendarz(Pracownik.ID).GodzinyRobocze <> 0 Then
+                                szSkladnik.Wartosc -= ((szSkladnik.WartoscNieZmniejszona / Kalendarz(Pracownik.ID).GodzinyRobocze) * PracNieobecnosci.GodzinyUrlopuBezWynagrodzenia)
                             End If
                             If szSkladnik.Wartosc < 0 Then
                                 szSkladnik.Wartosc = 0
@@ -508,7 +508,7 @@ Nastepny:
                                                                             Optional ByVal IleMiesWstecz As Long = 0, _
                                                                             Optional ByRef IleWystapien As Integer = 0, _
                                                                             Optional ByVal Tylko1nr As Boolean = False) As Decimal
-        Return PlaceLogic.ObliczonyPopGetSuma(PracID, _currentOkres, SqlDet, Typ, IleMiesWstecz, IleWystapien, Tylko1nr)
+        Return PlaceLogic.ObliczonyPopGetSuma(PracID, _currentOkres, SqlDet, Typ, IleMiesWstecz, IleWystapien, Tylko1nr, enSkladnikiWedlugTypu.Standard)
     End Function
     ' Obliczenia do tabela do pobrania rozliczenia etatów i umów o pracę LUBOP : wykres
     Private Function ObliczonyPopGetSumaWgOblicz(ByVal PracID As Long,
@@ -516,7 +516,7 @@ Nastepny:
                                                                             Optional ByVal IleMiesWstecz As Long = 0, _
                                                                             Optional ByRef IleWystapien As Integer = 0, _
                                                                             Optional ByVal Tylko1nr As Boolean = False) As Decimal
-        Return PlaceLogic.ObliczonyPopGetSuma(PracID, _currentOkres, SqlDet, Typ, IleMiesWstecz, IleWystapien, Tylko1nr, enSkladnikiWedlugTypu.WedlugObliczona)
+        Return PlaceLogic.ObliczonyPopGetSuma(PracID, _currentOkres, SqlDet, Typ, IleMiesWstecz, IleWystapien, Tylko1nr, enSkladnikiWedlugTypu.Obliczenia)
     End Function
 
     ' Obliczenia do tabela do pobrania rozliczenia etatów i umów o pracę LUBUS :  wykres
@@ -525,7 +525,7 @@ Nastepny:
                                                                             Optional ByVal IleMiesWstecz As Long = 0, _
                                                                             Optional ByRef IleWystapien As Integer = 0, _
                                                                             Optional ByVal Tylko1nr As Boolean = False) As Decimal
-        Return PlaceLogic.ObliczonyPopGetSuma(PracID, _currentOkres, SqlDet, Typ, IleMiesWstecz, IleWystapien, Tylko1nr, enSkladnikiWedlugTypu.WedlugUS)
+        Return PlaceLogic.ObliczonyPopGetSuma(PracID, _currentOkres, SqlDet, Typ, IleMiesWstecz, IleWystapien, Tylko1nr, enSkladnikiWedlugTypu.US)
     End Function
 
     ' Obliczenia do tabela do pobrania rozliczenia etatów i umów o pracę LUBZUS :  wykres
@@ -534,7 +534,7 @@ Nastepny:
                                                                             Optional ByVal IleMiesWstecz As Long = 0, _
                                                                             Optional ByRef IleWystapien As Integer = 0, _
                                                                             Optional ByVal Tylko1nr As Boolean = False) As Decimal
-        Return PlaceLogic.ObliczonyPopGetSuma(PracID, _currentOkres, SqlDet, Typ, IleMiesWstecz, IleWystapien, Tylko1nr, enSkladnikiWedlugTypu.WedlugZUS)
+        Return PlaceLogic.ObliczonyPopGetSuma(PracID, _currentOkres, SqlDet, Typ, IleMiesWstecz, IleWystapien, Tylko1nr, enSkladnikiWedlugTypu.ZUS)
     End Function
 
     Private Function CzySKladnikJuzPoliczonyWMies(ByVal PracID As Long, ByVal Okres As structOkres, ByVal TraktujJako As enSkladnikiTraktujJako) As Boolean

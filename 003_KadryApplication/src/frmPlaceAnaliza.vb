@@ -55,11 +55,11 @@ Public Class frmPlaceAnaliza
         End Get
     End Property
 
-    Protected Overrides Property ViewMode() As Controls.BaseFormList.enViewMode
+    Protected Overrides Property ViewMode() As KadryApplication.Controls.BaseFormList.enViewMode
         Get
             Return priv_ViewMode
         End Get
-        Set(ByVal Value As Controls.BaseFormList.enViewMode)
+        Set(ByVal Value As KadryApplication.Controls.BaseFormList.enViewMode)
             priv_ViewMode = Value
 
             ' Only the command for the other mode is enabled, so picking the current mode again is
@@ -116,9 +116,9 @@ Public Class frmPlaceAnaliza
                         With Me.dsGridList
                             .Columns.Clear()
                             .Columns.Add(New dsGrid.ColumnHeader("Nazwa", 250, HorizontalAlignment.Left))
-                            .Columns.Add(New dsGrid.ColumnHeader("Wartość", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
+                            .Columns.Add(New dsGrid.ColumnHeader("Wartość", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
                             .Columns.Add(New dsGrid.ColumnHeader("Grupa", 100, HorizontalAlignment.Left))
-                            .Columns.Add(New dsGrid.ColumnHeader("Poziom", 100, HorizontalAlignment.Right, , GetType(Integer)))
+                            .Columns.Add(New dsGrid.ColumnHeader("Poziom", 100, HorizontalAlignment.Right, "", GetType(Integer)))
                             .Columns.Add(New dsGrid.ColumnHeader("Konto kosztów", 300, HorizontalAlignment.Left))
                         End With
                         lblKryteria.Text = fMain.PracownicyWybor1.cmbPracownicy.Text.Trim & ok
@@ -146,7 +146,7 @@ Public Class frmPlaceAnaliza
                                     Case 0
                                         .Columns.Add(New dsGrid.ColumnHeader("Nazwisko i imię", 250, HorizontalAlignment.Left))
                                     Case Else
-                                        .Columns.Add(New dsGrid.ColumnHeader(dt.Columns(x + 1).ColumnName, 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
+                                        .Columns.Add(New dsGrid.ColumnHeader(dt.Columns(x + 1).ColumnName, 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
                                 End Select
                             Next
                         End With
@@ -166,7 +166,7 @@ Public Class frmPlaceAnaliza
                             Case 0
                                 .Columns.Add(New dsGrid.ColumnHeader("Nazwisko i imię", 250, HorizontalAlignment.Left))
                             Case Else
-                                .Columns.Add(New dsGrid.ColumnHeader(dt.Columns(x + 1).ColumnName, 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
+                                .Columns.Add(New dsGrid.ColumnHeader(dt.Columns(x + 1).ColumnName, 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
                         End Select
                     Next
                 End With
@@ -176,9 +176,9 @@ Public Class frmPlaceAnaliza
                 With Me.dsGridList
                     .Columns.Clear()
                     .Columns.Add(New dsGrid.ColumnHeader("Nazwa", 250, HorizontalAlignment.Left))
-                    .Columns.Add(New dsGrid.ColumnHeader("Wartość", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Wartość", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
                     .Columns.Add(New dsGrid.ColumnHeader("Grupa", 100, HorizontalAlignment.Left))
-                    .Columns.Add(New dsGrid.ColumnHeader("Poziom", 100, HorizontalAlignment.Right, , GetType(Integer)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Poziom", 100, HorizontalAlignment.Right, "", GetType(Integer)))
                 End With
                 lblKryteria.Text = "Wspólne " & ok
                 dt = pl.SkladnikiAnalizaDetWspolne(OkresID)
@@ -191,24 +191,24 @@ Public Class frmPlaceAnaliza
                     .Columns.Add(New dsGrid.ColumnHeader("Rachunku", 100, HorizontalAlignment.Left, "Numer"))
                     .Columns.Add(New dsGrid.ColumnHeader("Umowy", 100, HorizontalAlignment.Left))
                     .Columns.Add(New dsGrid.ColumnHeader("Brutto z VAT", 100, HorizontalAlignment.Right, "Dane podstawowe", GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("VAT", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Brutto", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Koszty", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("VAT", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Brutto", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Koszty", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
 
-                    .Columns.Add(New dsGrid.ColumnHeader("Skł. ZUS", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Skł. zdrowot.", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Podatek", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Netto", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Skł. ZUS", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Skł. zdrowot.", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Podatek", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Netto", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
 
                     .Columns.Add(New dsGrid.ColumnHeader("Emerytalna", 100, HorizontalAlignment.Right, "Składki ZUS - detale", GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Rent1", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Rent2", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Chorobowa", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Wypadkowa", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Zdrow. nalicz.", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("Zdrow. odlicz.", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("FP", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
-                    .Columns.Add(New dsGrid.ColumnHeader("FGSP", 100, HorizontalAlignment.Right, , GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Rent1", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Rent2", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Chorobowa", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Wypadkowa", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Zdrow. nalicz.", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Zdrow. odlicz.", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("FP", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("FGSP", 100, HorizontalAlignment.Right, "", GetType(System.Decimal)))
                     
                 End With
                 lblKryteria.Text = fMain.PracownicyWybor1.CmbDzialy.Text.Trim & ok
@@ -221,7 +221,7 @@ Public Class frmPlaceAnaliza
                 With Me.dsGridList
                     .Columns.Clear()
                     .Columns.Add(New dsGrid.ColumnHeader("Konto kosztów", 300, HorizontalAlignment.Left))
-                    .Columns.Add(New dsGrid.ColumnHeader("Wartość", 150, HorizontalAlignment.Right, , GetType(System.Decimal)))
+                    .Columns.Add(New dsGrid.ColumnHeader("Wartość", 150, HorizontalAlignment.Right, "", GetType(System.Decimal)))
                 End With
 
                 lblKryteria.Text = fMain.PracownicyWybor1.CmbDzialy.Text.Trim & ok

@@ -150,7 +150,7 @@
         Me.dsNazwa.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNazwa.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNazwa.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsNazwa.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNazwa.DefaultValue = "Bez nazwy 1"
         Me.dsNazwa.ErrorMessage = ""
         Me.dsNazwa.Location = New System.Drawing.Point(80, 24)

@@ -18,7 +18,7 @@ Public Class frmPlaceDefListy
     'Obiekty
     Private PL As New Place
     Private EditMode As Boolean = False
-    Private CurrentCommandMode As CommandMode = CommandMode.None
+    Private CurrentCommandMode As CommandMode = CommandMode.View
     Private ListyPlacMngr As ExtendedList
 
     'Zawartość list
@@ -83,7 +83,7 @@ Public Class frmPlaceDefListy
         If Cancel Then Exit Sub
 
         Select Case Command
-            Case CommandType.Append 'Dodawanie
+            Case CommandType.Add 'Dodawanie
                 ClearFIelds()
                 dsNazwa.Text = "Bez nazwy 1"
                 ' Index 1 is "Pozioma". Index 3 of the 1..6 list is 4 rows. Index 30 of the 10..83
@@ -95,20 +95,20 @@ Public Class frmPlaceDefListy
                 FillKolumns()
 
                 EditMode = True
-                CurrentCommandMode = CommandMode.Append
+                CurrentCommandMode = CommandMode.Add
 
             Case CommandType.Cancel
                 If ListyPlacMngr.CurrentID > 0 Then ShowList(ListyPlacMngr.CurrentID)
 
                 EditMode = False
-                CurrentCommandMode = CommandMode.None
+                CurrentCommandMode = CommandMode.View
 
-            Case CommandType.NewCriteria
+            Case CommandType.Show
                 ClearFIelds()
                 If ListyPlacMngr.CurrentID > 0 Then ShowList(ListyPlacMngr.CurrentID)
 
                 EditMode = False
-                CurrentCommandMode = CommandMode.None
+                CurrentCommandMode = CommandMode.View
 
             Case CommandType.Edit 'Aktualizacja
                 If ListyPlacMngr.CurrentIndex < 0 Then
@@ -130,16 +130,16 @@ Public Class frmPlaceDefListy
                 ClearFIelds()
                 LIstLoad()
 
-            Case CommandType.Execute 'Zapamiętywanie
+            Case CommandType.OK 'Zapamiętywanie
                 Select Case CurrentCommandMode
-                    Case CommandMode.Append 'dodanie
+                    Case CommandMode.Add 'dodanie
                         ListaSave(False)
                     Case CommandMode.Edit 'edycja
                         ListaSave(True)
                 End Select
 
                 EditMode = False
-                CurrentCommandMode = CommandMode.None
+                CurrentCommandMode = CommandMode.View
 
         End Select
 

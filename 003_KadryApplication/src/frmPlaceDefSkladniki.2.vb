@@ -61,7 +61,7 @@ Partial Public Class frmPlaceDefSkladniki
                         Exit Sub
                     End If
                 End If
-            Case Lanlerix.Controls.Stale.CommandType.Save
+            Case Lanlerix.Controls.Stale.CommandType.OK
                 ' An empty formula only raises a warning when OBLICZANY_PROG is off. Answering No
                 ' cancels the save.
                 If Me.dstbWartosc.Value = "" And Me.dsOBLICZANY_PROG.Value = False Then
@@ -247,7 +247,7 @@ Partial Public Class frmPlaceDefSkladniki
 
     Private Sub ucSkladnikiWybor_SelectedChanged(ByVal ID As Long) Handles ucSkladnikiWybor.SelectedChanged
         Me.Manager.ParameterCollection("@id").Value = ID
-        Me.Manager.CommandClick(Lanlerix.Controls.Stale.CommandType.Show)
+        Me.Manager.CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
         Me.SkladnikShowOpis(ID)
 
         ' A component added next gets the group selected in the list as its default.

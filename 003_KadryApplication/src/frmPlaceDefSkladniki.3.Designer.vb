@@ -154,7 +154,7 @@ Partial Class frmPlaceDefSkladniki
         Me.dsNAZWA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNAZWA.DbFieldName = "NAZWA"
         Me.dsNAZWA.ErrorMessage = "To pole jest wymagane!"
         Me.dsNAZWA.Location = New System.Drawing.Point(152, 16)
@@ -422,7 +422,7 @@ Partial Class frmPlaceDefSkladniki
         Me.dsZUS_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsZUS_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsZUS_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsZUS_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Locked
+        Me.dsZUS_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsZUS_KOD.DbFieldName = "ZUS_KOD"
         Me.dsZUS_KOD.ErrorMessage = ""
         Me.dsZUS_KOD.Location = New System.Drawing.Point(224, 424)
@@ -1398,7 +1398,7 @@ Partial Class frmPlaceDefSkladniki
         Me.dstbWartosc.BorderColorActive = System.Drawing.Color.Blue
         Me.dstbWartosc.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dstbWartosc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dstbWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dstbWartosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dstbWartosc.DbFieldName = "WARTOSC"
         Me.dstbWartosc.ErrorMessage = ""
         Me.dstbWartosc.ImeMode = System.Windows.Forms.ImeMode.Off
@@ -1930,7 +1930,7 @@ Partial Class frmPlaceDefSkladniki
         Me.dskontokosztow.BorderColorActive = System.Drawing.Color.Blue
         Me.dskontokosztow.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dskontokosztow.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dskontokosztow.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dskontokosztow.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dskontokosztow.DbFieldName = "kontokosztow"
         Me.dskontokosztow.ErrorMessage = ""
         Me.dskontokosztow.Location = New System.Drawing.Point(200, 46)

@@ -8,10 +8,10 @@ Public Class frmPlaceGrupySkl
             Case "show", "refresh"
                 Dim k As Place
                 Select Case Me.ViewMode
-                    Case Controls.BaseFormList.enViewMode.Detail
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.Detail
                         k = New Place
                         FillList(k.GrupySklListShort(CType(CurrentFiltrKey, Integer)), False)
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
                         k = New Place
                         DsGridList.Fill(k.GrupySklDataForGrid(CType(CurrentFiltrKey, Integer)))
                 End Select

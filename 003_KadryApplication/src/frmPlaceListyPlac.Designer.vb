@@ -54,7 +54,7 @@ Partial Class frmPlaceListyPlac
         Me.dsDATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.CmdDefault
+        Me.dsDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATA.DbFieldName = "DATA"
         Me.dsDATA.ErrorMessage = ""
         Me.dsDATA.Location = New System.Drawing.Point(130, 40)
@@ -83,7 +83,7 @@ Partial Class frmPlaceListyPlac
         Me.dsNR.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNR.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNR.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNR.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.CmdDefault
+        Me.dsNR.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNR.DbFieldName = "NR"
         Me.dsNR.ErrorMessage = ""
         Me.dsNR.Location = New System.Drawing.Point(130, 70)
@@ -112,7 +112,7 @@ Partial Class frmPlaceListyPlac
         Me.dsNAZWA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.CmdDefault
+        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNAZWA.DbFieldName = "NAZWA"
         Me.dsNAZWA.ErrorMessage = ""
         Me.dsNAZWA.Location = New System.Drawing.Point(130, 100)
@@ -141,7 +141,7 @@ Partial Class frmPlaceListyPlac
         Me.dsdla_prac.BorderColorActive = System.Drawing.Color.Blue
         Me.dsdla_prac.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsdla_prac.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsdla_prac.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.CmdDefault
+        Me.dsdla_prac.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsdla_prac.DbFieldName = "DLA_PRAC"
         Me.dsdla_prac.ErrorMessage = ""
         Me.dsdla_prac.Location = New System.Drawing.Point(130, 130)
@@ -198,7 +198,7 @@ Partial Class frmPlaceListyPlac
         Me.dsNumerStr.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNumerStr.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNumerStr.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNumerStr.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.CmdDefault
+        Me.dsNumerStr.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNumerStr.DbFieldName = "NUMER"
         Me.dsNumerStr.ErrorMessage = ""
         Me.dsNumerStr.Location = New System.Drawing.Point(192, 70)

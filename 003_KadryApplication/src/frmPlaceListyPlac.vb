@@ -84,7 +84,7 @@ Public Class frmPlaceListyPlac
 
     Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
-        If Command = Lanlerix.Controls.Stale.CommandType.Post Then
+        If Command = Lanlerix.Controls.Stale.CommandType.OK Then
             If Cancel = False Then
                 GenerujListePlac(CLng(Me.Manager.ParameterCollection.Item("@id").Value))
                 ' Kept as an index, not a value, and saved by SaveSettings. If the template list
@@ -110,7 +110,7 @@ Public Class frmPlaceListyPlac
     Default Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
-                Case Lanlerix.Controls.Stale.Allow.AllowInsert, Lanlerix.Controls.Stale.Allow.AllowGrid
+                Case Lanlerix.Controls.Stale.Allow.Add, Lanlerix.Controls.Stale.Allow.Print
                     Return True
                 Case Else
                     Return False

@@ -43,39 +43,39 @@ Partial Public Class frmPlaceObliczanie
                 Wart = PracNieobecnosci.DniDelegacji
 
             Case enSkladnikiTraktujJako.DniKalendarzowe
-                Wart = Me(Pracownik.ID).DniKalendarzowe
+                Wart = Kalendarz(Pracownik.ID).DniKalendarzowe
             Case enSkladnikiTraktujJako.DniRobocze
                 ' Owners have no working-time split: their working days are calendar days, free
                 ' days are 0, and the hour types below stay 0.
                 If Pracownik.Pracodawca Then
-                    Wart = Me(Pracownik.ID).DniKalendarzowe
+                    Wart = Kalendarz(Pracownik.ID).DniKalendarzowe
                 Else
-                    Wart = Me(Pracownik.ID).DniRobocze
+                    Wart = Kalendarz(Pracownik.ID).DniRobocze
                 End If
             Case enSkladnikiTraktujJako.DniWolne
                 If Pracownik.Pracodawca Then
                     Wart = 0
                 Else
-                    Wart = Me(Pracownik.ID).DniWolne
+                    Wart = Kalendarz(Pracownik.ID).DniWolne
                 End If
             Case enSkladnikiTraktujJako.DniW
                 If Pracownik.Pracodawca Then
-                    Wart = Me(Pracownik.ID).DniKalendarzowe - PracNieobecnosci.DniChoroby
+                    Wart = Kalendarz(Pracownik.ID).DniKalendarzowe - PracNieobecnosci.DniChoroby
                 Else
                     Wart = PracObecnosci.DniPrzepracowane
                 End If
             Case enSkladnikiTraktujJako.GodzinyKalendarzowe
                 If Pracownik.Pracodawca = False Then
                     ' Eight hours per day. Example: 31 days give 248.
-                    Wart = Me(Pracownik.ID).DniKalendarzowe * 8
+                    Wart = Kalendarz(Pracownik.ID).DniKalendarzowe * 8
                 End If
             Case enSkladnikiTraktujJako.GodzinyRobocze
                 If Pracownik.Pracodawca = False Then
-                    Wart = Me(Pracownik.ID).GodzinyRobocze
+                    Wart = Kalendarz(Pracownik.ID).GodzinyRobocze
                 End If
             Case enSkladnikiTraktujJako.GodzinyDomyslnieWolne
                 If Pracownik.Pracodawca = False Then
-                    Wart = Me(Pracownik.ID).DniWolne * 8
+                    Wart = Kalendarz(Pracownik.ID).DniWolne * 8
                 End If
             Case enSkladnikiTraktujJako.GodzinyPrzepracowane
                 Wart = PracObecnosci.GodzinyRazem
@@ -174,7 +174,7 @@ Partial Public Class frmPlaceObliczanie
                 ' pptyp is a count multiplier here and is not null-guarded, so it must be set on
                 ' the definition.
                 Dim Ilosc As Integer = SklDef("pptyp")
-                Dim StalaKwotaUop As Decimal = get_StalaGetWartoscEx(enStaleFinansowe.KwotaUop0)
+                Dim StalaKwotaUop As Decimal = StalaGetWartoscEx(enStaleFinansowe.KwotaUop0)
                 Wart = StalaKwotaUop * Ilosc
                 ' With worked days, the monthly amount becomes a per-day share times the absence
                 ' days, on a fixed 30-day month. Example: constant 1000 and pptyp 3 give 3000, so
@@ -187,10 +187,10 @@ Partial Public Class frmPlaceObliczanie
                 End If
             Case enSkladnikiTraktujJako.KPWynagDzien
                 Dim Ilosc As Integer = SklDef("pptyp")
-                Dim StalaKwotaUop As Decimal = get_StalaGetWartoscEx(enStaleFinansowe.KwotaUop2wynagrodzenie)
+                Dim StalaKwotaUop As Decimal = StalaGetWartoscEx(enStaleFinansowe.KwotaUop2wynagrodzenie)
                 Wart = StalaKwotaUop * Ilosc
             Case enSkladnikiTraktujJako.KPWynagDzien2
-                Dim StalaKwotaUop As Decimal = get_StalaGetWartoscEx(enStaleFinansowe.KwotaMiesUop)
+                Dim StalaKwotaUop As Decimal = StalaGetWartoscEx(enStaleFinansowe.KwotaMiesUop)
                 Wart = StalaKwotaUop
                 ' Same 30-day rule as KPWynagMies, but with the monthly constant and sickness-pay
                 ' absence days.
@@ -201,9 +201,9 @@ Partial Public Class frmPlaceObliczanie
                     Wart = Kwota1Dzien * Nieob.DniNieobecnosci
                 End If
             Case enSkladnikiTraktujJako.Koszty20Praw
-                Dim KwotaMin = get_StalaGetWartoscEx(enStaleFinansowe.Koszty20PrawMin)
-                Dim KwotaMax = get_StalaGetWartoscEx(enStaleFinansowe.Koszty20PrawMax)
-                Dim KwotaPlus = get_StalaGetWartoscEx(enStaleFinansowe.Koszty20PrawPlus)
+                Dim KwotaMin = StalaGetWartoscEx(enStaleFinansowe.Koszty20PrawMin)
+                Dim KwotaMax = StalaGetWartoscEx(enStaleFinansowe.Koszty20PrawMax)
+                Dim KwotaPlus = StalaGetWartoscEx(enStaleFinansowe.Koszty20PrawPlus)
                 Dim ProcStala As Integer = SklDef("pptyp")
                 ' Tiers by pptyp: 1 gives Min, 2 gives 2*Min, 3 adds Max, and each step above 3
                 ' adds Plus. Example: Min 100, Max 150, Plus 50 and pptyp 5 give 450. Values below
@@ -216,29 +216,29 @@ Partial Public Class frmPlaceObliczanie
                 End Select
             Case enSkladnikiTraktujJako.KosztyB30
                 Dim Ilosc As Integer = SklDef("pptyp")
-                Wart = get_StalaGetWartoscEx(enStaleFinansowe.KosztyB30) * Ilosc
+                Wart = StalaGetWartoscEx(enStaleFinansowe.KosztyB30) * Ilosc
 
             Case enSkladnikiTraktujJako.KosztyB10
                 Dim Ilosc As Integer = SklDef("pptyp")
-                Wart = get_StalaGetWartoscEx(enStaleFinansowe.KosztyB10) * Ilosc
+                Wart = StalaGetWartoscEx(enStaleFinansowe.KosztyB10) * Ilosc
 
             Case enSkladnikiTraktujJako.KosztyB0
                 Dim Ilosc As Integer = SklDef("pptyp")
-                Wart = get_StalaGetWartoscEx(enStaleFinansowe.KosztyB0) * Ilosc
+                Wart = StalaGetWartoscEx(enStaleFinansowe.KosztyB0) * Ilosc
             Case enSkladnikiTraktujJako.KosztyStale
                 Dim Ilosc As Integer = SklDef("pptyp")
-                Wart = get_StalaGetWartoscEx(enStaleFinansowe.KosztyStale1) * Ilosc
+                Wart = StalaGetWartoscEx(enStaleFinansowe.KosztyStale1) * Ilosc
             Case enSkladnikiTraktujJako.KosztyStale4
                 ' Non-zero only when the current month is 9.
                 If _CurrentMies = 9 Then
                     Dim Ilosc As Integer = SklDef("pptyp")
-                    Wart = get_StalaGetWartoscEx(enStaleFinansowe.KosztyStale5) * Ilosc
+                    Wart = StalaGetWartoscEx(enStaleFinansowe.KosztyStale5) * Ilosc
                 Else
                     Wart = 0
                 End If
             Case enSkladnikiTraktujJako.KosztyStale5
                 Dim Ilosc As Integer = SklDef("pptyp")
-                Wart = get_StalaGetWartoscEx(enStaleFinansowe.KosztyStale6) * Ilosc
+                Wart = StalaGetWartoscEx(enStaleFinansowe.KosztyStale6) * Ilosc
             Case enSkladnikiTraktujJako.OddelegowanieZagranice
                 ' Only raises the class-level OddelegowanieZaGranice flag, and nothing here resets
                 ' it. The ZUS base cases below test this flag, so this component must come before
@@ -262,7 +262,7 @@ Partial Public Class frmPlaceObliczanie
                             PodstawaZUS = PodstawaZusDlaOddelegowanychZaGranice(Pracownik.ID)
                             If Wart < PodstawaZUS Then Wart = PodstawaZUS
                         End If
-                        Dim Limit As Decimal = get_StalaGetWartoscEx(enStaleFinansowe.PodstawaZusRoczna)
+                        Dim Limit As Decimal = StalaGetWartoscEx(enStaleFinansowe.PodstawaZusRoczna)
                         Dim Kumulacja = ObliczonyPopGetSumaWgZUS(Pracownik.ID, "placeskladniki.traktuj_jako=" & enSkladnikiTraktujJako.PodstawaZUS, enSkladnikOkresySum.Podatkowe, 0, 0, False)
                         ' Caps the base at the part of the annual limit still unused. Example:
                         ' limit 100000, earlier months 95000, this month 8000 gives 5000. The
@@ -384,7 +384,7 @@ Partial Public Class frmPlaceObliczanie
             Case enSkladnikiTraktujJako.UrlopUlgaZmienne
                 If _currentOkres.Podstawowy = True Then
                     If PracNieobecnosci.DniUrlopuzWynagrodzeniem > 0 Then
-                        If get_StalaGetWartoscEx(enStaleFinansowe.UrlopUlgaDodatkowe_NieWliczacEkwiwalentu) = 1 Then
+                        If StalaGetWartoscEx(enStaleFinansowe.UrlopUlgaDodatkowe_NieWliczacEkwiwalentu) = 1 Then
                             Wart = GetWynagrodzenieZaUrlopZmienne(True)
                         End If
                     End If
@@ -423,11 +423,11 @@ Partial Public Class frmPlaceObliczanie
                         End If
                         Select Case CInt(ADONET.CorrectNull(SklDef("pptyp"), 0))
                             Case 0
-                                Wart = get_StalaGetWartoscEx(enStaleFinansowe.KwotaUlgiPodatkowej)
+                                Wart = StalaGetWartoscEx(enStaleFinansowe.KwotaUlgiPodatkowej)
                             Case 1
                                 Wart = 0
                             Case 2
-                                Wart = 2 * get_StalaGetWartoscEx(enStaleFinansowe.KwotaUlgiPodatkowej)
+                                Wart = 2 * StalaGetWartoscEx(enStaleFinansowe.KwotaUlgiPodatkowej)
                         End Select
                     End If
                 End If
@@ -442,16 +442,16 @@ Partial Public Class frmPlaceObliczanie
                         End If
                         Select Case ADONET.CorrectNull(SklDef("pptyp"), 0)
                             Case 0
-                                Wart = get_StalaGetWartoscEx(enStaleFinansowe.KZMSloaMin)
+                                Wart = StalaGetWartoscEx(enStaleFinansowe.KZMSloaMin)
                             Case 1
-                                Wart = get_StalaGetWartoscEx(enStaleFinansowe.KZMSloaMax)
+                                Wart = StalaGetWartoscEx(enStaleFinansowe.KZMSloaMax)
                             Case 2
                                 Wart = 0
                         End Select
                         ' When this constant is 1, the cost is capped by the taxable base minus
                         ' author income, floored at 0. Example: base 3000, author income 2800,
                         ' cost 250 gives 200.
-                        If get_StalaGetWartoscEx(enStaleFinansowe.UdzialKosztowDoPodstawyDlaAutorow) = 1 Then
+                        If StalaGetWartoscEx(enStaleFinansowe.UdzialKosztowDoPodstawyDlaAutorow) = 1 Then
                             Dim WartPodst As Decimal = ObliczonyGetWartosc(enSkladnikiTraktujJako.PodstOpodatkowana) - ObliczonyGetWartosc(enSkladnikiTraktujJako.PrzychoduAutora)
                             If WartPodst < 0 Then WartPodst = 0
                             If Wart > WartPodst Then Wart = WartPodst
@@ -496,7 +496,7 @@ Partial Public Class frmPlaceObliczanie
                     Wart = (Wart - SkladkiZus) * 0.5
                     ' The limit is halved to compare against amounts that are already halves.
                     ' Exceeding it only shows a message; the value is not capped.
-                    Dim LimitRoczny As Decimal = get_StalaGetWartoscEx(enStaleFinansowe.LimitKosztowAutorskich) / 2
+                    Dim LimitRoczny As Decimal = StalaGetWartoscEx(enStaleFinansowe.LimitKosztowAutorskich) / 2
                     Dim Przed As Decimal = ObliczonyPopGetSumaWgUS(Pracownik.ID, "placeskladniki.traktuj_jako=" & enSkladnikiTraktujJako.KosztyAutorskie, enSkladnikOkresySum.Podatkowe, 0, 0, False)
                     If Przed + Wart > LimitRoczny Then
                         MsgBox("UWAGA: podatnik przekroczył roczny limit kosztów autorskich", MsgBoxStyle.Information, "Koszty autorskie")
@@ -694,12 +694,12 @@ Partial Public Class frmPlaceObliczanie
                 ' default.
                 ekwiwW_godz = InputBox("Liczba godzin niewykorzystanego urlopu:", "Ekwiwalent za urlop", ekwiwW_godz)
                 ' Each constant switches its option on only when it equals exactly 1.
-                Dim pomniejszPodstawuZUSzaWyplate As Boolean = IIf(get_StalaGetWartoscEx(enStaleFinansowe.EkwiwalentPomniejszenieZUS) = 1, True, False)
-                Dim pomniejszPodstawuPodatkowazaZUS As Boolean = IIf(get_StalaGetWartoscEx(enStaleFinansowe.EkwiwalentPomniejszenieUS) = 1, True, False)
+                Dim pomniejszPodstawuZUSzaWyplate As Boolean = IIf(StalaGetWartoscEx(enStaleFinansowe.EkwiwalentPomniejszenieZUS) = 1, True, False)
+                Dim pomniejszPodstawuPodatkowazaZUS As Boolean = IIf(StalaGetWartoscEx(enStaleFinansowe.EkwiwalentPomniejszenieUS) = 1, True, False)
                 ' PodstawaEkwiwalentu 0 selects monthly amounts; any other value selects the last
                 ' payments.
-                Dim logikaPodstawyEkwiwW As enSkladnikiWedlugTypu = IIf(get_StalaGetWartoscEx(enStaleFinansowe.PodstawaEkwiwalentu) = 0, enSkladnikiWedlugTypu.EkwiwW_granatMiesieczne, enSkladnikiWedlugTypu.EkwiwW_ostatnieWyplaty)
-                Dim CzyUwzglednicKalendarzBiezacyPrzyLiczeniuL_dniLiczbaWyplat As Boolean = IIf(get_StalaGetWartoscEx(enStaleFinansowe.UwzglKalLiczbaMiesiecy) = 1, True, False)
+                Dim logikaPodstawyEkwiwW As enSkladnikiWedlugTypu = IIf(StalaGetWartoscEx(enStaleFinansowe.PodstawaEkwiwalentu) = 0, enSkladnikiWedlugTypu.EkwiwW_granatMiesieczne, enSkladnikiWedlugTypu.EkwiwW_ostatnieWyplaty)
+                Dim CzyUwzglednicKalendarzBiezacyPrzyLiczeniuL_dniLiczbaWyplat As Boolean = IIf(StalaGetWartoscEx(enStaleFinansowe.UwzglKalLiczbaMiesiecy) = 1, True, False)
 
                 Wart = Lanlerix.Kadry.Logic.Place.PlaceLogic.GetEkwiwalentZaUrlop(Pracownik.ID,
                                                                                   _currentOkres,
@@ -723,7 +723,7 @@ Partial Public Class frmPlaceObliczanie
             Case enSkladnikiTraktujJako.DziecPracujOd4111Wielkosc
                 ' Only for employees with funduszEP set.
                 If Pracownik.Field("funduszEP", False) = True Then
-                    Wart = ObliczonyGetWartosc(enSkladnikiTraktujJako.SrPodstawaZUS) * get_StalaGetWartoscEx(enStaleFinansowe.DziecPracOd4111WielkoscPowyzejProc)
+                    Wart = ObliczonyGetWartosc(enSkladnikiTraktujJako.SrPodstawaZUS) * StalaGetWartoscEx(enStaleFinansowe.DziecPracOd4111WielkoscPowyzejProc)
                 Else
                     Wart = 0
                 End If

@@ -24,7 +24,7 @@ Partial Public Class frmPlaceObliczanie
             ' The monthly amount is reduced per day of leave or sickness. Example: 3000 over 30
             ' calendar days with 5 days absent deducts 500, leaving 2500. Zero calendar days
             ' throws a division by zero here.
-            Potracenia = (Minuend / Item(PracID).DniKalendarzowe) * UrlopChoroba
+            Potracenia = (Minuend / Kalendarz(PracID).DniKalendarzowe) * UrlopChoroba
             TmpDec -= Potracenia
         End If
 
@@ -52,7 +52,7 @@ Partial Public Class frmPlaceObliczanie
         If PracNieobecnosci.DniChoroby > 0 Then 'zakladam ze dzien choroby - nic posulugiwany sie podstawa pelna zus
             ' The base is prorated over the calendar days not spent sick, rounded after
             ' multiplying. Example: 1200 / 30 * (30 - 6) = 960.00.
-            TmpDec = Zaokr((TmpDec / Item(Pracownik.ID).DniKalendarzowe) * (Item(Pracownik.ID).DniKalendarzowe - PracNieobecnosci.DniChoroby), 2)
+            TmpDec = Zaokr((TmpDec / Kalendarz(Pracownik.ID).DniKalendarzowe) * (Kalendarz(Pracownik.ID).DniKalendarzowe - PracNieobecnosci.DniChoroby), 2)
         End If
 
 
@@ -151,7 +151,7 @@ Partial Public Class frmPlaceObliczanie
         SumaSkl = ObliczonyGetWartosc(Place.enSkladnikiTraktujJako.Skl_ilos_godz)
 
         'doczytanie wymiaru zatrudnienia - wymagane do wyliczenia średniej - może być inny niż 100%
-        GodzTmp = Me.Item(Pracownik.ID).GodzinyRobocze
+        GodzTmp = Kalendarz(Pracownik.ID).GodzinyRobocze
         If GodzTmp > 0 Then
             ' The hourly rate is kept multiplied by 100 and divided back out when the pay is
             ' computed. Example: SumaSkl 4000 and 160 working hours give 2500, and 20 paid leave
@@ -329,12 +329,12 @@ Partial Public Class frmPlaceObliczanie
         ' Użytkownik: ustawia podstawę na 11 po czym robi np. 6 dni choroby = od razu za ogol obniza.
         ' a to jest nie poprawne.
         '12-tym (50%) do 33-cim w macierzyn od1stego (od7 7%)
-        If Me.Item(Pracownik.ID).DniRobocze / 2 > (PracObecnosci.DniPrzepracowane + PracNieobecnosci.DniUrlopuzWynagrodzeniem) Then
+        If Kalendarz(Pracownik.ID).DniRobocze / 2 > (PracObecnosci.DniPrzepracowane + PracNieobecnosci.DniUrlopuzWynagrodzeniem) Then
             'obniza sie tutaj bo nie przepracowal dni w miesiacu - są odpowiednie przypadki w dniach
             SrednieWynagrodzenieChoroba = 0
         Else
             'tutaj wyliczeniowo enterpraise - wyliczanie bierze caly m-c do usrednina to IEO SrrZmiennAktualny ale i tak pobiera w takman metodie
-            SrednieWynagrodzenieChoroba = PlaceLogic.SrednieDzienneWynagrodzenieChorobaOblicz(Pracownik.ID, _currentOkres.ID, PracObecnosci, PracNieobecnosci, Me.Item(Pracownik.ID))
+            SrednieWynagrodzenieChoroba = PlaceLogic.SrednieDzienneWynagrodzenieChorobaOblicz(Pracownik.ID, _currentOkres.ID, PracObecnosci, PracNieobecnosci, Kalendarz(Pracownik.ID))
         End If
 
         'procent choroby (zbilansowane juz na dniach chorobowe)

@@ -286,7 +286,7 @@ Partial Public Class frmPlaceObliczanie
         SQL &= "WHERE prac_id=" & Pracownik.ID & " and okres_id=" & _currentOkres.ID
         SQL &= " and placeskladniki.DOD_PODSTOPOD=1"
 
-        With GetQuery(Me.GetConnectionString, SQL, False)
+        With Lanlerix.Common.ADONET.GetQuery(Me.GetConnectionString, SQL, False)
             For Each rw In .Rows
                 Select Case rw("TRAKTUJ_JAKO")
                     Case Logic.Place.enSkladnikiTraktujJako.ZasilekChorobowyNaDziecko, _

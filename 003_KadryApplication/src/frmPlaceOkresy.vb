@@ -99,9 +99,9 @@ Public Class frmPlaceOkresy
         ' the base handling.
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
         Select Case Command
-            Case Lanlerix.Controls.Stale.CommandType.Insert
+            Case Lanlerix.Controls.Stale.CommandType.Add
                 lblZA.Text = "za " & Data.Month & "-" & Data.Year
-            Case Lanlerix.Controls.Stale.CommandType.Refresh
+            Case Lanlerix.Controls.Stale.CommandType.Cancel
                 ShowDetail(CurrentID)
         End Select
     End Sub

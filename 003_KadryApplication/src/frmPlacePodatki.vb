@@ -49,7 +49,7 @@ Public Class frmPlacePodatki
 
     Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
         Select Case Command
-            Case Lanlerix.Controls.Stale.CommandType.Dodaj
+            Case Lanlerix.Controls.Stale.CommandType.Add
                 Dim zw, dop As Decimal
                 zw = 0 : dop = 0
                 Lanlerix.Common.Utility.MyInputBox("Wprowadź kwotę zwrotu podatku dla: " & lblKryteria.Text, zw, "0", "Wprowadź wartość")
@@ -61,7 +61,7 @@ Public Class frmPlacePodatki
                 Dim s As New Lanlerix.Kadry.Logic.Place
                 s.ZwrotyDoplatyPodatkuAdd(XPanelFiltr.CurrentIndex, SpecialPracID, fMain.DateTimePicker1.Value, dop, zw)
                 Me.Execute("refresh")
-            Case Lanlerix.Controls.Stale.CommandType.Zmien
+            Case Lanlerix.Controls.Stale.CommandType.Edit
                 If DsGridList.SelectedItem Is Nothing = False Then
                     Dim dopS As Decimal = CDec(DsGridList.SelectedItem.Column(1))
                     Dim zwS As Decimal = CDec(DsGridList.SelectedItem.Column(2))
@@ -78,7 +78,7 @@ Public Class frmPlacePodatki
 
                     Me.Execute("refresh")
                 End If
-            Case Lanlerix.Controls.Stale.CommandType.Usun
+            Case Lanlerix.Controls.Stale.CommandType.Delete
                 If DsGridList.SelectedItem Is Nothing = False Then
                     If MsgBox("Usunąć wpis dla: " & DsGridList.SelectedItem.Column(0), MsgBoxStyle.YesNo, "Usunąć") = MsgBoxResult.Yes Then
                         Dim data As Date = DateSerial(CInt(DsGridList.SelectedItem.Column(3)), CInt(DsGridList.SelectedItem.Column(4)), 1)
@@ -96,13 +96,13 @@ Public Class frmPlacePodatki
         Dim c As Boolean
         ' A double-click runs the same path as the edit command, and the returned cancel flag is
         ' ignored.
-        Me.CommandClick(Lanlerix.Controls.Stale.CommandType.Zmien, "", c)
+        Me.CommandClick(Lanlerix.Controls.Stale.CommandType.Edit, "", c)
     End Sub
 
     Public Overloads Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
-                Case Lanlerix.Controls.Stale.Allow.Dodaj, Lanlerix.Controls.Stale.Allow.Usun, Lanlerix.Controls.Stale.Allow.Zmien
+                Case Lanlerix.Controls.Stale.Allow.Add, Lanlerix.Controls.Stale.Allow.Delete, Lanlerix.Controls.Stale.Allow.Edit
                     Return True
                 Case Else
                     Return False

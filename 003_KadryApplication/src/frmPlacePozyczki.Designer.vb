@@ -101,7 +101,7 @@ Partial Class frmPlacePozyczki
         Me.dsStanKonta.BorderColorActive = System.Drawing.Color.Blue
         Me.dsStanKonta.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsStanKonta.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsStanKonta.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsStanKonta.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsStanKonta.DbFieldName = "stan"
         Me.dsStanKonta.DefaultValue = "0"
         Me.dsStanKonta.ErrorMessage = ""
@@ -146,7 +146,7 @@ Partial Class frmPlacePozyczki
         Me.dsRata.BorderColorActive = System.Drawing.Color.Blue
         Me.dsRata.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsRata.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsRata.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsRata.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsRata.DbFieldName = "RATA"
         Me.dsRata.DefaultValue = "0"
         Me.dsRata.ErrorMessage = ""
@@ -191,7 +191,7 @@ Partial Class frmPlacePozyczki
         Me.dsMIesiac.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMIesiac.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMIesiac.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMIesiac.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsMIesiac.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMIesiac.DbFieldName = "MIESS"
         Me.dsMIesiac.ErrorMessage = ""
         Me.dsMIesiac.Location = New System.Drawing.Point(192, 304)
@@ -210,7 +210,7 @@ Partial Class frmPlacePozyczki
         Me.dsROk.BorderColorActive = System.Drawing.Color.Blue
         Me.dsROk.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsROk.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsROk.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsROk.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsROk.DbFieldName = "ROKS"
         Me.dsROk.ErrorMessage = ""
         Me.dsROk.Location = New System.Drawing.Point(192, 272)
@@ -285,7 +285,7 @@ Partial Class frmPlacePozyczki
         Me.dsKredyt.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKredyt.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKredyt.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKredyt.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsKredyt.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKredyt.DbFieldName = "KREDYT"
         Me.dsKredyt.DefaultValue = "0"
         Me.dsKredyt.ErrorMessage = ""
@@ -314,7 +314,7 @@ Partial Class frmPlacePozyczki
         Me.dsStanKonta_o.BorderColorActive = System.Drawing.Color.Blue
         Me.dsStanKonta_o.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsStanKonta_o.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsStanKonta_o.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsStanKonta_o.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsStanKonta_o.DbFieldName = "stan_O"
         Me.dsStanKonta_o.DefaultValue = "0"
         Me.dsStanKonta_o.ErrorMessage = ""
@@ -344,7 +344,7 @@ Partial Class frmPlacePozyczki
         Me.dsRata_o.BorderColorActive = System.Drawing.Color.Blue
         Me.dsRata_o.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsRata_o.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsRata_o.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsRata_o.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsRata_o.DbFieldName = "RATA_O"
         Me.dsRata_o.DefaultValue = "0"
         Me.dsRata_o.ErrorMessage = ""
@@ -372,7 +372,7 @@ Partial Class frmPlacePozyczki
         Me.dsMIesiac_o.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMIesiac_o.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMIesiac_o.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMIesiac_o.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsMIesiac_o.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsMIesiac_o.DbFieldName = "MIESS_O"
         Me.dsMIesiac_o.ErrorMessage = ""
         Me.dsMIesiac_o.Location = New System.Drawing.Point(192, 424)
@@ -391,7 +391,7 @@ Partial Class frmPlacePozyczki
         Me.dsROk_o.BorderColorActive = System.Drawing.Color.Blue
         Me.dsROk_o.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsROk_o.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsROk_o.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Minimal
+        Me.dsROk_o.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsROk_o.DbFieldName = "ROKS_O"
         Me.dsROk_o.ErrorMessage = ""
         Me.dsROk_o.Location = New System.Drawing.Point(192, 392)

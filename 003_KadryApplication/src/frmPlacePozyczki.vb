@@ -43,10 +43,10 @@ Public Class frmPlacePozyczki
     ''' <summary>
     ''' Cancel is the only command this form allows.
     ''' </summary>
-    Default Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Stale.Allow) As Boolean
+    Default Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
-                Case Stale.Allow.Cancel
+                Case Lanlerix.Controls.Stale.Allow.Edit
                     Return True
                 Case Else
                     Return False

@@ -30,7 +30,7 @@ Public Class frmPlacePracownicy
         Get
             Select Case Operation
                 ' Only add, edit and delete are offered; every other operation is refused.
-                Case Stale.Allow.Dodawanie, Stale.Allow.Edytowanie, Stale.Allow.Usuwanie
+                Case Lanlerix.Controls.Stale.Allow.Add, Lanlerix.Controls.Stale.Allow.Edit, Lanlerix.Controls.Stale.Allow.Delete
                     Return True
                 Case Else
                     Return False
@@ -40,12 +40,12 @@ Public Class frmPlacePracownicy
 
     Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
         Select Case Command
-            Case Stale.CommandType.Add
+            Case Lanlerix.Controls.Stale.CommandType.Add
                 Call Add()
                 Cancel = True
-            Case Stale.CommandType.Delete
+            Case Lanlerix.Controls.Stale.CommandType.Delete
                 Call Delete()
-            Case Stale.CommandType.Edit
+            Case Lanlerix.Controls.Stale.CommandType.Edit
                 Call Edit()
                 Cancel = True
         End Select

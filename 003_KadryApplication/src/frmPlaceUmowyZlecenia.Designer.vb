@@ -161,7 +161,7 @@ Partial Class frmPlaceUmowyZlecenia
         Me.dsTEMAT.BorderColorActive = System.Drawing.Color.Blue
         Me.dsTEMAT.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsTEMAT.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsTEMAT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsTEMAT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsTEMAT.DbFieldName = "TEMAT"
         Me.dsTEMAT.ErrorMessage = ""
         Me.dsTEMAT.Location = New System.Drawing.Point(126, 70)
@@ -180,7 +180,7 @@ Partial Class frmPlaceUmowyZlecenia
         Me.dsDATAZawarcia.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAZawarcia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAZawarcia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAZawarcia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsDATAZawarcia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAZawarcia.DbFieldName = "DATAZawarcia"
         Me.dsDATAZawarcia.ErrorMessage = ""
         Me.dsDATAZawarcia.Location = New System.Drawing.Point(126, 182)
@@ -199,7 +199,7 @@ Partial Class frmPlaceUmowyZlecenia
         Me.dsDATARozpoczecia.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATARozpoczecia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATARozpoczecia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATARozpoczecia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsDATARozpoczecia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATARozpoczecia.DbFieldName = "DATARozpoczecia"
         Me.dsDATARozpoczecia.ErrorMessage = ""
         Me.dsDATARozpoczecia.Location = New System.Drawing.Point(126, 214)
@@ -218,7 +218,7 @@ Partial Class frmPlaceUmowyZlecenia
         Me.dsDATAZakonczenia.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAZakonczenia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAZakonczenia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAZakonczenia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsDATAZakonczenia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAZakonczenia.DbFieldName = "DATAZakonczenia"
         Me.dsDATAZakonczenia.ErrorMessage = ""
         Me.dsDATAZakonczenia.Location = New System.Drawing.Point(126, 238)
@@ -342,7 +342,7 @@ Partial Class frmPlaceUmowyZlecenia
         Me.dsWynagrodzenieOpis.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWynagrodzenieOpis.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWynagrodzenieOpis.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWynagrodzenieOpis.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsWynagrodzenieOpis.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWynagrodzenieOpis.DbFieldName = "WynagrodzenieOpis"
         Me.dsWynagrodzenieOpis.ErrorMessage = ""
         Me.dsWynagrodzenieOpis.Location = New System.Drawing.Point(160, 8)
@@ -593,7 +593,7 @@ Partial Class frmPlaceUmowyZlecenia
         Me.dsNR.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNR.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNR.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNR.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsNR.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNR.DbFieldName = "NR"
         Me.dsNR.ErrorMessage = "To pole jest wymagane!"
         Me.dsNR.Location = New System.Drawing.Point(128, 14)
@@ -611,7 +611,7 @@ Partial Class frmPlaceUmowyZlecenia
         Me.dsNUMER.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNUMER.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNUMER.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNUMER.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsNUMER.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNUMER.DbFieldName = "NUMER"
         Me.dsNUMER.ErrorMessage = "To pole jest wymagane!"
         Me.dsNUMER.Location = New System.Drawing.Point(246, 14)

@@ -33,7 +33,7 @@ Public Class frmPlaceZaliczki
 
                 ' The grid is filled only in List view; the label below is updated in any view.
                 Select Case ViewMode
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
                         Pr = New Lanlerix.Kadry.Logic.Place
                         Dim pracID As Long
                         pracID = Me.SpecialPracID
@@ -65,7 +65,7 @@ Public Class frmPlaceZaliczki
                 Pr.ZaliczkiNaWyplateAdd(XPanelFiltr.CurrentIndex, SpecialPracID, fMain.DateTimePicker1.Value, pln)
                 Execute("refresh")
 
-            Case Lanlerix.Controls.Stale.CommandType.Change
+            Case Lanlerix.Controls.Stale.CommandType.Edit
                 If Not DsGridList.SelectedItem Is Nothing Then
 
                     Dim pln As Decimal = CDec(DsGridList.SelectedItem.Column(1))
@@ -97,7 +97,7 @@ Public Class frmPlaceZaliczki
     Protected Overrides Sub DsGridItemDblCLick(ByVal Item As Lanlerix.Controls.dsGrid.dsGridItem)
         Dim Cancel As Boolean
         ' Double-click opens the same edit as Change; the returned Cancel is ignored.
-        CommandClick(Lanlerix.Controls.Stale.CommandType.Change, "", Cancel)
+        CommandClick(Lanlerix.Controls.Stale.CommandType.Edit, "", Cancel)
     End Sub
 
     'uwalnianie accessow
@@ -105,7 +105,7 @@ Public Class frmPlaceZaliczki
         Get
             Select Case Operation
                 ' Any other operation falls through and returns False.
-                Case Lanlerix.Controls.Stale.Allow.Add, Lanlerix.Controls.Stale.Allow.Change, Lanlerix.Controls.Stale.Allow.Delete
+                Case Lanlerix.Controls.Stale.Allow.Add, Lanlerix.Controls.Stale.Allow.Edit, Lanlerix.Controls.Stale.Allow.Delete
                     Return True
 
             End Select

@@ -39,7 +39,7 @@ Partial Public Class frmPracDane
         Me.dsNRMIESZKANIA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNRMIESZKANIA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNRMIESZKANIA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNRMIESZKANIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsNRMIESZKANIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNRMIESZKANIA.DbFieldName = "NRMIESZKANIA"
         Me.dsNRMIESZKANIA.ErrorMessage = ""
         Me.dsNRMIESZKANIA.Location = New System.Drawing.Point(368, 48)
@@ -67,7 +67,7 @@ Partial Public Class frmPracDane
         Me.dsTELEFON1.BorderColorActive = System.Drawing.Color.Blue
         Me.dsTELEFON1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsTELEFON1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsTELEFON1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsTELEFON1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsTELEFON1.DbFieldName = "TELEFON1"
         Me.dsTELEFON1.ErrorMessage = ""
         Me.dsTELEFON1.Location = New System.Drawing.Point(136, 304)
@@ -96,7 +96,7 @@ Partial Public Class frmPracDane
         Me.dsTELEFON2.BorderColorActive = System.Drawing.Color.Blue
         Me.dsTELEFON2.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsTELEFON2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsTELEFON2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsTELEFON2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsTELEFON2.DbFieldName = "TELEFON2"
         Me.dsTELEFON2.ErrorMessage = ""
         Me.dsTELEFON2.Location = New System.Drawing.Point(384, 304)
@@ -124,7 +124,7 @@ Partial Public Class frmPracDane
         Me.dsWOJEWODZTWO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWOJEWODZTWO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWOJEWODZTWO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWOJEWODZTWO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Slownik
+        Me.dsWOJEWODZTWO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsWOJEWODZTWO.DbDictionaryName = "Pracownicy"
         Me.dsWOJEWODZTWO.DbFieldName = "WOJEWODZTWO"
         Me.dsWOJEWODZTWO.ErrorMessage = ""
@@ -153,7 +153,7 @@ Partial Public Class frmPracDane
         Me.dsPOCZTA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPOCZTA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPOCZTA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPOCZTA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsPOCZTA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPOCZTA.DbFieldName = "POCZTA"
         Me.dsPOCZTA.ErrorMessage = ""
         Me.dsPOCZTA.Location = New System.Drawing.Point(312, 112)
@@ -181,7 +181,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox1.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox1.DbFieldName = "AM_ULICA"
         Me.DsTextBox1.ErrorMessage = ""
         Me.DsTextBox1.Location = New System.Drawing.Point(136, 40)
@@ -209,7 +209,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox2.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox2.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox2.DbFieldName = "AM_NRDOMU"
         Me.DsTextBox2.ErrorMessage = ""
         Me.DsTextBox2.Location = New System.Drawing.Point(136, 72)
@@ -247,7 +247,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox3.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox3.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox3.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox3.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox3.DbFieldName = "AM_NRMIESZKANIA"
         Me.DsTextBox3.ErrorMessage = ""
         Me.DsTextBox3.Location = New System.Drawing.Point(368, 72)
@@ -265,7 +265,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox4.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox4.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox4.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Slownik
+        Me.DsTextBox4.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBox4.DbDictionaryName = "Pracownicy"
         Me.DsTextBox4.DbFieldName = "AM_GMINADZIELNICA"
         Me.DsTextBox4.ErrorMessage = ""
@@ -294,7 +294,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox5.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox5.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox5.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox5.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Slownik
+        Me.DsTextBox5.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBox5.DbDictionaryName = "Pracownicy"
         Me.DsTextBox5.DbFieldName = "AM_POWIAT"
         Me.DsTextBox5.ErrorMessage = ""
@@ -333,7 +333,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox6.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox6.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox6.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox6.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox6.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox6.DbFieldName = "AM_MIASTO"
         Me.DsTextBox6.ErrorMessage = ""
         Me.DsTextBox6.Location = New System.Drawing.Point(136, 104)
@@ -351,7 +351,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox7.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox7.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox7.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox7.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox7.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox7.DbFieldName = "AM_KOD"
         Me.DsTextBox7.ErrorMessage = ""
         Me.DsTextBox7.Location = New System.Drawing.Point(136, 136)
@@ -379,7 +379,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox8.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox8.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox8.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox8.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox8.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox8.DbFieldName = "AM_POCZTA"
         Me.DsTextBox8.ErrorMessage = ""
         Me.DsTextBox8.Location = New System.Drawing.Point(312, 136)
@@ -407,7 +407,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox9.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox9.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox9.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox9.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Slownik
+        Me.DsTextBox9.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBox9.DbDictionaryName = "Pracownicy"
         Me.DsTextBox9.DbFieldName = "AM_WOJEWODZTWO"
         Me.DsTextBox9.ErrorMessage = ""
@@ -436,7 +436,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox10.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox10.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox10.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox10.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox10.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox10.DbFieldName = "AM_TELEFON1"
         Me.DsTextBox10.ErrorMessage = ""
         Me.DsTextBox10.Location = New System.Drawing.Point(136, 296)
@@ -464,7 +464,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox11.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox11.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox11.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox11.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox11.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox11.DbFieldName = "AM_TELEFON2"
         Me.DsTextBox11.ErrorMessage = ""
         Me.DsTextBox11.Location = New System.Drawing.Point(384, 296)
@@ -562,7 +562,7 @@ Partial Public Class frmPracDane
         Me.dsdo_termin.BorderColorActive = System.Drawing.Color.Blue
         Me.dsdo_termin.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsdo_termin.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsdo_termin.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsdo_termin.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsdo_termin.DbFieldName = "do_termin"
         Me.dsdo_termin.ErrorMessage = ""
         Me.dsdo_termin.Location = New System.Drawing.Point(560, 226)
@@ -590,7 +590,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox23.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox23.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox23.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox23.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.DsTextBox23.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox23.DbFieldName = "datawyddok"
         Me.DsTextBox23.ErrorMessage = ""
         Me.DsTextBox23.Location = New System.Drawing.Point(560, 192)
@@ -618,7 +618,7 @@ Partial Public Class frmPracDane
         Me.DsTypZawodowy.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTypZawodowy.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTypZawodowy.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTypZawodowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Slownik
+        Me.DsTypZawodowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTypZawodowy.DbDictionaryName = "Pracownicy"
         Me.DsTypZawodowy.DbFieldName = "typzawodowy"
         Me.DsTypZawodowy.ErrorMessage = ""
@@ -676,7 +676,7 @@ Partial Public Class frmPracDane
         Me.dsSTANOWISKO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTANOWISKO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTANOWISKO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTANOWISKO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Slownik
+        Me.dsSTANOWISKO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsSTANOWISKO.DbDictionaryName = "Pracownicy"
         Me.dsSTANOWISKO.DbFieldName = "STANOWISKO"
         Me.dsSTANOWISKO.ErrorMessage = ""
@@ -733,7 +733,7 @@ Partial Public Class frmPracDane
         Me.dsDATAZWOLNIENIA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAZWOLNIENIA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAZWOLNIENIA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAZWOLNIENIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsDATAZWOLNIENIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAZWOLNIENIA.DbFieldName = "datazwolnienia"
         Me.dsDATAZWOLNIENIA.ErrorMessage = ""
         Me.dsDATAZWOLNIENIA.Location = New System.Drawing.Point(404, 288)
@@ -751,7 +751,7 @@ Partial Public Class frmPracDane
         Me.dsETAT1.BorderColorActive = System.Drawing.Color.Blue
         Me.dsETAT1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsETAT1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsETAT1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsETAT1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsETAT1.DbFieldName = "ETAT1"
         Me.dsETAT1.DefaultValue = "1"
         Me.dsETAT1.ErrorMessage = ""
@@ -828,7 +828,7 @@ Partial Public Class frmPracDane
         Me.dsDATAPRZYJECIA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAPRZYJECIA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAPRZYJECIA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAPRZYJECIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsDATAPRZYJECIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAPRZYJECIA.DbFieldName = "dataprzyjecia"
         Me.dsDATAPRZYJECIA.ErrorMessage = ""
         Me.dsDATAPRZYJECIA.Location = New System.Drawing.Point(136, 290)
@@ -846,7 +846,7 @@ Partial Public Class frmPracDane
         Me.dsETAT.BorderColorActive = System.Drawing.Color.Blue
         Me.dsETAT.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsETAT.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsETAT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ostry
+        Me.dsETAT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsETAT.DbFieldName = "ETAT"
         Me.dsETAT.DefaultValue = "1"
         Me.dsETAT.ErrorMessage = ""

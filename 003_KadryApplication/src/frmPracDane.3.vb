@@ -33,7 +33,7 @@ L_Parent:
                             ' Detail loads the employee picked in the main selector. List fills
                             ' the grid for the current group and filter.
                             .ParameterCollection("@id").Value = modMain.fMain.PracownicyWybor1.CurrentID
-                            .CommandClick()
+                            .CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
                         End With
                         lblKryteria.Text = "Dla: " & modMain.fMain.PracownicyWybor1.cmbPracownicy.Text
                     Case KadryApplication.Controls.BaseFormList.enViewMode.List
@@ -50,11 +50,11 @@ L_Parent:
         MyBase.XpanelFiltrClick(ExecuteName, Cancel)
     End Sub
 
-    Protected Overrides Property ViewMode() As Controls.BaseFormList.enViewMode
+    Protected Overrides Property ViewMode() As KadryApplication.Controls.BaseFormList.enViewMode
         Get
             Return MyBase.ViewMode
         End Get
-        Set(ByVal Value As Controls.BaseFormList.enViewMode)
+        Set(ByVal Value As KadryApplication.Controls.BaseFormList.enViewMode)
             MyBase.ViewMode = Value
             If Value = KadryApplication.Controls.BaseFormList.enViewMode.Detail Then
                 XPanelFiltr.Enabled = False
@@ -145,7 +145,7 @@ L_Parent:
 
         ' A duplicate PESEL only warns on the first save of a new record. Cancel is not set, so
         ' the save still goes ahead.
-        If OldMode = Lanlerix.Controls.Stale.CommandMode.Add And Command = Lanlerix.Controls.Stale.CommandType.Save Then
+        If OldMode = Lanlerix.Controls.Stale.CommandMode.Add And Command = Lanlerix.Controls.Stale.CommandType.OK Then
             'sprawdzenie czy pesel, bo inaczej moga powstac problemu
             If d1.SprCzyJestPesel(CStr(dsPESEL.Value)) Then
                 MsgBox("Uwaga w bazie znajduje się już osoba o takim numerze PESEL", MsgBoxStyle.Critical, "Uwaga")
@@ -191,7 +191,7 @@ L_Parent:
             ' first tab.
             dsNumerKartoteki.Value = d1.GetMaxNumerKartoteki
             TabControl1.SelectedIndex = 0
-        ElseIf Command = Lanlerix.Controls.Stale.CommandType.Save And Not Cancel Then
+        ElseIf Command = Lanlerix.Controls.Stale.CommandType.OK And Not Cancel Then
             'zmiana tekstu
             lblKryteria.Text = "Dla: " & dsNAZWISKO.Value & " " & dsIMIE1.Value
 
@@ -213,7 +213,7 @@ L_Parent:
                     ' The salary wizard is offered only for Firma and type 5. The listed
                     ' non-registered types, and any other value, skip it.
                     Select Case CInt(DsPracodawca_typ.Value)
-                        Case ParametersCommon.enFirmaType.Firma, 5 'firmy zarejestrowane
+                        Case Lanlerix.Kadry.Logic.Kadry.enPracodawcaTyp.Pracownik, 5 'firmy zarejestrowane
                             If MsgBox("Czy chcesz zdefiniować płace pracownikowi", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Płace") = MsgBoxResult.Yes Then
                                 Dim k As frmKreatorPlacPrac
                                 k = New frmKreatorPlacPrac("place.prac", True)
@@ -224,7 +224,7 @@ L_Parent:
                                     modMain.fMain.ShowForm("place.oblicz", "", False)
                                 End If
                             End If
-                        Case ParametersCommon.enFirmaType.Z, ParametersCommon.enFirmaType.FirmaWzor, ParametersCommon.enFirmaType.WspolDzialalnosc
+                        Case Lanlerix.Kadry.Logic.Kadry.enPracodawcaTyp.Właściciel, Lanlerix.Kadry.Logic.Kadry.enPracodawcaTyp.Wspolnik, Lanlerix.Kadry.Logic.Kadry.enPracodawcaTyp.OsobaWspolpracujaca
                             'nic sie nie dzieje
                     End Select
 
@@ -339,7 +339,7 @@ L_Parent:
 
         Dim d1 As Lanlerix.Kadry.Logic.Kadry
         d1 = New Lanlerix.Kadry.Logic.Kadry
-        DsPracodawca_typ_dla.SetData(d1.PracownicyNameFromGrup(ParametersCommon.enGrupa.Nadzorca))
+        DsPracodawca_typ_dla.SetData(d1.PracownicyNameFromGrup(-14))
         d1.PracownikFillManager(Manager)
         ' The manager binds the fields on all six tab pages.
         Manager.AddControls(TabPage1, TabPage2, TabPage3, TabPage4, TabPage5, TabPage6)
@@ -454,8 +454,8 @@ L_Parent:
 
     Private Sub DsPrac_typ_leave(ByVal sender As Object, ByVal keyData As System.Windows.Forms.Keys) Handles DsPracodawca_typ.OnProcessCmdKeyMy
         'wsak jeśli pracownik jest mianowany to na pewno jest zwykłym zatrudnionym a nie pracownikiem konta powierzonego
-        If DsPracodawca_typ.Value = ParametersCommon.enFirmaType.Mianowani Then
-            DsPrac_typ.Value = enTypPracownika.Zwykly
+        If DsPracodawca_typ.Value = Lanlerix.Kadry.Logic.Kadry.enPracodawcaTyp.Uczen Then
+            DsPrac_typ.Value = Lanlerix.Kadry.Logic.Kadry.enPracownikTyp.WylaczniePracownik
         End If
     End Sub
 End Class

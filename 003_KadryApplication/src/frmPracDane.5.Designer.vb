@@ -39,7 +39,7 @@ Partial Public Class frmPracDane
         Me.Dssad_pracy_ind.BorderColorActive = System.Drawing.Color.Blue
         Me.Dssad_pracy_ind.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.Dssad_pracy_ind.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Dssad_pracy_ind.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.Dssad_pracy_ind.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.Dssad_pracy_ind.DbFieldName = "sad_pracy_ind"
         Me.Dssad_pracy_ind.ErrorMessage = ""
         Me.Dssad_pracy_ind.Location = New System.Drawing.Point(224, 474)
@@ -180,7 +180,7 @@ Partial Public Class frmPracDane
         Me.dslegitymacja_datawaznosci.BorderColorActive = System.Drawing.Color.Blue
         Me.dslegitymacja_datawaznosci.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dslegitymacja_datawaznosci.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dslegitymacja_datawaznosci.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.dslegitymacja_datawaznosci.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dslegitymacja_datawaznosci.DbFieldName = "legitymacja_datawaznosci"
         Me.dslegitymacja_datawaznosci.ErrorMessage = ""
         Me.dslegitymacja_datawaznosci.Location = New System.Drawing.Point(657, 302)
@@ -208,7 +208,7 @@ Partial Public Class frmPracDane
         Me.dslegitymacja_numer.BorderColorActive = System.Drawing.Color.Blue
         Me.dslegitymacja_numer.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dslegitymacja_numer.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dslegitymacja_numer.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.dslegitymacja_numer.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dslegitymacja_numer.DbFieldName = "legitymacja_numer"
         Me.dslegitymacja_numer.ErrorMessage = ""
         Me.dslegitymacja_numer.Location = New System.Drawing.Point(144, 300)
@@ -236,7 +236,7 @@ Partial Public Class frmPracDane
         Me.dslegitymacja_datawydania.BorderColorActive = System.Drawing.Color.Blue
         Me.dslegitymacja_datawydania.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dslegitymacja_datawydania.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dslegitymacja_datawydania.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.dslegitymacja_datawydania.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dslegitymacja_datawydania.DbFieldName = "legitymacja_datawydania"
         Me.dslegitymacja_datawydania.ErrorMessage = ""
         Me.dslegitymacja_datawydania.Location = New System.Drawing.Point(464, 302)
@@ -264,7 +264,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox24.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox24.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox24.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox24.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.DsTextBox24.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox24.DbFieldName = "numerprawozawodu"
         Me.DsTextBox24.ErrorMessage = ""
         Me.DsTextBox24.Location = New System.Drawing.Point(144, 268)
@@ -292,7 +292,7 @@ Partial Public Class frmPracDane
         Me.Dsdataprawozawodu.BorderColorActive = System.Drawing.Color.Blue
         Me.Dsdataprawozawodu.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.Dsdataprawozawodu.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Dsdataprawozawodu.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.Dsdataprawozawodu.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.Dsdataprawozawodu.DbFieldName = "dataprawozawodu"
         Me.Dsdataprawozawodu.ErrorMessage = ""
         Me.Dsdataprawozawodu.Location = New System.Drawing.Point(464, 270)
@@ -352,7 +352,7 @@ Partial Public Class frmPracDane
         Me.dsdziennanormaczp.BorderColorActive = System.Drawing.Color.Blue
         Me.dsdziennanormaczp.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsdziennanormaczp.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsdziennanormaczp.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.dsdziennanormaczp.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsdziennanormaczp.DbFieldName = "dziennanormaczp"
         Me.dsdziennanormaczp.DefaultValue = "8"
         Me.dsdziennanormaczp.ErrorMessage = ""
@@ -505,7 +505,7 @@ Partial Public Class frmPracDane
         Me.DsTextBoxDictionary1.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBoxDictionary1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBoxDictionary1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBoxDictionary1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.QueryWithAutoCompleteKey
+        Me.DsTextBoxDictionary1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBoxDictionary1.DbDictionaryName = "PRACOWNICY"
         Me.DsTextBoxDictionary1.DbFieldName = "KRAJ"
         Me.DsTextBoxDictionary1.DefaultValue = "POLSKA"
@@ -535,7 +535,7 @@ Partial Public Class frmPracDane
         Me.dsGminaKod.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGminaKod.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGminaKod.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGminaKod.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.QueryWithAutoCompleteKey
+        Me.dsGminaKod.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsGminaKod.DbFieldName = "GMINA_KOD"
         Me.dsGminaKod.ErrorMessage = ""
         Me.dsGminaKod.Location = New System.Drawing.Point(136, 150)
@@ -599,7 +599,7 @@ Partial Public Class frmPracDane
         Me.DsTextBoxDictionary2.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBoxDictionary2.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBoxDictionary2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBoxDictionary2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.QueryWithAutoCompleteKey
+        Me.DsTextBoxDictionary2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBoxDictionary2.DbDictionaryName = "PRACOWNICY"
         Me.DsTextBoxDictionary2.DbFieldName = "AM_KRAJ"
         Me.DsTextBoxDictionary2.DefaultValue = "POLSKA"
@@ -676,7 +676,7 @@ Partial Public Class frmPracDane
         Me.DsTextBoxDictionary3.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBoxDictionary3.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBoxDictionary3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBoxDictionary3.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.QueryWithAutoCompleteKey
+        Me.DsTextBoxDictionary3.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBoxDictionary3.DbDictionaryName = "PRACOWNICY"
         Me.DsTextBoxDictionary3.DbFieldName = "AK_KRAJ"
         Me.DsTextBoxDictionary3.DefaultValue = "POLSKA"
@@ -735,7 +735,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox12.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox12.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox12.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox12.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.DsTextBox12.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox12.DbFieldName = "AK_MIASTO"
         Me.DsTextBox12.ErrorMessage = ""
         Me.DsTextBox12.Location = New System.Drawing.Point(136, 104)
@@ -753,7 +753,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox13.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox13.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox13.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox13.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.DsTextBox13.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox13.DbFieldName = "AK_KOD"
         Me.DsTextBox13.ErrorMessage = ""
         Me.DsTextBox13.Location = New System.Drawing.Point(136, 136)
@@ -791,7 +791,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox14.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox14.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox14.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox14.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.DsTextBox14.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox14.DbFieldName = "AK_NRDOMU"
         Me.DsTextBox14.ErrorMessage = ""
         Me.DsTextBox14.Location = New System.Drawing.Point(136, 72)
@@ -809,7 +809,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox15.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox15.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox15.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox15.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.DsTextBox15.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox15.DbFieldName = "AK_ULICA"
         Me.DsTextBox15.ErrorMessage = ""
         Me.DsTextBox15.Location = New System.Drawing.Point(136, 40)
@@ -847,7 +847,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox16.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox16.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox16.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox16.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.QueryWithAutoCompleteKey
+        Me.DsTextBox16.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBox16.DbDictionaryName = "Pracownicy"
         Me.DsTextBox16.DbFieldName = "AK_WOJEWODZTWO"
         Me.DsTextBox16.ErrorMessage = ""
@@ -866,7 +866,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox17.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox17.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox17.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox17.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Query
+        Me.DsTextBox17.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox17.DbFieldName = "AK_NRMIESZKANIA"
         Me.DsTextBox17.ErrorMessage = ""
         Me.DsTextBox17.Location = New System.Drawing.Point(368, 72)

@@ -40,7 +40,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox18.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox18.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox18.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox18.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopyWstaw
+        Me.DsTextBox18.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBox18.DbDictionaryName = "Pracownicy"
         Me.DsTextBox18.DbFieldName = "AK_GMINADZIELNICA"
         Me.DsTextBox18.ErrorMessage = ""
@@ -59,7 +59,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox19.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox19.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox19.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox19.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.DsTextBox19.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox19.DbFieldName = "AK_TELEFON1"
         Me.DsTextBox19.ErrorMessage = ""
         Me.DsTextBox19.Location = New System.Drawing.Point(136, 296)
@@ -87,7 +87,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox20.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox20.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox20.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox20.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.DsTextBox20.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox20.DbFieldName = "AK_POCZTA"
         Me.DsTextBox20.ErrorMessage = ""
         Me.DsTextBox20.Location = New System.Drawing.Point(312, 136)
@@ -115,7 +115,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox21.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox21.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox21.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox21.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopyWstaw
+        Me.DsTextBox21.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsTextBox21.DbDictionaryName = "Pracownicy"
         Me.DsTextBox21.DbFieldName = "AK_POWIAT"
         Me.DsTextBox21.ErrorMessage = ""
@@ -134,7 +134,7 @@ Partial Public Class frmPracDane
         Me.DsTextBox22.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox22.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox22.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox22.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.DsTextBox22.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox22.DbFieldName = "AK_TELEFON2"
         Me.DsTextBox22.ErrorMessage = ""
         Me.DsTextBox22.Location = New System.Drawing.Point(384, 296)
@@ -162,7 +162,7 @@ Partial Public Class frmPracDane
         Me.dsAK_EMAIL.BorderColorActive = System.Drawing.Color.Blue
         Me.dsAK_EMAIL.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsAK_EMAIL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsAK_EMAIL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.dsAK_EMAIL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsAK_EMAIL.DbFieldName = "AK_EMAIL"
         Me.dsAK_EMAIL.ErrorMessage = ""
         Me.dsAK_EMAIL.Location = New System.Drawing.Point(136, 328)
@@ -249,7 +249,7 @@ Partial Public Class frmPracDane
         Me.dsOchr_Add_user.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOchr_Add_user.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOchr_Add_user.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOchr_Add_user.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.dsOchr_Add_user.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOchr_Add_user.DbFieldName = "Ochr_Add_user"
         Me.dsOchr_Add_user.ErrorMessage = ""
         Me.dsOchr_Add_user.Location = New System.Drawing.Point(176, 32)
@@ -277,7 +277,7 @@ Partial Public Class frmPracDane
         Me.dsOchr_Edit_user.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOchr_Edit_user.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOchr_Edit_user.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOchr_Edit_user.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.dsOchr_Edit_user.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOchr_Edit_user.DbFieldName = "Ochr_Edit_user"
         Me.dsOchr_Edit_user.ErrorMessage = ""
         Me.dsOchr_Edit_user.Location = New System.Drawing.Point(176, 120)
@@ -305,7 +305,7 @@ Partial Public Class frmPracDane
         Me.dsOchr_Add_date.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOchr_Add_date.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOchr_Add_date.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOchr_Add_date.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.dsOchr_Add_date.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOchr_Add_date.DbFieldName = "Ochr_Add_date"
         Me.dsOchr_Add_date.ErrorMessage = ""
         Me.dsOchr_Add_date.Location = New System.Drawing.Point(176, 66)
@@ -333,7 +333,7 @@ Partial Public Class frmPracDane
         Me.dsOchr_edit_date.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOchr_edit_date.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOchr_edit_date.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOchr_edit_date.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.dsOchr_edit_date.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOchr_edit_date.DbFieldName = "Ochr_edit_date"
         Me.dsOchr_edit_date.ErrorMessage = ""
         Me.dsOchr_edit_date.Location = New System.Drawing.Point(176, 154)
@@ -361,7 +361,7 @@ Partial Public Class frmPracDane
         Me.dsOchr_zrodlo_danych.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOchr_zrodlo_danych.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOchr_zrodlo_danych.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOchr_zrodlo_danych.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.dsOchr_zrodlo_danych.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOchr_zrodlo_danych.DbFieldName = "Ochr_zrodlo_danych"
         Me.dsOchr_zrodlo_danych.ErrorMessage = ""
         Me.dsOchr_zrodlo_danych.Location = New System.Drawing.Point(176, 224)
@@ -389,7 +389,7 @@ Partial Public Class frmPracDane
         Me.dsOchr_sprzeciw.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOchr_sprzeciw.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOchr_sprzeciw.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOchr_sprzeciw.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.dsOchr_sprzeciw.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOchr_sprzeciw.DbFieldName = "Ochr_sprzeciw"
         Me.dsOchr_sprzeciw.ErrorMessage = ""
         Me.dsOchr_sprzeciw.Location = New System.Drawing.Point(176, 256)
@@ -417,7 +417,7 @@ Partial Public Class frmPracDane
         Me.dsOchr_udostepniono.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOchr_udostepniono.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOchr_udostepniono.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOchr_udostepniono.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopy
+        Me.dsOchr_udostepniono.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOchr_udostepniono.DbFieldName = "Ochr_udostepniono"
         Me.dsOchr_udostepniono.ErrorMessage = ""
         Me.dsOchr_udostepniono.Location = New System.Drawing.Point(176, 288)
@@ -446,7 +446,7 @@ Partial Public Class frmPracDane
         Me.dsKrajKod_AZ.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKrajKod_AZ.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKrajKod_AZ.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKrajKod_AZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopyWstaw
+        Me.dsKrajKod_AZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsKrajKod_AZ.DbFieldName = "KRAJ_KOD"
         Me.dsKrajKod_AZ.ErrorMessage = ""
         Me.dsKrajKod_AZ.DefaultValue = "PL"
@@ -475,7 +475,7 @@ Partial Public Class frmPracDane
         Me.dskrajkod_AM.BorderColorActive = System.Drawing.Color.Blue
         Me.dskrajkod_AM.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dskrajkod_AM.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dskrajkod_AM.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopyWstaw
+        Me.dskrajkod_AM.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dskrajkod_AM.DbFieldName = "AM_KRAJ_KOD"
         Me.dskrajkod_AM.ErrorMessage = ""
         Me.dskrajkod_AM.DefaultValue = "PL"
@@ -504,7 +504,7 @@ Partial Public Class frmPracDane
         Me.dskrajkod_ak.BorderColorActive = System.Drawing.Color.Blue
         Me.dskrajkod_ak.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dskrajkod_ak.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dskrajkod_ak.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.EditCopyWstaw
+        Me.dskrajkod_ak.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dskrajkod_ak.DbFieldName = "AK_KRAJ_KOD"
         Me.dskrajkod_ak.ErrorMessage = ""
         Me.dskrajkod_ak.DefaultValue = "PL"

@@ -68,7 +68,7 @@ Partial Class frmPracKalendarze
         Me.dsGodzinnbr.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGodzinnbr.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGodzinnbr.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGodzinnbr.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Numeric
+        Me.dsGodzinnbr.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGodzinnbr.DbFieldName = "limitnadgodzin"
         Me.dsGodzinnbr.DefaultValue = "150"
         Me.dsGodzinnbr.ErrorMessage = ""

@@ -32,7 +32,7 @@ Public Class frmPracKalendarze
     Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Allow) As Boolean
         Get
             Select Case Operation
-                Case Allow.Modification
+                Case Allow.Edit
                     Return True
 
                 Case Else
@@ -60,7 +60,7 @@ Public Class frmPracKalendarze
                             ' The "@id" parameter must hold the current employee before the
                             ' refresh command loads that record.
                             .ParameterCollection("@id").Value = _PracID
-                            .CommandClick(CommandType.Refresh, "", False)
+                            .CommandClick(CommandType.Show, "", False)
                         End With
                         lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.CurrentPracName
                     Case enViewMode.List

@@ -328,7 +328,7 @@ Partial Class frmPracRodzina
         Me.dsPOKREWIENSTWO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPOKREWIENSTWO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPOKREWIENSTWO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPOKREWIENSTWO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Button
+        Me.dsPOKREWIENSTWO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsPOKREWIENSTWO.DbFieldName = "POKREWIENSTWO"
         Me.dsPOKREWIENSTWO.ErrorMessage = ""
         Me.dsPOKREWIENSTWO.Location = New System.Drawing.Point(208, 8)
@@ -470,7 +470,7 @@ Partial Class frmPracRodzina
         Me.dsNiepelnosprawnosc_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNiepelnosprawnosc_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNiepelnosprawnosc_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNiepelnosprawnosc_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Button
+        Me.dsNiepelnosprawnosc_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsNiepelnosprawnosc_KOD.DbFieldName = "Niepelnosprawnosc_KOD"
         Me.dsNiepelnosprawnosc_KOD.DefaultValue = "0"
         Me.dsNiepelnosprawnosc_KOD.ErrorMessage = ""

@@ -15,12 +15,12 @@ Public Class frmPracRodzina
         Select Case ProcedureName.ToLower
             Case "refresh", "show"
                 Select Case Me.ViewMode
-                    Case Controls.BaseFormList.enViewMode.Detail
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.Detail
                         Manager.ParameterCollection("@prac_id").Value = fMain.PracownicyWybor1.CurrentID
                         With New Logic.Kadry
                             FillList(.RodzinaListShort(fMain.PracownicyWybor1.CurrentID, CurrentFiltrKey), False)
                         End With
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
                         With New Logic.Kadry
                             DsGridList.Fill(.RodzinaDataForGrid(fMain.PracownicyWybor1.CurrentID, CurrentFiltrKey))
                         End With
@@ -57,14 +57,14 @@ Public Class frmPracRodzina
         MyBase.Manager_ParentRefresh(State)
     End Sub
 
-    Public Overrides Sub CommandClick(ByVal Command As Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
-        Dim lComm As Stale.CommandMode
+    Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
+        Dim lComm As Lanlerix.Controls.Stale.CommandMode
         lComm = Manager.CurrentCommandMode
         ' The base save runs first, so Cancel already holds its outcome and a filing is recorded
         ' only after a save that was not cancelled.
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
 
-        If Command = Stale.CommandType.Save And Cancel = False Then
+        If Command = Lanlerix.Controls.Stale.CommandType.OK And Cancel = False Then
             ' Only registration type 1 records a filing. The filing code then depends only on
             ' whether the address differs from the employee's.
             If dsUpr_typ.Value = 1 Then
@@ -110,7 +110,7 @@ Public Class frmPracRodzina
             .Commands.Add("Do powiadomienia", "4", 0, True, True)
         End With
 
-        Dim od As New Dictionary("Kadrydictionary.xml")
+        Dim od As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
         Dim st As DataTable
         st = od.GetDictionaryTable("rodzajedokumentow", "string")
         dsDokRodz.SetData(st, False)
@@ -119,7 +119,7 @@ Public Class frmPracRodzina
         Me.DsGridList.Columns(4).Dictionary = st
         dsUpr_typ.SetData(od.GetDictionaryTable("zus.rodzajezgloszen", "string"), False)
 
-        Dim odZUS As New Dictionary("Kadrydictionaryzus.xml")
+        Dim odZUS As New Lanlerix.Common.Xml.Dictionary("Kadrydictionaryzus.xml")
         Dim stZUS As DataTable
 
         stZUS = odZUS.GetDictionaryTable("kodpokrewienstwa", "string")

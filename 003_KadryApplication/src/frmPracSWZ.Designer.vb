@@ -671,7 +671,7 @@ Partial Class frmPracSWZ
         Me.dsokreswypowiedzenia.BorderColorActive = System.Drawing.Color.Blue
         Me.dsokreswypowiedzenia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsokreswypowiedzenia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsokreswypowiedzenia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Dictionary
+        Me.dsokreswypowiedzenia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsokreswypowiedzenia.DbDictionaryName = "PracownicySWZ"
         Me.dsokreswypowiedzenia.DbFieldName = "okreswypowiedzenia"
         Me.dsokreswypowiedzenia.DefaultValue = "1 miesiąc"
@@ -791,7 +791,7 @@ Partial Class frmPracSWZ
         Me.dswynagrodzenie_dzien.BorderColorActive = System.Drawing.Color.Blue
         Me.dswynagrodzenie_dzien.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dswynagrodzenie_dzien.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dswynagrodzenie_dzien.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Dictionary
+        Me.dswynagrodzenie_dzien.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dswynagrodzenie_dzien.DbDictionaryName = "PracownicySWZ"
         Me.dswynagrodzenie_dzien.DbFieldName = "wynagrodzenie_dzien"
         Me.dswynagrodzenie_dzien.DefaultValue = "ostatniego dnia miesiąca"
@@ -822,7 +822,7 @@ Partial Class frmPracSWZ
         Me.dswynagrodzenie_godzina.BorderColorActive = System.Drawing.Color.Blue
         Me.dswynagrodzenie_godzina.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dswynagrodzenie_godzina.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dswynagrodzenie_godzina.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Dictionary
+        Me.dswynagrodzenie_godzina.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dswynagrodzenie_godzina.DbDictionaryName = "PracownicySWZ"
         Me.dswynagrodzenie_godzina.DbFieldName = "wynagrodzenie_godzina"
         Me.dswynagrodzenie_godzina.DefaultValue = "14:00"
@@ -1105,7 +1105,7 @@ Partial Class frmPracSWZ
         Me.dsUkladZbiorowyOznaczenie.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUkladZbiorowyOznaczenie.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUkladZbiorowyOznaczenie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUkladZbiorowyOznaczenie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Dictionary
+        Me.dsUkladZbiorowyOznaczenie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsUkladZbiorowyOznaczenie.DbDictionaryName = "PracownicySWZ"
         Me.dsUkladZbiorowyOznaczenie.DbFieldName = "UkladZbiorowyOznaczenie"
         Me.dsUkladZbiorowyOznaczenie.ErrorMessage = ""

@@ -18,7 +18,7 @@ Public Class frmPracSWZ
 
                 '----- Dorzuca wymagane wartosci do nowego rekordu.
                 Select Case ViewMode
-                    Case Controls.BaseFormList.enViewMode.Detail
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.Detail
 
                         ' The selected employee's ID is passed as @prac_id so new records are
                         ' attached to that employee.
@@ -26,7 +26,7 @@ Public Class frmPracSWZ
 
                         Me.FillList(KL.SWZListShort(fMain.PracownicyWybor1.CurrentID, CInt(CurrentFiltrKey)), False)
 
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
 
                         Me.DsGridList.Fill(KL.SWZDataForGrid(fMain.PracownicyWybor1.CurrentID, CInt(CurrentFiltrKey)))
 

@@ -116,7 +116,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_FL.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_FL.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_FL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_FL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_FL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_FL.DbFieldName = "STAZ_FL"
         Me.dsSTAZ_FL.DefaultValue = "0"
         Me.dsSTAZ_FL.ErrorMessage = ""
@@ -149,7 +149,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_FM.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_FM.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_FM.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_FM.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_FM.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_FM.DbFieldName = "STAZ_FM"
         Me.dsSTAZ_FM.DefaultValue = "0"
         Me.dsSTAZ_FM.ErrorMessage = ""
@@ -172,7 +172,7 @@ Partial Class frmPracStaz
         Me.dsszk_okres.BorderColorActive = System.Drawing.Color.Blue
         Me.dsszk_okres.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsszk_okres.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsszk_okres.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsszk_okres.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsszk_okres.DbFieldName = "SZK_OKRES"
         Me.dsszk_okres.DefaultValue = "0"
         Me.dsszk_okres.ErrorMessage = ""
@@ -195,7 +195,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_D.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_D.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_D.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_D.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_D.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_D.DbFieldName = "STAZ_D"
         Me.dsSTAZ_D.DefaultValue = "0"
         Me.dsSTAZ_D.ErrorMessage = ""
@@ -218,7 +218,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_L.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_L.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_L.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_L.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_L.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_L.DbFieldName = "STAZ_L"
         Me.dsSTAZ_L.DefaultValue = "0"
         Me.dsSTAZ_L.ErrorMessage = ""
@@ -241,7 +241,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_M.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_M.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_M.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_M.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_M.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_M.DbFieldName = "STAZ_M"
         Me.dsSTAZ_M.DefaultValue = "0"
         Me.dsSTAZ_M.ErrorMessage = ""
@@ -274,7 +274,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_FD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_FD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_FD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_FD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_FD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_FD.DbFieldName = "STAZ_FD"
         Me.dsSTAZ_FD.DefaultValue = "0"
         Me.dsSTAZ_FD.ErrorMessage = ""
@@ -297,7 +297,7 @@ Partial Class frmPracStaz
         Me.dsStazHZ_L.BorderColorActive = System.Drawing.Color.Blue
         Me.dsStazHZ_L.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsStazHZ_L.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsStazHZ_L.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsStazHZ_L.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsStazHZ_L.DbFieldName = "STAZ_HZL"
         Me.dsStazHZ_L.DefaultValue = "0"
         Me.dsStazHZ_L.ErrorMessage = ""
@@ -330,7 +330,7 @@ Partial Class frmPracStaz
         Me.dsStazHZ_M.BorderColorActive = System.Drawing.Color.Blue
         Me.dsStazHZ_M.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsStazHZ_M.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsStazHZ_M.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsStazHZ_M.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsStazHZ_M.DbFieldName = "STAZ_HZM"
         Me.dsStazHZ_M.DefaultValue = "0"
         Me.dsStazHZ_M.ErrorMessage = ""
@@ -353,7 +353,7 @@ Partial Class frmPracStaz
         Me.dsStazHZ_D.BorderColorActive = System.Drawing.Color.Blue
         Me.dsStazHZ_D.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsStazHZ_D.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsStazHZ_D.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsStazHZ_D.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsStazHZ_D.DbFieldName = "STAZ_HZD"
         Me.dsStazHZ_D.DefaultValue = "0"
         Me.dsStazHZ_D.ErrorMessage = ""
@@ -406,7 +406,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_bL.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_bL.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_bL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_bL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_bL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_bL.DbFieldName = "STAZ_bL"
         Me.dsSTAZ_bL.DefaultValue = "0"
         Me.dsSTAZ_bL.ErrorMessage = ""
@@ -439,7 +439,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_bM.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_bM.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_bM.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_bM.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_bM.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_bM.DbFieldName = "STAZ_bM"
         Me.dsSTAZ_bM.DefaultValue = "0"
         Me.dsSTAZ_bM.ErrorMessage = ""
@@ -462,7 +462,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_bD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_bD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_bD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_bD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_bD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_bD.DbFieldName = "STAZ_bD"
         Me.dsSTAZ_bD.DefaultValue = "0"
         Me.dsSTAZ_bD.ErrorMessage = ""
@@ -485,7 +485,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_brL.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_brL.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_brL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_brL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_brL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_brL.DbFieldName = "STAZ_brL"
         Me.dsSTAZ_brL.DefaultValue = "0"
         Me.dsSTAZ_brL.ErrorMessage = ""
@@ -518,7 +518,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_brM.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_brM.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_brM.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_brM.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_brM.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_brM.DbFieldName = "STAZ_brM"
         Me.dsSTAZ_brM.DefaultValue = "0"
         Me.dsSTAZ_brM.ErrorMessage = ""
@@ -541,7 +541,7 @@ Partial Class frmPracStaz
         Me.dsSTAZ_brD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSTAZ_brD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSTAZ_brD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSTAZ_brD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Edit
+        Me.dsSTAZ_brD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSTAZ_brD.DbFieldName = "STAZ_brD"
         Me.dsSTAZ_brD.DefaultValue = "0"
         Me.dsSTAZ_brD.ErrorMessage = ""

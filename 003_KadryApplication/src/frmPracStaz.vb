@@ -17,7 +17,7 @@ Public Class frmPracStaz
     ''' </summary>
     Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
-            If Operation = Lanlerix.Controls.Stale.Allow.CanInsert Then
+            If Operation = Lanlerix.Controls.Stale.Allow.Edit Then
                 Return True
             Else
                 Return False
@@ -41,7 +41,7 @@ Public Class frmPracStaz
                     Case enViewMode.Detail
                         With Manager
                             .ParameterCollection("@id").Value = _PracID
-                            .CommandClick(Lanlerix.Controls.Stale.CommandType.SELECT, "", False)
+                            .CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
                         End With
                         Me.lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.CurrentPracName
                     Case enViewMode.List

@@ -63,7 +63,7 @@ Partial Class frmPracSwiadectwaPracy
         Me.dsDATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Disabled
+        Me.dsDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATA.DbFieldName = "DATA"
         Me.dsDATA.ErrorMessage = ""
         Me.dsDATA.Location = New System.Drawing.Point(130, 10)
@@ -93,7 +93,7 @@ Partial Class frmPracSwiadectwaPracy
         Me.dsDATAOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Disabled
+        Me.dsDATAOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAOD.DbFieldName = "DATAOD"
         Me.dsDATAOD.ErrorMessage = ""
         Me.dsDATAOD.Location = New System.Drawing.Point(130, 40)
@@ -123,7 +123,7 @@ Partial Class frmPracSwiadectwaPracy
         Me.dsDATADO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATADO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATADO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATADO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Disabled
+        Me.dsDATADO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATADO.DbFieldName = "DATADO"
         Me.dsDATADO.ErrorMessage = ""
         Me.dsDATADO.Location = New System.Drawing.Point(312, 40)
@@ -155,7 +155,7 @@ Partial Class frmPracSwiadectwaPracy
         Me.dsDANE1.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDANE1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDANE1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDANE1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Disabled
+        Me.dsDANE1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDANE1.DbFieldName = "DANE1"
         Me.dsDANE1.ErrorMessage = ""
         Me.dsDANE1.Location = New System.Drawing.Point(130, 200)
@@ -223,7 +223,7 @@ Partial Class frmPracSwiadectwaPracy
         Me.DsDane0.BorderColorActive = System.Drawing.Color.Blue
         Me.DsDane0.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsDane0.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsDane0.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Disabled
+        Me.DsDane0.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsDane0.DbFieldName = "DANE0"
         Me.DsDane0.ErrorMessage = ""
         Me.DsDane0.Location = New System.Drawing.Point(131, 72)
@@ -257,7 +257,7 @@ Partial Class frmPracSwiadectwaPracy
         Me.DsRozwiazanie.BorderColorActive = System.Drawing.Color.Blue
         Me.DsRozwiazanie.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsRozwiazanie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsRozwiazanie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.SelectMode
+        Me.DsRozwiazanie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.DsRozwiazanie.DbDictionaryName = "prac_SP"
         Me.DsRozwiazanie.DbFieldName = "ROZWIAZANIE"
         Me.DsRozwiazanie.ErrorMessage = ""

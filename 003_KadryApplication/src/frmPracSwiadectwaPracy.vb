@@ -60,9 +60,9 @@ Public Class frmPracSwiadectwaPracy
 
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
 
-        If CBool(Cancel) = False AndAlso Command = Lanlerix.Controls.Stale.CommandType.Skasuj Then
+        If CBool(Cancel) = False AndAlso Command = Lanlerix.Controls.Stale.CommandType.OK Then
 
-            If CurrentCommandMode = Lanlerix.Controls.Stale.CommandMode.SelectMode Then
+            If CurrentCommandMode = Lanlerix.Controls.Stale.CommandMode.Add Then
                 '=============================================================================================
                 'blok obsługa daty zwolnienia 
 
@@ -138,7 +138,7 @@ Public Class frmPracSwiadectwaPracy
 
     Private Sub dsDATADO_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dsDATADO.Leave
         ' Leaving the end date regenerates both text boxes, but only while editing in SelectMode.
-        If Me.Manager.EditMode = True And Manager.CurrentCommandMode = Lanlerix.Controls.Stale.CommandMode.SelectMode Then
+        If Me.Manager.EditMode = True And Manager.CurrentCommandMode = Lanlerix.Controls.Stale.CommandMode.Add Then
             GenerujTresc()
 
         End If

@@ -97,7 +97,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_NAZWA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_NAZWA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_NAZWA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_NAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_NAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_NAZWA.DbFieldName = "SZK_NAZWA"
         Me.dsSZK_NAZWA.ErrorMessage = ""
         Me.dsSZK_NAZWA.Location = New System.Drawing.Point(184, 70)
@@ -153,7 +153,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_OKRES.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_OKRES.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_OKRES.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_OKRES.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_OKRES.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_OKRES.DbFieldName = "SZK_OKRES"
         Me.dsSZK_OKRES.DefaultValue = "0"
         Me.dsSZK_OKRES.ErrorMessage = ""
@@ -183,7 +183,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_TYTUL.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_TYTUL.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_TYTUL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_TYTUL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_TYTUL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_TYTUL.DbFieldName = "SZK_TYTUL"
         Me.dsSZK_TYTUL.ErrorMessage = ""
         Me.dsSZK_TYTUL.Location = New System.Drawing.Point(184, 160)
@@ -212,7 +212,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_ZAWODWYUCZ.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_ZAWODWYUCZ.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_ZAWODWYUCZ.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_ZAWODWYUCZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_ZAWODWYUCZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_ZAWODWYUCZ.DbFieldName = "SZK_ZAWODWYUCZ"
         Me.dsSZK_ZAWODWYUCZ.ErrorMessage = ""
         Me.dsSZK_ZAWODWYUCZ.Location = New System.Drawing.Point(184, 184)
@@ -241,7 +241,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_ZAWODWYK.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_ZAWODWYK.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_ZAWODWYK.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_ZAWODWYK.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_ZAWODWYK.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_ZAWODWYK.DbFieldName = "SZK_ZAWODWYK"
         Me.dsSZK_ZAWODWYK.ErrorMessage = ""
         Me.dsSZK_ZAWODWYK.Location = New System.Drawing.Point(184, 216)
@@ -270,7 +270,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_SPECWYUCZ.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_SPECWYUCZ.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_SPECWYUCZ.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_SPECWYUCZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_SPECWYUCZ.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_SPECWYUCZ.DbFieldName = "SZK_SPECWYUCZ"
         Me.dsSZK_SPECWYUCZ.ErrorMessage = ""
         Me.dsSZK_SPECWYUCZ.Location = New System.Drawing.Point(184, 248)
@@ -299,7 +299,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_SPECWYK.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_SPECWYK.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_SPECWYK.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_SPECWYK.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_SPECWYK.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_SPECWYK.DbFieldName = "SZK_SPECWYK"
         Me.dsSZK_SPECWYK.ErrorMessage = ""
         Me.dsSZK_SPECWYK.Location = New System.Drawing.Point(184, 280)
@@ -328,7 +328,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_UPRAWNIENIA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_UPRAWNIENIA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_UPRAWNIENIA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_UPRAWNIENIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_UPRAWNIENIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_UPRAWNIENIA.DbFieldName = "SZK_UPRAWNIENIA"
         Me.dsSZK_UPRAWNIENIA.ErrorMessage = ""
         Me.dsSZK_UPRAWNIENIA.Location = New System.Drawing.Point(184, 312)
@@ -358,7 +358,7 @@ Partial Class frmPracSzkola
         Me.dsSZK_KURSY.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSZK_KURSY.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSZK_KURSY.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSZK_KURSY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsSZK_KURSY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsSZK_KURSY.DbFieldName = "SZK_KURSY"
         Me.dsSZK_KURSY.ErrorMessage = ""
         Me.dsSZK_KURSY.Location = New System.Drawing.Point(184, 376)

@@ -19,24 +19,24 @@ Public Class frmPracSzkola
             Case "show", "refresh"
                 With Manager
                     .ParameterCollection("@id").Value = fMain.PracownicyWybor1.CurrentID
-                    .CommandClick(Stale.CommandType.ctSELECT, "", False)
+                    .CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
                 End With
                 lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.cmbPracownicy.Text
         End Select
     End Sub
 
-    Default Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Stale.Allow) As Boolean
+    Default Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
                 ' Editing is the only command allowed, so adding and deleting stay off.
-                Case Stale.Allow.alwEdit : Return True
+                Case Lanlerix.Controls.Stale.Allow.Edit : Return True
                 Case Else : Return False
             End Select
         End Get
     End Property
 
     Private Sub frmPracDane_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim slownik As New Dictionary("Kadrydictionary.xml")
+        Dim slownik As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
         dsSZK_TYP_ID.SetData(slownik.GetDictionaryTable("szkola.typ", "string"), False)
         dsSZK_WYKSZTALCENIE_ID.SetData(slownik.GetDictionaryTable("wyksztalcenie", "string"), False)
 

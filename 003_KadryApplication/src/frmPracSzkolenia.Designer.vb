@@ -81,7 +81,7 @@ Partial Class frmPracSzkolenia
         Me.dsdatawykonania.BorderColorActive = System.Drawing.Color.Blue
         Me.dsdatawykonania.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsdatawykonania.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsdatawykonania.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Text
+        Me.dsdatawykonania.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsdatawykonania.DbFieldName = "datawykonania"
         Me.dsdatawykonania.ErrorMessage = ""
         Me.dsdatawykonania.Location = New System.Drawing.Point(130, 40)
@@ -110,7 +110,7 @@ Partial Class frmPracSzkolenia
         Me.dsdatawaznosci.BorderColorActive = System.Drawing.Color.Blue
         Me.dsdatawaznosci.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsdatawaznosci.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsdatawaznosci.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Text
+        Me.dsdatawaznosci.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsdatawaznosci.DbFieldName = "datawaznosci"
         Me.dsdatawaznosci.ErrorMessage = ""
         Me.dsdatawaznosci.Location = New System.Drawing.Point(130, 70)
@@ -139,7 +139,7 @@ Partial Class frmPracSzkolenia
         Me.dsOCENA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOCENA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOCENA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOCENA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Text
+        Me.dsOCENA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOCENA.DbFieldName = "OCENA"
         Me.dsOCENA.ErrorMessage = ""
         Me.dsOCENA.Location = New System.Drawing.Point(130, 100)
@@ -167,7 +167,7 @@ Partial Class frmPracSzkolenia
         Me.dsNrZaswiadczenia.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNrZaswiadczenia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNrZaswiadczenia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNrZaswiadczenia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Text
+        Me.dsNrZaswiadczenia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNrZaswiadczenia.DbFieldName = "nrzaswiadczenia"
         Me.dsNrZaswiadczenia.ErrorMessage = ""
         Me.dsNrZaswiadczenia.Location = New System.Drawing.Point(132, 129)

@@ -58,7 +58,7 @@ Partial Class frmPracUmowyAneksy
         Me.dsDATAUMOWY.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAUMOWY.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAUMOWY.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAUMOWY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Automatic
+        Me.dsDATAUMOWY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAUMOWY.DbFieldName = "DATAUMOWY"
         Me.dsDATAUMOWY.ErrorMessage = "To pole jest wymagane!"
         Me.dsDATAUMOWY.Location = New System.Drawing.Point(136, 10)
@@ -78,7 +78,7 @@ Partial Class frmPracUmowyAneksy
         Me.dsDATAZATRUDnienia.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAZATRUDnienia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAZATRUDnienia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAZATRUDnienia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Automatic
+        Me.dsDATAZATRUDnienia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAZATRUDnienia.DbFieldName = "DATAZATRUDnienia"
         Me.dsDATAZATRUDnienia.ErrorMessage = ""
         Me.dsDATAZATRUDnienia.Location = New System.Drawing.Point(136, 40)
@@ -108,7 +108,7 @@ Partial Class frmPracUmowyAneksy
         Me.dsrodzajpracy.BorderColorActive = System.Drawing.Color.Blue
         Me.dsrodzajpracy.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsrodzajpracy.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsrodzajpracy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dsrodzajpracy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsrodzajpracy.DbDictionaryName = "pracownicyumowy"
         Me.dsrodzajpracy.DbFieldName = "rodzajpracy"
         Me.dsrodzajpracy.ErrorMessage = ""
@@ -163,7 +163,7 @@ Partial Class frmPracUmowyAneksy
         Me.dswymiaretatu.BorderColorActive = System.Drawing.Color.Blue
         Me.dswymiaretatu.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dswymiaretatu.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dswymiaretatu.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dswymiaretatu.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dswymiaretatu.DbDictionaryName = "pracownicyumowy"
         Me.dswymiaretatu.DbFieldName = "wymiaretatu"
         Me.dswymiaretatu.ErrorMessage = ""
@@ -304,7 +304,7 @@ Partial Class frmPracUmowyAneksy
         Me.dsWynagrodzenie.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWynagrodzenie.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWynagrodzenie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWynagrodzenie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dsWynagrodzenie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsWynagrodzenie.DbDictionaryName = "pracownicyumowy"
         Me.dsWynagrodzenie.DbFieldName = "Wynagrodzenie"
         Me.dsWynagrodzenie.ErrorMessage = ""
@@ -325,7 +325,7 @@ Partial Class frmPracUmowyAneksy
         Me.dsinnewarunki.BorderColorActive = System.Drawing.Color.Blue
         Me.dsinnewarunki.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsinnewarunki.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsinnewarunki.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dsinnewarunki.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsinnewarunki.DbDictionaryName = "pracownicyumowy"
         Me.dsinnewarunki.DbFieldName = "innewarunki"
         Me.dsinnewarunki.ErrorMessage = ""
@@ -346,7 +346,7 @@ Partial Class frmPracUmowyAneksy
         Me.dspostanowienia.BorderColorActive = System.Drawing.Color.Blue
         Me.dspostanowienia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dspostanowienia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dspostanowienia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dspostanowienia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dspostanowienia.DbDictionaryName = "pracownicyumowy"
         Me.dspostanowienia.DbFieldName = "postanowienia"
         Me.dspostanowienia.ErrorMessage = ""
@@ -368,7 +368,7 @@ Partial Class frmPracUmowyAneksy
         Me.dsgodzindododatku.BorderColorActive = System.Drawing.Color.Blue
         Me.dsgodzindododatku.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsgodzindododatku.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsgodzindododatku.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.ReadOnly
+        Me.dsgodzindododatku.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsgodzindododatku.DbDictionaryName = "pracownicyumowy"
         Me.dsgodzindododatku.DbFieldName = "godzindododatku"
         Me.dsgodzindododatku.ErrorMessage = ""

@@ -66,11 +66,11 @@ Public Class frmPracUmowyAneksy
     End Sub
 
     Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
-        If Command = Lanlerix.Controls.Stale.CommandType.cmdNew Then
+        If Command = Lanlerix.Controls.Stale.CommandType.Add Then
             TabControl1.SelectedIndex = 0
         End If
 
-        If (Command = Lanlerix.Controls.Stale.CommandType.cmdNew And lstUmowy.Items.Count = 0) Then
+        If (Command = Lanlerix.Controls.Stale.CommandType.Add And lstUmowy.Items.Count = 0) Then
             MsgBox("Brak umowy której miałby dotyczyć ten dokument", MsgBoxStyle.Exclamation, "Brak umowy")
             Cancel = True
         Else
@@ -79,7 +79,7 @@ Public Class frmPracUmowyAneksy
             Dim BufferCommandMode As Lanlerix.Controls.Stale.CommandMode = Manager.CurrentCommandMode
             MyBase.CommandClick(Command, OptionalParameter, Cancel)
             If Not Cancel Then
-                If Command = Lanlerix.Controls.Stale.CommandType.cmdEdit Then
+                If Command = Lanlerix.Controls.Stale.CommandType.OK Then
                     If BufferCommandMode = Lanlerix.Controls.Stale.CommandMode.Edit Then
                         ' The history step runs only when an edit command arrives while the form
                         ' was already in edit mode and position or working time was filled in.
@@ -163,7 +163,7 @@ Public Class frmPracUmowyAneksy
 
         With XPanelFiltr
             .CaptionText = "Widok: Wszystkie"
-            .Commands.Add("Wszystkie", "0", Lanlerix.Controls.Stale.CommandType.cmdShortcut, True, True)
+            .Commands.Add("Wszystkie", "0", 0, True, True)
             .Enabled = False
         End With
 

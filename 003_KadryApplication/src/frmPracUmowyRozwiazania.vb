@@ -44,10 +44,10 @@ Public Class frmPracUmowyRozwiazania
         MyBase.Manager_ParentRefresh(State)
     End Sub
 
-    Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Stale.Allow) As Boolean
+    Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
-                Case Stale.Allow.Prev_Record
+                Case Lanlerix.Controls.Stale.Allow.Print
                     ' Every other operation is refused, so the screen only views records.
                     Return True
                 Case Else

@@ -116,7 +116,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsDATAUMOWY.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAUMOWY.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAUMOWY.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAUMOWY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Details
+        Me.dsDATAUMOWY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAUMOWY.DbFieldName = "DATAUMOWY"
         Me.dsDATAUMOWY.ErrorMessage = "To pole jest wymagane!"
         Me.dsDATAUMOWY.Location = New System.Drawing.Point(136, 10)
@@ -136,7 +136,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsDATAZATRUDnienia.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAZATRUDnienia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAZATRUDnienia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAZATRUDnienia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Details
+        Me.dsDATAZATRUDnienia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDATAZATRUDnienia.DbFieldName = "DATAZATRUDnienia"
         Me.dsDATAZATRUDnienia.ErrorMessage = ""
         Me.dsDATAZATRUDnienia.Location = New System.Drawing.Point(136, 40)
@@ -166,7 +166,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsOKRES_OD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOKRES_OD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOKRES_OD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOKRES_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Details
+        Me.dsOKRES_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOKRES_OD.DbFieldName = "OKRES_DO"
         Me.dsOKRES_OD.ErrorMessage = ""
         Me.dsOKRES_OD.Location = New System.Drawing.Point(136, 80)
@@ -195,7 +195,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsOKRES_DO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOKRES_DO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOKRES_DO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOKRES_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Details
+        Me.dsOKRES_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsOKRES_DO.DbFieldName = "rozw_data"
         Me.dsOKRES_DO.ErrorMessage = ""
         Me.dsOKRES_DO.Location = New System.Drawing.Point(136, 112)
@@ -224,7 +224,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsrodzajpracy.BorderColorActive = System.Drawing.Color.Blue
         Me.dsrodzajpracy.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsrodzajpracy.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsrodzajpracy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Sporadic
+        Me.dsrodzajpracy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsrodzajpracy.DbDictionaryName = "pracownicyumowy"
         Me.dsrodzajpracy.DbFieldName = "rodzajpracy"
         Me.dsrodzajpracy.ErrorMessage = ""
@@ -279,7 +279,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dswymiaretatu.BorderColorActive = System.Drawing.Color.Blue
         Me.dswymiaretatu.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dswymiaretatu.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dswymiaretatu.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Sporadic
+        Me.dswymiaretatu.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dswymiaretatu.DbDictionaryName = "pracownicyumowy"
         Me.dswymiaretatu.DbFieldName = "wymiaretatu"
         Me.dswymiaretatu.ErrorMessage = ""
@@ -350,7 +350,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsrozw_okres.BorderColorActive = System.Drawing.Color.Blue
         Me.dsrozw_okres.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsrozw_okres.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsrozw_okres.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Sporadic
+        Me.dsrozw_okres.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsrozw_okres.DbDictionaryName = "pracownicyumowy"
         Me.dsrozw_okres.DbFieldName = "rozw_okres"
         Me.dsrozw_okres.ErrorMessage = "To pole jest wymagane!"
@@ -381,7 +381,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsrozw_data.BorderColorActive = System.Drawing.Color.Blue
         Me.dsrozw_data.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsrozw_data.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsrozw_data.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Details
+        Me.dsrozw_data.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsrozw_data.DbFieldName = "OKRES_OD"
         Me.dsrozw_data.ErrorMessage = ""
         Me.dsrozw_data.Location = New System.Drawing.Point(136, 48)
@@ -491,7 +491,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsWynagrodzenie.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWynagrodzenie.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWynagrodzenie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWynagrodzenie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Sporadic
+        Me.dsWynagrodzenie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsWynagrodzenie.DbDictionaryName = "pracownicyumowy"
         Me.dsWynagrodzenie.DbFieldName = "Wynagrodzenie"
         Me.dsWynagrodzenie.ErrorMessage = ""
@@ -512,7 +512,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsinnewarunki.BorderColorActive = System.Drawing.Color.Blue
         Me.dsinnewarunki.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsinnewarunki.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsinnewarunki.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Sporadic
+        Me.dsinnewarunki.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsinnewarunki.DbDictionaryName = "pracownicyumowy"
         Me.dsinnewarunki.DbFieldName = "innewarunki"
         Me.dsinnewarunki.ErrorMessage = ""
@@ -533,7 +533,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dspostanowienia.BorderColorActive = System.Drawing.Color.Blue
         Me.dspostanowienia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dspostanowienia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dspostanowienia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Sporadic
+        Me.dspostanowienia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dspostanowienia.DbDictionaryName = "pracownicyumowy"
         Me.dspostanowienia.DbFieldName = "postanowienia"
         Me.dspostanowienia.ErrorMessage = ""
@@ -555,7 +555,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsgodzindododatku.BorderColorActive = System.Drawing.Color.Blue
         Me.dsgodzindododatku.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsgodzindododatku.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsgodzindododatku.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Sporadic
+        Me.dsgodzindododatku.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsgodzindododatku.DbDictionaryName = "pracownicyumowy"
         Me.dsgodzindododatku.DbFieldName = "godzindododatku"
         Me.dsgodzindododatku.ErrorMessage = ""
@@ -607,7 +607,7 @@ Partial Class frmPracUmowyWypowiedzenia
         Me.dsrozw_przyczyny.BorderColorActive = System.Drawing.Color.Blue
         Me.dsrozw_przyczyny.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsrozw_przyczyny.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsrozw_przyczyny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Sporadic
+        Me.dsrozw_przyczyny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsrozw_przyczyny.DbDictionaryName = "pracownicyumowy"
         Me.dsrozw_przyczyny.DbFieldName = "rozw_przyczyny"
         Me.dsrozw_przyczyny.ErrorMessage = ""

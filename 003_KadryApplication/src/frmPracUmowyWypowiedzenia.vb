@@ -55,14 +55,14 @@ Public Class frmPracUmowyWypowiedzenia
         MyBase.Manager_ParentRefresh(State)
     End Sub
 
-    Public Overrides Sub CommandClick(ByVal Command As Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
-        If Command = Stale.CommandType.Show Then
+    Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
+        If Command = Lanlerix.Controls.Stale.CommandType.Show Then
             TabControl1.SelectedIndex = 0
         End If
 
         ' Stops Show before the base call when the employee has no contracts, since the notice
         ' screens cast the selected contract and would fail on an empty list.
-        If Command = Stale.CommandType.Show And lstUmowy.Items.Count = 0 Then
+        If Command = Lanlerix.Controls.Stale.CommandType.Show And lstUmowy.Items.Count = 0 Then
             MsgBox("Brak umowy której miałby dotyczyć ten dokument", MsgBoxStyle.Information, "Brak umowy")
             Cancel = True
             Exit Sub
@@ -71,13 +71,13 @@ Public Class frmPracUmowyWypowiedzenia
 
         ' The mode is read before the base call, which handles the command and may change it; the
         ' history check below needs the mode the save started from.
-        Dim PrevCMode As Stale.CommandMode = Me.Manager.CurrentCommandMode
+        Dim PrevCMode As Lanlerix.Controls.Stale.CommandMode = Me.Manager.CurrentCommandMode
 
 
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
 
         'Zmiana stanowiska, zmiana wymiaru etatu
-        If Cancel = False AndAlso Command = Stale.CommandType.Save AndAlso PrevCMode = Stale.CommandMode.Sporadic AndAlso _
+        If Cancel = False AndAlso Command = Lanlerix.Controls.Stale.CommandType.OK AndAlso PrevCMode = Lanlerix.Controls.Stale.CommandMode.Add AndAlso _
         (dsrodzajpracy.Text <> "" Or dswymiaretatu.Text <> "") Then
             Dim Text As String = "Zmodyfikowano wymiar etatu lub stanowisko." & vbCrLf & _
                             "Program dokona modyfikacji danych pracownika" & vbCrLf & _

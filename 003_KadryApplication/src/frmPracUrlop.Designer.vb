@@ -123,7 +123,7 @@ Partial Class frmPracUrlop
         Me.dsPRZYSLUGUJEOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPRZYSLUGUJEOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPRZYSLUGUJEOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPRZYSLUGUJEOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsPRZYSLUGUJEOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPRZYSLUGUJEOD.DbFieldName = "PRZYSLUGUJEOD"
         Me.dsPRZYSLUGUJEOD.ErrorMessage = ""
         Me.dsPRZYSLUGUJEOD.Location = New System.Drawing.Point(240, 88)
@@ -153,7 +153,7 @@ Partial Class frmPracUrlop
         Me.dsNALEZNY.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNALEZNY.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNALEZNY.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNALEZNY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsNALEZNY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNALEZNY.DbFieldName = "NALEZNY"
         Me.dsNALEZNY.DefaultValue = "0"
         Me.dsNALEZNY.ErrorMessage = ""
@@ -186,7 +186,7 @@ Partial Class frmPracUrlop
         Me.dsZ_ZESZLEGO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsZ_ZESZLEGO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsZ_ZESZLEGO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsZ_ZESZLEGO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsZ_ZESZLEGO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsZ_ZESZLEGO.DbFieldName = "Z_ZESZLEGO"
         Me.dsZ_ZESZLEGO.DefaultValue = "0"
         Me.dsZ_ZESZLEGO.ErrorMessage = ""
@@ -219,7 +219,7 @@ Partial Class frmPracUrlop
         Me.dsurlopuzupelniajacyod.BorderColorActive = System.Drawing.Color.Blue
         Me.dsurlopuzupelniajacyod.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsurlopuzupelniajacyod.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsurlopuzupelniajacyod.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsurlopuzupelniajacyod.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsurlopuzupelniajacyod.DbFieldName = "urlopuzupelniajacyod"
         Me.dsurlopuzupelniajacyod.ErrorMessage = ""
         Me.dsurlopuzupelniajacyod.Location = New System.Drawing.Point(240, 152)
@@ -238,7 +238,7 @@ Partial Class frmPracUrlop
         Me.dsurlopuzupelniajacy.BorderColorActive = System.Drawing.Color.Blue
         Me.dsurlopuzupelniajacy.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsurlopuzupelniajacy.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsurlopuzupelniajacy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsurlopuzupelniajacy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsurlopuzupelniajacy.DbFieldName = "urlopuzupelniajacy"
         Me.dsurlopuzupelniajacy.DefaultValue = "0"
         Me.dsurlopuzupelniajacy.ErrorMessage = ""
@@ -271,7 +271,7 @@ Partial Class frmPracUrlop
         Me.dsRAZEM_NALEZNY.BorderColorActive = System.Drawing.Color.Blue
         Me.dsRAZEM_NALEZNY.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsRAZEM_NALEZNY.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsRAZEM_NALEZNY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsRAZEM_NALEZNY.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsRAZEM_NALEZNY.DbFieldName = "RAZEM_NALEZNY"
         Me.dsRAZEM_NALEZNY.DefaultValue = "0"
         Me.dsRAZEM_NALEZNY.ErrorMessage = ""
@@ -304,7 +304,7 @@ Partial Class frmPracUrlop
         Me.dsWYKORZYSTANE.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYKORZYSTANE.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYKORZYSTANE.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYKORZYSTANE.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsWYKORZYSTANE.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYKORZYSTANE.DbFieldName = "WYKORZYSTANE"
         Me.dsWYKORZYSTANE.DefaultValue = "0"
         Me.dsWYKORZYSTANE.ErrorMessage = ""
@@ -337,7 +337,7 @@ Partial Class frmPracUrlop
         Me.dsPOZOSTALO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPOZOSTALO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPOZOSTALO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPOZOSTALO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsPOZOSTALO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPOZOSTALO.DbFieldName = "POZOSTALO"
         Me.dsPOZOSTALO.DefaultValue = "0"
         Me.dsPOZOSTALO.ErrorMessage = ""
@@ -370,7 +370,7 @@ Partial Class frmPracUrlop
         Me.dsDzienDlaDziecka.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDzienDlaDziecka.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDzienDlaDziecka.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDzienDlaDziecka.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsDzienDlaDziecka.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDzienDlaDziecka.DbFieldName = "DzienDlaDziecka"
         Me.dsDzienDlaDziecka.DefaultValue = "0"
         Me.dsDzienDlaDziecka.ErrorMessage = ""
@@ -478,7 +478,7 @@ Partial Class frmPracUrlop
         Me.dsUrlopNaNiedyspozycje.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUrlopNaNiedyspozycje.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUrlopNaNiedyspozycje.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUrlopNaNiedyspozycje.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsUrlopNaNiedyspozycje.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUrlopNaNiedyspozycje.DbFieldName = "UrlopNaNiedyspozcyje"
         Me.dsUrlopNaNiedyspozycje.DefaultValue = "0"
         Me.dsUrlopNaNiedyspozycje.ErrorMessage = ""
@@ -522,7 +522,7 @@ Partial Class frmPracUrlop
         Me.DsTextBox1.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.DsTextBox1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox1.DbFieldName = "DzienDlaDziecka_nalezny"
         Me.DsTextBox1.DefaultValue = "0"
         Me.DsTextBox1.ErrorMessage = ""
@@ -566,7 +566,7 @@ Partial Class frmPracUrlop
         Me.DsTextBox2.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBox2.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBox2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBox2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.DsTextBox2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBox2.DbFieldName = "UrlopNaNiedyspozcyje_nalezny"
         Me.DsTextBox2.DefaultValue = "0"
         Me.DsTextBox2.ErrorMessage = ""
@@ -610,7 +610,7 @@ Partial Class frmPracUrlop
         Me.dsUrlopRehabilitacyjny_nalezny.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUrlopRehabilitacyjny_nalezny.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUrlopRehabilitacyjny_nalezny.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUrlopRehabilitacyjny_nalezny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsUrlopRehabilitacyjny_nalezny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUrlopRehabilitacyjny_nalezny.DbFieldName = "UrlopRehabilitacyjny_nalezny"
         Me.dsUrlopRehabilitacyjny_nalezny.DefaultValue = "0"
         Me.dsUrlopRehabilitacyjny_nalezny.ErrorMessage = ""
@@ -654,7 +654,7 @@ Partial Class frmPracUrlop
         Me.dsUrlopRehabilitacyjny.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUrlopRehabilitacyjny.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUrlopRehabilitacyjny.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUrlopRehabilitacyjny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsUrlopRehabilitacyjny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUrlopRehabilitacyjny.DbFieldName = "UrlopRehabilitacyjny"
         Me.dsUrlopRehabilitacyjny.DefaultValue = "0"
         Me.dsUrlopRehabilitacyjny.ErrorMessage = ""
@@ -709,7 +709,7 @@ Partial Class frmPracUrlop
         Me.dsUrlopSzkoleniowy_nalezny.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUrlopSzkoleniowy_nalezny.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUrlopSzkoleniowy_nalezny.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUrlopSzkoleniowy_nalezny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsUrlopSzkoleniowy_nalezny.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUrlopSzkoleniowy_nalezny.DbFieldName = "urlopszkoleniowy_nalezny"
         Me.dsUrlopSzkoleniowy_nalezny.DefaultValue = "0"
         Me.dsUrlopSzkoleniowy_nalezny.ErrorMessage = ""
@@ -753,7 +753,7 @@ Partial Class frmPracUrlop
         Me.dsUrlopszkoleniowy.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUrlopszkoleniowy.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUrlopszkoleniowy.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUrlopszkoleniowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Ignored
+        Me.dsUrlopszkoleniowy.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUrlopszkoleniowy.DbFieldName = "Urlopszkoleniowy"
         Me.dsUrlopszkoleniowy.DefaultValue = "0"
         Me.dsUrlopszkoleniowy.ErrorMessage = ""

@@ -51,7 +51,7 @@ Public Class frmPracUrlop
                             .ParameterCollection("@prac_id").Value = modMain.fMain.PracownicyWybor1.CurrentID
                             .ParameterCollection("@rok_id").Value = modMain.fMain.DateTimePicker1.Value.Year
 
-                            .CommandClick(CommandType.LoadRecord, "", False)
+                            .CommandClick(CommandType.Show, "", False)
 
                             If Not .IsRecord() Then
                                 ' No saved record for this employee and year: compute it silently,

@@ -89,7 +89,7 @@ Partial Class frmPracUrzedy
         Me.dsBANK_KONTO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsBANK_KONTO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsBANK_KONTO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsBANK_KONTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Non
+        Me.dsBANK_KONTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsBANK_KONTO.DbFieldName = "BANK_KONTO"
         Me.dsBANK_KONTO.ErrorMessage = ""
         Me.dsBANK_KONTO.Location = New System.Drawing.Point(209, 90)
@@ -196,7 +196,7 @@ Partial Class frmPracUrzedy
         Me.dszagranicznyNIP.BorderColorActive = System.Drawing.Color.Blue
         Me.dszagranicznyNIP.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dszagranicznyNIP.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dszagranicznyNIP.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Non
+        Me.dszagranicznyNIP.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dszagranicznyNIP.DbFieldName = "zagranicznyNIP"
         Me.dszagranicznyNIP.ErrorMessage = ""
         Me.dszagranicznyNIP.Location = New System.Drawing.Point(209, 293)
@@ -224,7 +224,7 @@ Partial Class frmPracUrzedy
         Me.dskrajNIP.BorderColorActive = System.Drawing.Color.Blue
         Me.dskrajNIP.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dskrajNIP.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dskrajNIP.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.List
+        Me.dskrajNIP.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dskrajNIP.DbFieldName = "krajZagrNIP"
         Me.dskrajNIP.DefaultValue = "Polska"
         Me.dskrajNIP.ErrorMessage = ""

@@ -29,7 +29,7 @@ Public Class frmPracUrzedy
                             ' Detail mode loads the employee picked in the main window; @id must
                             ' be set before the Refresh command runs.
                             .ParameterCollection("@id").Value = modMain.fMain.PracownicyWybor1.CurrentID
-                            .CommandClick(Stale.CommandType.Refresh, "", False)
+                            .CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
                         End With
                         ' Runs after the refresh because it reads the country code the refresh put
                         ' into dskrajNIP.
@@ -56,7 +56,7 @@ Public Class frmPracUrzedy
         Get
             ' Only Delete is allowed; every other command is refused.
             Select Case Operation
-                Case Stale.Allow.Delete_
+                Case Lanlerix.Controls.Stale.Allow.Edit
                     Return True
                 Case Else
                     Return False
@@ -78,9 +78,9 @@ Public Class frmPracUrzedy
                 Me.DsGridList.Columns(4).Dictionary = .UrzedySkarboweListShort(0)
             End With
             Dim DictKadry As Lanlerix.Common.Xml.Dictionary
-            DictKadry = New Dictionary("Kadrydictionary.xml")
+            DictKadry = New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
             ' Kept in a field because ShowKodKraju looks up country names in it.
-            Me.dictZUS = New Dictionary("Kadrydictionaryzus.xml")
+            Me.dictZUS = New Lanlerix.Common.Xml.Dictionary("Kadrydictionaryzus.xml")
             Me.dsidentyfikatorpit.SetData(DictKadry.GetDictionaryTable("identyfikatorpit", "string"), False)
             Me.DsGridList.Columns(5).Dictionary = DictKadry.GetDictionaryTable("identyfikatorpit", "string")
             Me.dsObowiazekPodatkowy.SetData(DictKadry.GetDictionaryTable("obowiazek.podatkowy", "string"), False)

@@ -10,7 +10,7 @@ Public Class frmPracWojsko
                     ' Both "show" and "refresh" reload the record, so the chosen employee's ID
                     ' must be put into @id before CommandClick runs the query.
                     .ParameterCollection("@id").Value = fMain.PracownicyWybor1.CurrentID
-                    .CommandClick(Lanlerix.Controls.Stale.CommandType.None, "", False)
+                    .CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
                 End With
                 lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.cmbPracownicy.Text
         End Select
@@ -22,7 +22,7 @@ Public Class frmPracWojsko
     Default Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             Select Case Operation
-                Case Lanlerix.Controls.Stale.Allow.Show
+                Case Lanlerix.Controls.Stale.Allow.Edit
                     Return True
                 Case Else
                     Return False

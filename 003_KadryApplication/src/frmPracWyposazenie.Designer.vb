@@ -75,7 +75,7 @@ Partial Class frmPracWyposazenie
         Me.dsILOSC.BorderColorActive = System.Drawing.Color.Blue
         Me.dsILOSC.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsILOSC.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsILOSC.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.FieldReadOnly
+        Me.dsILOSC.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsILOSC.DbFieldName = "ILOSC"
         Me.dsILOSC.DefaultValue = "0"
         Me.dsILOSC.ErrorMessage = ""
@@ -105,7 +105,7 @@ Partial Class frmPracWyposazenie
         Me.dsDatawypozyczenia.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDatawypozyczenia.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDatawypozyczenia.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDatawypozyczenia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.FieldReadOnly
+        Me.dsDatawypozyczenia.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDatawypozyczenia.DbFieldName = "Datawypozyczenia"
         Me.dsDatawypozyczenia.ErrorMessage = ""
         Me.dsDatawypozyczenia.Location = New System.Drawing.Point(140, 96)
@@ -134,7 +134,7 @@ Partial Class frmPracWyposazenie
         Me.dsDataZwrotu.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDataZwrotu.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDataZwrotu.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDataZwrotu.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.FieldReadOnly
+        Me.dsDataZwrotu.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDataZwrotu.DbFieldName = "DataZwrotu"
         Me.dsDataZwrotu.ErrorMessage = ""
         Me.dsDataZwrotu.Location = New System.Drawing.Point(140, 120)

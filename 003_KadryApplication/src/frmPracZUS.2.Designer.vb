@@ -147,7 +147,7 @@ Partial Class frmPracZUS
         Me.dsZUS_PPE.BorderColorActive = System.Drawing.Color.Blue
         Me.dsZUS_PPE.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsZUS_PPE.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsZUS_PPE.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsZUS_PPE.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsZUS_PPE.DbFieldName = "ZUS_PPE"
         Me.dsZUS_PPE.DefaultValue = "0"
         Me.dsZUS_PPE.ErrorMessage = ""
@@ -178,7 +178,7 @@ Partial Class frmPracZUS
         Me.dsKOD_ZAWODU.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOD_ZAWODU.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOD_ZAWODU.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOD_ZAWODU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsKOD_ZAWODU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsKOD_ZAWODU.DbFieldName = "KOD_ZAWODU"
         Me.dsKOD_ZAWODU.ErrorMessage = ""
         Me.dsKOD_ZAWODU.Location = New System.Drawing.Point(192, 80)
@@ -290,7 +290,7 @@ Partial Class frmPracZUS
         Me.dsUbezpSpol_DATAOBOW.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUbezpSpol_DATAOBOW.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUbezpSpol_DATAOBOW.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUbezpSpol_DATAOBOW.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsUbezpSpol_DATAOBOW.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUbezpSpol_DATAOBOW.DbFieldName = "UbezpSpol_DATAOBOW"
         Me.dsUbezpSpol_DATAOBOW.ErrorMessage = ""
         Me.dsUbezpSpol_DATAOBOW.Location = New System.Drawing.Point(280, 208)
@@ -433,7 +433,7 @@ Partial Class frmPracZUS
         Me.dsUbezpZdrow_DATAOBOW.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUbezpZdrow_DATAOBOW.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUbezpZdrow_DATAOBOW.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUbezpZdrow_DATAOBOW.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsUbezpZdrow_DATAOBOW.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUbezpZdrow_DATAOBOW.DbFieldName = "UbezpZdrow_DATAOBOW"
         Me.dsUbezpZdrow_DATAOBOW.ErrorMessage = ""
         Me.dsUbezpZdrow_DATAOBOW.Location = New System.Drawing.Point(280, 452)
@@ -631,7 +631,7 @@ Partial Class frmPracZUS
         Me.dsUbezpSpolDobr_EMERDATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUbezpSpolDobr_EMERDATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUbezpSpolDobr_EMERDATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUbezpSpolDobr_EMERDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsUbezpSpolDobr_EMERDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUbezpSpolDobr_EMERDATA.DbFieldName = "UbezpSpolDobr_EMERDATA"
         Me.dsUbezpSpolDobr_EMERDATA.ErrorMessage = ""
         Me.dsUbezpSpolDobr_EMERDATA.Location = New System.Drawing.Point(232, 40)
@@ -662,7 +662,7 @@ Partial Class frmPracZUS
         Me.dsUbezpSpolDobr_RENTDATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUbezpSpolDobr_RENTDATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUbezpSpolDobr_RENTDATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUbezpSpolDobr_RENTDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsUbezpSpolDobr_RENTDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUbezpSpolDobr_RENTDATA.DbFieldName = "UbezpSpolDobr_RENTDATA"
         Me.dsUbezpSpolDobr_RENTDATA.ErrorMessage = ""
         Me.dsUbezpSpolDobr_RENTDATA.Location = New System.Drawing.Point(232, 72)
@@ -681,7 +681,7 @@ Partial Class frmPracZUS
         Me.dsUbezpSpolDobr_CHORDATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUbezpSpolDobr_CHORDATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUbezpSpolDobr_CHORDATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUbezpSpolDobr_CHORDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsUbezpSpolDobr_CHORDATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUbezpSpolDobr_CHORDATA.DbFieldName = "UbezpSpolDobr_CHORDATA"
         Me.dsUbezpSpolDobr_CHORDATA.ErrorMessage = ""
         Me.dsUbezpSpolDobr_CHORDATA.Location = New System.Drawing.Point(232, 104)
@@ -700,7 +700,7 @@ Partial Class frmPracZUS
         Me.dsUbezpZdrowDobr_DATAOBOW.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUbezpZdrowDobr_DATAOBOW.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUbezpZdrowDobr_DATAOBOW.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUbezpZdrowDobr_DATAOBOW.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsUbezpZdrowDobr_DATAOBOW.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUbezpZdrowDobr_DATAOBOW.DbFieldName = "UbezpZdrowDobr_DATAOBOW"
         Me.dsUbezpZdrowDobr_DATAOBOW.ErrorMessage = ""
         Me.dsUbezpZdrowDobr_DATAOBOW.Location = New System.Drawing.Point(232, 136)
@@ -729,7 +729,7 @@ Partial Class frmPracZUS
         Me.dsUbezpZdrowDobr_SKLADKA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUbezpZdrowDobr_SKLADKA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUbezpZdrowDobr_SKLADKA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUbezpZdrowDobr_SKLADKA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsUbezpZdrowDobr_SKLADKA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsUbezpZdrowDobr_SKLADKA.DbFieldName = "UbezpZdrowDobr_SKLADKA"
         Me.dsUbezpZdrowDobr_SKLADKA.ErrorMessage = ""
         Me.dsUbezpZdrowDobr_SKLADKA.Location = New System.Drawing.Point(456, 136)
@@ -759,7 +759,7 @@ Partial Class frmPracZUS
         Me.dsGORNICZY_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGORNICZY_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGORNICZY_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGORNICZY_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsGORNICZY_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGORNICZY_KOD.DbFieldName = "GORNICZY_KOD"
         Me.dsGORNICZY_KOD.ErrorMessage = ""
         Me.dsGORNICZY_KOD.Location = New System.Drawing.Point(224, 40)
@@ -787,7 +787,7 @@ Partial Class frmPracZUS
         Me.dsGORNICZY_OD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGORNICZY_OD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGORNICZY_OD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGORNICZY_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsGORNICZY_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGORNICZY_OD.DbFieldName = "GORNICZY_OD"
         Me.dsGORNICZY_OD.ErrorMessage = ""
         Me.dsGORNICZY_OD.Location = New System.Drawing.Point(224, 72)
@@ -816,7 +816,7 @@ Partial Class frmPracZUS
         Me.dsGORNICZY_DO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsGORNICZY_DO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsGORNICZY_DO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsGORNICZY_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsGORNICZY_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsGORNICZY_DO.DbFieldName = "GORNICZY_DO"
         Me.dsGORNICZY_DO.ErrorMessage = ""
         Me.dsGORNICZY_DO.Location = New System.Drawing.Point(424, 72)
@@ -845,7 +845,7 @@ Partial Class frmPracZUS
         Me.dsPracaSpec_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPracaSpec_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPracaSpec_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPracaSpec_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsPracaSpec_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPracaSpec_KOD.DbFieldName = "PracaSpec_KOD"
         Me.dsPracaSpec_KOD.ErrorMessage = ""
         Me.dsPracaSpec_KOD.Location = New System.Drawing.Point(224, 136)
@@ -873,7 +873,7 @@ Partial Class frmPracZUS
         Me.dsPracaSpec_OD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPracaSpec_OD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPracaSpec_OD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPracaSpec_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsPracaSpec_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPracaSpec_OD.DbFieldName = "PracaSpec_OD"
         Me.dsPracaSpec_OD.ErrorMessage = ""
         Me.dsPracaSpec_OD.Location = New System.Drawing.Point(224, 168)
@@ -902,7 +902,7 @@ Partial Class frmPracZUS
         Me.dsPracaSpec_DO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPracaSpec_DO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPracaSpec_DO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPracaSpec_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsPracaSpec_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPracaSpec_DO.DbFieldName = "PracaSpec_DO"
         Me.dsPracaSpec_DO.ErrorMessage = ""
         Me.dsPracaSpec_DO.Location = New System.Drawing.Point(424, 168)
@@ -1127,7 +1127,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_EMER_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_EMER_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_EMER_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_EMER_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsWYREJ_EMER_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_EMER_KOD.DbFieldName = "WYREJ_EMER_KOD"
         Me.dsWYREJ_EMER_KOD.ErrorMessage = ""
         Me.dsWYREJ_EMER_KOD.Location = New System.Drawing.Point(448, 112)
@@ -1157,7 +1157,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_RENT_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_RENT_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_RENT_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_RENT_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsWYREJ_RENT_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_RENT_KOD.DbFieldName = "WYREJ_RENT_KOD"
         Me.dsWYREJ_RENT_KOD.ErrorMessage = ""
         Me.dsWYREJ_RENT_KOD.Location = New System.Drawing.Point(448, 144)
@@ -1175,7 +1175,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_CHOR_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_CHOR_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_CHOR_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_CHOR_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsWYREJ_CHOR_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_CHOR_KOD.DbFieldName = "WYREJ_CHOR_KOD"
         Me.dsWYREJ_CHOR_KOD.ErrorMessage = ""
         Me.dsWYREJ_CHOR_KOD.Location = New System.Drawing.Point(448, 176)
@@ -1193,7 +1193,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_WYPAD_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_WYPAD_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_WYPAD_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_WYPAD_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsWYREJ_WYPAD_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_WYPAD_KOD.DbFieldName = "WYREJ_WYPAD_KOD"
         Me.dsWYREJ_WYPAD_KOD.ErrorMessage = ""
         Me.dsWYREJ_WYPAD_KOD.Location = New System.Drawing.Point(448, 208)
@@ -1211,7 +1211,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_ZDROW_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_ZDROW_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_ZDROW_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_ZDROW_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsWYREJ_ZDROW_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_ZDROW_KOD.DbFieldName = "WYREJ_ZDROW_KOD"
         Me.dsWYREJ_ZDROW_KOD.ErrorMessage = ""
         Me.dsWYREJ_ZDROW_KOD.Location = New System.Drawing.Point(448, 240)
@@ -1229,7 +1229,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_EMER_DATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_EMER_DATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_EMER_DATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_EMER_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsWYREJ_EMER_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_EMER_DATA.DbFieldName = "WYREJ_EMER_DATA"
         Me.dsWYREJ_EMER_DATA.ErrorMessage = ""
         Me.dsWYREJ_EMER_DATA.Location = New System.Drawing.Point(312, 112)
@@ -1248,7 +1248,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_RENT_DATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_RENT_DATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_RENT_DATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_RENT_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsWYREJ_RENT_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_RENT_DATA.DbFieldName = "WYREJ_RENT_DATA"
         Me.dsWYREJ_RENT_DATA.ErrorMessage = ""
         Me.dsWYREJ_RENT_DATA.Location = New System.Drawing.Point(312, 144)
@@ -1267,7 +1267,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_CHOROB_DATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_CHOROB_DATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_CHOROB_DATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_CHOROB_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsWYREJ_CHOROB_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_CHOROB_DATA.DbFieldName = "WYREJ_CHOROB_DATA"
         Me.dsWYREJ_CHOROB_DATA.ErrorMessage = ""
         Me.dsWYREJ_CHOROB_DATA.Location = New System.Drawing.Point(312, 176)
@@ -1286,7 +1286,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_WYPAD_DATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_WYPAD_DATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_WYPAD_DATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_WYPAD_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsWYREJ_WYPAD_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_WYPAD_DATA.DbFieldName = "WYREJ_WYPAD_DATA"
         Me.dsWYREJ_WYPAD_DATA.ErrorMessage = ""
         Me.dsWYREJ_WYPAD_DATA.Location = New System.Drawing.Point(312, 208)
@@ -1305,7 +1305,7 @@ Partial Class frmPracZUS
         Me.dsWYREJ_ZDROW_DATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_ZDROW_DATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_ZDROW_DATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_ZDROW_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsWYREJ_ZDROW_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsWYREJ_ZDROW_DATA.DbFieldName = "WYREJ_ZDROW_DATA"
         Me.dsWYREJ_ZDROW_DATA.ErrorMessage = ""
         Me.dsWYREJ_ZDROW_DATA.Location = New System.Drawing.Point(312, 240)
@@ -1324,7 +1324,7 @@ Partial Class frmPracZUS
         Me.dsNIEPELNOSPR_OD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNIEPELNOSPR_OD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNIEPELNOSPR_OD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNIEPELNOSPR_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsNIEPELNOSPR_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNIEPELNOSPR_OD.DbFieldName = "NIEPELNOSPR_OD"
         Me.dsNIEPELNOSPR_OD.ErrorMessage = ""
         Me.dsNIEPELNOSPR_OD.Location = New System.Drawing.Point(224, 296)
@@ -1353,7 +1353,7 @@ Partial Class frmPracZUS
         Me.dsNIEPELNOSPR_DO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNIEPELNOSPR_DO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNIEPELNOSPR_DO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNIEPELNOSPR_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsNIEPELNOSPR_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNIEPELNOSPR_DO.DbFieldName = "NIEPELNOSPR_DO"
         Me.dsNIEPELNOSPR_DO.ErrorMessage = ""
         Me.dsNIEPELNOSPR_DO.Location = New System.Drawing.Point(424, 296)
@@ -1382,7 +1382,7 @@ Partial Class frmPracZUS
         Me.dsNIEZDOLNOSC_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNIEZDOLNOSC_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNIEZDOLNOSC_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNIEZDOLNOSC_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsNIEZDOLNOSC_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNIEZDOLNOSC_KOD.DbFieldName = "NIEZDOLNOSC_KOD"
         Me.dsNIEZDOLNOSC_KOD.ErrorMessage = ""
         Me.dsNIEZDOLNOSC_KOD.Location = New System.Drawing.Point(224, 232)
@@ -1410,7 +1410,7 @@ Partial Class frmPracZUS
         Me.dsNIEZDOLNOSC_OD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNIEZDOLNOSC_OD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNIEZDOLNOSC_OD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNIEZDOLNOSC_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsNIEZDOLNOSC_OD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNIEZDOLNOSC_OD.DbFieldName = "NIEZDOLNOSC_OD"
         Me.dsNIEZDOLNOSC_OD.ErrorMessage = ""
         Me.dsNIEZDOLNOSC_OD.Location = New System.Drawing.Point(224, 264)
@@ -1439,7 +1439,7 @@ Partial Class frmPracZUS
         Me.dsNIEZDOLNOSC_DO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNIEZDOLNOSC_DO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNIEZDOLNOSC_DO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNIEZDOLNOSC_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsNIEZDOLNOSC_DO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNIEZDOLNOSC_DO.DbFieldName = "NIEZDOLNOSC_DO"
         Me.dsNIEZDOLNOSC_DO.ErrorMessage = ""
         Me.dsNIEZDOLNOSC_DO.Location = New System.Drawing.Point(424, 264)
@@ -1468,7 +1468,7 @@ Partial Class frmPracZUS
         Me.dsKOD_UBEZPIECZENIA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOD_UBEZPIECZENIA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOD_UBEZPIECZENIA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOD_UBEZPIECZENIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsKOD_UBEZPIECZENIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsKOD_UBEZPIECZENIA.DbFieldName = "KOD_UBEZPIECZENIA"
         Me.dsKOD_UBEZPIECZENIA.ErrorMessage = "To pole jest wymagane!"
         Me.dsKOD_UBEZPIECZENIA.Location = New System.Drawing.Point(192, 16)
@@ -1497,7 +1497,7 @@ Partial Class frmPracZUS
         Me.dsKasaCH_KOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKasaCH_KOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKasaCH_KOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKasaCH_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsKasaCH_KOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKasaCH_KOD.DbFieldName = "KasaCH_KOD"
         Me.dsKasaCH_KOD.ErrorMessage = ""
         Me.dsKasaCH_KOD.Location = New System.Drawing.Point(192, 452)
@@ -1525,7 +1525,7 @@ Partial Class frmPracZUS
         Me.dsKasaCH_DATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKasaCH_DATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKasaCH_DATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKasaCH_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.dsKasaCH_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKasaCH_DATA.DbFieldName = "KasaCH_DATA"
         Me.dsKasaCH_DATA.ErrorMessage = ""
         Me.dsKasaCH_DATA.Location = New System.Drawing.Point(640, 456)
@@ -1759,7 +1759,7 @@ Partial Class frmPracZUS
         Me.DsTextBoxZUS1.BorderColorActive = System.Drawing.Color.Blue
         Me.DsTextBoxZUS1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.DsTextBoxZUS1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.DsTextBoxZUS1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Insert
+        Me.DsTextBoxZUS1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.DsTextBoxZUS1.DbFieldName = "numeremerytrent"
         Me.DsTextBoxZUS1.ErrorMessage = ""
         Me.DsTextBoxZUS1.Location = New System.Drawing.Point(152, 216)
@@ -1913,7 +1913,7 @@ Partial Class frmPracZUS
         Me.dsKOD_POKREW.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOD_POKREW.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOD_POKREW.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOD_POKREW.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsKOD_POKREW.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKOD_POKREW.DbFieldName = "KOD_POKREW"
         Me.dsKOD_POKREW.ErrorMessage = ""
         Me.dsKOD_POKREW.Location = New System.Drawing.Point(224, 432)
@@ -1969,7 +1969,7 @@ Partial Class frmPracZUS
         Me.dsKod_WYKSZTAL.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKod_WYKSZTAL.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKod_WYKSZTAL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKod_WYKSZTAL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Update
+        Me.dsKod_WYKSZTAL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsKod_WYKSZTAL.DbFieldName = "Kod_WYKSZTAL"
         Me.dsKod_WYKSZTAL.ErrorMessage = ""
         Me.dsKod_WYKSZTAL.Location = New System.Drawing.Point(224, 400)

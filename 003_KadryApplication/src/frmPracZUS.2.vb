@@ -13,7 +13,7 @@ Partial Public Class frmPracZUS
                     Case enViewMode.Detail
                         With Manager
                             .ParameterCollection("@id").Value = fMain.PracownicyWybor1.CurrentID
-                            .CommandClick(Stale.CommandType.Select, "", False)
+                            .CommandClick(Stale.CommandType.Show, "", False)
                         End With
                         Me.lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.cmbPracownicy.Text
                     Case enViewMode.List
@@ -33,9 +33,9 @@ Partial Public Class frmPracZUS
         ' leaves in the manager.
         Dim PracID As Long = Manager.ParameterCollection("@id").Value
         Select Case Command
-            Case Stale.CommandType.Insert
+            Case Stale.CommandType.Add
                 PodpowiedzDaty(PracID)
-            Case Stale.CommandType.Save
+            Case Stale.CommandType.OK
                 ' Declarations are recorded only when the base save did not cancel.
                 If Cancel = False Then
                     Dim ob As New Lanlerix.Kadry.Logic.ZUS
@@ -74,7 +74,7 @@ Partial Public Class frmPracZUS
         Get
             ' Only CanChangeUser is reported as allowed. Every other operation returns False.
             Select Case Operation
-                Case Allow.CanChangeUser
+                Case Allow.Edit
                     Return True
                 Case Else
                     Return False

@@ -53,7 +53,7 @@ Partial Class frmPracZusSzczegolne
         Me.dsDataOd.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDataOd.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDataOd.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDataOd.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Data
+        Me.dsDataOd.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDataOd.DbFieldName = "data_od"
         Me.dsDataOd.ErrorMessage = ""
         Me.dsDataOd.Location = New System.Drawing.Point(130, 51)
@@ -83,7 +83,7 @@ Partial Class frmPracZusSzczegolne
         Me.dsKod.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKod.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKod.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKod.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.CommandUp
+        Me.dsKod.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsKod.DbFieldName = "KOD"
         Me.dsKod.ErrorMessage = ""
         Me.dsKod.Location = New System.Drawing.Point(130, 14)
@@ -112,7 +112,7 @@ Partial Class frmPracZusSzczegolne
         Me.dsDataDo.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDataDo.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDataDo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDataDo.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Data
+        Me.dsDataDo.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsDataDo.DbFieldName = "data_do"
         Me.dsDataDo.ErrorMessage = ""
         Me.dsDataDo.Location = New System.Drawing.Point(130, 82)
@@ -180,7 +180,7 @@ Partial Class frmPracZusSzczegolne
         Me.dsETAT1.BorderColorActive = System.Drawing.Color.Blue
         Me.dsETAT1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsETAT1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsETAT1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Data
+        Me.dsETAT1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsETAT1.DbFieldName = "ETAT1"
         Me.dsETAT1.DefaultValue = "1"
         Me.dsETAT1.ErrorMessage = ""
@@ -201,7 +201,7 @@ Partial Class frmPracZusSzczegolne
         Me.dsETAT.BorderColorActive = System.Drawing.Color.Blue
         Me.dsETAT.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsETAT.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsETAT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Data
+        Me.dsETAT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsETAT.DbFieldName = "ETAT"
         Me.dsETAT.DefaultValue = "1"
         Me.dsETAT.ErrorMessage = ""

@@ -16,7 +16,7 @@ Public Class frmPracZusSzczegolne
         Select Case LCase$(ProcedureName)
             Case "show", "refresh"
                 Select Case ViewMode
-                    Case Controls.BaseFormList.enViewMode.Detail
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.Detail
                         ' The employee parameter is set before the list is filled so the manager
                         ' works on the currently selected employee.
                         Manager.ParameterCollection("@PRAC_ID").Value = fMain.PracownicyWybor1.CurrentID
@@ -29,7 +29,7 @@ Public Class frmPracZusSzczegolne
                         dsETAT.DefaultValue = prac.Field("etat", "")
                         dsETAT1.DefaultValue = prac.Field("etat1", "")
 
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
                         DsGridList.Fill(KadryLogic.ZusSzczegolneWarunkiDataForGrid(fMain.PracownicyWybor1.CurrentID, CurrentFiltrKey))
                 End Select
                 lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.cmbPracownicy.Text

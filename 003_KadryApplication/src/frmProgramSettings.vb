@@ -15,7 +15,7 @@ Public Class frmProgramSettings
     Public Overrides ReadOnly Property GetAllowCommand(ByVal Operation As Lanlerix.Controls.Stale.Allow) As Boolean
         Get
             If Operation = Lanlerix.Controls.Stale.Allow.Edit Or _
-                    Operation = Lanlerix.Controls.Stale.Allow.Refresh Then Return True Else Return False
+                    Operation = Lanlerix.Controls.Stale.Allow.Edit Then Return True Else Return False
         End Get
     End Property
 
@@ -31,7 +31,7 @@ Public Class frmProgramSettings
                 chkwylaczOpcjeZaawansowane.Enabled = False
                 ' Reloads from the file, so unsaved changes to the check boxes are discarded.
                 ShowSettings()
-            Case Lanlerix.Controls.Stale.CommandType.Save
+            Case Lanlerix.Controls.Stale.CommandType.OK
                 chkRefresh.Enabled = False
                 chkDeklaracje.Enabled = False
                 chkwylaczOpcjeZaawansowane.Enabled = False

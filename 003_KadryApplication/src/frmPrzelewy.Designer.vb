@@ -201,7 +201,7 @@ Partial Class frmPrzelewy
         Me.XPanelCommand1.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelCommand1.CaptionLeftColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
         Me.XPanelCommand1.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelCommand1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Basic
+        Me.XPanelCommand1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Flat
         Me.XPanelCommand1.CaptionText = "Generuj przelew ..."
         Me.XPanelCommand1.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelCommand1.CurrentIndex = 0

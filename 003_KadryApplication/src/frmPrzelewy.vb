@@ -163,18 +163,18 @@ Public Class frmPrzelewy
             ' cmbTyp.Items must stay in the order of Place.enPrzelewyTyp; the index is cast
             ' directly here and in ChangeTyp.
             Select Case CType(cmbTyp.SelectedIndex, Place.enPrzelewyTyp)
-                Case Place.enPrzelewyTyp.PrzelewNaKontaOsobiste
+                Case Place.enPrzelewyTyp.ZaWyplaty
                     dt = .PrzelewyGetList(_Year, _MOnth, cmbTyp.SelectedIndex, OkresyID)
-                Case Place.enPrzelewyTyp.PrzelewyZlecenia
+                Case Place.enPrzelewyTyp.ZaUmowyZlecenia
                     dt = .PrzelewyGetList(_Year, _MOnth, cmbTyp.SelectedIndex, OkresyID)
-                Case Place.enPrzelewyTyp.Zaliczki
+                Case Place.enPrzelewyTyp.ZaZaliczki
                     ' Advances ignore the checked periods and pass an empty period list.
                     dt = .PrzelewyGetList(_Year, _MOnth, cmbTyp.SelectedIndex, "")
-                Case Place.enPrzelewyTyp.PIT4
+                Case Place.enPrzelewyTyp.ZaDeklaracje
                     dt = .PrzelewyGetListDeklaracjaPIT4(_Year, _MOnth)
-                Case Place.enPrzelewyTyp.PodatekZUmowZlecen
+                Case Place.enPrzelewyTyp.ZaUmowyZleceniaPodatek
                     dt = .PrzelewyGetListUmowyZleceniaPodatek(_Year, _MOnth, False)
-                Case Place.enPrzelewyTyp.PodatekZryczaltowany
+                Case Place.enPrzelewyTyp.ZaUmowyZleceniaPodatekZryczaltowany
                     dt = .PrzelewyGetListUmowyZleceniaPodatek(_Year, _MOnth, True)
             End Select
 
@@ -207,7 +207,7 @@ Public Class frmPrzelewy
             .Commands(2).Enabled = True
         End With
         Select Case Typ
-            Case Place.enPrzelewyTyp.PrzelewNaKontaOsobiste
+            Case Place.enPrzelewyTyp.ZaWyplaty
                 txtTytulem.Text = "Lista płac " & Me._MOnth & "/" & Me._Year
 
                 lstDokumenty.Visible = True
@@ -215,7 +215,7 @@ Public Class frmPrzelewy
                 lstOkresy.Enabled = True
                 CheckOkresy(True, False)
 
-            Case Place.enPrzelewyTyp.PIT4
+            Case Place.enPrzelewyTyp.ZaDeklaracje
                 txtTytulem.Text = "Podatek dochodowy za pracowników"
 
                 lstDokumenty.Visible = True
@@ -227,7 +227,7 @@ Public Class frmPrzelewy
                 txtSymbolFormularza.Text = SymbolPIT4
                 lstOkresy.Enabled = False
 
-            Case Place.enPrzelewyTyp.PrzelewyZlecenia
+            Case Place.enPrzelewyTyp.ZaUmowyZlecenia
                 txtTytulem.Text = "Umowa zlecenie w " & Me._MOnth & "/" & Me._Year
 
                 lstDokumenty.Visible = True
@@ -235,7 +235,7 @@ Public Class frmPrzelewy
                 lstOkresy.Enabled = True
                 CheckOkresy(False, True)
 
-            Case Place.enPrzelewyTyp.PodatekZUmowZlecen
+            Case Place.enPrzelewyTyp.ZaUmowyZleceniaPodatek
                 txtTytulem.Text = "Podatek z umów zleceń w " & Me._MOnth & "/" & Me._Year
                 lstDokumenty.Visible = True
 
@@ -244,7 +244,7 @@ Public Class frmPrzelewy
                 txtSymbolFormularza.Enabled = False
                 lstOkresy.Enabled = False
 
-            Case Place.enPrzelewyTyp.PodatekZryczaltowany
+            Case Place.enPrzelewyTyp.ZaUmowyZleceniaPodatekZryczaltowany
                 txtTytulem.Text = "Podatek zryczałtowany od umów zleceń"
                 lstDokumenty.Visible = True
 
@@ -254,7 +254,7 @@ Public Class frmPrzelewy
                 txtSymbolFormularza.Text = SymbolPIT8
                 lstOkresy.Enabled = False
 
-            Case Place.enPrzelewyTyp.Zaliczki
+            Case Place.enPrzelewyTyp.ZaZaliczki
                 txtTytulem.Text = "Zaliczki na wypłatę w " & Me._MOnth & "/" & Me._Year
                 lstDokumenty.Visible = True
 
@@ -346,9 +346,9 @@ Public Class frmPrzelewy
     ''' </summary>
     Private Sub txtSymbolFormularza_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSymbolFormularza.Validated
         Select Case Me.Typ
-            Case Place.enPrzelewyTyp.PIT4
+            Case Place.enPrzelewyTyp.ZaDeklaracje
                 SymbolPIT4 = txtSymbolFormularza.Text
-            Case Place.enPrzelewyTyp.PodatekZryczaltowany
+            Case Place.enPrzelewyTyp.ZaUmowyZleceniaPodatekZryczaltowany
                 SymbolPIT8 = txtSymbolFormularza.Text
         End Select
     End Sub
@@ -409,11 +409,11 @@ Public Class frmPrzelewy
         End Select
 
         Select Case Me.Typ
-            Case Place.enPrzelewyTyp.PrzelewNaKontaOsobiste, Place.enPrzelewyTyp.PrzelewyZlecenia, Place.enPrzelewyTyp.Zaliczki
+            Case Place.enPrzelewyTyp.ZaWyplaty, Place.enPrzelewyTyp.ZaUmowyZlecenia, Place.enPrzelewyTyp.ZaZaliczki
                 prz.ZleceniodawcaAdres1 = Firma.AdresPart1
                 prz.ZleceniodawcaAdres2 = Firma.AdresPart2
                 prz.ZleceniodawcaNazwaCd = Firma.Adres
-            Case Place.enPrzelewyTyp.PIT4, Place.enPrzelewyTyp.PodatekZryczaltowany
+            Case Place.enPrzelewyTyp.ZaDeklaracje, Place.enPrzelewyTyp.ZaUmowyZleceniaPodatekZryczaltowany
                 prz.ZleceniodawcaAdres1 = Firma.AdresPart1
                 prz.ZleceniodawcaAdres2 = Firma.AdresPart2
                 prz.ZleceniodawcaNazwaCd = Firma.Adres
@@ -425,7 +425,7 @@ Public Class frmPrzelewy
                 If Rok.Length = 1 Then Rok = "0" & Rok
                 prz.Podatkowy_Miesiac = Rok
                 prz.Podatkowy_SymbolFormularza = Me.txtSymbolFormularza.Text
-            Case Place.enPrzelewyTyp.PodatekZUmowZlecen
+            Case Place.enPrzelewyTyp.ZaUmowyZleceniaPodatek
                 prz.ZleceniodawcaAdres1 = Firma.AdresPart1
                 prz.ZleceniodawcaAdres2 = Firma.AdresPart2
                 prz.ZleceniodawcaNazwaCd = Firma.Adres
@@ -447,7 +447,7 @@ Public Class frmPrzelewy
                     If prz.Kwota > 0 Then
                         DokumentID = Me.DokumentItmID(lstDokumenty.SelectedItems(i))
                         Select Case Me.Typ
-                            Case Place.enPrzelewyTyp.PrzelewNaKontaOsobiste, Place.enPrzelewyTyp.PrzelewyZlecenia, Place.enPrzelewyTyp.Zaliczki
+                            Case Place.enPrzelewyTyp.ZaWyplaty, Place.enPrzelewyTyp.ZaUmowyZlecenia, Place.enPrzelewyTyp.ZaZaliczki
                                 prz.OdbiorcaNazwa = Me.DokumentBank(DokumentID).Nazwa
                                 ' In the collective transfer the payee is the employees' bank; its
                                 ' number gets a "__" prefix and a "wg. dyspozycji" suffix.
@@ -455,7 +455,7 @@ Public Class frmPrzelewy
                                 prz.OdbiorcaAdres1 = ""
                                 prz.OdbiorcaAdres2 = ""
                                 prz.OdbiorcaNazwaCd = ""
-                            Case Place.enPrzelewyTyp.PIT4, Place.enPrzelewyTyp.PodatekZUmowZlecen, Place.enPrzelewyTyp.PodatekZryczaltowany
+                            Case Place.enPrzelewyTyp.ZaDeklaracje, Place.enPrzelewyTyp.ZaUmowyZleceniaPodatek, Place.enPrzelewyTyp.ZaUmowyZleceniaPodatekZryczaltowany
                                 ' For the tax types the document id is a tax office id, looked up
                                 ' through UrzadSkarbowy.
                                 prz.OdbiorcaNazwa = Me.DokumentUS(DokumentID).Nazwa
@@ -483,13 +483,13 @@ Public Class frmPrzelewy
                     BankID = Me.DokumentBank(DokumentID).ID
 
                     Select Case Me.Typ
-                        Case Place.enPrzelewyTyp.PrzelewNaKontaOsobiste
+                        Case Place.enPrzelewyTyp.ZaWyplaty
                             dt = Place.PrzelewyGetListDetail(_Year, _MOnth, BankID, Me.Typ, OkresyID)
-                        Case Place.enPrzelewyTyp.PrzelewyZlecenia, Place.enPrzelewyTyp.Zaliczki
+                        Case Place.enPrzelewyTyp.ZaUmowyZlecenia, Place.enPrzelewyTyp.ZaZaliczki
                             dt = Place.PrzelewyGetListDetail(_Year, _MOnth, BankID, Me.Typ, OkresyID)
                         ' Tax types have no detail query here; ChangeTyp disables this command for
                         ' all three tax types.
-                        Case Place.enPrzelewyTyp.PIT4, Place.enPrzelewyTyp.PodatekZUmowZlecen
+                        Case Place.enPrzelewyTyp.ZaDeklaracje, Place.enPrzelewyTyp.ZaUmowyZleceniaPodatek
                     End Select
                     For j = 0 To dt.Rows.Count - 1
                         Record = dt.Rows(j)
@@ -952,7 +952,7 @@ Public Class frmPrzelewy
 
         s &= Przelew.OdbiorcaRachunekNumerBanku & ","
         Select Case Me.Typ
-            Case Place.enPrzelewyTyp.PIT4
+            Case Place.enPrzelewyTyp.ZaDeklaracje
                 ' For PIT4 the title is built from the tax fields; year "24" and month "03" give
                 ' "/OKR/24M03".
                 s &= """/TI/N" & Przelew.Podatkowy_NIPfirmy & "/OKR/" & Przelew.Podatkowy_Rok & "M" & Przelew.Podatkowy_Miesiac & "/SFP/" & Przelew.Podatkowy_SymbolFormularza & "|"
@@ -982,7 +982,7 @@ Public Class frmPrzelewy
 
         s = ":"
         Select Case Me.Typ
-            Case Place.enPrzelewyTyp.PIT4, Place.enPrzelewyTyp.PodatekZUmowZlecen
+            Case Place.enPrzelewyTyp.ZaDeklaracje, Place.enPrzelewyTyp.ZaUmowyZleceniaPodatek
                 s &= "US:"
             Case Else
                 s &= "ITZB:"

@@ -69,7 +69,7 @@ Partial Class frmSettings
         Me.dsexportdir.BorderColorActive = System.Drawing.Color.Blue
         Me.dsexportdir.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsexportdir.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsexportdir.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.text
+        Me.dsexportdir.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsexportdir.DbFieldName = "EXPORTDIR"
         Me.dsexportdir.ErrorMessage = ""
         Me.dsexportdir.Location = New System.Drawing.Point(144, 44)
@@ -151,7 +151,7 @@ Partial Class frmSettings
         Me.dspathdoctemplate.BorderColorActive = System.Drawing.Color.Blue
         Me.dspathdoctemplate.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dspathdoctemplate.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dspathdoctemplate.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.text
+        Me.dspathdoctemplate.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dspathdoctemplate.DbFieldName = "pathdoctemplate"
         Me.dspathdoctemplate.ErrorMessage = ""
         Me.dspathdoctemplate.Location = New System.Drawing.Point(144, 172)
@@ -216,7 +216,7 @@ Partial Class frmSettings
         Me.dspathlog.BorderColorActive = System.Drawing.Color.Blue
         Me.dspathlog.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dspathlog.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dspathlog.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.text
+        Me.dspathlog.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dspathlog.DbFieldName = "pathlog"
         Me.dspathlog.ErrorMessage = ""
         Me.dspathlog.Location = New System.Drawing.Point(144, 212)
@@ -257,7 +257,7 @@ Partial Class frmSettings
         Me.dsPlikNotatnika.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPlikNotatnika.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPlikNotatnika.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPlikNotatnika.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.text
+        Me.dsPlikNotatnika.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsPlikNotatnika.DbFieldName = "notatnikplik"
         Me.dsPlikNotatnika.ErrorMessage = ""
         Me.dsPlikNotatnika.Location = New System.Drawing.Point(144, 256)

@@ -10,7 +10,7 @@ Public Class frmSettings
     Select Case ProcedureName.ToLower
       Case "show", "refresh"
                 With Manager
-                    .CommandClick(Lanlerix.Controls.Stale.CommandType.Read, "", False)
+                    .CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
                 End With
 
     End Select
@@ -22,7 +22,7 @@ Public Class frmSettings
     Get
              
     Select Case Operation
-                    Case Lanlerix.Controls.Stale.Allow.Zapis
+                    Case Lanlerix.Controls.Stale.Allow.Edit
                         Return True
 
         End Select
@@ -103,7 +103,7 @@ Me.btnDir2.Visible = EditMode
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
         If Cancel Then Exit Sub
         Select Case Command
-            Case Lanlerix.Controls.Stale.CommandType.Save
+            Case Lanlerix.Controls.Stale.CommandType.OK
                 ' The in-memory global is updated only when the base save was not cancelled.
                 [Global].SystemGodzinowy = CBool(Me.dssystemgodzinowy.Value)
         End Select

@@ -179,12 +179,12 @@ Public Class frmSplash
     Private Sub LicencjaSHow()
         ' licencja.rtf must be in the application directory. LoadFile throws if the file is
         ' missing or is not valid RTF.
-        RichTextBox1.LoadFile(MyApplication.CurrentDirectory() & "\licencja.rtf")
+        RichTextBox1.LoadFile(MyApplication.CurrentDirectory() & "licencja.rtf")
     End Sub
 
     Private Sub btnLicencja2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLicencja2.Click
         ' Opens the file in the program associated with .rtf, so it can be printed there.
-        System.Diagnostics.Process.Start(MyApplication.CurrentDirectory() & "\licencja.rtf")
+        System.Diagnostics.Process.Start(MyApplication.CurrentDirectory() & "licencja.rtf")
     End Sub
 
     ''' <summary>

@@ -214,7 +214,7 @@ Partial Class frmStart
         Me.Panel1.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.Panel1.CaptionLeftColor = System.Drawing.Color.FromArgb(CType(198, Byte), CType(210, Byte), CType(248, Byte))
         Me.Panel1.CaptionRightColor = System.Drawing.Color.CornflowerBlue
-        Me.Panel1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.GradientFill
+        Me.Panel1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.Panel1.CaptionText = "Zadania do zrobienia"
         Me.Panel1.DockPadding.Top = 25
         Me.Panel1.Location = New System.Drawing.Point(16, 256)

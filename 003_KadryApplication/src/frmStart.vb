@@ -9,14 +9,13 @@ Public Class frmStart
 
     Private Sub frmStart_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim im As New ImageList
-        Dim bp As String = MyApplication.CurrentDirectory() & "Pictures\"
+        Dim bp As String = MyApplication.CurrentDirectory() & "Pictures" & IO.Path.DirectorySeparatorChar
         ' Matches the banner control's 256x96 size, and the list scales each bitmap to this size.
         im.ImageSize = New System.Drawing.Size(256, 96)
-        ' Image.FromFile throws if a banner file is missing, which ends this handler before the
-        ' calendar commands below are added.
-        im.Images.Add(Image.FromFile(bp & "banner1.bmp"))
-        im.Images.Add(Image.FromFile(bp & "banner2.bmp"))
-        im.Images.Add(Image.FromFile(bp & "banner3.bmp"))
+        ' A missing banner file is skipped.
+        For Each b As String In New String() {"banner1.bmp", "banner2.bmp", "banner3.bmp"}
+            If IO.File.Exists(bp & b) Then im.Images.Add(Image.FromFile(bp & b))
+        Next
         UcBanner1.Images = im
         UcBanner1.Interval = 2
         UcBanner1.Start()

@@ -40,7 +40,7 @@ Partial Class frmToDoHelp
         Me.XPanelCommand1.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelCommand1.CaptionLeftColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
         Me.XPanelCommand1.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelCommand1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Triangle
+        Me.XPanelCommand1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelCommand1.CaptionText = "Polecenia"
         Me.XPanelCommand1.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelCommand1.CurrentIndex = 0
@@ -81,7 +81,7 @@ Partial Class frmToDoHelp
         Me.XPanelCommand2.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelCommand2.CaptionLeftColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
         Me.XPanelCommand2.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelCommand2.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Triangle
+        Me.XPanelCommand2.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelCommand2.CaptionText = "W przyszłym miesiącu kończy się ważność:"
         Me.XPanelCommand2.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelCommand2.CurrentIndex = 0
@@ -116,7 +116,7 @@ Partial Class frmToDoHelp
         Me.XPanelCommand3.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelCommand3.CaptionLeftColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
         Me.XPanelCommand3.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelCommand3.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Triangle
+        Me.XPanelCommand3.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelCommand3.CaptionText = "W aktualnym miesiącu ..."
         Me.XPanelCommand3.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelCommand3.CurrentIndex = 0

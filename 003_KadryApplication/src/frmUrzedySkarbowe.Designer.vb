@@ -297,7 +297,7 @@ Partial Class frmUrzedySkarbowe
         Me.dsKodUrzedupit.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKodUrzedupit.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKodUrzedupit.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKodUrzedupit.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Normal
+        Me.dsKodUrzedupit.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
         Me.dsKodUrzedupit.DbFieldName = "kodurzedupit"
         Me.dsKodUrzedupit.ErrorMessage = ""
         Me.dsKodUrzedupit.Location = New System.Drawing.Point(127, 12)

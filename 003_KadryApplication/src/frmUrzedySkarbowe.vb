@@ -15,12 +15,12 @@ Public Class frmUrzedySkarbowe
         Select Case ProcedureName
             Case "show", "refresh"
                 Select Case ViewMode
-                    Case Controls.BaseFormList.enViewMode.Detail
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.Detail
                         Dim biz As New Lanlerix.Kadry.Logic.CalritixCommon
                         ' The filter key is a command key from frm_Load: "0" for all offices, "1"
                         ' for offices without an employee code.
                         Me.FillList(biz.UrzedySkarboweListShort(CInt(CurrentFiltrKey)), False)
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
                         Dim biz As New Lanlerix.Kadry.Logic.CalritixCommon
                         Me.DsGridList.Fill(biz.UrzedySkarboweDataForGrid(CInt(CurrentFiltrKey)))
                 End Select
@@ -46,8 +46,8 @@ Public Class frmUrzedySkarbowe
         With Me.XPanelFiltr
             .CaptionText = "Widok: Wszystkie"
             ' Keys must stay numeric because Execute converts them with CInt.
-            .Commands.Add("Wszystkie", "0", Lanlerix.Controls.XPanelItem.enItemType.None, True, True)
-            .Commands.Add("Brak kodu US dla prac.", "1", Lanlerix.Controls.XPanelItem.enItemType.None, True, True)
+            .Commands.Add("Wszystkie", "0", 0, True, True)
+            .Commands.Add("Brak kodu US dla prac.", "1", 0, True, True)
         End With
     End Sub
 

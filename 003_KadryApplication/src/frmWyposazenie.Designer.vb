@@ -36,7 +36,7 @@ Partial Class frmWyposazenie
         Me.dsname.BorderColorActive = System.Drawing.Color.Blue
         Me.dsname.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsname.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsname.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmUpperOnly
+        Me.dsname.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsname.DbFieldName = "name"
         Me.dsname.ErrorMessage = ""
         Me.dsname.Location = New System.Drawing.Point(140, 10)
@@ -66,7 +66,7 @@ Partial Class frmWyposazenie
         Me.dsilosc.BorderColorActive = System.Drawing.Color.Blue
         Me.dsilosc.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsilosc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsilosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmUpperOnly
+        Me.dsilosc.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsilosc.DbFieldName = "ilosc"
         Me.dsilosc.DefaultValue = "0"
         Me.dsilosc.ErrorMessage = ""

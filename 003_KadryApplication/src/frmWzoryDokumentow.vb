@@ -42,7 +42,7 @@ Public Class frmWzoryDokumentow
         Get
             ' alowLink is the only operation this form reports as allowed.
             Select Case Operation
-                Case Lanlerix.Controls.Stale.Allow.alowLink
+                Case Lanlerix.Controls.Stale.Allow.Edit
                     Return True
                 Case Else
                     Return False
@@ -52,7 +52,7 @@ Public Class frmWzoryDokumentow
 
     Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
         Select Case Command
-            Case Lanlerix.Controls.Stale.CommandType.EDIT
+            Case Lanlerix.Controls.Stale.CommandType.Edit
                 Edit()
                 ' Cancel is set only for EDIT, once this form has opened the file. Other commands
                 ' are left as they are.

@@ -44,7 +44,7 @@ Public Class frmXML
             Select Case _XmlFileName.ToUpper
                 Case "DICTIONARY.XML"
                     Select Case Operation
-                        Case Stale.Allow.New, Stale.Allow.Edit
+                        Case Stale.Allow.Add, Stale.Allow.Edit
                             Return True
                         Case Else
                             Return False
@@ -70,7 +70,7 @@ Public Class frmXML
         Cancel = True
         Dim Name As String
         Select Case Command
-            Case Stale.CommandType.ctNew
+            Case Stale.CommandType.Add
                 Dim NewValue As String = InputBox("Wprowadź nową wartość:", "Słowniki", "")
                 NewValue = NewValue.Trim
                 ' Empty or blank input, including a cancelled InputBox, writes nothing and skips
@@ -80,7 +80,7 @@ Public Class frmXML
                     .AddName(_CurrentSection, NewValue)
                     .Close()
                 End With
-            Case Stale.CommandType.ctEdit
+            Case Stale.CommandType.Edit
                 Try
                     ' With no selection, SelectedItems(0) throws; the catch turns that into a
                     ' message.
@@ -340,7 +340,7 @@ Public Class frmXML
                 fMain.ShowForm("raport", Me.ReportName & ":" & Me.ReportCaption, False)
             Case Else
                 If Me.GetAllowCommand(Lanlerix.Controls.Stale.Allow.Edit) Then
-                    CommandClick(Stale.CommandType.ctEdit, "", False)
+                    CommandClick(Stale.CommandType.Edit, "", False)
                 End If
         End Select
     End Sub

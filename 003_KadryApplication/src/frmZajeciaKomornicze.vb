@@ -13,11 +13,11 @@ Public Class frmZajeciaKomornicze
                 dsKomornik_ID.Items.Clear()
                 dsKomornik_ID.SetData(CalritixLogic.KomornicyList, False)
                 Select Case Me.ViewMode
-                    Case Controls.BaseFormList.enViewMode.Detail
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.Detail
                         Manager.ParameterCollection("@PRAC_ID").Value = fMain.PracownicyWybor1.CurrentID
                         ' CInt needs a numeric filter key; the only one added is "0", meaning all.
                         Me.FillList(KadryLogic.ZajeciaKomorniczeListShort(fMain.PracownicyWybor1.CurrentID, CInt(Me.CurrentFiltrKey)), False)
-                    Case Controls.BaseFormList.enViewMode.List
+                    Case KadryApplication.Controls.BaseFormList.enViewMode.List
                         DsGridList.Fill(KadryLogic.ZajeciaKomorniczeDataForGrid(fMain.PracownicyWybor1.CurrentID, CInt(Me.CurrentFiltrKey)))
                 End Select
                 lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.cmbPracownicy.Text

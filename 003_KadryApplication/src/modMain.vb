@@ -17,7 +17,7 @@ Module modMain
     ''' <summary>
     ''' Logging stays off until LogOpen; until then LogWrite and LogClose do nothing.
     ''' </summary>
-    Private log As New Log(Log.enLogType.Disabled)
+    Private log As New Log(Log.enLogType.WindowsLog)
 
     ''' <summary>
     ''' Order matters: licence, then the update check, then login, then the window thread, then the
@@ -361,7 +361,7 @@ Module modMain
     End Function
 
     Public Sub LogOpen()
-        log = New Log(Log.enLogType.Normal)
+        log = New Log(Log.enLogType.TextFile)
     End Sub
 
     Public Sub LogWrite(ByVal operacja As Log.enOperationID, ByVal obiekt As String)
@@ -730,7 +730,7 @@ Module modMain
 
         ' Logged before frmPrint is shown, so a print later cancelled in that dialog is still
         ' logged. The earlier aborts jump past this line and are not logged.
-        LogWrite(Log.enOperationID.drukowanie, PrintName)
+        LogWrite(Log.enOperationID.Print, PrintName)
 
         Dim fnew As New Wydruki.Base
 

@@ -131,10 +131,10 @@ Public Class DatabaseManager
         ' For "C:\D\Firma_dat.mdf" this gives "C:\D\Firma_dat_log.ldf". If no log file exists,
         ' only the data file is attached.
         FileNameMdfLogLdf = FileNameMdf.Remove(FileNameMdf.Length - 4, 4) & "_log.ldf"
-        If IO.File.Exists(FileNameMdfLdf) Then
+        If System.IO.File.Exists(FileNameMdfLdf) Then
             Sql += ", @filename2 = N'" & QuoteText(FileNameMdfLdf) & "'"
         End If
-        If IO.File.Exists(FileNameMdfLogLdf) Then
+        If System.IO.File.Exists(FileNameMdfLogLdf) Then
             Sql += ", @filename2 = N'" & QuoteText(FileNameMdfLogLdf) & "'"
         End If
         Result = ExecuteSQL("master", Sql)
@@ -151,7 +151,7 @@ Public Class DatabaseManager
 
     Private Function ReadSQl(ByVal FileName As String) As String
         Try
-            Dim Str As New IO.StreamReader(FileName)
+            Dim Str As New System.IO.StreamReader(FileName)
             Dim Buffer As String = Str.ReadToEnd()
             Str.Close()
             Return Buffer

@@ -18,6 +18,11 @@ Public Class DbManager
         KadryPodatnik = 9
         KadryMikro = 10
         KadryPlus = 11
+        ' Names the start-up code uses for the Kadry editions (003 modMain): the Micro edition,
+        ' the Extended edition, and the edition sold by Calritix ("Podatnik" in its title).
+        KadryWersjaRozszerzona = KadryMikro
+        EwidencjaCzasuPracy = KadryPlus
+        ZUSPRO = KadryPodatnik
     End Enum
 
     ''' <summary>

@@ -36,9 +36,12 @@ Public Class Security
         Default Public ReadOnly Property IsAllowed(ByVal FunctionName As String, ByVal AccessType As SecurityManager.eAccessType) As Boolean
             Get
                 Dim bFound As Boolean = False
+                ' Whether the function is in the table at all; bFound is what it allows.
+                Dim bDefined As Boolean = False
 
                 For Each rightToUse As SecurityManager.RightToUse In AdminRTUtable
                     If rightToUse.FunctionName.ToUpper = FunctionName.ToUpper Then
+                        bDefined = True
                         Select Case AccessType
                             Case SecurityManager.eAccessType.View
                                 bFound = rightToUse.Allow_View
@@ -53,7 +56,7 @@ Public Class Security
                 Next
 
 
-                If Not bFound Then
+                If Not bDefined Then
                     MsgBox("Wystąpił błąd w Security.IsAllowed" & vbCrLf _
                            & "Brak zdefiniowanych praw dla " & FunctionName & ":" & AccessType.ToString, MsgBoxStyle.Critical, "Ochrona")
                     Return True

@@ -7,6 +7,10 @@ Public Class SecurityManager
         Add = 2
         Edit = 3
         Delete = 4
+        ' Names the main window uses: a new record needs Add, a change Edit, a removal Delete.
+        Full = Add
+        Write = Edit
+        Modify = Delete
     End Enum
 
     Public Shared Function LoginAdmin(ByVal Program As DbManager.enProgram) As Security.User

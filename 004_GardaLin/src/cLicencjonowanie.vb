@@ -11,6 +11,10 @@ Public Class cLicencjonowanie
     Wlamanie
     PrzekroczonyOkres
     NowaAktualizacja
+    ' Names the main window uses for the two kinds that run until EndDate: the trial (Demo) and
+    ' a licence still waiting for its activation.
+    Próbna = Demo
+    Zadanie = LicencjonowanaBezAktywacji
   End Enum
 
   Public Enum enProducent
@@ -31,6 +35,10 @@ Public Class cLicencjonowanie
     FakturowaniePlus = 8
     KadryMikro = 9
     KadryPlus = 0
+    ' Never read from a licence file (its field holds one digit): DemoKadry is set by the demo
+    ' start switch; LickFree (the free edition) is only compared against.
+    DemoKadry = 10
+    LickFree = 11
   End Enum
 
   Public Structure structLicencja
@@ -489,7 +497,9 @@ Public Class cLicencjonowanie
 #Region "FileName"
   Private Function ProgramFileName() As String
     Dim App As String = MyApplication.CurrentDirectory()
-    Dim tmp As String = App & "\" & GetFileName()
+    ' CurrentDirectory already ends with its separator (or is "" where it finds none, i.e. the
+    ' working directory); one more "\" would make the name absolute there.
+    Dim tmp As String = App & GetFileName()
     Return tmp
 
   End Function

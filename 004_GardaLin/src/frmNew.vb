@@ -134,7 +134,8 @@ Public Class frmNew
     End Function
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        If txtLokalizacja.Text = "" Then
+        ' With the default location ticked the folder box is hidden and not needed.
+        If txtLokalizacja.Text = "" AndAlso Not cLokalizacja.Checked Then
             Beep()
             Exit Sub
         End If

@@ -63,7 +63,7 @@ Partial Class frmOpenDb
         Me.XPanelCommand1.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelCommand1.CaptionLeftColor = System.Drawing.Color.White
         Me.XPanelCommand1.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelCommand1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.DoubleVertical
+        Me.XPanelCommand1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelCommand1.CaptionText = "Polecenia"
         Me.XPanelCommand1.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelCommand1.CurrentIndex = 0
@@ -88,7 +88,7 @@ Partial Class frmOpenDb
         Me.XPanelWidok.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelWidok.CaptionLeftColor = System.Drawing.Color.White
         Me.XPanelWidok.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelWidok.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.DoubleVertical
+        Me.XPanelWidok.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelWidok.CaptionText = "Widok: Bazy z modułem kadrowym"
         Me.XPanelWidok.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelWidok.CurrentIndex = 0
@@ -111,7 +111,7 @@ Partial Class frmOpenDb
         Me.XPanelServer.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelServer.CaptionLeftColor = System.Drawing.Color.White
         Me.XPanelServer.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelServer.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.DoubleVertical
+        Me.XPanelServer.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelServer.CaptionText = "Serwer SQl: "
         Me.XPanelServer.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelServer.CurrentIndex = 0

@@ -1,4 +1,4 @@
-Partial Class frmUsers
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmUsers
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -124,7 +124,7 @@ Partial Class frmUsers
         Me.dsNAZWISKO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWISKO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWISKO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWISKO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsNAZWISKO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsNAZWISKO.DbFieldName = "NAZWISKO"
         Me.dsNAZWISKO.ErrorMessage = ""
         Me.dsNAZWISKO.Location = New System.Drawing.Point(132, 44)
@@ -142,7 +142,7 @@ Partial Class frmUsers
         Me.ddPSWD.BorderColorActive = System.Drawing.Color.Blue
         Me.ddPSWD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.ddPSWD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.ddPSWD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.ddPSWD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.ddPSWD.DbFieldName = "PSWD"
         Me.ddPSWD.ErrorMessage = ""
         Me.ddPSWD.Location = New System.Drawing.Point(132, 135)
@@ -161,7 +161,7 @@ Partial Class frmUsers
         Me.dsLogin.BorderColorActive = System.Drawing.Color.Blue
         Me.dsLogin.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsLogin.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsLogin.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsLogin.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsLogin.DbFieldName = "LOGIN"
         Me.dsLogin.ErrorMessage = ""
         Me.dsLogin.Location = New System.Drawing.Point(132, 12)
@@ -201,7 +201,7 @@ Partial Class frmUsers
         Me.dsIMIE1.BorderColorActive = System.Drawing.Color.Blue
         Me.dsIMIE1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsIMIE1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsIMIE1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.cmNone
+        Me.dsIMIE1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
         Me.dsIMIE1.DbFieldName = "IMIE1"
         Me.dsIMIE1.ErrorMessage = ""
         Me.dsIMIE1.Location = New System.Drawing.Point(132, 76)
@@ -362,7 +362,7 @@ Partial Class frmUsers
         Me.XPanelCommand1.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold)
         Me.XPanelCommand1.CaptionLeftColor = System.Drawing.Color.White
         Me.XPanelCommand1.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.XPanelCommand1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.TwoColor
+        Me.XPanelCommand1.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelCommand1.CaptionText = "Polecenia"
         Me.XPanelCommand1.CommandFont = New System.Drawing.Font("Verdana", 7.0!)
         Me.XPanelCommand1.CurrentIndex = 0

@@ -66,7 +66,7 @@ Public Class frmUsers
         Dim isNew As Boolean
         Select Case ExecuteName
             Case "add"
-                Me.Manager.CommandClick(CommandType.cmdAdd, "", Cancel)
+                Me.Manager.CommandClick(CommandType.Add, "", Cancel)
                 Me.EditMode = True
                 ' A new user starts with every right unchecked.
                 ClearRTUtable()
@@ -79,7 +79,7 @@ Public Class frmUsers
                 If (Me.dsLogin.Value = "Administrator") Then
                     Me.dsLogin.Enabled = False
                 End If
-                Me.Manager.CommandClick(CommandType.cmdEdit, "", Cancel)
+                Me.Manager.CommandClick(CommandType.Edit, "", Cancel)
                 If Not Cancel Then
                     Me.EditMode = True
                 End If
@@ -88,7 +88,7 @@ Public Class frmUsers
                     Beep()
                 Else
                     If MsgBox("Na pewno usunąć użytkownika", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Usuwanie") = MsgBoxResult.Yes Then
-                        Me.Manager.CommandClick(CommandType.cmdDelete, "", Cancel)
+                        Me.Manager.CommandClick(CommandType.Delete, "", Cancel)
                         ShowUsers()
                     End If
                 End If
@@ -96,10 +96,10 @@ Public Class frmUsers
                 isNew = False
                 ' The mode is read before cmdOK is sent, so isNew reflects the mode the save ran
                 ' in.
-                If (Me.Manager.CurrentCommandMode = CommandMode.cmNew) Then
+                If (Me.Manager.CurrentCommandMode = CommandMode.Add) Then
                     isNew = True
                 End If
-                Me.Manager.CommandClick(CommandType.cmdOK, "", Cancel)
+                Me.Manager.CommandClick(CommandType.OK, "", Cancel)
                 If Not Cancel Then
                     Me.EditMode = False
                     ' SaveRTUtable looks the user up by login, so it has to come after the row is
@@ -115,7 +115,7 @@ Public Class frmUsers
                 End If
 
             Case "cancel"
-                Me.Manager.CommandClick(CommandType.cmdCancel, "", Cancel)
+                Me.Manager.CommandClick(CommandType.Cancel, "", Cancel)
                 Me.EditMode = False
                 ' Restores the check boxes from the user loaded at the last selection, dropping
                 ' unsaved right changes.
@@ -209,7 +209,7 @@ Public Class frmUsers
         Me.Manager.ParameterCollection.Item("@id").Value = Me._listMngr.CurrentID
         ' This reloads the bound fields for the @id just set; dsLogin.Value is read on the next
         ' line, so the order matters.
-        Me.Manager.CommandClick(Stale.CommandType.cmdLast, "", False)
+        Me.Manager.CommandClick(Stale.CommandType.Show, "", False)
         _User = Me._sec.GetUser(Me.dsLogin.Value, Program)
         FillRTUtable(_User.RTUtable)
     End Sub

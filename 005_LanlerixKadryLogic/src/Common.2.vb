@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
 
 Partial Public Class Kadry
-    Inherits Lanlerix.Logic.BaseLogic
+    Inherits BaseLogic
 
 
     ' Enumeracja typu pracownika.

@@ -47,6 +47,10 @@ Public Class Firma
         End Get
     End Property
 
+    Public Function DBValue(ByVal Name As String, Optional ByVal CorrectValue As Object = "") As Object
+        Return Field(Name, CorrectValue)
+    End Function
+
     Public ReadOnly Property Nazwa() As String
         Get
             If _row Is Nothing Then
@@ -640,6 +644,8 @@ Public Class Firma
         NoweOrazDoUsuniecia = 3
         Wszystkie = 4
         OtwarteiNowe = 5
+        ' The accounts the employees' transfers go from: the open ones
+        PrzeliewyPrac = 0
     End Enum
 
     Public ReadOnly Property RachunkiBankoweForm() As DataTable

@@ -585,10 +585,10 @@ Partial Public Class Kadry
         ' returned. If there is no row, the result is Nothing, and callers must check for it.
         SQL = "SELECT id,prac_id,data_od,data_do,kod,'' as opis FROM ZUSszczegolnewarunki WHERE id=" & ID
         DT = Lanlerix.Common.ADONET.GetQuery(Me.ConnectionString, SQL, False, "ADO.NET")
-        Dim Dic As Dictionary
+        Dim Dic As Lanlerix.Common.Xml.Dictionary
         If DT.Rows.Count > 0 Then
             Dim DR As DataRow = DT.Rows(0)
-            Dic = New Dictionary("Kadrydictionaryzus.xml")
+            Dic = New Lanlerix.Common.Xml.Dictionary("Kadrydictionaryzus.xml")
             DR(5) = Dic.GetName("szczegolnewarunki", CStr(DR("kod")))
             Return DR
         Else

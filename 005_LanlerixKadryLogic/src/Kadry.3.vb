@@ -24,10 +24,16 @@ Partial Public Class Kadry
         Dim ROzwazanieOkresData As Date
         Dim ROzwazanieOkresDataPolowa As Date
         Dim RozwiazanieTyp As Long
+        ''' <summary>The printouts' spelling of ROzwiazaniePrzyczyny.</summary>
+        Public ReadOnly Property ROzwiaznaniePrzyczyny() As String
+            Get
+                Return ROzwiazaniePrzyczyny
+            End Get
+        End Property
         Public ReadOnly Property RodzajName() As String
             Get
                 ' A new dictionary is constructed on every read of this property.
-                Dim DC As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                Dim DC As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                 Return DC.GetName("umowyrodzaj", RodzajID)
             End Get
         End Property
@@ -62,7 +68,7 @@ Partial Public Class Kadry
         End Property
         Public ReadOnly Property RozwiazanieTypStr() As String
             Get
-                Dim DC As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                Dim DC As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                 Return DC.GetName("wypowiedzeniarodzaj", RozwiazanieTyp)
             End Get
         End Property
@@ -77,7 +83,7 @@ Partial Public Class Kadry
         Dim Dane0, Dane1 As String
         Public ReadOnly Property RodzajName() As String
             Get
-                Dim DC As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                Dim DC As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                 Return (DC.GetName("swiadectwo.pracy.typ", RodzajID))
             End Get
         End Property
@@ -104,6 +110,7 @@ Partial Public Class Kadry
             Zameldowania
             Zamieszkania
             Korespondencji
+            Korespondencja = Korespondencji
         End Enum
         ''' <summary>
         ''' Column prefix for the address properties. It stays Nothing until SetAdres runs, and

@@ -187,7 +187,7 @@ Partial Public Class Kadry
     Function UmowyCywilneListPrzeterminowane(ByVal Data As Date, ByVal MiesForward As Integer) As DataTable
         'Lista umów cywilnych przeterminowanych w danym miesiącu 
 
-        Dim Dict As New Common.Xml.Dictionary("Kadrydictionary.xml")
+        Dim Dict As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
         Dim SQL As String
         Dim dt As DataTable
 

@@ -7,6 +7,12 @@ Partial Public Class Place
         Place = 0
         UmowyZlecenia = 1
         PlaceIUmowy = 2
+        ' Names the screens use for the same kinds of period
+        placowy = 0
+        Umowa = 1
+        Zlecen = 1
+        zlecenie = 1
+        PlacViaUmowaZlecenie = 2
     End Enum
 
     Public Enum enPrzelewyTyp
@@ -35,6 +41,9 @@ Partial Public Class Place
         ID = 0
         TraktujJako = 1
         KontoKosztow = 2
+        ' The pay-list definitions' names: by index (id) and by code (cost account)
+        Indeks = 0
+        Kod = 2
     End Enum
 
     Public Enum enSkladnikOkresySum
@@ -45,6 +54,8 @@ Partial Public Class Place
         PoprzedniRok = 4
         PoprzednieMiesOnlyPdstawowy = 5
         AktualnyRok = 6
+        ' The name the pay calculation screen uses for the months before.
+        OkresPopUmowyOMie = 0
     End Enum
 
     Public Enum enSkladnikiStandardowe
@@ -317,6 +328,42 @@ Partial Public Class Place
         GodzinyWyjscPrywatnych = 226
         GodzinyOdpracowaniaWyjsc = 227
         PrzychodDoPit8C = 228
+
+        ' Names the declarations use for kinds above, under the same number
+        WynagrodzenieChorobowe = 79
+        SwiadczenieRehabilitacyjne = 137
+        SwiadczenieRehabilitacyjneWypadkowe = 138
+        ZasilekChorobowyWypadkowy = 133
+        ZasilekOpiekunczyDziecko = 135
+        ZasilekPielegnacyjny = 122
+        ZasilekRodzinny = 112
+        ZasilekWyrownawczy = 129
+        DodatekUrodzenieDziecka = 167
+        DodatekKsztalcenieNiepelnosprawnego = 168
+        DodatekRokSzkolny = 169
+        DodatekNaukaPozaMiejscem = 170
+        DodatekOpiekaUrlopWychowawczy = 128
+        DodatekSamotneWychowanie = 124
+        ' Kinds the declarations ask for, added at the end
+        ZasilekMacierzynskiDodatkowy = 229
+        ZasilekRodzicielski = 230
+        ZasilekOjcowski = 231
+        ZasilekNaWarunkachMacierzynskiego = 232
+        ZasilekChorobowyCiaza = 233
+        DodatekWielodzietnosc = 234
+        BrutoBezZasilkow = 235
+        FundZdrowRekompensata = 236
+        PraceSzczegolneWarunki11 = 237
+        PraceSzczegolneWarunki12 = 238
+        PraceWWarunkachSzczegolnychStalychLubPodwyzszonych = 239
+        RyczaltWLasnymSamochodzie = 240
+        WynagrodzenieZaCzasPoborowPrzeszkolenieWojskowe = 241
+        ZusSklChorobInneErpBezpieczWYCH_Syst_zapat_roz_wyoszcz = 242
+        ZusSklChorobWyrownUSP = 243
+        ZusSklEmerytEmerPomEmeryt = 244
+        ZusSklEmerytUBDodatkowa = 245
+        ZusSklWypInneErpBezpieczWYP_Syst_zapat_roz_Wyoszcz = 246
+        ZusutracRezrOpDod = 247
     End Enum
 
 #End Region

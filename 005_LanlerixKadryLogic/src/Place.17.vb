@@ -83,6 +83,11 @@ Partial Public Class Place
         enWszystkie = 0
         enPodstawowy = 1
         enPierwszy = 2
+        ' Names of an older version for the same filter: every period of the month.
+        Okres = 0
+        Place = 0
+        Biezacy = 0
+        toPelenOkres = 0
     End Enum
 
     ''' <summary>
@@ -93,6 +98,8 @@ Partial Public Class Place
         Definiowane = 0
         Systemowe = 1
         Wszystkie = 2
+        ' The components picker starts with every component
+        Stale_skladnik = 2
     End Enum
 
     ''' <summary>

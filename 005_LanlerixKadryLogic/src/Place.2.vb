@@ -274,7 +274,7 @@ Partial Public Class Place
                     wart = GetObliczonaKwotaExt(PracID, tmp, ROk, mies, mies, OkresTyp, enOkresTyp.Place, False, 0, "")
                 Else
                     lskID = tmp
-                    wart = ObliczonyWmies(PracID, ROk, mies, OkresTyp, lskID, False)
+                    wart = ObliczonyWmies(PracID, ROk, mies, CType(OkresTyp, enSkladnikiWedlugTypu), lskID, False)
                 End If
 
                 ' Column layout: 0 holds the ID, 1 holds the month, and entry i goes in column

@@ -437,7 +437,7 @@ Partial Public Class Place
         Dim Puste2 As String() = New String() {}
 
         Dim SQL As String = SqlBuild.GetSqlFromValues(ConnectionString, "placeokresy", _
-           Puste1, Puste2, Fields, Values, enSqlBuilderType.enSBInsert)
+           Puste1, Puste2, Fields, Values, enSqlBuilderType.Insert)
 
         ExecuteQuery(ConnectionString, SQL, False)
     End Sub

@@ -94,7 +94,7 @@ Public Class Reports
                         & "WHERE id in (" & KryteriaGrupySQl() & ")"
                     SQL = SQL & " ORDER BY pracownicy.nazwisko,pracownicy.imie1"
                 Case "pracownicy.pierwsza.praca"
-                    Dim DICTIONARY As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                    Dim DICTIONARY As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                     ' The text returned from the dictionary is pasted in as a column expression
                     ' inside parentheses.
                     SQL = "SELECT id,nazwisko + ' ' + imie1 AS Pracownik,(" & DICTIONARY.GetCaseString("szkola.typ", "SZK_TYP_ID") & ") as [Szkoła]"
@@ -119,7 +119,7 @@ Public Class Reports
                         & "WHERE plec=0 and id in (" & KryteriaGrupySQl() & ")"
                     SQL = SQL & " ORDER BY pracownicy.nazwisko,pracownicy.imie1"
                 Case "pracownicy.dowody"
-                    Dim DICTIONARY As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                    Dim DICTIONARY As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                     SQL = "SELECT id,nazwisko + ' ' + imie1 AS Pracownik ," _
                         & "(" & DICTIONARY.GetCaseString("rodzajedokumentow", "DOKRODZ") & ") as [Rodzaj]," _
                         & " DokNumer as [Numer],DOWODWYDANY AS [Wydany przez],datawyddok as [W dniu],do_termin as [Termin ważności]"
@@ -308,7 +308,7 @@ Public Class Reports
                     SQL = SQL & " or (year(OKRES_OD)<=" & CInt(_Parameters("rok")) & " and year(okres_do)>=" & CInt(_Parameters("rok")) & "))"
                     SQL = SQL & " ORDER BY pracownicy.nazwisko,pracownicy.imie1"
                 Case "nieobecnosci.all"
-                    Dim DICTIONARY As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                    Dim DICTIONARY As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                     SQL = "SELECT pracownicy.id,nazwisko + ' ' + imie1 AS [Pracownik],"
                     SQL = SQL & "data_od as [Data od],data_do as [Data do],dninb as [Dni],dninbr as [Dni (R)],godzinnbr as [Godz.R],"
                     SQL = SQL & "(" & DICTIONARY.GetCaseString("rodzajenieobecnosci", "Nieobecnosci.typ") & ") as [Rodzaj nieobecności] "
@@ -319,7 +319,7 @@ Public Class Reports
                     SQL = SQL & " and (year(Nieobecnosci.data_od)=" & CInt(_Parameters("rok")) & " or year(Nieobecnosci.data_do)=" & CInt(_Parameters("rok")) & ")"
                     SQL = SQL & " ORDER BY pracownicy.nazwisko,pracownicy.imie1,Nieobecnosci.data_od"
                 Case "nieobecnosci.all.mies"
-                    Dim DICTIONARY As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                    Dim DICTIONARY As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                     SQL = "SELECT pracownicy.id,nazwisko + ' ' + imie1 AS [Pracownik],"
                     SQL = SQL & "data_od as [Data od],data_do as [Data do],dninb as [Dni],dninbr as [Dni (R)],godzinnbr as [Godz.R],"
                     SQL = SQL & "(" & DICTIONARY.GetCaseString("rodzajenieobecnosci", "Nieobecnosci.typ") & ") as [Rodzaj nieobecności] "
@@ -350,13 +350,13 @@ Public Class Reports
                     SQL = SQL & " or (year(Nieobecnosci.data_do)=" & CInt(_Parameters("rok")) & ")" & " and month(Nieobecnosci.data_do)=" & CInt(_Parameters("miesiac")) & ")"
                     SQL = SQL & " ORDER BY pracownicy.nazwisko,pracownicy.imie1,Nieobecnosci.data_od"
                 Case "pracownicy.wyksztalceniegrupowo"
-                    Dim DICTIONARY As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                    Dim DICTIONARY As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                     SQL = "SELECT szk_wyksztalcenie_id as ID,(" & DICTIONARY.GetCaseString("wyksztalcenie", "szk_wyksztalcenie_id") & ") as Wykształcenie"
                     SQL = SQL & ",COUNT(id) as Ilosc FROM pracownicy "
                     SQL = SQL & "WHERE pracownicy.id IN (" & KryteriaGrupySQl() & ")"
                     SQL = SQL & " GROUP BY szk_wyksztalcenie_id"
                 Case "pracownicy.wyksztalcenie"
-                    Dim DICTIONARY As New Common.Xml.Dictionary("Kadrydictionary.xml")
+                    Dim DICTIONARY As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
                     SQL = "SELECT id,nazwisko + ' ' + imie1 AS [Pracownik],(" & DICTIONARY.GetCaseString("wyksztalcenie", "szk_wyksztalcenie_id") & ") as Wykształcenie"
                     SQL = SQL & " FROM pracownicy"
                     SQL = SQL & " WHERE pracownicy.id IN (" & KryteriaGrupySQl() & ")"

@@ -2,7 +2,7 @@ Imports VB = Microsoft.VisualBasic
 ''' <summary>
 ''' These are bare file names with no directory part.
 ''' </summary>
-Public Module Stale
+Friend Module Stale
     Public Const XmlSettingsFileName = "KadrySettings.xml"
     Public Const XmlPrintFileName As String = "Kadryprints.xml"
     Public Const XmlReportsFileName As String = "Kadryreports.xml"

@@ -28,7 +28,7 @@ Partial Public Class ZUS
         For Each dr In _Osoby.Rows
             ' _Osoba must be set per row before the checks below, because TestRZAZeroweDlaUZ reads
             ' the field rather than taking a parameter.
-            _Osoba = New cPracownik(dr("ID"))
+            _Osoba = New Kadry.cPracownik(dr("ID"))
             'oblicz umowy zlecenia
             ObliczUmowyZleceniaTylkoPodlegZdrow(dr("id"))
             'sprawdzanie czy dany kod ubezpieczenia nie jest juz zgloszony

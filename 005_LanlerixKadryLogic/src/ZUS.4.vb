@@ -1,6 +1,6 @@
 Imports Lanlerix.BG.Kth
 Partial Public Class ZUS
-    Inherits Lanlerix.BaseLogic
+    Inherits BaseLogic
 
 #Region "RSA"
 #End Region

@@ -181,7 +181,7 @@ Partial Public Class ZUS
     ''' <summary>
     ''' Reads from _htStale, so StaleInit must have run for the current month.
     ''' </summary>
-    Private ReadOnly Property StalaGetWartosc(ByVal Stala As Place.enStaleFinansowe) As Decimal
+    Default Friend ReadOnly Property StalaGetWartosc(ByVal Stala As Place.enStaleFinansowe) As Decimal
 
         Get
             Return _PlaceLogic.StalaFinansowaGet(Stala, _htStale, 0)

@@ -28,7 +28,7 @@ Partial Public Class ZUSXML
         Dim i As Integer
         Dim MaxI As Long
 
-        Dim Prac As New cPracownik(PracID)
+        Dim Prac As New Kadry.cPracownik(PracID)
         _OkresyOrygOkres = False
 
         'Urlop bezplatny 
@@ -613,7 +613,7 @@ Partial Public Class ZUSXML
     ''' title, code, period, days and amount. KodChor is never written, so copying it into tbwyn
     ''' does not change the output.
     ''' </summary>
-    Private Sub FillRSA_FillPrac(ByVal Prac As cPracownik, ByVal tbwyn As TNBChor)
+    Private Sub FillRSA_FillPrac(ByVal Prac As Kadry.cPracownik, ByVal tbwyn As TNBChor)
 
         WriteBlok("III")
         FillB_DaneIdentUB(Prac, "A")

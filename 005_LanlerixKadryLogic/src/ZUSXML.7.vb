@@ -8,7 +8,7 @@ Partial Public Class ZUSXML
 
     '=============================numeracja sekcji
 
-    Private Sub FIllB_DaneOsobyInne(ByVal Prac As cPracownik, ByVal Sekcja As String)
+    Private Sub FIllB_DaneOsobyInne(ByVal Prac As Kadry.cPracownik, ByVal Sekcja As String)
         'p#1Kod zawodu(5)                      p1
         '     p#2 Kod wypadku(7)                    p2
         '       Specjalny wymiar czasu pracy(19)     p3
@@ -256,7 +256,7 @@ Partial Public Class ZUSXML
     ''' Codes starting with 04 or 2240 pass through unchanged; any other becomes 5000 plus its last
     ''' two characters, e.g. 011000 gives 500000.
     ''' </summary>
-    Private Function GetKodUmowZlecen(ByVal Prac As cPracownik) As String
+    Private Function GetKodUmowZlecen(ByVal Prac As Kadry.cPracownik) As String
         'wyrównujemy kody słów na 6 liczb
         If Left(Prac.KodUbezpieczenia, 2) = "04" Then
             Return Prac.KodUbezpieczenia

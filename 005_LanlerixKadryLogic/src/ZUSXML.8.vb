@@ -69,7 +69,7 @@ Partial Public Class ZUSXML
         Public Kwota As Decimal
     End Structure
 
-    Private ReadOnly Property StalaGetWartosc(ByVal Stala As Place.enStaleFinansowe) As Decimal
+    Default Friend ReadOnly Property StalaGetWartosc(ByVal Stala As Place.enStaleFinansowe) As Decimal
         Get
             Return PlaceLogic.StalaFinansowaGet(Stala, _htStale, 0D)
         End Get
@@ -89,5 +89,15 @@ Public Enum enTypWyboruOsoby
     Grupa = 2
     Jeden = 3
     Automatycznie = 4
+    ' Names the screens use for the same choices
+    Wszystkie = 1
+    Wszystko = 1
+    Firma = 1
+    Osoba = 3
+    Pracownik = 3
+    [Single] = 3
+    Indywidualny = 3
+    ' Everybody who has a given training open (the training wizard)
+    Szkolenie = 5
 
 End Enum

@@ -222,6 +222,8 @@ Namespace Common
             ' This changes the culture of the whole calling thread. Later conversions on that
             ' thread, such as ToDecimal, then read a comma as the decimal separator.
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+            ' Dates are written and split as dd-MM-yyyy, the Polish desktop setting the program was made for.
+            Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = "dd-MM-yyyy"
             Dim dt As New Globalization.DateTimeFormatInfo
 
             ' Callers may pass a validate mode above 1000 in place of a TypeCode.

@@ -862,6 +862,13 @@ Partial Public Class XPanel
         End If
     End Sub
 
+    ' One chevron 8 pixels wide from x: Sign -1 points up, 1 points down.
+    Private Sub DrawChevronAIC(ByVal g As Graphics, ByVal x As Integer, ByVal y As Integer, ByVal Sign As Integer)
+        Using p As New Pen(Color.RoyalBlue, 2)
+            g.DrawLines(p, New Point() {New Point(x, y - Sign), New Point(x + 4, y + 2 * Sign), New Point(x + 8, y - Sign)})
+        End Using
+    End Sub
+
     Private Function DrawChevronArrowsInCircle(ByVal g As Graphics, ByVal OffsetY As Integer) As Integer
         Dim dim32 As Integer = 16
         ' The 16-pixel circle sits 7 pixels from the right edge, centred in the caption. The

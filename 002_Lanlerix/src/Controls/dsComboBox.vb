@@ -146,7 +146,8 @@ Namespace Controls
             If SystemShortDateFormat = "" Then  ' pobierz
                 Dim DateInfo As DateTimeFormatInfo
                 DateInfo = DateTimeFormatInfo.CurrentInfo
-                SystemShortDateFormat = DateInfo.ShortDatePattern
+                ' The program splits dates on "-" (dd-MM-yyyy); Mono's pl-PL writes dd.MM.yyyy.
+                SystemShortDateFormat = DateInfo.ShortDatePattern.Replace(DateInfo.DateSeparator, "-")
             End If
             Return SystemShortDateFormat
         End Function

@@ -543,7 +543,7 @@ Public Class dsGrid
                 For c = 0 To ColumnsPos.Length - 1
                     tx = ""
                     Try : tx = CurrentLine.Column(c)
-                        tx = Common.Formating.GetFormatToShow(Type.GetTypeCode(Columns(c).DataType), tx)
+                        tx = Lanlerix.Common.Formating.GetFormatToShow(Type.GetTypeCode(Columns(c).DataType), tx)
                     Catch ex As Exception : End Try
                     If Columns(c).DictionaryRelated Then
                         ' The lookup receives the text after formatting.
@@ -1483,9 +1483,9 @@ Public Class dsGrid
             ' 4 fields gives 3 sub-items. Grid column c therefore reads DataTable column c+1,
             ' which matches ColumnsFromDT starting at 1.
             ReDim _SubItems(fcnt - 2)
-            Key = Common.ADONET.CorrectNull(row(0), "NullKey")
+            Key = Lanlerix.Common.ADONET.CorrectNull(row(0), "NullKey")
             For i = 1 To fcnt - 1
-                _SubItems(i - 1) = Common.ADONET.CorrectNull(row(i), "")
+                _SubItems(i - 1) = Lanlerix.Common.ADONET.CorrectNull(row(i), "")
             Next
             Me.ImageIndex = ImageIndex
         End Sub

@@ -63,7 +63,7 @@ Public Class BaseForm
             Return True
         End Get
     End Property
-    Private _CurrentCommandMode As CommandMode = CommandMode.Lista
+    Private _CurrentCommandMode As CommandMode = CommandMode.View
 
     Public Overridable Property CurrentCommandMode() As Lanlerix.Controls.Stale.CommandMode Implements Lanlerix.Controls.Common.iCommand.CurrentCommandMode
         Get
@@ -82,17 +82,17 @@ Public Class BaseForm
             Exit Sub
         End If
         Select Case Command
-            Case CommandType.Insert   'Dodawanie nowego rekordu
-                CurrentCommandMode = CommandMode.Insert
-            Case CommandType.Update   'Edycja
-                CurrentCommandMode = CommandMode.Update
+            Case CommandType.Add   'Dodawanie nowego rekordu
+                CurrentCommandMode = CommandMode.Add
+            Case CommandType.Edit   'Edycja
+                CurrentCommandMode = CommandMode.Edit
             Case CommandType.Cancel   'Rezygnacja z wprowdzanych zmian
                 ' Only Cancel clears pending validation before going back to the list. Accept
                 ' switches to the list without doing so.
                 Lanlerix.Controls.Common.Validate.CancelValidation(Me)
-                CurrentCommandMode = CommandMode.Lista
-            Case CommandType.Accept   'Akceptacja zmian
-                CurrentCommandMode = CommandMode.Lista
+                CurrentCommandMode = CommandMode.View
+            Case CommandType.OK   'Akceptacja zmian
+                CurrentCommandMode = CommandMode.View
         End Select
 
     End Sub

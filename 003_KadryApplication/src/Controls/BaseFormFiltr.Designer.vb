@@ -33,7 +33,7 @@ Partial Class BaseFormFiltr
         Me.XPanelFiltr.CaptionFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
         Me.XPanelFiltr.CaptionLeftColor = System.Drawing.Color.PowderBlue
         Me.XPanelFiltr.CaptionRightColor = System.Drawing.Color.PowderBlue
-        Me.XPanelFiltr.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.LeftRightGradient
+        Me.XPanelFiltr.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelFiltr.CaptionText = "Filtr"
         Me.XPanelFiltr.CaptionTextColor = System.Drawing.Color.DarkBlue
         Me.XPanelFiltr.CaptionHeight = 22

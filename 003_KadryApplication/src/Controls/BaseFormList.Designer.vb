@@ -39,7 +39,7 @@ Namespace Controls
         Me.XPanelTryb.CaptionHeight = 22
         Me.XPanelTryb.CaptionLeftColor = System.Drawing.Color.PowderBlue
         Me.XPanelTryb.CaptionRightColor = System.Drawing.Color.PowderBlue
-        Me.XPanelTryb.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.CenterControls
+        Me.XPanelTryb.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Normal
         Me.XPanelTryb.CaptionText = "Tryb: detale"
         Me.XPanelTryb.CaptionTextColor = System.Drawing.Color.DarkBlue
         Me.XPanelTryb.DockPadding.Top = 22

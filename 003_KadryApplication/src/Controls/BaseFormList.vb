@@ -94,7 +94,7 @@ Public Class BaseFormList
                 ' Only Edit mode blocks the switch to the list. None and any other mode fall
                 ' through.
                 Select Case Manager.CurrentCommandMode
-                    Case Lanlerix.Controls.Stale.CommandMode.None
+                    Case Lanlerix.Controls.Stale.CommandMode.View
                     Case Lanlerix.Controls.Stale.CommandMode.Edit
                         MsgBox("Niedozwolone w trybie edycji", MsgBoxStyle.Critical, "Uwaga")
                         Exit Sub

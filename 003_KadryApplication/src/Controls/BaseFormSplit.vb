@@ -103,7 +103,7 @@ Public Class BaseFormSplit
     Protected Overridable Sub ShowDetail(ByVal ID As Long)
         With Me.Manager
             .ParameterCollection.Item("@id").Value = ID
-            .CommandClick(Lanlerix.Controls.Stale.CommandType.None, "", Nothing)
+            .CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", Nothing)
         End With
 
     End Sub

@@ -115,7 +115,7 @@ Public Class BaseKreator
             .Size = New Size(ClientWidth - 20, ClientHeight - 10)
             .Animated = False
             .CaptionHeight = 0
-            .CaptionStyle = XPanel.CaptionStyleEnum.NONE
+            .CaptionStyle = XPanel.CaptionStyleEnum.Flat
             .PaneBottomRightColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
             .PaneOutlineColor = Color.CornflowerBlue
             .PaneTopLeftColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -319,14 +319,14 @@ Public Class BaseKreator
         _ImageList = New System.Windows.Forms.ImageList
         ' ImageFile is appended directly with no separator added, so it must fit onto whatever
         ' CurrentDirectory() returns.
-        Dim Path As String = CurrentDirectory() & Me.ImageFile
+        Dim Path As String = (CurrentDirectory() & Me.ImageFile).Replace("\", System.IO.Path.DirectorySeparatorChar)
         With _ImageList
             .ColorDepth = ColorDepth.Depth24Bit
             .ImageSize = New Size(32, 31)
             .TransparentColor = Color.Black
             ' The paint handlers read Images(0), so InitBase must run before the form first
             ' paints. Black pixels become transparent.
-            .Images.Add(Drawing.Image.FromFile(Path), Color.Black)
+            If System.IO.File.Exists(Path) Then .Images.Add(Drawing.Image.FromFile(Path), Color.Black) Else .Images.Add(New Bitmap(32, 31))
         End With
 
         UpdateView()
@@ -361,6 +361,32 @@ Public Class BaseKreator
 
         ' Zmiana kroku
         StepChange(OldStep, CurrentStep, Key)
+    End Sub
+
+    ''' <summary>
+    ''' Lays the form out for CurrentStep: the intro (step 1) has the blue band with the large
+    ''' picture and the "do not show" box; later steps have the header with the step's title and
+    ''' the description panel, read from XmlFileDescription under the wizard's form name. The last
+    ''' step's Next button reads "Zakończ".
+    ''' </summary>
+    Protected Sub UpdateView()
+        Dim Intro As Boolean = (CurrentStep <= 1)
+        panelHeader.Visible = Not Intro
+        PanelInfo.Visible = Not Intro
+        If Not Intro Then chkShow1.Visible = False
+        cmdBack.Enabled = CurrentStep > 1
+        cmdNext.Text = IIf(CurrentStep >= MaxStep, "Zakończ", "Dalej >")
+        _ImageLocation = IIf(Intro, New Point(26, 30), New Point(ClientWidth - 50, 10))
+        If Not Intro Then
+            lblStep.Text = "Krok " & CurrentStep & " z " & MaxStep
+            Try
+                ShowHeader(_FormName, CurrentStep)
+                ShowDescription(_FormName, CurrentStep)
+            Catch
+                ' A wizard without texts in the description file shows its controls alone.
+            End Try
+        End If
+        Me.Invalidate()
     End Sub
 
     Protected Sub PominKrok()
@@ -411,7 +437,7 @@ Public Class BaseKreator
         If cmdNext.Text = "Zakończ" Then
             If Not OperationAllowed(_FormName, False) Then Exit Sub
         End If
-        LogWrite(Log.enOperationID.UtworzenieNowegoObiektu, Me.Name)
+        LogWrite(Log.enOperationID.Kreator, Me.Name)
         UpdateStep(1)
     End Sub
 

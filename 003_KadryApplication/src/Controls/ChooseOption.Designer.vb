@@ -35,7 +35,7 @@ Partial Class ChooseOption
         Me.ucChoose.CaptionHeight = 0
         Me.ucChoose.CaptionLeftColor = System.Drawing.Color.White
         Me.ucChoose.CaptionRightColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(210, Byte), Integer), CType(CType(248, Byte), Integer))
-        Me.ucChoose.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Simple
+        Me.ucChoose.CaptionStyle = Lanlerix.Controls.XPanel.CaptionStyleEnum.Flat
         Me.ucChoose.CaptionText = "Xpanel"
         Me.ucChoose.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ucChoose.DockPadding.Top = 25

@@ -46,7 +46,7 @@ Public Class DsTextBoxDictionary
 
     Public Sub New()
         MyBase.New()
-        Me.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.OnClick
+        Me.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.Point
     End Sub
 
     'Ceci provient du donwClick d'un cmdClick

@@ -1,0 +1,2 @@
+INSERT INTO settings (systemgodzinowy,notatnikautomat) VALUES (0,0)
+GO

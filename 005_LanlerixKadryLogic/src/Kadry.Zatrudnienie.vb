@@ -1,0 +1,208 @@
+Imports Lanlerix.Common
+
+''' <summary>
+''' Employment counts for GUS, PFRON and SODiR. The day tables (Decimal(5,1)) hold in column 0
+''' persons and in column 1 full-time equivalents (etat / etat1); row 0 everybody counted, row 1
+''' women, row 2 the disabled, rows 3-5 the disabled by degree (last digit of
+''' kod_ubezpieczenia: 3 severe, 2 moderate, 1 light).
+''' </summary>
+Partial Public Class Kadry
+
+    ''' <summary>etat / etat1 of a pracownicy row; full time when not set.</summary>
+    Public Function GetEtat(ByVal Pracownik As DataRow, ByVal Data As Date) As Decimal
+        Return EtatZWiersza(Pracownik)
+    End Function
+
+    Public Shared Function EtatZWiersza(ByVal Pracownik As DataRow) As Decimal
+        Dim Licznik As Decimal = CDec(Val(ADONET.CorrectNull(Pracownik("etat"), 1)))
+        Dim Mianownik As Decimal = CDec(Val(ADONET.CorrectNull(Pracownik("etat1"), 1)))
+        If Licznik <= 0 OrElse Mianownik <= 0 Then Return 1
+        Return Licznik / Mianownik
+    End Function
+
+    ''' <summary>The degree of disability: the last digit of kod_ubezpieczenia (0 none).</summary>
+    Public Shared Function StopienNiepelnosprawnosci(ByVal KodUbezpieczenia As String) As Integer
+        KodUbezpieczenia = KodUbezpieczenia.Trim
+        If KodUbezpieczenia = "" Then Return 0
+        Dim c As Char = KodUbezpieczenia(KodUbezpieczenia.Length - 1)
+        If Char.IsDigit(c) Then Return AscW(c) - AscW("0"c)
+        Return 0
+    End Function
+
+    ''' <summary>Counts the persons of an IN list ("(1,2)") into a day table.</summary>
+    Private Function TabelaZatrudnienia(ByVal ListaID As String) As Decimal(,)
+        Dim TB(5, 1) As Decimal
+        Dim DT As DataTable = ADONET.GetQuery(ConnectionString, "SELECT id,plec,etat,etat1,kod_ubezpieczenia FROM pracownicy WHERE id IN " & ListaID, False, "ADO.NET")
+        For Each R As DataRow In DT.Rows
+            Dim Etat As Decimal = EtatZWiersza(R)
+            Dim Wiersze As New List(Of Integer)
+            Wiersze.Add(0)
+            If CInt(Val(ADONET.CorrectNull(R("plec"), 0))) = 1 Then Wiersze.Add(1)
+            Select Case StopienNiepelnosprawnosci(ADONET.CorrectNull(R("kod_ubezpieczenia"), ""))
+                Case 3 : Wiersze.Add(2) : Wiersze.Add(3)
+                Case 2 : Wiersze.Add(2) : Wiersze.Add(4)
+                Case 1 : Wiersze.Add(2) : Wiersze.Add(5)
+            End Select
+            For Each W As Integer In Wiersze
+                TB(W, 0) += 1
+                TB(W, 1) += Etat
+            Next
+        Next
+        Return TB
+    End Function
+
+    ''' <summary>
+    ''' Those employed on the day, apprentices and persons on child-care leave left out; with
+    ''' UsunBezplatne also those on unpaid leave.
+    ''' </summary>
+    Public Function SrednieZatrudnienieNaDzien(ByVal Data As Date, ByVal UsunBezplatne As Boolean) As Decimal(,)
+        Return TabelaZatrudnienia(ZatrudnieniNaDzienListID(Data, True, True, False, False, UsunBezplatne))
+    End Function
+
+    ''' <summary>PFRON: Typ 1 the state of employment (all employed), 2 the current state (without child-care and unpaid leave).</summary>
+    Public Function PFRONSrednieZatrudnienieNaDzien(ByVal Data As Date, ByVal Typ As Integer) As Decimal(,)
+        If Typ = 1 Then Return TabelaZatrudnienia(ZatrudnieniNaDzienListID(Data, False, True))
+        Return TabelaZatrudnienia(ZatrudnieniNaDzienListID(Data, True, True, False, False, True))
+    End Function
+
+    ''' <summary>The month's average: the sum of the day tables divided by the days of the month.</summary>
+    Public Function SrednieZatrudnienieNaMiesiac(ByVal Mies As Integer, ByVal Rok As Integer, ByVal UsunBezplatne As Boolean) As Decimal(,)
+        Dim Wynik(5, 1) As Decimal
+        Dim N As Integer = Date.DaysInMonth(Rok, Mies)
+        For D As Integer = 1 To N
+            Dim TB(,) As Decimal = SrednieZatrudnienieNaDzien(DateSerial(Rok, Mies, D), UsunBezplatne)
+            For W As Integer = 0 To 5
+                For K As Integer = 0 To 1
+                    Wynik(W, K) += TB(W, K)
+                Next
+            Next
+        Next
+        For W As Integer = 0 To 5
+            For K As Integer = 0 To 1
+                Wynik(W, K) = Wynik(W, K) / N
+            Next
+        Next
+        Return Wynik
+    End Function
+
+    ''' <summary>The persons of an IN list on a day, counted into the employment structure.</summary>
+    Private Function ZatrudnienieZListy(ByVal ListaID As String) As structZatrudnienie
+        Dim S As New structZatrudnienie
+        Dim DT As DataTable = ADONET.GetQuery(ConnectionString, "SELECT * FROM pracownicy WHERE id IN " & ListaID, False, "ADO.NET")
+        For Each R As DataRow In DT.Rows
+            Dim Kobieta As Boolean = CInt(Val(ADONET.CorrectNull(R("plec"), 0))) = 1
+            Dim Etat As Decimal = EtatZWiersza(R)
+            Dim PracodawcaTyp As Integer = CInt(Val(ADONET.CorrectNull(R("pracodawca_typ"), 0)))
+            S.Osoby += 1 : S.Etaty += Etat
+            If Kobieta Then S.OsobyKobiety += 1 Else S.OsobyMezczyzni += 1
+            If CBool(ADONET.CorrectNull(R("glownemiejscepracy"), True)) Then
+                S.OsobyGlowneMiejscePracy += 1
+                If Kobieta Then S.OsobyKobietyGlowneMiejscePracy += 1 Else S.OsobyMezczyzniGlowneMiejscePracy += 1
+            End If
+            If PracodawcaTyp = enPracodawcaTyp.Uczen Then
+                S.Uczniowie += 1
+                If Kobieta Then S.UczniowieKobiety += 1 Else S.UczniowieMezczyzni += 1
+            ElseIf PracodawcaTyp = enPracodawcaTyp.Właściciel OrElse PracodawcaTyp = enPracodawcaTyp.Wspolnik OrElse PracodawcaTyp = enPracodawcaTyp.OsobaWspolpracujaca Then
+                S.Wlasciciele += 1
+                If Kobieta Then S.WlascicieleKobiety += 1 Else S.WlascicieleMezczyzni += 1
+            ElseIf Etat >= 1 Then
+                S.Pelnozatrudnieni += 1
+                If Kobieta Then S.PelnozatrudnieniKobiety += 1 Else S.PelnozatrudnieniMezczyzni += 1
+            Else
+                S.NiePelnozatrudnieni += 1
+                If Kobieta Then S.NiePelnozatrudnieniKobiety += 1 Else S.NiePelnozatrudnieniMezczyzni += 1
+            End If
+            If StopienNiepelnosprawnosci(ADONET.CorrectNull(R("kod_ubezpieczenia"), "")) > 0 Then
+                S.Niepelnosprawni += 1 : S.NiepelnosprawniEtaty += Etat
+                If Kobieta Then S.NiepelnosprawniKobiety += 1 Else S.NiepelnosprawniMezczyzni += 1
+            End If
+        Next
+        Return S
+    End Function
+
+    ''' <summary>Those employed on the day (the flags as in ZatrudnieniNaDzienListID).</summary>
+    Public Function GetZatrudnienie(ByVal Data As Date, ByVal UsunWychowawcze As Boolean, Optional ByVal UsunUczniow As Boolean = True) As structZatrudnienie
+        Return ZatrudnienieZListy(ZatrudnieniNaDzienListID(Data, UsunWychowawcze, UsunUczniow))
+    End Function
+
+    ''' <summary>
+    ''' Average employment over the days Od..Do: the etaty are averaged exactly, the persons
+    ''' rounded to whole persons.
+    ''' </summary>
+    Private Function ZatrudnienieSrednie(ByVal Od As Date, ByVal DoDnia As Date, ByVal UsunWychowawcze As Boolean, ByVal UsunUczniow As Boolean, ByVal TylkoUczniowie As Boolean, ByVal TylkoStanowiskaRobotnicze As Boolean, _
+                                         ByVal UsunBezplatne As Boolean, ByVal UsunMacierzynskie As Boolean, ByVal DodajPracodawcow As Boolean, ByVal UsunRodzicielskie As Boolean, ByVal UsunMacierzynskie80 As Boolean, ByVal UsunOjcowski As Boolean) As structZatrudnienie
+        Dim Ret As New structZatrudnienie
+        If DoDnia < Od Then Return Ret
+        Dim Dni As Integer = 0
+        Dim Osoby As Decimal = 0, Niepelnosprawni As Decimal = 0, Kobiety As Decimal = 0
+        Dim Data As Date = Od
+        While Data <= DoDnia
+            Dim S As structZatrudnienie = ZatrudnienieZListy(ZatrudnieniNaDzienListID(Data, UsunWychowawcze, UsunUczniow, TylkoUczniowie, TylkoStanowiskaRobotnicze, UsunBezplatne, UsunMacierzynskie, DodajPracodawcow, UsunRodzicielskie, UsunMacierzynskie80, UsunOjcowski))
+            Ret.Etaty += S.Etaty : Ret.NiepelnosprawniEtaty += S.NiepelnosprawniEtaty
+            Osoby += S.Osoby : Niepelnosprawni += S.Niepelnosprawni : Kobiety += S.OsobyKobiety
+            Dni += 1
+            Data = Data.AddDays(1)
+        End While
+        Ret.Etaty /= Dni : Ret.NiepelnosprawniEtaty /= Dni
+        Ret.Osoby = CInt(Math.Round(Osoby / Dni, MidpointRounding.AwayFromZero))
+        Ret.Niepelnosprawni = CInt(Math.Round(Niepelnosprawni / Dni, MidpointRounding.AwayFromZero))
+        Ret.OsobyKobiety = CInt(Math.Round(Kobiety / Dni, MidpointRounding.AwayFromZero))
+        Ret.OsobyMezczyzni = Ret.Osoby - Ret.OsobyKobiety
+        Return Ret
+    End Function
+
+    Public Function SrednieZatrudnienieNaMiesiacSpec(ByVal Mies As Integer, ByVal Rok As Integer, ByVal UsunWychowawcze As Boolean, ByVal UsunUczniow As Boolean, ByVal TylkoUczniowie As Boolean, ByVal TylkoStanowiskaRobotnicze As Boolean, _
+                                                     ByVal UsunBezplatne As Boolean, ByVal UsunMacierzynskie As Boolean, ByVal DodajPracodawcow As Boolean, ByVal UsunRodzicielskie As Boolean, ByVal UsunMacierzynskie80 As Boolean, ByVal UsunOjcowski As Boolean) As structZatrudnienie
+        Return ZatrudnienieSrednie(DateSerial(Rok, Mies, 1), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)), UsunWychowawcze, UsunUczniow, TylkoUczniowie, TylkoStanowiskaRobotnicze, _
+                                   UsunBezplatne, UsunMacierzynskie, DodajPracodawcow, UsunRodzicielskie, UsunMacierzynskie80, UsunOjcowski)
+    End Function
+
+    ''' <summary>The average from 1 January to the end of month DoMies (nothing for DoMies 0).</summary>
+    Public Function SrednieZatrudnienieNaROkSpec(ByVal Rok As Integer, ByVal UsunWychowawcze As Boolean, ByVal UsunUczniow As Boolean, ByVal TylkoUczniowie As Boolean, ByVal TylkoStanowiskaRobotnicze As Boolean, _
+                                                 ByVal DoMies As Integer, ByVal UsunBezplatne As Boolean) As structZatrudnienie
+        If DoMies < 1 Then Return New structZatrudnienie
+        Return ZatrudnienieSrednie(DateSerial(Rok, 1, 1), DateSerial(Rok, DoMies, Date.DaysInMonth(Rok, DoMies)), UsunWychowawcze, UsunUczniow, TylkoUczniowie, TylkoStanowiskaRobotnicze, _
+                                   UsunBezplatne, False, False, False, False, False)
+    End Function
+
+#Region "Etat i okresy ubezpieczenia (podstawa chorobowa)"
+
+    ''' <summary>
+    ''' Whether the etat changed within the Ile months before NaDzien (by the contracts'
+    ''' wymiaretatu, latest first). When it did, DataZmiany is the start of the contract with the
+    ''' new etat and Ile becomes the number of whole months from then to the month before NaDzien.
+    ''' </summary>
+    Public Function JestZmianaEtatu(ByVal PracID As Long, ByVal NaDzien As Date, ByRef Ile As Integer, ByRef DataZmiany As Date) As Boolean
+        Dim Poczatek As Date = DateSerial(NaDzien.Year, NaDzien.Month, 1).AddMonths(-Ile)
+        Dim DT As DataTable = LogicSql.Query(ConnectionString, "SELECT okres_od,wymiaretatu FROM pracownicyumowy WHERE prac_id=@id and okres_od IS NOT NULL and okres_od<@dzien ORDER BY okres_od DESC", _
+                                             LogicSql.P("@id", PracID), LogicSql.P("@dzien", NaDzien.Date))
+        If DT.Rows.Count < 2 Then Return False
+        Dim Ostatni As String = ADONET.CorrectNull(DT.Rows(0)("wymiaretatu"), "").ToString.Trim
+        For I As Integer = 1 To DT.Rows.Count - 1
+            Dim Od As Date = DT.Rows(I - 1)("okres_od")
+            If Od <= Poczatek Then Return False
+            If ADONET.CorrectNull(DT.Rows(I)("wymiaretatu"), "").ToString.Trim <> Ostatni Then
+                DataZmiany = Od
+                Dim Pierwszy As Date = IIf(Od.Day = 1, Od, DateSerial(Od.Year, Od.Month, 1).AddMonths(1))
+                Ile = CInt(DateDiff(DateInterval.Month, Pierwszy, DateSerial(NaDzien.Year, NaDzien.Month, 1)))
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Whether the first of the Ile months before NaDzien is a whole calendar month of insurance:
+    ''' the employee was taken on (dataprzyjecia) not later than its first day.
+    ''' </summary>
+    Public Function JestPierwszyMiesiacPelnymOkresemUbezp(ByVal PracID As Long, ByVal NaDzien As Date, ByVal Ile As Integer) As Boolean
+        If Ile < 1 Then Return True
+        Dim Pierwszy As Date = DateSerial(NaDzien.Year, NaDzien.Month, 1).AddMonths(-Ile)
+        Dim Przyjety As Date = New cPracownik(PracID).DataZatrudnienia
+        If Przyjety = Nothing Then Return True
+        Return Przyjety <= Pierwszy
+    End Function
+
+#End Region
+
+End Class

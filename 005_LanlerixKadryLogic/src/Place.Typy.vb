@@ -1,0 +1,67 @@
+Imports Lanlerix.Common
+
+''' <summary>
+''' Names of the treat-as kinds (traktuj_jako) under which parts of the pay code look them up,
+''' the ZUS rounding and the making of a standard component.
+''' </summary>
+Partial Public Class Place
+
+    ''' <summary>The standard components, by the traktuj_jako of their group.</summary>
+    Public Enum enSkladnikTraktujJako
+        SkladnikStandardowy = enSkladnikiTraktujJako.WynagrodzenieZasadnicze
+        Dodatek = enSkladnikiTraktujJako.GrDodatek
+        Premia = enSkladnikiTraktujJako.GrPremia
+        PremiaStala = enSkladnikiTraktujJako.GrPremia
+        PremiaRegulaminowa = enSkladnikiTraktujJako.GrPremiaRegulaminowa
+        Potracenie = enSkladnikiTraktujJako.GrPotraceniaInne
+        Ubezpieczenie = enSkladnikiTraktujJako.GrUbezpieczenia
+        Nadgodziny = enSkladnikiTraktujJako.GrNadgodziny
+    End Enum
+
+    ''' <summary>Kinds used from 2008 on.</summary>
+    Public Enum enSkladnikWedlugR2008
+        SkladnikBHChorobowy = enSkladnikiTraktujJako.PodstSredniaChoroba
+        SkladnikZaokraglenieUPodatek = 252
+    End Enum
+
+    ''' <summary>Kinds used from 2013 on for the lowering of the sickness base.</summary>
+    Public Enum enSkladnikWedlugR2013
+        Skl_PoDod_FP7 = 248
+        RyczaltHospVeh = 249
+        RyczałtDiety = 250
+        ZUSFirmowaSIWAProc = 251
+    End Enum
+
+    ''' <summary>ZUS amounts are rounded to the grosz, half up.</summary>
+    Public Shared Function ZusZaokrSpec(ByVal Kwota As Decimal) As Decimal
+        Return Formating.Zaokr(Kwota, 0.01D)
+    End Function
+
+    ''' <summary>
+    ''' Makes a standard component of the kind (its group, treat-as kind and the name of
+    ''' SkladnikStandardGetNazwa) with the amount, and returns its id. UzyjIstniejacego takes an
+    ''' existing one of that kind and amount instead, when there is one.
+    ''' </summary>
+    Public Function SkladnikStandardAdd(ByVal Typ As enSkladnikiStandardowe, ByVal Nazwa As String, ByVal Kwota As Double, ByVal UzyjIstniejacego As Boolean) As Long
+        If UzyjIstniejacego Then
+            Dim Jest As DataTable = SkladnikiStandardoweGet(Typ, CDec(Kwota))
+            If Jest.Rows.Count > 0 Then Return CLng(Jest.Rows(0)("id"))
+        End If
+        Dim Grupa As Integer, TraktujJako As Integer, Potracenie As Boolean = False
+        Select Case Typ
+            Case enSkladnikiStandardowe.Dodatek, enSkladnikiStandardowe.DodatekPytanie : Grupa = 13 : TraktujJako = enSkladnikTraktujJako.Dodatek
+            Case enSkladnikiStandardowe.Premia, enSkladnikiStandardowe.PremiaStala : Grupa = 15 : TraktujJako = enSkladnikTraktujJako.Premia
+            Case enSkladnikiStandardowe.Potracenie, enSkladnikiStandardowe.PotracenieKomornik : Grupa = 14 : TraktujJako = enSkladnikTraktujJako.Potracenie : Potracenie = True
+            Case enSkladnikiStandardowe.Ubezpieczenie : Grupa = 14 : TraktujJako = enSkladnikTraktujJako.Ubezpieczenie : Potracenie = True
+            Case enSkladnikiStandardowe.Nadgodziny, enSkladnikiStandardowe.NadgodzinyMiesieczne : Grupa = 16 : TraktujJako = enSkladnikTraktujJako.Nadgodziny
+            Case Else : Grupa = 12 : TraktujJako = enSkladnikTraktujJako.SkladnikStandardowy
+        End Select
+        If Nazwa = "" Then Nazwa = SkladnikStandardGetNazwa(Typ, CStr(Kwota))
+        Dim DT As DataTable = LogicSql.Query(ConnectionString, _
+            "INSERT INTO placeskladniki (nazwa,wartosc,grupa_id,traktuj_jako,potracenie,visible,visiblelistaskladnikow,staly,systemowy,def_for_prac) VALUES (@nazwa,@wartosc,@grupa,@tj,@potr,1,1,1,0,1); SELECT SCOPE_IDENTITY() AS ID", _
+            LogicSql.P("@nazwa", Nazwa), LogicSql.P("@wartosc", Formating.ToDBNumeric(CDec(Kwota))), LogicSql.P("@grupa", Grupa), LogicSql.P("@tj", TraktujJako), LogicSql.P("@potr", Potracenie))
+        If DT.Rows.Count = 0 Then Return 0
+        Return CLng(ADONET.CorrectNull(DT.Rows(0)(0), 0))
+    End Function
+
+End Class

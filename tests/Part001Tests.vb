@@ -1,0 +1,164 @@
+Imports System.Drawing.Printing
+Imports Lanlerix.Kadry.Wydruki
+Imports Xunit
+
+Public Class Part001Tests
+
+    ''' <summary>
+    ''' Draws a printout's document page by page without a window and returns the page count:
+    ''' through a PreviewPrintController where a printer is installed; else (Mono refuses to
+    ''' print without one) by raising the document's print events over page bitmaps, as that
+    ''' controller does.
+    ''' </summary>
+    Private Shared Function Pages(ByVal Doc As PrintDocument) As Integer
+        If New PrinterSettings().IsValid Then
+            Dim c As New PreviewPrintController
+            Doc.PrintController = c
+            Doc.Print()
+            Return c.GetPreviewPageInfo().Length
+        End If
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim t As Type = GetType(PrintDocument)
+        t.GetMethod("OnBeginPrint", flags).Invoke(Doc, {New PrintEventArgs})
+        Dim n As Integer = 0
+        Dim more As Boolean = True
+        While more AndAlso n < 500
+            Using bmp As New Bitmap(827, 1169), g As Graphics = Graphics.FromImage(bmp)
+                Dim e As New PrintPageEventArgs(g, New Rectangle(40, 40, 747, 1089), New Rectangle(0, 0, 827, 1169), Nothing)
+                t.GetMethod("OnPrintPage", flags).Invoke(Doc, {e})
+                more = e.HasMorePages
+                n += 1
+            End Using
+        End While
+        t.GetMethod("OnEndPrint", flags).Invoke(Doc, {New PrintEventArgs})
+        Return n
+    End Function
+
+    ' The "test" printout, run the way Base.CallPrint runs a print (parameters, Init), drawn into preview pages.
+    Private Class TestPrintDoc
+        Inherits testprint
+        Public ReadOnly Property Doc As PrintDocument
+            Get
+                Return priv_Print
+            End Get
+        End Property
+        Public ReadOnly Property Pages As Integer
+            Get
+                Return MaxPage
+            End Get
+        End Property
+    End Class
+
+    <Fact>
+    Public Sub TestPrintoutDrawsItsPages()
+        Dim p As New TestPrintDoc
+        p.ParametersSet(New Hashtable From {{"pracownicy.criteria", 0}})
+        p.Init()
+        Dim n As Integer = Pages(p.Doc)
+        ' 101 rows of 42 in 16 groups do not fit on one A4 page; every page counted is drawn.
+        Assert.True(n > 1)
+        Assert.Equal(p.Pages, n)
+    End Sub
+
+    ' A printout of fixed-height details that records where each one was drawn.
+    Private Class Rows
+        Inherits Print
+        Public Placed As New List(Of Tuple(Of Integer, Single))
+        Private _Count As Integer
+        Public Sub New(ByVal Count As Integer, ByVal Height As Integer)
+            _Count = Count
+            CalculatePagesMode = enCalculatePagesMode.Calculate
+            Margins = New Margins(50, 50, 50, 50)
+            Me(enSections.Header) = 20
+            Me(enSections.Detail) = Height
+            Me(enSections.Footer) = 20
+        End Sub
+        Public ReadOnly Property Doc As PrintDocument
+            Get
+                Return priv_Print
+            End Get
+        End Property
+        Public ReadOnly Property Bottom As Integer
+            Get
+                Return Margins.Top + PageHeight - Me(enSections.Footer)
+            End Get
+        End Property
+        Protected Overrides Sub CalculatePages(ByVal DetailsCount As Integer)
+            MyBase.CalculatePages(_Count)
+        End Sub
+        Protected Overrides Sub PrintDetail(ByVal g As Graphics)
+            Placed.Add(Tuple.Create(CurrentPage, g.Transform.OffsetY))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub DetailThatDoesNotFitGoesToTheNextPage()
+        Dim r As New Rows(3, 400)
+        Assert.Equal(2, Pages(r.Doc))
+        ' Two details of 400 fit under the header; the third would cross the footer.
+        Assert.Equal(New Integer() {1, 1, 2}, r.Placed.Select(Function(t) t.Item1).ToArray())
+        For Each t In r.Placed
+            Assert.True(t.Item2 + 400 <= r.Bottom)
+        Next
+        ' On the next page it starts right under the header again.
+        Assert.Equal(r.Placed(0).Item2, r.Placed(2).Item2)
+    End Sub
+
+    <Fact>
+    Public Sub DetailTallerThanAPageTakesAPageOfItsOwn()
+        Dim r As New Rows(3, 5000)
+        Assert.Equal(3, Pages(r.Doc))
+        Assert.Equal(New Integer() {1, 2, 3}, r.Placed.Select(Function(t) t.Item1).ToArray())
+    End Sub
+
+    ' Column formats as the reports apply them to the text of a value.
+    Private Class Fmt
+        Inherits Print
+        Public Function F(ByVal v As Object, ByVal how As enFmt) As String
+            Return fmtString(v, how)
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub ColumnFormats()
+        Dim old As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Try
+            Dim f As New Fmt
+            Assert.Equal("1,234.50", f.F("1234.5", Print.enFmt.enDecimal))
+            Assert.Equal("1234.50", f.F("1234.5", Print.enFmt.enDecimalNoSpaces))
+            Assert.Equal("1,234.568", f.F("1234.5678", Print.enFmt.enDecimal3))
+            Assert.Equal("1235", f.F("1234.5", Print.enFmt.enNumber))
+            Assert.Equal("2024-03-05", f.F(New Date(2024, 3, 5), Print.enFmt.enDate))
+            ' Text that is no number (and a database NULL) is printed as it is.
+            Assert.Equal("brak", f.F("brak", Print.enFmt.enDecimal))
+            Assert.Equal("", f.F(DBNull.Value, Print.enFmt.enDecimal))
+            Assert.Equal("0012", f.F("0012", Print.enFmt.enString))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = old
+        End Try
+    End Sub
+
+    ' A user-defined report file: which databases it is listed for, and its columns.
+    <Fact>
+    Public Sub DefinedReportReadsItsFile()
+        Dim f As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(f, "<report program='Kadry' name='Lista' description='Opis' orientation='landscape'>" &
+            "<database>Firma1</database><title>Tytuł</title><sql>SELECT 1</sql>" &
+            "<column title='Nazwisko' width='120'/><column title='Kwota' fmt='kwota' width='80' sum='true'/></report>")
+        Try
+            Dim d As New Lanlerix.Kadry.Logic.DefReportsKadry(f)
+            Assert.True(d.DatabaseAllowed("FIRMA1"))
+            Assert.False(d.DatabaseAllowed("Firma2"))
+            Assert.False(d.OrientationPortrait)
+            Assert.Equal(New String() {"Tytuł"}, d.Titles)
+            Dim c As Lanlerix.Defreports.defrepColumnFormat = d.ColsFormat(2)
+            Assert.Equal("kwota", c.fmt)
+            Assert.True(c.sum)
+            Assert.Equal("string", CType(d.ColsFormat(1), Lanlerix.Defreports.defrepColumnFormat).fmt)
+        Finally
+            IO.File.Delete(f)
+        End Try
+    End Sub
+
+End Class

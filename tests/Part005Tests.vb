@@ -1,0 +1,252 @@
+Imports Xunit
+Imports Lanlerix.Common
+Imports Lanlerix.Kadry.Logic
+
+' Part 005 (business logic): the rules of working time, absences, leave, service and ZUS through
+' the program's own classes. The program runs in the pl-PL culture (hour.minute values are read at
+' the comma), so the tests do too.
+Public Class Part005Tests
+    Implements IDisposable
+
+    Private ReadOnly Kultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    Public Sub New()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Kultura
+    End Sub
+
+    ' Working time kept as hour.minute: minutes carry into hours and borrow from them.
+    <Fact>
+    Public Sub HoursAndMinutesAddSubtractAndConvert()
+        Dim cp As New CzasPracy("Data Source=localhost")
+        Assert.Equal(9.15D, cp.DodajGodziny(7.45D, 1.3D))
+        Assert.Equal(6.45D, cp.OdejmijGodziny(8.15D, 1.3D))
+        Assert.Equal(16D, cp.DodajGodziny(7.3D, 8.3D))
+        Assert.Equal(7.5D, CzasPracy.NaDziesietne(7.3D))
+        Dim k As New CzasPracy.structKalendarz With {.GodzinyRobocze = 160.3D}
+        Assert.Equal(160.5D, k.ConvertFromSystemGodzinowy().GodzinyRobocze)
+    End Sub
+
+    ' Public holidays: Easter by the computus, the movable feasts after it, Epiphany from 2011 and
+    ' Christmas Eve from 2025.
+    <Fact>
+    Public Sub PublicHolidaysFollowEasterAndTheAct()
+        Assert.Equal(New Date(2024, 3, 31), CzasPracy.Wielkanoc(2024))
+        Assert.Equal(New Date(2025, 4, 20), CzasPracy.Wielkanoc(2025))
+        Dim s2024 = CzasPracy.SwietaUstawowe(2024)
+        Assert.True(s2024.ContainsKey(New Date(2024, 4, 1)))   ' Easter Monday
+        Assert.True(s2024.ContainsKey(New Date(2024, 5, 30)))  ' Corpus Christi
+        Assert.False(s2024.ContainsKey(New Date(2024, 12, 24)))
+        Assert.True(CzasPracy.SwietaUstawowe(2025).ContainsKey(New Date(2025, 12, 24)))
+        Assert.False(CzasPracy.SwietaUstawowe(2010).ContainsKey(New Date(2010, 1, 6)))
+        Assert.Equal(13, s2024.Count)
+    End Sub
+
+    ' Annual leave: 20 days below 10 years of service, 26 from 10; part time in proportion with a
+    ' started day counted whole; 1/12 for each month of a partial year.
+    <Fact>
+    Public Sub AnnualLeaveEntitlement()
+        Assert.Equal(20D, CzasPracy.UrlopWymiar(9.99D, 1D))
+        Assert.Equal(26D, CzasPracy.UrlopWymiar(10D, 1D))
+        Assert.Equal(10D, CzasPracy.UrlopWymiar(3D, 0.5D))
+        Assert.Equal(20D, CzasPracy.UrlopWymiar(12D, 0.75D))   ' 19.5 -> 20
+        Assert.Equal(10D, CzasPracy.UrlopProporcjonalny(20D, 6))
+        Assert.Equal(11D, CzasPracy.UrlopProporcjonalny(26D, 5))  ' 10.83 -> 11
+        Assert.Equal(26D, CzasPracy.UrlopProporcjonalny(26D, 12))
+    End Sub
+
+    ' Absence types: which ones take attendance away, which are sickness, how groups are filtered,
+    ' and the calendar days of a period inside a month.
+    <Fact>
+    Public Sub AbsenceTypesGroupsAndDays()
+        Assert.True(CzasPracy.NieZmniejszaObecnosci(CzasPracy.enNieobecnosciTypy.Delegacja, False))
+        Assert.True(CzasPracy.NieZmniejszaObecnosci(CzasPracy.enNieobecnosciTypy.WyrownanieWynChorSrPrac, False))
+        Assert.False(CzasPracy.NieZmniejszaObecnosci(CzasPracy.enNieobecnosciTypy.UrlopRodzicielski80, False))
+        Assert.True(CzasPracy.NieZmniejszaObecnosci(CzasPracy.enNieobecnosciTypy.UrlopRodzicielski80, True))
+        Assert.False(CzasPracy.NieZmniejszaObecnosci(CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy, True))
+        Assert.True(CzasPracy.JestChorobowa(CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby70Zas))
+        Assert.False(CzasPracy.JestChorobowa(CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny))
+        Assert.Contains(CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny90, CzasPracy.GrupaTypy(CzasPracy.enGrupyNieobecnosci.ZasilkiChorobowe))
+        Assert.Null(CzasPracy.GrupaTypy(CzasPracy.enGrupyNieobecnosci.NieUwzgledniaj))
+        Assert.Equal(10, CzasPracy.DniWspolne(#3/1/2024#, #3/10/2024#, #3/1/2024#, #3/31/2024#))
+        Assert.Equal(3, CzasPracy.DniWspolne(#2/20/2024#, #3/3/2024#, #3/1/2024#, #3/31/2024#))
+        Assert.Equal(0, CzasPracy.DniWspolne(#4/1/2024#, #4/3/2024#, #3/1/2024#, #3/31/2024#))
+    End Sub
+
+    ' Service periods: both days count, 30 days carry to a month and 12 months to a year.
+    <Fact>
+    Public Sub ServicePeriodsCarryDaysAndMonths()
+        Dim l, m, d As Integer
+        Kadry.OkresLatMiesDni(#1/1/2020#, #12/31/2020#, l, m, d)
+        Assert.Equal({1, 0, 0}, {l, m, d})
+        Kadry.OkresLatMiesDni(#3/15/2021#, #4/14/2021#, l, m, d)
+        Assert.Equal({0, 1, 0}, {l, m, d})
+        Kadry.OkresLatMiesDni(#3/15/2021#, #3/14/2021#, l, m, d)
+        Assert.Equal({0, 0, 0}, {l, m, d})
+        l = 1 : m = 13 : d = 35
+        Call New Kadry("Data Source=localhost").KorektaSumLatMiesDni(l, m, d)
+        Assert.Equal({2, 2, 5}, {l, m, d})
+    End Sub
+
+    ' Personal data: the birth date held in a PESEL (century in the month), the degree of
+    ' disability in the insurance code, an etat written as a fraction.
+    <Fact>
+    Public Sub PeselDisabilityAndEtat()
+        Dim k As New Kadry("Data Source=localhost")
+        Assert.Equal(New Date(1985, 1, 1), k.DataZPesel("85010112345"))
+        Assert.Equal(New Date(2002, 7, 8), k.DataZPesel("02270803628"))
+        Assert.Null(k.DataZPesel("85130112345"))
+        Assert.Null(k.DataZPesel("850230"))
+        Assert.Equal(2, Kadry.StopienNiepelnosprawnosci("011012"))
+        Assert.Equal(0, Kadry.StopienNiepelnosprawnosci(""))
+        Dim a, b As Integer
+        Assert.True(Kadry.RozbierzEtat("3/4", a, b))
+        Assert.Equal({3, 4}, {a, b})
+        Assert.False(Kadry.RozbierzEtat("pół", a, b))
+    End Sub
+
+    ' The screens' record managers: dsTextBoxManager puts a value in place of each "@NAME " (the
+    ' mark and one space), so a mark followed by anything else would reach the server unfilled.
+    <Fact>
+    Public Sub RecordManagersMarkEveryFieldForFilling()
+        Dim Zle As New List(Of String)
+        For Each Typ As Type In New Type() {GetType(Kadry), GetType(CzasPracy), GetType(Place), GetType(Firma), GetType(CalritixCommon)}
+            Dim Obiekt As Object = Activator.CreateInstance(Typ, If(Typ Is GetType(Firma), New Object() {False}, Nothing))
+            For Each M As Reflection.MethodInfo In Typ.GetMethods()
+                If Not M.Name.EndsWith("FillManager") OrElse M.GetParameters().Length <> 1 Then Continue For
+                If M.Name = "SettingsFillManager" Then Continue For
+                Dim Mgr As New Lanlerix.Controls.dsTextBoxManager
+                M.Invoke(Obiekt, New Object() {Mgr})
+                For Each Sql As String In New String() {Mgr.SqlSelect, Mgr.SqlUpdate, Mgr.SqlInsert, Mgr.SqlDelete}
+                    If Sql Is Nothing Then Continue For
+                    For Each Znak As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(Sql & " ", "@\w+(?! )")
+                        Zle.Add(Typ.Name & "." & M.Name & ": " & Znak.Value)
+                    Next
+                Next
+            Next
+        Next
+        Assert.Empty(Zle)
+    End Sub
+
+    ' ZUS contributions are rounded to the grosz, half up.
+    <Fact>
+    Public Sub ZusContributionsRoundToTheGrosz()
+        Assert.Equal(12.35D, Place.ZusZaokrSpec(12.345D))
+        Assert.Equal(12.34D, Place.ZusZaokrSpec(12.3449D))
+        Assert.Equal(195.25D, Place.ZusZaokrSpec(2169.45D * 0.09D))
+    End Sub
+End Class
+
+' The same rules on a firm's Kadry database made by the program's script (kadry.sql), through the
+' SQL Server stand-in.
+<Collection("SqlServer")>
+Public Class Part005DbTests
+    Implements IDisposable
+
+    Private ReadOnly F As SqlServerFixture
+    Private ReadOnly Cs As String
+    Private Shared Licznik As Integer
+    Private ReadOnly Kultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    Public Sub New(ByVal Fixture As SqlServerFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+        F = Fixture
+        Licznik += 1
+        Dim Db As String = "Test" & Licznik & "_Kadry"
+        Assert.Equal(-1, ADONET.ExecuteQuery(F.ConnectionString(""), "CREATE DATABASE [" & Db & "]", True))
+        Dim Script As String = System.IO.File.ReadAllText(Skrypt())
+        For Each batch As String In Script.Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(F.ConnectionString(Db), batch.Trim(), True)
+        Next
+        Cs = F.ConnectionString(Db)
+        Zmienne.DBServerName = F.ServerName : Zmienne.DatabaseName = Db
+        Zmienne.Authorization = 1 : Zmienne.Login = SqlServerFixture.Login : Zmienne.Password = SqlServerFixture.Password
+        ' A five-day week of 8 hours, one employee with 12 years of service hired in 2015.
+        ADONET.ExecuteQuery(Cs, "INSERT INTO kalendarz (nazwa,g1,g2,g3,g4,g5,g6,g7) VALUES ('Standard',8,8,8,8,8,0,0)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,kal_id,etat,etat1,dataprzyjecia,staz_l,staz_m,pracodawca_typ,prac_typ) VALUES ('Nowak','Anna',1,1,1,1,'1/5/2015',12,0,0,1)")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Kultura
+    End Sub
+
+    Private Shared Function Skrypt() As String
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        While d IsNot Nothing
+            Dim f As String = System.IO.Path.Combine(d, "003_KadryApplication", "src", "Data", "kadry.sql")
+            If System.IO.File.Exists(f) Then Return f
+            d = System.IO.Path.GetDirectoryName(d.TrimEnd(System.IO.Path.DirectorySeparatorChar))
+        End While
+        Throw New System.IO.FileNotFoundException("003_KadryApplication/src/Data/kadry.sql")
+    End Function
+
+    Private Sub Nieobecnosc(ByVal Typ As CzasPracy.enNieobecnosciTypy, ByVal Od As String, ByVal DoDnia As String)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do) VALUES (1," & CInt(Typ) & ",'" & Od & "','" & DoDnia & "')")
+    End Sub
+
+    ' Attendance job: a month's calendar and the absences that take working time away (sickness
+    ' Mon-Fri of one week, a holiday of the calendar inside it), while a delegation keeps it.
+    <Fact>
+    Public Sub MonthCalendarAndAbsencesReducingAttendance()
+        Dim cp As New CzasPracy(Cs)
+        cp.WolneWKalendarzuSet(0, 2024)
+        Dim kal As CzasPracy.structKalendarz = cp.KalendarzGet(1, 5, 2024, False)
+        Assert.Equal(31, kal.DniKalendarzowe)
+        Assert.Equal(20, kal.DniRobocze)       ' 23 weekdays less 1, 3 and 30 May
+        Assert.Equal(160D, kal.GodzinyRobocze)
+        Nieobecnosc(CzasPracy.enNieobecnosciTypy.NieobzpowoduchorobyWyn, "5/27/2024", "6/2/2024")
+        Nieobecnosc(CzasPracy.enNieobecnosciTypy.Delegacja, "5/6/2024", "5/7/2024")
+        Dim nb As CzasPracy.structNieobecnosciObliczeniowe = cp.NieobecnosciZMniejszajaceObecnoscGet(1, 5, 2024, False, CzasPracy.enNieobecnosciTypy.NieWybrana, False)
+        Assert.Equal(4D, nb.DniNieobecnosciRobocze)   ' 27-31 May without Corpus Christi
+        Assert.Equal(32D, nb.GodzinyNieobecnosciRobocze)
+        Assert.Equal(5D, nb.DniChoroby)                ' calendar days within May
+        Assert.Equal(2D, nb.DniDelegacji)
+        Assert.True(cp.IsSwieto(1, #5/30/2024#))
+        Assert.Equal(5, cp.NieobecnosciwMiesiacuDni(1, 2024, 5, CzasPracy.enNieobecnosciTypy.NieobzpowoduchorobyWyn))
+    End Sub
+
+    ' Leave job: 26 days for 12 years of service, the annual leave taken counted in working days,
+    ' the rest stored in urlopy; a grant is recorded as an absence and taken off what is left.
+    <Fact>
+    Public Sub LeaveCalculatedStoredAndGranted()
+        Dim cp As New CzasPracy(Cs)
+        Nieobecnosc(CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy, "7/1/2024", "7/7/2024")
+        cp.UrlopOblicz(1, #12/31/2024#, False, False, Date.MinValue)
+        Dim u As CzasPracy.structUrlop = LeaveRow(cp)
+        Assert.Equal(26D, u.Nalezny)
+        Assert.Equal(5D, u.Wykorzystane)
+        Assert.Equal(21D, u.Pozostalo)
+        Assert.True(cp.UrlopUdziel(1, 2024, #8/5/2024#, #8/9/2024#, False) > 0)
+        Assert.Equal(16D, LeaveRow(cp).Pozostalo)
+        Assert.Equal(5, cp.NieobecnosciwMiesiacuDni(1, 2024, 8, CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy))
+    End Sub
+
+    Private Function LeaveRow(ByVal cp As CzasPracy) As CzasPracy.structUrlop
+        Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT nalezny,wykorzystane,pozostalo FROM urlopy WHERE prac_id=1 and rok_id=2024")
+        Assert.Equal(1, dt.Rows.Count)
+        Return New CzasPracy.structUrlop With {.Nalezny = dt.Rows(0)(0), .Wykorzystane = dt.Rows(0)(1), .Pozostalo = dt.Rows(0)(2)}
+    End Function
+
+    ' Groups and service: a department, the hand-picked set and the service in this firm stored by StazOblicz.
+    <Fact>
+    Public Sub GroupsAndServiceInTheFirm()
+        Dim k As New Kadry(Cs)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO dzialy (name) VALUES ('Biuro')")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,grupa_id,pracodawca_typ) VALUES ('Kowalski','Jan',1,1)")
+        Assert.Equal(1, k.PracownicyIDFromGroup(1).Rows.Count)
+        Assert.Equal(1, k.PracownicyIDFromGroup(-14).Rows.Count)
+        Assert.Equal(2, k.PracownicyIDFromGroup(-1).Rows.Count)
+        k.PracChoosenIdSave("2")
+        Assert.Equal(2L, CLng(k.PracownicyIDFromGroup(-11).Rows(0)(0)))
+        Assert.True(k.StazOblicz(1, #1/4/2025#, False))
+        Dim p As New Kadry.cPracownik(1)
+        Assert.Equal(10, p.Staz.FirmaLat)
+        Assert.Equal(0, p.Staz.FirmaMiesiecy)
+        Assert.Equal(0, p.Staz.FirmaDni)
+        Assert.Equal("K", p.PlecSymbol)
+        Assert.Equal("Nowak Anna", p.Name)
+    End Sub
+End Class

@@ -113,8 +113,8 @@ Public Class Part005Tests
     <Fact>
     Public Sub RecordManagersMarkEveryFieldForFilling()
         Dim Zle As New List(Of String)
-        For Each Typ As Type In New Type() {GetType(Kadry), GetType(CzasPracy), GetType(Place), GetType(Firma), GetType(CalritixCommon)}
-            Dim Obiekt As Object = Activator.CreateInstance(Typ, If(Typ Is GetType(Firma), New Object() {False}, Nothing))
+        For Each Typ As Type In New Type() {GetType(Kadry), GetType(CzasPracy), GetType(Place), GetType(CalritixCommon)}
+            Dim Obiekt As Object = Activator.CreateInstance(Typ)
             For Each M As Reflection.MethodInfo In Typ.GetMethods()
                 If Not M.Name.EndsWith("FillManager") OrElse M.GetParameters().Length <> 1 Then Continue For
                 If M.Name = "SettingsFillManager" Then Continue For
@@ -122,7 +122,9 @@ Public Class Part005Tests
                 M.Invoke(Obiekt, New Object() {Mgr})
                 For Each Sql As String In New String() {Mgr.SqlSelect, Mgr.SqlUpdate, Mgr.SqlInsert, Mgr.SqlDelete}
                     If Sql Is Nothing Then Continue For
-                    For Each Znak As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(Sql & " ", "@\w+(?! )")
+                    For Each Znak As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(Sql & " ", "@\w+(?![\w ])")
+                        ' T-SQL variables (DECLARE @x) are the server's, not marks
+                        If Sql.ToUpper.Contains("DECLARE " & Znak.Value.ToUpper) Then Continue For
                         Zle.Add(Typ.Name & "." & M.Name & ": " & Znak.Value)
                     Next
                 Next

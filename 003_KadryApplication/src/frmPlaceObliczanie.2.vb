@@ -701,7 +701,7 @@ Partial Public Class frmPlaceObliczanie
                 Dim logikaPodstawyEkwiwW As enSkladnikiWedlugTypu = IIf(StalaGetWartoscEx(enStaleFinansowe.PodstawaEkwiwalentu) = 0, enSkladnikiWedlugTypu.EkwiwW_granatMiesieczne, enSkladnikiWedlugTypu.EkwiwW_ostatnieWyplaty)
                 Dim CzyUwzglednicKalendarzBiezacyPrzyLiczeniuL_dniLiczbaWyplat As Boolean = IIf(StalaGetWartoscEx(enStaleFinansowe.UwzglKalLiczbaMiesiecy) = 1, True, False)
 
-                Wart = Lanlerix.Kadry.Logic.Place.PlaceLogic.GetEkwiwalentZaUrlop(Pracownik.ID,
+                Wart = PlaceLogic.GetEkwiwalentZaUrlop(Pracownik.ID,
                                                                                   _currentOkres,
                                                                                   ekwiwW_godz,
                                                                                   pomniejszPodstawuZUSzaWyplate,

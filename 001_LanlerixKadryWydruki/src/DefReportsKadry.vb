@@ -140,7 +140,7 @@ End Namespace
 
 Namespace Global.Lanlerix.Kadry.Logic
 
-    ''' <summary>A user-defined report run on the current company database.</summary>
+    ''' <summary>A user-defined report run on the current company's Kadry database.</summary>
     Public Class DefReportsKadry
         Inherits Lanlerix.Defreports.DefReports
 
@@ -149,7 +149,7 @@ Namespace Global.Lanlerix.Kadry.Logic
         End Sub
 
         Public Overloads Function GetData(ByVal Parameters As Object) As DataTable
-            Dim b As New BaseLogic(Zmienne.DBServerName, Zmienne.FirmaDatabaseName)
+            Dim b As New BaseLogic(Zmienne.DBServerName, Zmienne.DatabaseName)
             Return GetData(b.ConnectionString, Parameters)
         End Function
     End Class

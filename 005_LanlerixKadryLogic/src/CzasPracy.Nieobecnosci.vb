@@ -300,7 +300,7 @@ Partial Public Class CzasPracy
         Dim Ret As Decimal = 0
         For Each R As DataRow In NieobecnosciWOkresie(PracID, Od, DoDnia, SqlTypy(Typy)).Rows
             If WGodzinach Then
-                Dim Godz As Decimal = PoliczGodzinyRobocze(PracID, IIf(CDate(R("data_od")) < Od, Od, R("data_od")), IIf(CDate(R("data_do")) > DoDnia, DoDnia, R("data_do")), SystemGodzinowy)
+                Dim Godz As Decimal = PoliczGodzinyRoboczeBezPytania(PracID, IIf(CDate(R("data_od")) < Od, Od, R("data_od")), IIf(CDate(R("data_do")) > DoDnia, DoDnia, R("data_do")), SystemGodzinowy)
                 Ret = IIf(SystemGodzinowy, DodajGodziny(Ret, Godz), Ret + Godz)
             Else
                 Ret += DniWspolne(R("data_od"), R("data_do"), Od, DoDnia)

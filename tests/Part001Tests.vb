@@ -10,7 +10,7 @@ Public Class Part001Tests
     ''' print without one) by raising the document's print events over page bitmaps, as that
     ''' controller does.
     ''' </summary>
-    Private Shared Function Pages(ByVal Doc As PrintDocument) As Integer
+    Friend Shared Function Pages(ByVal Doc As PrintDocument) As Integer
         If New PrinterSettings().IsValid Then
             Dim c As New PreviewPrintController
             Doc.PrintController = c
@@ -161,4 +161,79 @@ Public Class Part001Tests
         End Try
     End Sub
 
+End Class
+
+' A printout that reads the database: a user-defined report (prDefReport) on a firm's Kadry
+' database made by the program's script, through the SQL Server stand-in.
+<Collection("SqlServer")>
+Public Class Part001DbTests
+    Private ReadOnly F As SqlServerFixture
+
+    Public Sub New(ByVal Fixture As SqlServerFixture)
+        F = Fixture
+    End Sub
+
+    Private Sub CreateDb(ByVal Db As String, ByVal Script As String)
+        Lanlerix.Common.ADONET.ExecuteQuery(F.ConnectionString(""), "CREATE DATABASE [" & Db & "]", True)
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not IO.File.Exists(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", Script))
+            d = IO.Path.GetDirectoryName(d.TrimEnd(IO.Path.DirectorySeparatorChar))
+        End While
+        Dim text As String = IO.File.ReadAllText(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", Script))
+        For Each batch As String In text.Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then Lanlerix.Common.ADONET.ExecuteQuery(F.ConnectionString(Db), batch.Trim(), True)
+        Next
+    End Sub
+
+    Private Class Report
+        Inherits prDefReport
+        Public ReadOnly Property Doc As PrintDocument
+            Get
+                Return priv_Print
+            End Get
+        End Property
+        Public ReadOnly Property Pages As Integer
+            Get
+                Return MaxPage
+            End Get
+        End Property
+        Public ReadOnly Property Total(ByVal Col As Integer) As Decimal
+            Get
+                Return Sum(Col)
+            End Get
+        End Property
+    End Class
+
+    <Fact>
+    Public Sub DefinedReportReadsTheDatabaseIntoPages()
+        CreateDb("P001_Kadry", "kadry.sql")
+        CreateDb("P001_Firma", "firma.sql")
+        Lanlerix.Kadry.Logic.Zmienne.DBServerName = F.ServerName
+        Lanlerix.Kadry.Logic.Zmienne.DatabaseName = "P001_Kadry"
+        Lanlerix.Kadry.Logic.Zmienne.FirmaDatabaseName = "P001_Firma"
+        Lanlerix.Kadry.Logic.Zmienne.Authorization = 1
+        Lanlerix.Kadry.Logic.Zmienne.Login = SqlServerFixture.Login
+        Lanlerix.Kadry.Logic.Zmienne.Password = SqlServerFixture.Password
+        Dim cs As String = F.ConnectionString("P001_Kadry")
+        For i As Integer = 1 To 65
+            ' 60 full-time persons and 5 half-time ones, which the report's parameter leaves out.
+            Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,etat) VALUES ('Osoba" & i & "','A'," & IIf(i <= 60, "1", "0.5") & ")")
+        Next
+        Dim xml As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(xml, "<report program='Kadry' name='Etaty'><title>Etaty</title>" &
+            "<sql>SELECT nazwisko, etat FROM pracownicy WHERE etat &gt;= @minetat ORDER BY id</sql>" &
+            "<column title='Nazwisko' width='300'/><column title='Etat' fmt='kwota' width='100' sum='true'/></report>")
+        Try
+            Dim r As New Report
+            r.ParametersSet(New Hashtable From {{"xmlfile", xml}, {"minetat", 1}, {"data", "2024-05-31"}})
+            r.Init()
+            Dim n As Integer = Part001Tests.Pages(r.Doc)
+            ' 60 rows of 22 do not fit on one page; the summary adds up the rows printed.
+            Assert.True(n > 1)
+            Assert.Equal(r.Pages, n)
+            Assert.Equal(60D, r.Total(1))
+        Finally
+            IO.File.Delete(xml)
+        End Try
+    End Sub
 End Class

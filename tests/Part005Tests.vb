@@ -251,4 +251,102 @@ Public Class Part005DbTests
         Assert.Equal("K", p.PlecSymbol)
         Assert.Equal("Nowak Anna", p.Name)
     End Sub
+    Private Sub Okres(ByVal Rok As Integer, ByVal Mies As Integer)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeokresy (rok_id,mies_id,rok,miesiac,typ,wyplata_nr,podstawowy,wyp_rok,wyp_miesiac,zus_rok,zus_miesiac,us_rok,us_miesiac) VALUES (" &
+            Rok & "," & Mies & "," & Rok & "," & Mies & ",0,1,1," & Rok & "," & Mies & "," & Rok & "," & Mies & "," & Rok & "," & Mies & ")")
+    End Sub
+
+    ' PIT declarations job: taxpayers counted by the tax month of their advance, and the PIT-8C
+    ' income per component; the pay calculation's names sit on the numbers the seed data uses.
+    <Fact>
+    Public Sub PitTaxpayersAndPit8cIncome()
+        Assert.Equal(51, CInt(Place.enSkladnikiTraktujJako.PotrVyplataPodstawa2))   ' Do wypłaty razem
+        Assert.Equal(39, CInt(Place.enSkladnikiTraktujJako.UbezpZdrow7M3))          ' Zaliczka na podatek
+        Okres(2024, 3)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Zaliczka na podatek',39)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Najem',228)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,120)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,2,800)")
+        Dim p As New Place()
+        Assert.Equal(1, p.DeklaracjaGetIlePodatnikow(2024, 3, 0))
+        Assert.Equal(0, p.DeklaracjaGetIlePodatnikow(2024, 4, 0))
+        Dim Rodzaje() As String = {"", "", ""}
+        Dim Kwoty() As Decimal = {0D, 0D, 0D}
+        p.GetPITC(1, 2024, Rodzaje, Kwoty)
+        Assert.Equal("Najem", Rodzaje(0))
+        Assert.Equal(800D, Kwoty(0))
+        Assert.Equal("", Rodzaje(1))
+    End Sub
+
+    ' Months before January are read from December of the year before (earnings certificate).
+    <Fact>
+    Public Sub AmountsBeforeJanuaryComeFromThePreviousYear()
+        Okres(2023, 12)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Brutto',45)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,1000)")
+        Dim p As New Place()
+        Assert.Equal(1000D, p.GetObliczonaKwotaExt(1, Place.enSkladnikiTraktujJako.Brutto, 2024, 0, 0, Place.enSkladnikiWedlugTypu.Wyplaty))
+        Assert.Equal(500D, p.SrednieMiesieczneWynagrodzenie(Place.enSkladnikiTraktujJako.WynagrodzenieBrutto, 1, 2024, 1, 2, True))
+    End Sub
+
+    ' GUS Z-06 job: releases counted by how the contract ended, women apart; part-timers left out.
+    <Fact>
+    Public Sub ReleasesByTheWayTheContractEnded()
+        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET datazwolnienia='6/30/2024' WHERE id=1")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,rozwiazana,rozw_typ,rozw_data) VALUES (1,1,1,4,'6/30/2024')")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,etat1,datazwolnienia) VALUES ('Kowal','Jan',0,1,2,'7/31/2024')")
+        Dim k As New Kadry(Cs)
+        Assert.Equal(1, k.GetPelnozatrudnieniZwolnieni(2024, False))
+        Assert.Equal(1, k.GetPelnozatrudnieniZwolnieniWypowiedzenie(2024, 1, True))
+        Assert.Equal(1, k.GetPelnozatrudnieniZwolnieniWypowiedzenie(2024, 2, False))
+        Assert.Equal(0, k.GetPelnozatrudnieniZwolnieniWypowiedzenie(2024, 3, False))
+        Assert.Equal(0, k.GetPelnozatrudnieniZwolnieni(2023, False))
+    End Sub
+
+    ' Sickness paid late: days of a February absence first paid in March.
+    <Fact>
+    Public Sub AbsenceDaysPaidInALaterMonth()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do,platna_rok,platna_mies) VALUES (1," & CInt(CzasPracy.enNieobecnosciTypy.Chorobowe) & ",'2/26/2024','3/4/2024',2024,3)")
+        Dim n As CzasPracy.structNieobecnosc = New CzasPracy(Cs).NieobecnosciGet(1, 2024, 3, CzasPracy.enGrupyNieobecnosci.NieUwzgledniaj, CzasPracy.enNieobecnosciTypy.Chorobowe, "")
+        Assert.Equal(4D, n.DniNieobecnosci)
+        Assert.Equal(4D, n.DniNieobecnosciOpoznione)
+    End Sub
+    ' RMUA job: the breaks in contributions are the month's coded absences, cut to the month.
+    <Fact>
+    Public Sub RmuaBreaksAreCodedAbsencesCutToTheMonth()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do,kodnieobecnosci) VALUES (1," & CInt(CzasPracy.enNieobecnosciTypy.Urlopbezplatny) & ",'2/20/2024','3/5/2024','111')")
+        Nieobecnosc(CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy, "3/11/2024", "3/12/2024")
+        Dim t As DataTable = New CzasPracy(Cs).NieobecnosciwMiesiacuzKodemNieobecnosci(1, 2024, 3)
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal("01.03.2024", t.Rows(0)(0))
+        Assert.Equal("05.03.2024", t.Rows(0)(1))
+        Assert.Equal("111", t.Rows(0)(2))
+    End Sub
+    ' Pay calculation job, leave equivalent: fixed pay of the month plus the three months' variable
+    ' pay averaged, over the coefficient 20.83, for 8 hours (one day); or averaged over the months
+    ' that had variable pay.
+    <Fact>
+    Public Sub LeaveEquivalentFromFixedAndAveragedVariablePay()
+        Okres(2024, 1) : Okres(2024, 2) : Okres(2024, 3)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_zmienne (zmn_id,wartosc,waznosc_od,waznosc_do) VALUES (" & CInt(Place.enStaleFinansowe.ekwiwalent_za_urlop_wsp) & ",20.83,'1/1/2024','12/31/2024')")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,staly,dod_srdurlop) VALUES ('Zasadnicze',0,1)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,staly,dod_srdurlop) VALUES ('Premia',1,1)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,3,1,4000)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,2,2,600)")
+        Dim o As New Place.structOkres With {.ID = 3, .Rok = 2024, .Miesiac = 3}
+        Dim p As New Place()
+        Assert.Equal(201.63D, p.GetEkwiwalentZaUrlop(1, o, 8D, False, False, Place.enSkladnikiWedlugTypu.EkwiwW_granatMiesieczne, False, False))
+        Assert.Equal(220.84D, p.GetEkwiwalentZaUrlop(1, o, 8D, False, False, Place.enSkladnikiWedlugTypu.EkwiwW_granatMiesieczne, True, False))
+    End Sub
+    ' GUS Z-06 job: hours not worked in the year, by the listed absence types, manual posts apart.
+    <Fact>
+    Public Sub HoursNotWorkedInTheYearByGroup()
+        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET stanowisko_robotnicze=1 WHERE id=1")
+        Nieobecnosc(CzasPracy.enNieobecnosciTypy.Chorobowe, "3/4/2024", "3/8/2024")
+        Nieobecnosc(CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy, "12/30/2024", "1/3/2025")
+        Dim cp As New CzasPracy(Cs)
+        Dim Typy() As CzasPracy.enNieobecnosciTypy = {CzasPracy.enNieobecnosciTypy.Chorobowe, CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy}
+        Assert.Equal(56D, cp.NieobecnosciCzasWRoku(-21, 2024, False, Typy, True))      ' 5 days and 30-31 Dec
+        Assert.Equal(0D, cp.NieobecnosciCzasWRoku(-22, 2024, False, Typy, True))
+    End Sub
 End Class

@@ -226,8 +226,8 @@ Partial Public Class frmPlaceObliczanie
             End If
         Else
             If Not SprCzyUrlopNaPrzelomie() Then
-                SumaSkl = PlaceLogic.ObliczonyPopGetSuma(Pracownik.ID, _currentOkres, "traktuj_jako=" & Place.enSkladnikiTraktujJako.Skl_NieobecnosciZaNiepelnosprawnego, , UrlopID, 0, False, PowtarzalnoscZM)
-                GodzTmp = PlaceLogic.ObliczonyPopGetSuma(Pracownik.ID, _currentOkres, "traktuj_jako=" & Place.enSkladnikiTraktujJako.Skl_ilos_godz, , UrlopID, iRet, True, PowtarzalnoscZM)
+                SumaSkl = PlaceLogic.ObliczonyPopGetSuma(Pracownik.ID, _currentOkres, "traktuj_jako=" & Place.enSkladnikiTraktujJako.Skl_NieobecnosciZaNiepelnosprawnego, Place.enSkladnikOkresySum.OkresPopUmowyOMie, UrlopID, 0, False, PowtarzalnoscZM)
+                GodzTmp = PlaceLogic.ObliczonyPopGetSuma(Pracownik.ID, _currentOkres, "traktuj_jako=" & Place.enSkladnikiTraktujJako.Skl_ilos_godz, Place.enSkladnikOkresySum.OkresPopUmowyOMie, UrlopID, iRet, True, PowtarzalnoscZM)
                 If GodzTmp > 0 Then
                     SumaSkl = SumaSkl * 100 / GodzTmp
                 Else
@@ -243,8 +243,8 @@ Partial Public Class frmPlaceObliczanie
                     _currentOkres.Miesiac = 12
                     _currentOkres.Rok -= 1
                 End If
-                SumaSkl = PlaceLogic.ObliczonyPopGetSuma(Pracownik.ID, _currentOkres, "traktuj_jako=" & Place.enSkladnikiTraktujJako.Skl_NieobecnosciZaNiepelnosprawnego, , UrlopID, 0, False, PowtarzalnoscZM)
-                GodzTmp = PlaceLogic.ObliczonyPopGetSuma(Pracownik.ID, _currentOkres, "traktuj_jako=" & Place.enSkladnikiTraktujJako.Skl_ilos_godz, , UrlopID, iRet, True, PowtarzalnoscZM)
+                SumaSkl = PlaceLogic.ObliczonyPopGetSuma(Pracownik.ID, _currentOkres, "traktuj_jako=" & Place.enSkladnikiTraktujJako.Skl_NieobecnosciZaNiepelnosprawnego, Place.enSkladnikOkresySum.OkresPopUmowyOMie, UrlopID, 0, False, PowtarzalnoscZM)
+                GodzTmp = PlaceLogic.ObliczonyPopGetSuma(Pracownik.ID, _currentOkres, "traktuj_jako=" & Place.enSkladnikiTraktujJako.Skl_ilos_godz, Place.enSkladnikOkresySum.OkresPopUmowyOMie, UrlopID, iRet, True, PowtarzalnoscZM)
                 If GodzTmp > 0 Then
                     SumaSkl = SumaSkl * 100 / GodzTmp
                 Else

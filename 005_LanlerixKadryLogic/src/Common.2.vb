@@ -16,6 +16,8 @@ Partial Public Class Kadry
         WylaczniePracownik = 1
         WylacznieZleceniobiorca = 2
         OsobaZwolniona = 3
+        ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
+        EtatDodatkowy = 4
     End Enum
 
     ' Typ szkoly zatrudnionego
@@ -25,6 +27,11 @@ Partial Public Class Kadry
         Zawodowe
         Ogolnoksztalcace
         Zasadnicze
+        ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+        Wyzsza = Wyzsze
+        Licealna = Ogolnoksztalcace
+        Zawodowa = Zasadnicze
+        PolicealnaLubZawodowaLubSrednia = Zawodowe
     End Enum
 
     ''' <summary>

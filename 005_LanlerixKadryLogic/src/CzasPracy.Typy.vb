@@ -54,6 +54,8 @@ Partial Public Class CzasPracy
         Public KodNieobecnosci As String
         Public KodChoroby As String
         Public DniNieobecnosci As Decimal
+        ''' <summary>Days of absences of earlier months first paid in this one (platna_rok, platna_mies).</summary>
+        Public DniNieobecnosciOpoznione As Decimal
         Public DniNieobecnosciRobocze As Decimal
         Public GodzinyNieobecnosciRobocze As Decimal
         ''' <summary>The name of the type: the absence dictionary (rodzajenieobecnosci), else the type's own name.</summary>

@@ -132,4 +132,37 @@ Partial Public Class CzasPracy
         Return Ret
     End Function
 
+    ''' <summary>
+    ''' The month's breaks in paying contributions for RMUA/IMUA: the absences within the month that
+    ''' carry a ZUS absence code (kodnieobecnosci), cut to the month: Data od, Data do, Kod, Nazwa.
+    ''' </summary>
+    Public Function NieobecnosciwMiesiacuzKodemNieobecnosci(ByVal PracID As Long, ByVal Rok As Integer, ByVal Mies As Integer) As DataTable
+        Dim Od As Date = DateSerial(Rok, Mies, 1), DoDnia As Date = DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies))
+        Dim Ret As New DataTable
+        Ret.Columns.Add("Data od") : Ret.Columns.Add("Data do") : Ret.Columns.Add("Kod") : Ret.Columns.Add("Nazwa")
+        For Each R As DataRow In NieobecnosciWOkresie(PracID, Od, DoDnia, "", "isnull(kodnieobecnosci,'')<>''").Rows
+            Dim N As structNieobecnosc = NieobecnoscFromRow(R)
+            Ret.Rows.Add(If(N.DataOd < Od, Od, N.DataOd).ToString("dd.MM.yyyy"), If(N.DataDo > DoDnia, DoDnia, N.DataDo).ToString("dd.MM.yyyy"), N.KodNieobecnosci, N.TypName())
+        Next
+        Return Ret
+    End Function
+
+    ''' <summary>
+    ''' GUS Z-06 time not worked in the year: the working hours (by each person's calendar) of the
+    ''' absences of the types Typy within the year, summed over the group's persons (-21 manual,
+    ''' -22 non-manual posts). Ogolem marks the report's total row; the types alone decide the sum.
+    ''' </summary>
+    Public Function NieobecnosciCzasWRoku(ByVal GroupID As Long, ByVal Rok As Integer, ByVal SystemGodzinowy As Boolean, ByVal Typy() As enNieobecnosciTypy, ByVal Ogolem As Boolean) As Decimal
+        Dim Od As Date = DateSerial(Rok, 1, 1), DoDnia As Date = DateSerial(Rok, 12, 31)
+        Dim Suma As Decimal = 0
+        For Each P As DataRow In New Kadry(ConnectionString).PracownicyIDFromGroup(GroupID).Rows
+            For Each R As DataRow In NieobecnosciWOkresie(CLng(P(0)), Od, DoDnia, SqlTypy(Typy)).Rows
+                Dim N As structNieobecnosc = NieobecnoscFromRow(R)
+                Dim Godz As Decimal = PoliczGodzinyRoboczeBezPytania(CLng(P(0)), If(N.DataOd < Od, Od, N.DataOd), If(N.DataDo > DoDnia, DoDnia, N.DataDo), SystemGodzinowy)
+                Suma += If(SystemGodzinowy, NaDziesietne(Godz), Godz)
+            Next
+        Next
+        Return Suma
+    End Function
+
 End Class

@@ -24,6 +24,10 @@ Public Class Firma
     Public Enum enFirmaRodzaj
         Fizyczna = 1
         Prawna = 0
+        ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+        OsobaFizyczna = Fizyczna
+        ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
+        prywatna = 2
     End Enum
 
 #Region "CZĘŚĆ OGÓLNA"
@@ -287,6 +291,8 @@ Public Class Firma
         Zamieszkania = 3
         DzialalnosciGospodarczej = 4
         Wspolnika = 10
+        ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+        Firma = Siedziby
     End Enum
 
     Private _adres As DataRow

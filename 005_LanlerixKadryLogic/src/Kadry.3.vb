@@ -100,6 +100,10 @@ Partial Public Class Kadry
         OsobaWspolpracujaca = 3
         OsobaZwolniona = 4
         Uczen = 5
+        ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+        Etat = Pracownik
+        ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
+        PracodawcaNieokreslony = 6
     End Enum
 
     Partial Public Class cPracownik
@@ -111,6 +115,9 @@ Partial Public Class Kadry
             Zamieszkania
             Korespondencji
             Korespondencja = Korespondencji
+            ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+            Meldunkowy = Zameldowania
+            Korespondencyjny = Korespondencji
         End Enum
         ''' <summary>
         ''' Column prefix for the address properties. It stays Nothing until SetAdres runs, and

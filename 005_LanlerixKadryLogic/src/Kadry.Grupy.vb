@@ -229,3 +229,23 @@ Partial Public Class Kadry
 #End Region
 
 End Class
+
+Partial Public Class Kadry
+    ''' <summary>
+    ''' One employee as a one-row list (id, name), as the pay calculation fills its list for a single person.
+    ''' </summary>
+    Public Function PracownikListFromID(ByVal PracID As Long) As DataTable
+        Return PracownicyIDFromGroupFIltr(PracID, -1, Nothing, 0)
+    End Function
+
+    ''' <summary>
+    ''' First name and surname of the firm's owner (pracodawca_typ 1), or "" when there is none.
+    ''' </summary>
+    Public ReadOnly Property WlascicielImieNazwisko() As String
+        Get
+            Dim DT As DataTable = LogicSql.Query(ConnectionString, "SELECT TOP 1 imie1 + ' ' + nazwisko FROM pracownicy WHERE pracodawca_typ=@typ ORDER BY id", LogicSql.P("@typ", CInt(enPracodawcaTyp.Właściciel)))
+            If DT Is Nothing OrElse DT.Rows.Count = 0 Then Return ""
+            Return ADONET.CorrectNull(DT.Rows(0).Item(0), "")
+        End Get
+    End Property
+End Class

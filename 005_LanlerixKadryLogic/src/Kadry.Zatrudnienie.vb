@@ -206,3 +206,107 @@ Partial Public Class Kadry
 #End Region
 
 End Class
+
+''' <summary>
+''' GUS Z-06 staff movements in a year: full-time persons (etat/etat1 at least 1) hired and
+''' released, all of them or (Kobiety) women only.
+''' </summary>
+Partial Public Class Kadry
+
+    ''' <summary>Full-time persons of pracownicy that the condition (on @od..@do, the year) picks.</summary>
+    Private Function PelnozatrudnieniLicz(ByVal Warunek As String, ByVal Rok As Integer, ByVal Kobiety As Boolean) As Integer
+        Dim DT As DataTable = LogicSql.Query(ConnectionString, "SELECT plec,etat,etat1 FROM pracownicy WHERE " & Warunek,
+                                             LogicSql.P("@od", New Date(Rok, 1, 1)), LogicSql.P("@do", New Date(Rok + 1, 1, 1)))
+        Dim Ile As Integer = 0
+        If DT Is Nothing Then Return 0
+        For Each R As DataRow In DT.Rows
+            If EtatZWiersza(R) >= 1 AndAlso (Not Kobiety OrElse CInt(Val(ADONET.CorrectNull(R("plec"), 0))) = 1) Then Ile += 1
+        Next
+        Return Ile
+    End Function
+
+    Public Function GetPelnozatrudnieniZwolnieni(ByVal Rok As Integer, ByVal Kobiety As Boolean) As Integer
+        Return PelnozatrudnieniLicz("datazwolnienia>=@od AND datazwolnienia<@do", Rok, Kobiety)
+    End Function
+
+    ''' <summary>
+    ''' Released in the year by the way the contract of employment ended (rozw_typ, the
+    ''' "wypowiedzeniarodzaj" dictionary): 1 notice by the employer, 2 of these for reasons not
+    ''' concerning the employee, 3 notice by the employee, 4 mutual agreement, 5 a fixed term
+    ''' that ran out (a contract ending in the year and not terminated).
+    ''' </summary>
+    Public Function GetPelnozatrudnieniZwolnieniWypowiedzenie(ByVal Rok As Integer, ByVal Typ As Integer, ByVal Kobiety As Boolean) As Integer
+        Dim Umowa As String = "SELECT prac_id FROM pracownicyumowy WHERE isnull(rodzaj,1)=1 AND "
+        Select Case Typ
+            Case 1 : Umowa &= "rozwiazana=1 AND rozw_typ IN (0,4)"
+            Case 2 : Umowa &= "rozwiazana=1 AND rozw_typ=4"
+            Case 3 : Umowa &= "rozwiazana=1 AND rozw_typ=1"
+            Case 4 : Umowa &= "rozwiazana=1 AND rozw_typ=2"
+            Case 5 : Umowa &= "isnull(rozwiazana,0)=0 AND okres_do>=@od AND okres_do<@do"
+            Case Else : Return 0
+        End Select
+        Return PelnozatrudnieniLicz("datazwolnienia>=@od AND datazwolnienia<@do AND id IN (" & Umowa & ")", Rok, Kobiety)
+    End Function
+
+    ''' <summary>Those whose child-care leave (absence types 27-29) began in the year.</summary>
+    Public Function GetPelnozatrudnieniZwolnieniWychowawcze(ByVal Rok As Integer, ByVal Kobiety As Boolean) As Integer
+        Return PelnozatrudnieniLicz("id IN (SELECT prac_id FROM nieobecnosci WHERE typ IN (27,28,29) AND data_od>=@od AND data_od<@do)", Rok, Kobiety)
+    End Function
+
+    ''' <summary>Those whose child-care leave (absence types 27-29) ended in the year.</summary>
+    Public Function GetPelnozatrudnieniPrzyjeciWychowawcze(ByVal Rok As Integer, ByVal Kobiety As Boolean) As Integer
+        Return PelnozatrudnieniLicz("id IN (SELECT prac_id FROM nieobecnosci WHERE typ IN (27,28,29) AND data_do>=@od AND data_do<@do)", Rok, Kobiety)
+    End Function
+
+    ''' <summary>
+    ''' Hired in the year after a previous job (HistoriaZatrudnienia) that ended at most one month
+    ''' before the hiring day.
+    ''' </summary>
+    Public Function GetPelnozatrudnieniPrzyjeciWCIaguMIesiaca(ByVal Rok As Integer, ByVal Kobiety As Boolean) As Integer
+        Dim DT As DataTable = LogicSql.Query(ConnectionString, "SELECT plec,etat,etat1,dataprzyjecia,(SELECT MAX(data_do) FROM HistoriaZatrudnienia WHERE HistoriaZatrudnienia.prac_id=pracownicy.id AND HistoriaZatrudnienia.data_do<=pracownicy.dataprzyjecia) AS poprzednia " &
+                                             "FROM pracownicy WHERE dataprzyjecia>=@od AND dataprzyjecia<@do", LogicSql.P("@od", New Date(Rok, 1, 1)), LogicSql.P("@do", New Date(Rok + 1, 1, 1)))
+        Dim Ile As Integer = 0
+        If DT Is Nothing Then Return 0
+        For Each R As DataRow In DT.Rows
+            If IsDBNull(R("poprzednia")) OrElse EtatZWiersza(R) < 1 Then Continue For
+            If Kobiety AndAlso CInt(Val(ADONET.CorrectNull(R("plec"), 0))) <> 1 Then Continue For
+            If CDate(R("poprzednia")) >= CDate(R("dataprzyjecia")).AddMonths(-1) Then Ile += 1
+        Next
+        Return Ile
+    End Function
+    ''' <summary>
+    ''' ZUS Z-05: those employed on the day (child-care leave and apprentices left out) by occupation
+    ''' code (kod_zawodu): Kod, Ogółem, Mężczyźni, Kobiety.
+    ''' </summary>
+    Public Function ZatrudnienieWKodachZawodow(ByVal Data As Date) As DataTable
+        Dim Ret As New DataTable
+        Ret.Columns.Add("Kod") : Ret.Columns.Add("Ogolem", GetType(Integer)) : Ret.Columns.Add("Mezczyzni", GetType(Integer)) : Ret.Columns.Add("Kobiety", GetType(Integer))
+        Dim DT As DataTable = ADONET.GetQuery(ConnectionString, "SELECT isnull(kod_zawodu,'') AS kod, plec FROM pracownicy WHERE id IN " & ZatrudnieniNaDzienListID(Data, True, True) & " ORDER BY kod_zawodu", False, "ADO.NET")
+        For Each R As DataRow In DT.Rows
+            Dim Kod As String = ADONET.CorrectNull(R("kod"), "")
+            Dim W As DataRow = Nothing
+            For Each X As DataRow In Ret.Rows
+                If X("Kod") = Kod Then W = X
+            Next
+            If W Is Nothing Then W = Ret.Rows.Add(Kod, 0, 0, 0)
+            W("Ogolem") += 1
+            If CInt(Val(ADONET.CorrectNull(R("plec"), 0))) = 1 Then W("Kobiety") += 1 Else W("Mezczyzni") += 1
+        Next
+        Return Ret
+    End Function
+
+    ''' <summary>
+    ''' The day the working time (etat) last changed in this firm, from the employment history
+    ''' (HistoriaZatrudnienia rows with staz_tafirma): 1/1/0001 when it never changed.
+    ''' </summary>
+    Public Function HistoriaZatrudnieniaZmianaEtatu(ByVal PracID As Long) As Date
+        Dim Ret As Date = DateSerial(1, 1, 1)
+        Dim Poprzedni As String = Nothing
+        For Each R As DataRow In LogicSql.Query(ConnectionString, "SELECT data_od,etat FROM HistoriaZatrudnienia WHERE prac_id=@id AND staz_tafirma=1 AND data_od IS NOT NULL ORDER BY data_od", LogicSql.P("@id", PracID)).Rows
+            Dim Etat As String = ADONET.CorrectNull(R("etat"), "").Trim
+            If Poprzedni IsNot Nothing AndAlso Etat <> Poprzedni Then Ret = CDate(R("data_od"))
+            Poprzedni = Etat
+        Next
+        Return Ret
+    End Function
+End Class

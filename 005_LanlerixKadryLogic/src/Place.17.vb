@@ -77,6 +77,81 @@ Partial Public Class Place
         DomyslnaStawkaVAT
         PrzecietneMiesWynWPopKwart
         PodatekNieRezydenciUmowyCywilne
+        ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+        Wynagrodzenie_minimalne = placa_minimalna
+        kwota_minimalna = placa_minimalna
+        PodstawaMaksymalna = podstawa_maksymalna
+        PodstawaZusRoczna = podstawa_maksymalna
+        KwotaUlgiPodatkowej = ulga_podatkowa
+        KwotaZmniejszajacaPodatek = ulga_podatkowa
+        ProcentSkladkaEmerytalna = ubezpieczenie_emerytalne_procent
+        zusEmerytPl = ubezpieczenie_emerytalne_procent
+        ProcentSkladkaRentowa = ubezpieczenie_rentowe_procent
+        SkladkaZdrowotnaProc = ubezpieczenie_zdrowotne_procent
+        Sk_zdro_procent = ubezpieczenie_zdrowotne_procent
+        ZusSkladkaZdrowotna = ubezpieczenie_zdrowotne_procent
+        Sk_zdro_procent_pod = ubezpieczenie_zdrowotne_procent_2
+        Wypadkowe_Składka = ubezpieczenie_wypadkowe_procent
+        ZusPodstZdrowotna = podstawa_dla_wlasciciela_zdrowotna
+        Podstawa_skladki_zdrowot = podstawa_dla_wlasciciela_zdrowotna
+        Podstawa_skladek_emerytal_rent_chorob = podstawa_dla_wlasciciela
+        EkwiwZaUrlopZaokr = ekwiwalent_za_urlop_Zaokr
+        KZMSloaMin = koszty_uzyskania_przychodu
+        KZMSloaMax = koszty_uzyskania_przychodu_podwyzszone
+        PodstawaEmErUrWychowzaOkPrawiePrz1 = podstawa_emerytalno_rentowa_dla_wychowawczego
+        ProgIOd = podatek_prog_1
+        ProgIIOd = podatek_prog_2
+        ProgIIIOd = podatek_prog_3
+        ProgIVOd = podatek_prog_4
+        ProgVOd = podatek_prog_5
+        ProgISkladkaProc = podatek_procent_1
+        ProgIISkladkaProc = podatek_procent_2
+        ProgIIISkladkaProc = podatek_procent_3
+        ProgIVSkladkaProc = podatek_procent_4
+        ProgVSkladkaProc = podatek_procent_5
+        ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
+        DziecPracOd4111WielkoscPowyzejProc = 70
+        EkwiwUrlopObliczZOdDniWoln = 71
+        EkwiwalentPomniejszenieUS = 72
+        EkwiwalentPomniejszenieZUS = 73
+        IPIT1_PK1 = 74
+        IPIT1_PK2 = 75
+        IPIT1_PK3 = 76
+        IPIT1_PK4 = 77
+        IPIT1_PK5 = 78
+        IPIT1_PS1 = 79
+        IPIT1_PS2 = 80
+        IPIT1_PS3 = 81
+        IPIT1_PS4 = 82
+        IPIT1_PS5 = 83
+        Koszty20PrawMax = 84
+        Koszty20PrawMin = 85
+        Koszty20PrawPlus = 86
+        KosztyB0 = 87
+        KosztyB10 = 88
+        KosztyB30 = 89
+        KosztyStale1 = 90
+        KosztyStale5 = 91
+        KosztyStale6 = 92
+        KwotaMiesUop = 93
+        KwotaUop0 = 94
+        KwotaUop2wynagrodzenie = 95
+        Kwota_do_podstawy_ogranicz_jak_zagranica = 96
+        LiczLiczyaverageNBarchive = 97
+        LimitKosztowAutorskich = 98
+        MinWRchor = 99
+        PodstDochodu_SkladkaZdr = 100
+        PodstawaEkwiwalentu = 101
+        Procent_srednich_na_rehabilitacje = 102
+        SystemWynagrodzen_Baza = 103
+        SystemWynagrodzen_OdejmowanieChoroby_ETAT = 104
+        SystemWynagrodzen_OdjemowanieChoroby_Praco = 105
+        UdzialKosztowDoPodstawyDlaAutorow = 106
+        UrlopUlgaDodatkowe_NieWliczacEkwiwalentu = 107
+        UwzglKalLiczbaMiesiecy = 108
+        Wartosc_Zwykly_UrlopLiczonyZGodzin = 109
+        ZUS_L4_przysługujeL4ZaDziennyPracownikaNaDobe_JESLI_TAK__TO_TRAKTOWANE_BEDZIE_TAK_JAKBY_LICZONE_BYLO_NA_POSZCZEGOLNE_DNI = 110
+        zusRentPl = ubezpieczenie_rentowe_procent
     End Enum
 
     Public Enum enTObliczOkres As Integer
@@ -112,6 +187,32 @@ Partial Public Class Place
         UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich = 3
         UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych = 4
         KontraktMenadzerski = 5
+        ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+        Zlecenie = UmowaZlecenie
+        UmowaOUzlecenie = UmowaZlecenie
+        ZlecenieZwykle = UmowaZlecenie
+        ZleceniePPD = UmowaZlecenie
+        ZlecenieStudenckie = UmowaZlecenie
+        EmeryciRencisci = UmowaZlecenie
+        UmowaONaDzielo = UmowaoDzielo
+        Dzielo = UmowaoDzielo
+        UmowaONaDzieloIPrzeniesieniemPrawAutorskich = UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich
+        UmowaODzieloWrazZPrawami = UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich
+        UmowaOUdzialWPracachOrganowSpolki = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
+        UmowaUdzialOrganachStanowiacych = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
+        UmowaONaWykonanieUslug = KontraktMenadzerski
+        All = Wszystkie
+        NieOkreslony = Wszystkie
+        OdJuzOpodatkowana = Wszystkie
+        OdZrodlaPrzychodu = Wszystkie
+        Opcja_A = Wszystkie
+        Opcja_B = Wszystkie
+        ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
+        Odebrana = 6
+        Przyjelo = 7
+        Przyjmuje = 8
+        Wykonuje = 9
+        Wykonywana = 10
     End Enum
 
     ''' <summary>
@@ -123,6 +224,8 @@ Partial Public Class Place
         Etap1_skladki = 1
         Etap2_zdrowotnePodstawa = 2
         Etap3_zdrowotneSkladki = 3
+        ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+        CzesciowoNaliczony = Etap2_zdrowotnePodstawa
     End Enum
 
     ''' <summary>

@@ -161,7 +161,7 @@ Partial Public Class Place
             iRok = Rok
             iMies = iLoop
             If iMies < 1 Then iMies = 12 + iMies : iRok = iRok - 1
-            SqlOkres = "(SELECT ID FROM PlaceOkresy WHERE " & RokD & "=" & Rok & " and " & MiesD & "=" & iLoop
+            SqlOkres = "(SELECT ID FROM PlaceOkresy WHERE " & RokD & "=" & iRok & " and " & MiesD & "=" & iMies
             If TylkoPodstawowy Then SqlOkres += " and PODSTAWOWY=1 "
             ' typ=0 keeps wage periods and typ=1 contract periods; PlaceIUmowy keeps both.
             Select Case TypPlac

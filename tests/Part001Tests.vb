@@ -60,6 +60,32 @@ Public Class Part001Tests
         Assert.Equal(p.Pages, n)
     End Sub
 
+    ' The "test" printout asked for by name through Base.Drukuj (class lookup, parameter check,
+    ' CallPrint, preview). The preview window is read and closed by a timer; it can only draw
+    ' where a printer is installed (Mono refuses any PrintDocument without one).
+    <Fact>
+    Public Sub TestPrintoutThroughDrukuj()
+        If Not New PrinterSettings().IsValid Then Return
+        Dim n As Integer = -1
+        Dim t As New Windows.Forms.Timer With {.Interval = 500}
+        AddHandler t.Tick, Sub()
+                               For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms
+                                   Dim d As Windows.Forms.PrintPreviewDialog = TryCast(f, Windows.Forms.PrintPreviewDialog)
+                                   If d IsNot Nothing Then
+                                       t.Stop()
+                                       n = Pages(d.Document)
+                                       d.Close()
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Dim b As New Base
+        b.Drukuj("test", New Hashtable From {{"pracownicy.criteria", 0}}, Print.enPrintType.Preview)
+        t.Stop()
+        Assert.Equal(7, n)
+    End Sub
+
     ' A printout of fixed-height details that records where each one was drawn.
     Private Class Rows
         Inherits Print
@@ -109,6 +135,28 @@ Public Class Part001Tests
         Dim r As New Rows(3, 5000)
         Assert.Equal(3, Pages(r.Doc))
         Assert.Equal(New Integer() {1, 2, 3}, r.Placed.Select(Function(t) t.Item1).ToArray())
+    End Sub
+
+    ' Printouts pass parameter values (Object) to the engine's overloaded drawing helpers; such a
+    ' call is bound at run time and must find them.
+    Private Class ObjectText
+        Inherits Rows
+        Public Sub New()
+            MyBase.New(1, 20)
+            Me(enSections.Title) = 60
+        End Sub
+        Protected Overrides Sub PrintTitle(ByVal g As Graphics)
+            Dim y As Integer = 0
+            Title(g, "Symulacja na dzień: " & Parameters("data", ""), y)
+            DrawString(g, Parameters("firma", ""), 0, y)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub ParameterValuesReachTheDrawingHelpers()
+        Dim r As New ObjectText
+        r.ParametersSet(New Hashtable From {{"data", #5/31/2024#}, {"firma", "Firma"}})
+        Assert.Equal(1, Pages(r.Doc))
     End Sub
 
     ' Column formats as the reports apply them to the text of a value.

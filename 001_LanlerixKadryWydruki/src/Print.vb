@@ -397,7 +397,8 @@ Partial Public Class Print
         Dim Page As Integer = CurrentPage - 1
         If Page < _PageFirstDetail.Count Then
             DrawSection(g, enSections.StartPage, y, AddressOf PrintStartPage)
-            Dim Last As Integer = IIf(Page + 1 < _PageFirstDetail.Count, _PageFirstDetail(Math.Min(Page + 1, _PageFirstDetail.Count - 1)), _DetailsCount)
+            Dim Last As Integer = _DetailsCount
+            If Page + 1 < _PageFirstDetail.Count Then Last = _PageFirstDetail(Page + 1)
             For d As Integer = _PageFirstDetail(Page) To Last - 1
                 CurrentDetail = d
                 If d < _GroupStarts.Count AndAlso _GroupStarts(d) Then
@@ -418,13 +419,7 @@ Partial Public Class Print
             Next
             Dim LastDetailsPage As Boolean = (Page = _PageFirstDetail.Count - 1)
             If LastDetailsPage AndAlso _InGroup Then DrawSection(g, enSections.EndGroup, y, AddressOf PrintEndGroup) : _InGroup = False
-            If _sHeights(enSections.EndPage) > 0 Then
-                Dim state As Drawing2D.GraphicsState = g.Save()
-                g.TranslateTransform(0, y)
-                PrintEndPage(g)
-                g.Restore(state)
-                y += _sHeights(enSections.EndPage)
-            End If
+            DrawSection(g, enSections.EndPage, y, Sub(gr) PrintEndPage(gr))
         End If
         If CurrentPage = MaxPage Then DrawSection(g, enSections.Summary, y, AddressOf PrintSummary)
 
@@ -520,19 +515,19 @@ Partial Public Class Print
     End Function
 
     ''' <summary>Draws a line of text anchored at x by the alignment and returns its height.</summary>
-    Protected Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal Brush As Brush, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
+    Public Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal Brush As Brush, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
         If Text Is Nothing Then Text = ""
         g.DrawString(Text, Font, Brush, x, y, TextFormat(Align))
         Return CInt(Math.Ceiling(g.MeasureString(Text, Font).Height))
     End Function
-    Protected Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
+    Public Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
         Return DrawString(g, Text, Font, Brushes.Black, x, y, Align)
     End Function
     ''' <summary>Text placed in a rectangle by the alignment, Padding in from its edges.</summary>
-    Protected Sub DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal Brush As Brush, ByVal Rect As RectangleF, ByVal Align As ContentAlignment, Optional ByVal Padding As Integer = 0)
+    Public Sub DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal Brush As Brush, ByVal Rect As RectangleF, ByVal Align As ContentAlignment, Optional ByVal Padding As Integer = 0)
         g.DrawString(Text & "", Font, Brush, New RectangleF(Rect.X + Padding, Rect.Y + Padding, Rect.Width - 2 * Padding, Rect.Height - 2 * Padding), TextFormat(Align))
     End Sub
-    Protected Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
+    Public Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
         Return DrawString(g, Text, StandardFont, Brushes.Black, x, y, Align)
     End Function
 
@@ -552,14 +547,14 @@ Partial Public Class Print
     End Sub
 
     ''' <summary>Title lines centred on the page, in a large bold font; y moves below them.</summary>
-    Protected Sub Title(ByVal g As Graphics, ByVal Lines() As String, Optional ByRef y As Integer = 10)
+    Public Sub Title(ByVal g As Graphics, ByVal Lines() As String, Optional ByRef y As Integer = 10)
         If Lines Is Nothing Then Return
         Dim f As Font = Fonts(enStandardFont.TekstPismaBold)
         For Each s As String In Lines
             y += DrawString(g, s, f, Brushes.Black, PageWidth \ 2, y, HorizontalAlignment.Center)
         Next
     End Sub
-    Protected Sub Title(ByVal g As Graphics, ByVal Line As String, Optional ByRef y As Integer = 10)
+    Public Sub Title(ByVal g As Graphics, ByVal Line As String, Optional ByRef y As Integer = 10)
         Title(g, New String() {Line}, y)
     End Sub
 
@@ -622,11 +617,11 @@ Partial Public Class Print
     End Sub
 
     ''' <summary>One box of a form row, x1 to x2, with its text; y does not move.</summary>
-    Protected Sub RamkaPojedyncza(ByVal g As Graphics, ByVal Font As enStandardFont, ByVal Text As String, ByVal x1 As Integer, ByVal x2 As Integer, ByVal y As Integer, Optional ByVal Fill As enWypelnienie = enWypelnienie.Brak)
+    Public Sub RamkaPojedyncza(ByVal g As Graphics, ByVal Font As enStandardFont, ByVal Text As String, ByVal x1 As Integer, ByVal x2 As Integer, ByVal y As Integer, Optional ByVal Fill As enWypelnienie = enWypelnienie.Brak)
         Box(g, x1, y, x2, RamkaWysokosc, Fill)
         g.DrawString(Text & "", Fonts(Font), Brushes.Black, New RectangleF(x1 + 2, y, x2 - x1 - 4, RamkaWysokosc), TextFormat(ContentAlignment.MiddleLeft))
     End Sub
-    Protected Sub RamkaPojedyncza(ByVal g As Graphics, ByVal Text As String, ByVal x1 As Integer, ByVal x2 As Integer, ByVal y As Integer, Optional ByVal Fill As enWypelnienie = enWypelnienie.Brak)
+    Public Sub RamkaPojedyncza(ByVal g As Graphics, ByVal Text As String, ByVal x1 As Integer, ByVal x2 As Integer, ByVal y As Integer, Optional ByVal Fill As enWypelnienie = enWypelnienie.Brak)
         RamkaPojedyncza(g, enStandardFont.Tekst8, Text, x1, x2, y, Fill)
     End Sub
 
@@ -672,16 +667,16 @@ Partial Public Class Print
     End Sub
 
     ''' <summary>A numbered strip on the left edge of a group of rows (the rows start right of it).</summary>
-    Protected Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Height As Integer)
+    Public Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Height As Integer)
         Box(g, 0, y, RamkaWysokosc, Height, enWypelnienie.Mocne)
         g.DrawString(Nr & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(0, y, RamkaWysokosc, Height), TextFormat(ContentAlignment.MiddleCenter))
     End Sub
-    Protected Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Rows As enRamkiIloscWierszy)
+    Public Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Rows As enRamkiIloscWierszy)
         RamkaGrupujacaLewa(g, Nr, y, RamkaWysokosc * CInt(Rows))
     End Sub
 
     ''' <summary>A table of a DataTable: caption row and one row per data row; y moves below it.</summary>
-    Protected Sub RamkaTabela(ByVal g As Graphics, ByVal Captions() As String, ByVal Cols() As Integer, ByVal Align() As ContentAlignment, ByVal Data As DataTable, ByVal RowHeight As Integer, ByRef y As Integer, Optional ByVal Font As Font = Nothing)
+    Public Sub RamkaTabela(ByVal g As Graphics, ByVal Captions() As String, ByVal Cols() As Integer, ByVal Align() As ContentAlignment, ByVal Data As DataTable, ByVal RowHeight As Integer, ByRef y As Integer, Optional ByVal Font As Font = Nothing)
         If Font Is Nothing Then Font = Fonts(enStandardFont.Tekst8)
         FillTableRow(g, New SolidBrush(ColorWypelnieniaJasnego), Pens.Black, Cols, y, RowHeight, False, True)
         DrawTableRowText(g, Brushes.Black, Fonts(enStandardFont.Tekst8B), Captions, Cols, Nothing, y, RowHeight)
@@ -695,7 +690,7 @@ Partial Public Class Print
     End Sub
 
     ''' <summary>A table of a grid of texts (rows by columns).</summary>
-    Protected Sub RamkaTabela(ByVal g As Graphics, ByVal Captions() As String, ByVal Cols() As Integer, ByVal Align() As ContentAlignment, ByVal Data(,) As String, ByVal RowHeight As Integer, ByRef y As Integer, Optional ByVal Font As Font = Nothing)
+    Public Sub RamkaTabela(ByVal g As Graphics, ByVal Captions() As String, ByVal Cols() As Integer, ByVal Align() As ContentAlignment, ByVal Data(,) As String, ByVal RowHeight As Integer, ByRef y As Integer, Optional ByVal Font As Font = Nothing)
         Dim t As New DataTable
         For c As Integer = 0 To Data.GetLength(1) - 1
             t.Columns.Add()
@@ -711,7 +706,7 @@ Partial Public Class Print
     End Sub
 
     ''' <summary>A dotted signature line centred at x with its caption lines below; y moves below it.</summary>
-    Protected Sub Podpisy(ByVal g As Graphics, ByVal Caption() As String, ByRef y As Integer, Optional ByVal x As Double = -1, Optional ByVal Space As Integer = 50)
+    Public Sub Podpisy(ByVal g As Graphics, ByVal Caption() As String, ByRef y As Integer, Optional ByVal x As Double = -1, Optional ByVal Space As Integer = 50)
         If x < 0 Then x = PageWidth * 3 \ 4
         Dim w As Integer = 200
         Dim p As New Pen(Color.Black) With {.DashStyle = Drawing2D.DashStyle.Dot}
@@ -722,11 +717,11 @@ Partial Public Class Print
         Next
         y = ly
     End Sub
-    Protected Sub Podpisy(ByVal g As Graphics, ByVal Caption As String, ByRef y As Integer, Optional ByVal x As Double = -1, Optional ByVal Space As Integer = 50)
+    Public Sub Podpisy(ByVal g As Graphics, ByVal Caption As String, ByRef y As Integer, Optional ByVal x As Double = -1, Optional ByVal Space As Integer = 50)
         Podpisy(g, New String() {Caption}, y, x, Space)
     End Sub
     ''' <summary>Two signatures side by side, at x1 and x2 (0: a quarter and three quarters of the width).</summary>
-    Protected Sub Podpisy(ByVal g As Graphics, ByVal Caption1() As String, ByVal Caption2() As String, ByRef y As Integer, Optional ByVal x1 As Double = 0, Optional ByVal x2 As Double = 0, Optional ByVal Space As Integer = 50)
+    Public Sub Podpisy(ByVal g As Graphics, ByVal Caption1() As String, ByVal Caption2() As String, ByRef y As Integer, Optional ByVal x1 As Double = 0, Optional ByVal x2 As Double = 0, Optional ByVal Space As Integer = 50)
         If x1 <= 0 Then x1 = PageWidth \ 4
         If x2 <= 0 Then x2 = PageWidth * 3 \ 4
         Dim y2 As Integer = y
@@ -734,7 +729,7 @@ Partial Public Class Print
         Podpisy(g, Caption2, y2, x2, Space)
         y = Math.Max(y, y2)
     End Sub
-    Protected Sub Podpisy(ByVal g As Graphics, ByVal Caption1 As String, ByVal Caption2 As String, ByRef y As Integer, Optional ByVal x1 As Double = 0, Optional ByVal x2 As Double = 0, Optional ByVal Space As Integer = 50)
+    Public Sub Podpisy(ByVal g As Graphics, ByVal Caption1 As String, ByVal Caption2 As String, ByRef y As Integer, Optional ByVal x1 As Double = 0, Optional ByVal x2 As Double = 0, Optional ByVal Space As Integer = 50)
         Podpisy(g, New String() {Caption1}, New String() {Caption2}, y, x1, x2, Space)
     End Sub
 #End Region

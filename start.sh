@@ -26,6 +26,13 @@ for name, (typ, val) in want.items():
     ET.SubElement(root, "value", name=name, type=typ).text = val
 ET.ElementTree(root).write(path, encoding="unicode")
 PY
+# Printing and print preview under Mono need a printer queue: with CUPS and its PDF printer installed
+# (apt-get install cups printer-driver-cups-pdf), start it and make the PDF printer the default.
+if command -v cupsd >/dev/null; then
+  pgrep -x cupsd >/dev/null || cupsd
+  lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_noopt.ppd
+  lpadmin -d PDF
+fi
 export MONO_IOMAP=all LANG=pl_PL.UTF-8 LC_ALL=pl_PL.UTF-8
 cd 003_KadryApplication/src/bin/Debug
 if [ -n "${DISPLAY:-}" ]; then mono KadryApplication.exe "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono KadryApplication.exe "$@"; fi

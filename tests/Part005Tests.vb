@@ -30,6 +30,14 @@ Public Class Part005Tests
         Assert.Equal(160.5D, k.ConvertFromSystemGodzinowy().GodzinyRobocze)
     End Sub
 
+    ' Pay periods are picked for a tax month by their US columns and for a ZUS month by their ZUS ones.
+    <Fact>
+    Public Sub PeriodsOfAMonthFilterOnTheColumnsOfTheirType()
+        Dim p As New Place()
+        Assert.Equal("(SELECT id FROM placeokresy WHERE us_rok=2024 and us_miesiac=3)", p.OkresyRozliczWMiesiacuGetSql(2024, 3, 0, Place.enSkladnikiWedlugTypu.US))
+        Assert.Equal("(SELECT id FROM placeokresy WHERE zus_rok=2024 and zus_miesiac=3)", p.OkresyRozliczWMiesiacuGetSql(2024, 3, 0, Place.enSkladnikiWedlugTypu.ZUS))
+    End Sub
+
     ' Public holidays: Easter by the computus, the movable feasts after it, Epiphany from 2011 and
     ' Christmas Eve from 2025.
     <Fact>

@@ -45,8 +45,8 @@ Partial Public Class frmKreatorPlacOkresy
                     Case 3 ' step3 => 4
                         Rok = CInt(txt(0).Value)
                         ' Item 1 of each list is "Tak": pay in the month after the period.
-                        RozliczwNast = (cmb(0).SelectedIndex = 1)
-                        If Typ = 2 Then RozliczwNast2 = (cmb(1).SelectedIndex = 1)
+                        RozliczwNast = (cmb(1).SelectedIndex = 1)
+                        If Typ = 2 Then RozliczwNast2 = (cmb(2).SelectedIndex = 1)
                 End Select
             End If
         Catch
@@ -60,8 +60,13 @@ Partial Public Class frmKreatorPlacOkresy
                     DisposeChooseItem()
                 Case 3
                     DisposeTextBox(0)
-                    If Typ = 2 Then DisposeCombo(1)
-                    DisposeCombo(0)
+                    ' Both lists share one list manager, so each is removed on its own.
+                    For i As Integer = 2 To 1 Step -1
+                        Try
+                            DisposeCombo(i)
+                        Catch
+                        End Try
+                    Next
             End Select
         Catch
         End Try
@@ -74,15 +79,15 @@ Partial Public Class frmKreatorPlacOkresy
             Case 3
                 ShowTextBox(0, GetType(Integer), "Rok:", 0)
                 txt(0).Value = modMain.fMain.DateTimePicker1.Value.Year
-                ShowCombo(0, 30, "Wypłata w następnym miesiącu:")
-                cmb(0).DropDownStyle = Windows.Forms.ComboBoxStyle.DropDownList
-                cmb(0).Items.AddRange(New Object() {"Nie", "Tak"})
-                cmb(0).SelectedIndex = 0
+                ShowCombo(1, 30, "Wypłata w następnym miesiącu:")
+                cmb(1).DropDownStyle = Windows.Forms.ComboBoxStyle.DropDownList
+                cmb(1).Items.AddRange(New Object() {"Nie", "Tak"})
+                cmb(1).SelectedIndex = 0
                 If Typ = 2 Then
-                    ShowCombo(1, 60, "Druga wypłata w następnym miesiącu:")
-                    cmb(1).DropDownStyle = Windows.Forms.ComboBoxStyle.DropDownList
-                    cmb(1).Items.AddRange(New Object() {"Nie", "Tak"})
-                    cmb(1).SelectedIndex = 0
+                    ShowCombo(2, 60, "Druga wypłata w następnym miesiącu:")
+                    cmb(2).DropDownStyle = Windows.Forms.ComboBoxStyle.DropDownList
+                    cmb(2).Items.AddRange(New Object() {"Nie", "Tak"})
+                    cmb(2).SelectedIndex = 0
                 End If
             Case 4
                 Dim p As New Lanlerix.Kadry.Logic.Place

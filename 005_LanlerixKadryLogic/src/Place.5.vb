@@ -519,11 +519,11 @@ Partial Public Class Place
                 Rozl = Rozl & "rok_id"
                 Wyp = Wyp & "mies_id"
             Case enSkladnikiWedlugTypu.US
-                Rozl = Rozl & "zus_rok"
-                Wyp = Wyp & "zus_miesiac"
-            Case enSkladnikiWedlugTypu.ZUS
                 Rozl = Rozl & "us_rok"
                 Wyp = Wyp & "us_miesiac"
+            Case enSkladnikiWedlugTypu.ZUS
+                Rozl = Rozl & "zus_rok"
+                Wyp = Wyp & "zus_miesiac"
         End Select
         SQL = SQL & Rozl & "=" & Rok
         ' MiesiacDO is an Integer, so Nothing here means 0: leaving it out or passing 0 filters on

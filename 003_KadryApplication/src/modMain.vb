@@ -99,7 +99,10 @@ Module modMain
         ' fSplash is created only when NoweLicencjonowanie is False, so every use of it has to sit
         ' behind this same test.
         If Not NoweLicencjonowanie Then
-            fSplash.Status = status
+            ' The splash belongs to the start-up thread; the main window's thread calls in. Once
+            ' hidden it is gone (its thread has left Main).
+            If SplashHidden Then Exit Sub
+            If fSplash.InvokeRequired Then fSplash.Invoke(Sub() fSplash.Status = status) Else fSplash.Status = status
         End If
     End Sub
 
@@ -124,10 +127,15 @@ Module modMain
         End If
     End Sub
 
+    Private SplashHidden As Boolean = False
+
     Sub HideSplash()
         ' Same guard as fSplashStatus: with the new licensing fSplash is Nothing.
         If Not NoweLicencjonowanie Then
-            fSplash.Close()
+            ' Closed on its own thread, so that its ShowDialog in Main ends there; only once.
+            If SplashHidden Then Exit Sub
+            SplashHidden = True
+            If fSplash.InvokeRequired Then fSplash.Invoke(New MethodInvoker(AddressOf fSplash.Close)) Else fSplash.Close()
         End If
     End Sub
 

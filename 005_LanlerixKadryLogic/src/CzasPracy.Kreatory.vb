@@ -158,11 +158,12 @@ Partial Public Class CzasPracy
     ''' <summary>
     ''' The absences of a type (or group) within Od..Do added up: calendar and working days and the
     ''' working hours within the range (by the employee's calendar); ID and dates of the first one.
+''' KodNieobecnosci, when given, keeps only the absences of that ZUS absence code (e.g. "331").
     ''' </summary>
-    Public Function NieobecnosciGet(ByVal PracID As Long, ByVal Od As Date, ByVal DoDnia As Date, ByVal Grupa As enGrupyNieobecnosci, ByVal Typ As enNieobecnosciTypy, ByVal SqlDet As String, Optional ByVal SystemGodzinowy As Boolean = False) As structNieobecnosc
+    Public Function NieobecnosciGet(ByVal PracID As Long, ByVal Od As Date, ByVal DoDnia As Date, ByVal Grupa As enGrupyNieobecnosci, ByVal Typ As enNieobecnosciTypy, ByVal KodNieobecnosci As String, Optional ByVal SystemGodzinowy As Boolean = False) As structNieobecnosc
         Dim Ret As New structNieobecnosc
         Ret.Typ = Typ : Ret.Symbol = SymbolNieobecnosci(Typ)
-        For Each R As DataRow In NieobecnosciWOkresie(PracID, Od, DoDnia, SqlTypy(Grupa, Typ), SqlDet).Rows
+        For Each R As DataRow In NieobecnosciWOkresie(PracID, Od, DoDnia, SqlTypy(Grupa, Typ), "", KodNieobecnosci).Rows
             Dim N As structNieobecnosc = NieobecnoscFromRow(R)
             If Ret.ID = 0 Then Ret.ID = N.ID : Ret.PracID = N.PracID : Ret.DataOd = N.DataOd : Ret.KodNieobecnosci = N.KodNieobecnosci : Ret.KodChoroby = N.KodChoroby
             Ret.DataDo = N.DataDo
@@ -175,11 +176,11 @@ Partial Public Class CzasPracy
     End Function
 
     ''' <summary>The same for the month Mies of Rok.</summary>
-    Public Function NieobecnosciGet(ByVal PracID As Long, ByVal Rok As Integer, ByVal Mies As Integer, ByVal Grupa As enGrupyNieobecnosci, ByVal Typ As enNieobecnosciTypy, ByVal SqlDet As String, Optional ByVal SystemGodzinowy As Boolean = False) As structNieobecnosc
-        Dim Ret As structNieobecnosc = NieobecnosciGet(PracID, DateSerial(Rok, Mies, 1), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)), Grupa, Typ, SqlDet, SystemGodzinowy)
+    Public Function NieobecnosciGet(ByVal PracID As Long, ByVal Rok As Integer, ByVal Mies As Integer, ByVal Grupa As enGrupyNieobecnosci, ByVal Typ As enNieobecnosciTypy, ByVal KodNieobecnosci As String, Optional ByVal SystemGodzinowy As Boolean = False) As structNieobecnosc
+        Dim Ret As structNieobecnosc = NieobecnosciGet(PracID, DateSerial(Rok, Mies, 1), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)), Grupa, Typ, KodNieobecnosci, SystemGodzinowy)
         Dim Sql As String = "SELECT data_od,data_do FROM nieobecnosci WHERE prac_id=@id and platna_rok=@r and platna_mies=@m and data_od<@od" & SqlTypy(Grupa, Typ)
-        If SqlDet <> "" Then Sql &= " and " & SqlDet
-        For Each R As DataRow In LogicSql.Query(ConnectionString, Sql, LogicSql.P("@id", PracID), LogicSql.P("@r", Rok), LogicSql.P("@m", Mies), LogicSql.P("@od", DateSerial(Rok, Mies, 1))).Rows
+        If KodNieobecnosci <> "" Then Sql &= " and kodnieobecnosci=@kod"
+        For Each R As DataRow In LogicSql.Query(ConnectionString, Sql, LogicSql.P("@id", PracID), LogicSql.P("@r", Rok), LogicSql.P("@m", Mies), LogicSql.P("@od", DateSerial(Rok, Mies, 1)), LogicSql.P("@kod", KodNieobecnosci)).Rows
             Dim DoDnia As Date = CDate(R("data_do"))
             If DoDnia >= DateSerial(Rok, Mies, 1) Then DoDnia = DateSerial(Rok, Mies, 1).AddDays(-1)
             Ret.DniNieobecnosciOpoznione += DniWspolne(CDate(R("data_od")), DoDnia, CDate(R("data_od")), DoDnia)

@@ -210,11 +210,12 @@ Partial Public Class CzasPracy
 #Region "Nieobecności"
 
     ''' <summary>The employee's absences touching Od..Do, oldest first.</summary>
-    Private Function NieobecnosciWOkresie(ByVal PracID As Long, ByVal Od As Date, ByVal DoDnia As Date, ByVal WarunekTypow As String, Optional ByVal SqlDet As String = "") As DataTable
+    Private Function NieobecnosciWOkresie(ByVal PracID As Long, ByVal Od As Date, ByVal DoDnia As Date, ByVal WarunekTypow As String, Optional ByVal SqlDet As String = "", Optional ByVal KodNieobecnosci As String = "") As DataTable
         Dim Sql As String = "SELECT * FROM nieobecnosci WHERE prac_id=@id and data_od<=@do and data_do>=@od" & WarunekTypow
         If SqlDet <> "" Then Sql &= " and " & SqlDet
+        If KodNieobecnosci <> "" Then Sql &= " and kodnieobecnosci=@kod"
         Sql &= " ORDER BY data_od"
-        Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@id", PracID), LogicSql.P("@od", Od.Date), LogicSql.P("@do", DoDnia.Date))
+        Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@id", PracID), LogicSql.P("@od", Od.Date), LogicSql.P("@do", DoDnia.Date), LogicSql.P("@kod", KodNieobecnosci))
     End Function
 
     ''' <summary>The absence on a day (the first one when two overlap); ID 0 when none.</summary>

@@ -1,0 +1,74 @@
+Imports Xunit
+Imports KadryApplication
+
+Public Class Part003Tests
+
+    ' A pay component's formula (place.oblicz): precedence, brackets, the decimal comma, the
+    ' comparisons and the functions of the formula editor, and identifiers asked of the caller.
+    Private Class Wzor
+        Inherits ParseExpression
+        Public Overrides Function LookIdentifier(ByVal Name As String) As Decimal
+            Select Case Name
+                Case "ZAS" : Return 3000D
+                Case "ZAS@2" : Return 9000D
+            End Select
+            Return MyBase.LookIdentifier(Name)
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub FormulaOfAPayComponent()
+        Dim w As New Wzor
+        Assert.Equal(14D, w.Evaluate("2 + 3 * 4"))
+        Assert.Equal(20D, w.Evaluate("( 2 + 3 ) * 4"))
+        Assert.Equal(300D, w.Evaluate("ZAS * 0,1"))
+        Assert.Equal(1.5D, w.Evaluate("3/2"))
+        Assert.Equal(-1D, w.Evaluate("- 1"))
+        Assert.Equal(3000D, w.Evaluate("Max ( ZAS , 2500 )"))
+        Assert.Equal(3000D, w.Evaluate("ZAS@2 / 3"))
+        Assert.Equal(123.46D, w.Evaluate("Zaokr ( 123,456 , 0,01 )"))
+        Assert.Equal(123D, w.Evaluate("Zaokr ( 123,456 )"))
+        Assert.Equal(50D, w.Evaluate("Jezeli ( ZAS > 2000 , 50 , 0 )"))
+        Assert.Equal(0D, w.Evaluate("Jezeli ( ZAS < 2000 , 50 , 0 )"))
+        Assert.Equal(0D, w.Evaluate(""))
+    End Sub
+
+    <Fact>
+    Public Sub FormulaErrorsAreReported()
+        Dim w As New Wzor
+        Assert.Throws(Of ArgumentException)(Function() w.Evaluate("NIEZNANY + 1"))
+        Assert.Throws(Of FormatException)(Function() w.Evaluate("( 2 + 3"))
+        Assert.Throws(Of FormatException)(Function() w.Evaluate("Max ( 1 )"))
+        Assert.Throws(Of FormatException)(Function() w.Evaluate("2 3"))
+    End Sub
+
+    ' A civil-contract bill (place.umowyzleceniarachunki): the employee's social contributions
+    ' come off the gross, costs from the rest, the base and the tax are whole zloty, and the
+    ' deductible health contribution lowers the tax but never below zero.
+    <Fact>
+    Public Sub BillOfACivilContract()
+        Dim k As New frmPlaceUmowyZleceniaRachunki.structRachunekKwoty With {.Brutto = 1000D, .KosztyProc = 20D, .PodatekProc = 12D}
+        k = frmPlaceUmowyZleceniaRachunki.Oblicz(k, 0.0976D, 0.015D, 0.0245D, 0.09D, 0.0775D)
+        Assert.Equal(137.1D, k.ZusSkl)
+        Assert.Equal(172.58D, k.Koszty)
+        Assert.Equal(690D, k.Podstawa)
+        Assert.Equal(77.66D, k.ZdrowNalicz)
+        Assert.Equal(16D, k.Podatek)
+        Assert.Equal(769.24D, k.Netto)
+
+        ' A contract without insurance, with VAT: only costs and tax come off.
+        k = New frmPlaceUmowyZleceniaRachunki.structRachunekKwoty With {.Brutto = 500D, .StawkaVat = 23D, .KosztyProc = 20D, .PodatekProc = 12D}
+        k = frmPlaceUmowyZleceniaRachunki.Oblicz(k, 0, 0, 0, 0, 0)
+        Assert.Equal(615D, k.BruttoZVat)
+        Assert.Equal(48D, k.Podatek)
+        Assert.Equal(452D, k.Netto)
+
+        ' No tax to lower: the health deduction is cut to the tax, which stays at zero.
+        k = New frmPlaceUmowyZleceniaRachunki.structRachunekKwoty With {.Brutto = 100D, .KosztyProc = 20D, .PodatekProc = 0D}
+        k = frmPlaceUmowyZleceniaRachunki.Oblicz(k, 0, 0, 0, 0.09D, 0.0775D)
+        Assert.Equal(0D, k.ZdrowOdlicz)
+        Assert.Equal(0D, k.Podatek)
+        Assert.Equal(91D, k.Netto)
+    End Sub
+
+End Class

@@ -3,16 +3,17 @@
 # and runs modMain.Main under Mono (pl-PL culture, under Xvfb where there is no display).
 set -euo pipefail
 cd "$(dirname "$0")"
-dotnet build Kadry.sln -nologo -v:q
-# The database stand-in (stubs/SqlServer): SQL Server on 127.0.0.1 over SQLite files in run/sqldata.
-SQL_PORT="${SQLSTUB_PORT:-14330}" SQL_PASSWORD="${SQLSTUB_PASSWORD:-standin}"
-mkdir -p run
-dotnet stubs/SqlServer/bin/Debug/SqlServer.dll --port "$SQL_PORT" --data "$PWD/run/sqldata" --password "$SQL_PASSWORD" >run/sqlserver.log 2>&1 &
+[ -n "${KADRY_NO_BUILD:-}" ] || dotnet build Kadry.sln -nologo -v:q
+# The database stand-in (stubs/SqlServer): SQL Server on 127.0.0.1 over SQLite files in $RUN/sqldata.
+# KADRY_RUN_DIR (default run/) holds its data, its log and the program's registry settings.
+SQL_PORT="${SQLSTUB_PORT:-14330}" SQL_PASSWORD="${SQLSTUB_PASSWORD:-standin}" RUN="${KADRY_RUN_DIR:-$PWD/run}"
+mkdir -p "$RUN"
+dotnet stubs/SqlServer/bin/Debug/SqlServer.dll --port "$SQL_PORT" --data "$RUN/sqldata" --password "$SQL_PASSWORD" >"$RUN/sqlserver.log" 2>&1 &
 SQL_PID=$!
 trap 'kill "$SQL_PID" 2>/dev/null || true' EXIT
 for _ in $(seq 100); do (exec 3<>"/dev/tcp/127.0.0.1/$SQL_PORT") 2>/dev/null && break; sleep 0.1; done
 # The program's settings (HKLM\SOFTWARE\Calritix): Mono keeps HKLM as XML under $MONO_REGISTRY_PATH.
-export MONO_REGISTRY_PATH="$PWD/run/registry"
+export MONO_REGISTRY_PATH="$RUN/registry"
 REG="$MONO_REGISTRY_PATH/LocalMachine/software/calritix"
 mkdir -p "$REG"
 python3 - "$REG/values.xml" "127.0.0.1,$SQL_PORT" "$SQL_PASSWORD" <<'PY'

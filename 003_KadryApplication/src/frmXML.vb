@@ -198,7 +198,7 @@ Public Class frmXML
                             Node.Text = row(SectionElNumber + 1)
                             Node.Tag = Header
                             Node.ImageIndex = 1
-                            .Nodes(row(SectionElNumber + 2)).Nodes.Add(Node)
+                            .Nodes(CInt(row(SectionElNumber + 2))).Nodes.Add(Node)
                         End If
                     End If
                 Next Header

@@ -284,7 +284,7 @@ Public Class frmKreatorZusDeklaracje
         Try
             ' Any failure to list the folder is reported as a missing folder, and that file type
             ' is skipped.
-            Sciezki = IO.Directory.GetFiles(path, "*." & type)
+            Sciezki = IO.Directory.GetFiles(path.Replace("\"c, IO.Path.DirectorySeparatorChar), "*." & type)
         Catch ex As Exception
             MsgBox("Nie znaleziono katalogu: " & path, MsgBoxStyle.Exclamation, "Usuwanie")
             Exit Sub

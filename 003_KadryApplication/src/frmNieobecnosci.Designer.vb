@@ -52,6 +52,7 @@ Partial Class frmNieobecnosci
         'dstyp
         '
         Me.dstyp.DbFieldName = "typ"
+        Me.dstyp.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.dstyp.ErrorMessage = ""
         Me.dstyp.Location = New System.Drawing.Point(136, 10)
         Me.dstyp.Name = "dstyp"

@@ -113,7 +113,7 @@ Partial Public Class frmPlaceObliczanie
                     Uprawniony = True
                 End If
                 'Sprawdza czy dany pracownik nie przekroczył podstawy roicznej
-                If Pracownik.Field("PODST_ROCZNA_PRZEKROCZ", "").Item = 2 Then
+                If Pracownik.Field("PODST_ROCZNA_PRZEKROCZ", 0) = 2 Then
                     ObliczonaDecimal = ObliczonyPopGetSumaWgZUS(Pracownik.ID, "traktuj_jako=" & enSkladnikiTraktujJako.PodstawaEmerPlndoPrzeniesienia)
                     ObliczonaDecimal = ObliczonaDecimal - ObliczonyGetWartosc(enSkladnikiTraktujJako.PodstawaEmerPlndoPrzeniesienia)
 

@@ -107,7 +107,8 @@ Module modMain
     End Sub
 
     Sub Start()
-
+        ' Mono ends the program on an exception in a window's event (Windows shows it and goes on).
+        AddHandler System.Windows.Forms.Application.ThreadException, AddressOf UIException
         fMain = New frmMain
         fMain.ShowDialog()
         CheckArchiwum()
@@ -127,6 +128,11 @@ Module modMain
         End If
     End Sub
 
+    Private Sub UIException(ByVal sender As Object, ByVal e As System.Threading.ThreadExceptionEventArgs)
+        Console.Error.WriteLine(e.Exception)
+        MsgBox(e.Exception.Message, MsgBoxStyle.Critical, "Błąd")
+    End Sub
+
     Private SplashHidden As Boolean = False
 
     Sub HideSplash()
@@ -135,8 +141,14 @@ Module modMain
             ' Closed on its own thread, so that its ShowDialog in Main ends there; only once.
             If SplashHidden Then Exit Sub
             SplashHidden = True
-            If fSplash.InvokeRequired Then fSplash.Invoke(New MethodInvoker(AddressOf fSplash.Close)) Else fSplash.Close()
+            If fSplash.InvokeRequired Then fSplash.Invoke(New MethodInvoker(AddressOf CloseSplash)) Else CloseSplash()
         End If
+    End Sub
+
+    ''' <summary>Mono ignores Close on a form disabled by another thread's modal window (frmMain.ShowDialog).</summary>
+    Private Sub CloseSplash()
+        fSplash.Enabled = True
+        fSplash.Close()
     End Sub
 
     Sub ShowLicenceDialog()

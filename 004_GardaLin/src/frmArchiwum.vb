@@ -275,7 +275,7 @@ Public Class frmArchiwum
         dirPath = dirPath.Trim
         If dirPath = "" Then
             If Not IsNothing(MyApplication.CurrentDirectory()) Then
-                dirPath = MyApplication.CurrentDirectory()
+                dirPath = IO.Path.GetDirectoryName(GetType(MyApplication).Assembly.Location)
             End If
             If IO.Directory.Exists(dirPath) = True Then
                 If dirPath.EndsWith("\") = False Then dirPath &= "\"

@@ -11,12 +11,12 @@ Partial Public Class CzasPracy
     Public Function NieobecnosciListShort(ByVal PracID As Long, ByVal Rok As Integer, ByVal Mies As Integer) As DataTable
         Dim Sql As String = "SELECT id,CONVERT(varchar(10),data_od,104) + ' - ' + CONVERT(varchar(10),data_do,104) AS name FROM nieobecnosci WHERE prac_id=@prac_id and data_od<=@koniec and data_do>=@poczatek"
         Sql &= " ORDER BY data_od"
-        Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", PracID), LogicSql.P("@poczatek", IIf(Mies = 0, DateSerial(Rok, 1, 1), DateSerial(Rok, Mies, 1))), LogicSql.P("@koniec", IIf(Mies = 0, DateSerial(Rok, 12, 31), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)))))
+        Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", PracID), LogicSql.P("@poczatek", If(Mies = 0, DateSerial(Rok, 1, 1), DateSerial(Rok, Mies, 1))), LogicSql.P("@koniec", If(Mies = 0, DateSerial(Rok, 12, 31), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)))))
     End Function
     Public Function NieobecnosciDataForGrid(ByVal PracID As Long, ByVal Rok As Integer, ByVal Mies As Integer) As DataTable
         Dim Sql As String = "SELECT id,typ,data_od,data_do,dninb,dninbr,godzinnbr,platna_mies FROM nieobecnosci WHERE prac_id=@prac_id and data_od<=@koniec and data_do>=@poczatek"
         Sql &= " ORDER BY data_od"
-        Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", PracID), LogicSql.P("@poczatek", IIf(Mies = 0, DateSerial(Rok, 1, 1), DateSerial(Rok, Mies, 1))), LogicSql.P("@koniec", IIf(Mies = 0, DateSerial(Rok, 12, 31), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)))))
+        Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", PracID), LogicSql.P("@poczatek", If(Mies = 0, DateSerial(Rok, 1, 1), DateSerial(Rok, Mies, 1))), LogicSql.P("@koniec", If(Mies = 0, DateSerial(Rok, 12, 31), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)))))
     End Function
     Public Sub NieobecnosciInitGrid(ByVal Grid As dsGrid)
         With Grid

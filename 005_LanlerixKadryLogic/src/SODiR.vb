@@ -188,7 +188,7 @@ Public Class SODiR
 
         Content.Replace("ď»ż", "") '<-- To zostawic tak jak byo w komunikacji
 
-        IO.File.Delete(_FileName)
+        IO.File.Delete(_FileName.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
         Dim FileOut As New IO.StreamWriter(_FileName)
         FileOut.Write(Content)
@@ -619,8 +619,8 @@ Public Class SODiR
 
         CreatePrac(PracID, "infdp")
 
-        Dim isPracownikiem As Boolean = Firma.DBValue("PracChron_Status", "")
-        Dim chronImp As Boolean = P.DBValue("spec_schorzenie", "")
+        Dim isPracownikiem As Boolean = Firma.DBValue("PracChron_Status", False)
+        Dim chronImp As Boolean = P.DBValue("spec_schorzenie", False)
         Dim KodUbezp As String = P.KodUbezpieczenia
         Dim DniZatrudnienia As Decimal
         Dim DniZatrudnieniaStr As String

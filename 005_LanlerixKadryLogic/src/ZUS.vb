@@ -393,7 +393,7 @@ Partial Public Class ZUS
         ' e.g. "RNA," then "RNA,RSA,".
         If BEZ_PRACOWNIKOW Then
             _EmptyList &= Typ & ","
-            File.Delete(PlikSciezka)
+            File.Delete(PlikSciezka.Replace("\"c, Path.DirectorySeparatorChar))
         End If
 
         Message.Close()

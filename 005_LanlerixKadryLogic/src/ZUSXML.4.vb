@@ -290,7 +290,7 @@ Partial Public Class ZUSXML
 
         Dim PodstRocznaPrzekroczona As Integer
         ' CInt needs a numeric value here. Zero is written as an empty p2 rather than "0".
-        PodstRocznaPrzekroczona = CInt(Prac.Item("PODST_ROCZNA_PRZEKROCZ", ""))
+        PodstRocznaPrzekroczona = CInt(Prac.Item("PODST_ROCZNA_PRZEKROCZ", 0))
         If PodstRocznaPrzekroczona = 0 Then
             Writer.WriteElementString("p2", "")
         Else

@@ -164,7 +164,7 @@ Partial Public Class ZUSXML
         Writer.Close()
     End Sub
     Private Sub DeleteFile()
-        System.IO.File.Delete(FileName)
+        System.IO.File.Delete(FileName.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
     End Sub
 
     ''' <summary>

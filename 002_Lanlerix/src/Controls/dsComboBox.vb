@@ -216,6 +216,8 @@ Namespace Controls
 
         '' główna procedura malująca kontrolkę
         Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+            ' user32 has no GetWindowDC off Windows; WM_PAINT below draws the border there.
+            If m.Msg = LibWrapper.WM_NC_PAINT AndAlso Environment.OSVersion.Platform = PlatformID.Unix Then MyBase.WndProc(m) : Return
             Select Case m.Msg
                 Case LibWrapper.WM_NC_PAINT
                     Dim pdc As IntPtr, g As Graphics

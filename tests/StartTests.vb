@@ -1,0 +1,73 @@
+Imports Xunit
+Imports GardaLin
+
+' The exit-time backup (modMain.CheckArchiwum → frmArchiwum.Archiwizuj with no folder) through the
+' SQL Server stand-in, with the program's settings (SOFTWARE\Calritix) pointing at it.
+<Collection("SqlServer")>
+Public Class StartTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Klucze As String() = {"ServerName", "Authorization", "Login", "Password"}
+    Private ReadOnly Stare As New Dictionary(Of String, Object)
+
+    Public Sub New(ByVal F As SqlServerFixture)
+        Dim k As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Calritix")
+        For Each n As String In Klucze
+            Stare(n) = k.GetValue(n)
+        Next
+        k.SetValue("ServerName", F.ServerName)
+        k.SetValue("Authorization", "1")
+        k.SetValue("Login", SqlServerFixture.Login)
+        k.SetValue("Password", SqlServerFixture.Password)
+        k.Close()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dim k As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Calritix")
+        For Each n As String In Klucze
+            If Stare(n) Is Nothing Then k.DeleteValue(n, False) Else k.SetValue(n, Stare(n))
+        Next
+        k.Close()
+    End Sub
+
+    ' With no folder given the backup goes to the program's folder + Archiwum (on Linux too, where
+    ' MyApplication.CurrentDirectory finds no backslash), and a second one does not overwrite the first.
+    <Fact>
+    Public Sub ExitBackupWritesToProgramArchiwumFolder()
+        Dim baza As String = "St" & Guid.NewGuid().ToString("N").Substring(0, 8) & "_firma"
+        Dim dm As New DatabaseManager()
+        Assert.True(dm.ExecuteSQL("master", "CREATE DATABASE [" & baza & "]", False))
+        Dim dir As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmArchiwum).Assembly.Location), "Archiwum")
+        Try
+            Assert.True(New frmArchiwum().Archiwizuj(baza, "", "", True))
+            Assert.True(New frmArchiwum().Archiwizuj(baza, "", "", True))
+            Assert.True(IO.File.Exists(IO.Path.Combine(dir, baza & ".bak")))
+            Assert.True(IO.File.Exists(IO.Path.Combine(dir, baza & "_001.bak")))
+        Finally
+            For Each f As String In IO.Directory.GetFiles(dir, baza & "*.bak")
+                IO.File.Delete(f)
+            Next
+        End Try
+    End Sub
+End Class
+
+' The shared combo box (Lanlerix dsComboBox) paints its frame without user32 off Windows: an error
+' there ended the program under Mono (Application.Exit from the window procedure).
+Public Class StartControlsTests
+    Private Class Combo
+        Inherits Lanlerix.Controls.dsComboBox
+        Public Sub NcPaint()
+            Dim m As System.Windows.Forms.Message = System.Windows.Forms.Message.Create(Handle, 133, IntPtr.Zero, IntPtr.Zero)
+            WndProc(m)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub ComboFramePaintDoesNotThrow()
+        Using f As New System.Windows.Forms.Form, c As New Combo
+            f.Controls.Add(c)
+            f.CreateControl()
+            c.NcPaint()
+        End Using
+    End Sub
+End Class

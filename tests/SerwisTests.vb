@@ -80,4 +80,25 @@ Public Class SerwisTests
         Assert.Empty(Puste)
     End Sub
 
+    ' The field dictionary (frmDictionary): each value of the column once, blanks left out, in order.
+    <Fact>
+    Public Sub SlownikPolaBezPustychIPowtorzen()
+        For Each st As String In New String() {"Kadrowa", "", "Ksiegowa", "Kadrowa", Nothing}
+            ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,stanowisko) VALUES ('X','Y'," & IIf(st Is Nothing, "NULL", "'" & st & "'") & ")")
+        Next
+        Dim dt As DataTable = New Kadry().GetDictionaryFromTable("pracownicy", "stanowisko")
+        Assert.Equal(New String() {"Kadrowa", "Ksiegowa"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("name"))).ToArray())
+    End Sub
+
+    ' The seniority reports (frmRaport) first recompute seniority for everybody: one person with
+    ' no employee id.
+    <Fact>
+    Public Sub RaportStazuPrzeliczaWszystkich()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,dataprzyjecia) VALUES ('Nowak','Anna','1/5/2015')")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,dataprzyjecia) VALUES ('Lis','Jan','3/1/2021')")
+        Assert.True(New Kadry().StazOblicz(enTypWyboruOsoby.Indywidualny, 0, #3/15/2026#, False))
+        Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT staz_fl FROM pracownicy ORDER BY id", False, "ADO.NET")
+        Assert.Equal(New Integer() {11, 5}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
+    End Sub
+
 End Class

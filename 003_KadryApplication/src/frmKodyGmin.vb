@@ -39,12 +39,10 @@ Public Class frmKodyGmin
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The form is hidden, not disposed, so the caller can still read the chosen code.
         DialogResult = DialogResult.OK
-        Me.Hide()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         DialogResult = DialogResult.Cancel
-        Me.Hide()
     End Sub
 
 #End Region

@@ -53,6 +53,7 @@ Partial Class frmNieobecnosci
         '
         Me.dstyp.DbFieldName = "typ"
         Me.dstyp.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.dstyp.EditMode = False
         Me.dstyp.ErrorMessage = ""
         Me.dstyp.Location = New System.Drawing.Point(136, 10)
         Me.dstyp.Name = "dstyp"

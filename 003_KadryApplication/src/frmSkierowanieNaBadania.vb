@@ -27,12 +27,10 @@ Public Class frmSkierowanieNaBadania
         Parameters.Add("c5", dstxtczynniki5.Text)
         Parameters.Add("c_suma", dsCzynnikiIle.Text)
         DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.Hide()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Hide()
     End Sub
 
     Private Sub frmSkierowanieNaBadania_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -91,6 +91,8 @@ Public Class frmSplash
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         If _FirstLoad Then
+            ' Cleared first: hiding lblStatus can paint the form again before Th.Start below.
+            _FirstLoad = False
             If _IsSplashScreen Then
                 ' A height of 280 keeps the logo, version, user and status label in view and cuts
                 ' off the text box and buttons below them.
@@ -101,7 +103,6 @@ Public Class frmSplash
             Th.IsBackground = True
             Th.SetApartmentState(ApartmentState.STA)
             Th.Start()
-            _FirstLoad = False
         End If
     End Sub
 
@@ -177,13 +178,14 @@ Public Class frmSplash
     End Sub
 
     Private Sub LicencjaSHow()
-        ' licencja.rtf must be in the application directory. LoadFile throws if the file is
-        ' missing or is not valid RTF.
+        ' licencja.rtf must be in the application directory; LoadFile throws if it is not valid RTF.
+        If Not IO.File.Exists(MyApplication.CurrentDirectory() & "licencja.rtf") Then MsgBox("Brak pliku licencja.rtf", MsgBoxStyle.Exclamation) : Exit Sub
         RichTextBox1.LoadFile(MyApplication.CurrentDirectory() & "licencja.rtf")
     End Sub
 
     Private Sub btnLicencja2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLicencja2.Click
         ' Opens the file in the program associated with .rtf, so it can be printed there.
+        If Not IO.File.Exists(MyApplication.CurrentDirectory() & "licencja.rtf") Then MsgBox("Brak pliku licencja.rtf", MsgBoxStyle.Exclamation) : Exit Sub
         System.Diagnostics.Process.Start(MyApplication.CurrentDirectory() & "licencja.rtf")
     End Sub
 

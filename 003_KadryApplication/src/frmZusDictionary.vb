@@ -102,14 +102,14 @@ Public Class frmZusDictionary
             Beep()
         Else
             _OK = True
-            ' Hide ends ShowDialog while keeping the labels readable.
-            Me.Hide()
+            ' DialogResult ends ShowDialog while keeping the labels readable (Hide leaves the main window disabled under Mono).
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 
     Private Sub cmdAnuluj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAnuluj.Click
         _OK = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmZusDictionary_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -130,6 +130,6 @@ Public Class frmZusDictionary
 
     Private Sub DsGrid1_ItemDblClick(ByVal ItemIndex As Integer, ByVal ColumnIndex As Integer) Handles DsGrid1.ItemDblClick
         _OK = True
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -819,12 +819,13 @@ Partial Public Class Kadry
 #Region " Urzedy "
     ' Bank and tax office of the employees.
     Public Function UrzedyDataForGrid(ByVal GroupID As Long) As DataTable
-        Return ADONET.GetQuery(ConnectionString, "SELECT id,nazwisko + ' ' + imie1,bank_id,bank_konto,us_id,identyfikatorpit,obowiazekpodatkowy,zagranicznynip,krajzagrnip,miejscepracy FROM pracownicy WHERE " & GetSqlPracownicyIDFromGroupDet(GroupID) & " ORDER BY nazwisko,imie1", False, "ADO.NET")
+        Return ADONET.GetQuery(ConnectionString, "SELECT id,nazwisko,imie1,bank_id,bank_konto,us_id,identyfikatorpit,obowiazekpodatkowy,zagranicznynip,krajzagrnip,miejscepracy FROM pracownicy WHERE " & GetSqlPracownicyIDFromGroupDet(GroupID) & " ORDER BY nazwisko,imie1", False, "ADO.NET")
     End Function
     Public Sub UrzedyInitGrid(ByVal Grid As dsGrid)
         With Grid
             .NoRefresh = True
-            .Columns.Add(New dsGrid.ColumnHeader("Nazwisko i imię", 180, HorizontalAlignment.Left, "Pracownik"))
+            .Columns.Add(New dsGrid.ColumnHeader("Nazwisko", 110, HorizontalAlignment.Left, "Pracownik"))
+            .Columns.Add(New dsGrid.ColumnHeader("Imię", 70, HorizontalAlignment.Left, ""))
             .Columns.Add(New dsGrid.ColumnHeader("Bank", 150, HorizontalAlignment.Left, "Bank"))
             .Columns.Add(New dsGrid.ColumnHeader("Konto", 180, HorizontalAlignment.Left, ""))
             .Columns.Add(New dsGrid.ColumnHeader("Urząd skarbowy", 150, HorizontalAlignment.Left, ""))

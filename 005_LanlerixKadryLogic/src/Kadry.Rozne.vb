@@ -55,12 +55,12 @@ Partial Public Class Kadry
         Return LogicSql.Query(ConnectionString, "SELECT id FROM pracownicy WHERE grupa_id=@id", LogicSql.P("@id", GrupaID)).Rows.Count = 0
     End Function
 
-    ''' <summary>The kinds of profession in use (typzawodowy), with "Wszystkie" first.</summary>
+    ''' <summary>The kinds of profession in use (typzawodowy), with "Brak filtru" (no filter) first.</summary>
     Public Function TypyZawodoweTreeList() As DataTable
         Dim DT As New DataTable("typy")
         DT.Columns.Add("id", GetType(String))
         DT.Columns.Add("name", GetType(String))
-        DT.Rows.Add("", "Wszystkie")
+        DT.Rows.Add("", "Brak filtru")
         For Each R As DataRow In ADONET.GetQuery(ConnectionString, "SELECT DISTINCT typzawodowy FROM pracownicy WHERE isnull(typzawodowy,'')<>'' ORDER BY typzawodowy", False, "ADO.NET").Rows
             DT.Rows.Add(R(0), R(0))
         Next
@@ -434,9 +434,10 @@ Partial Public Class Kadry
         Return True
     End Function
 
-    ''' <summary>The same for the persons chosen: one (Jeden and its other names), a group, or everybody.</summary>
+    ''' <summary>The same for the persons chosen: one (Jeden and its other names), a group, or everybody;
+    ''' one person with no ID (0, as the seniority reports pass it) means each person.</summary>
     Public Function StazOblicz(ByVal OsobaTyp As enTypWyboruOsoby, ByVal ID As Long, ByVal NaDzien As Date, ByVal Pokaz As Boolean) As Boolean
-        If OsobaTyp = enTypWyboruOsoby.Jeden Then Return StazOblicz(ID, NaDzien, Pokaz)
+        If OsobaTyp = enTypWyboruOsoby.Jeden AndAlso ID > 0 Then Return StazOblicz(ID, NaDzien, Pokaz)
         Dim Ok As Boolean = True
         For Each R As DataRow In PracownicyIDFromGroup(IIf(OsobaTyp = enTypWyboruOsoby.Grupa, ID, -1L)).Rows
             Ok = StazOblicz(CLng(R(0)), NaDzien, Pokaz) And Ok

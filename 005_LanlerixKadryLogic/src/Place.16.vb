@@ -448,7 +448,7 @@ Partial Public Class Place
         PodstawaZUSZdrow = ZusPodstZdrow
         PodstSklZdrowotnej = ZusPodstZdrow
         Skl_FP_FGSP = ZusPodstFPiFGSP
-        PodstawaFP = ZusPodstFPiFGSP
+        PodstawaFP = 326
         ZerowaniePodstawyFPFGSP = ZusPodstFPiFGSP
         ZusEmeryt = ZusSklEmerytUB
         ZusRent = ZusSklRentUB
@@ -669,7 +669,7 @@ Partial Public Class Place
         PodstawaEmerPlndoPrzeniesienia = 323
         PodstawaOpodatkObnizona20B = 324
         PodstawaUZK = 325
-        PodstawaZUSPapiery = 326
+        PodstawaZUSPapiery = ZusPodstFPiFGSP
         PotraceniePozyczkaKredytMies = 327
         PotraceniePozyczkaKredytProcent = 328
         PotraceniePozyczkaKredytStala = 329
@@ -695,9 +695,9 @@ Partial Public Class Place
         Skl_ilos_godz = 349
         Skl_kredyt = 350
         Skl_kredyt_stala = 351
-        Skl_zdrowot_chorob_temp = 352
-        Skl_zus_chorobowe = 353
-        Skl_zus_wypadkowe_temp = 354
+        Skl_zdrowot_chorob_temp = ZusPodstChorob
+        Skl_zus_chorobowe = ZusPodstChorobWyp
+        Skl_zus_wypadkowe_temp = ZusPodstWyp
         SkladkaNaZdrowieOdEmerytury = 355
         SkladkaNaZdrowieOdUmowYZlecen = 356
         SkladkaZdrow_P = 357

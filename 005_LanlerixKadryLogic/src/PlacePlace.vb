@@ -292,8 +292,8 @@ Partial Public Class Place
                 ' ran.
                 Zus.Obliczony = enZusPoliczony.Etap1_skladki
             Case 2
-                Dim ProcentPracownika As Decimal = StalaFinansowaGet(enStaleFinansowe.ubezpieczenie_zdrowotne_procent_2, ht, 0)
-                Dim ProcentOdliczany As Decimal = StalaFinansowaGet(enStaleFinansowe.ubezpieczenie_zdrowotne_procent, ht, 0)
+                Dim ProcentPracownika As Decimal = StalaFinansowaGet(enStaleFinansowe.ubezpieczenie_zdrowotne_procent, ht, 0)
+                Dim ProcentOdliczany As Decimal = StalaFinansowaGet(enStaleFinansowe.ubezpieczenie_zdrowotne_procent_2, ht, 0)
 
                 Dim PodstZdrowotnaAngaz As Decimal = ObliczonyPopGetSuma(Pracownik.ID, Okres, "placeskladniki.traktuj_jako=" & enSkladnikiTraktujJako.ZusPodstZdrow, enSkladnikOkresySum.AktualnyMies, 0, 0, False, enSkladnikiWedlugTypu.ZUS, True, 0, Nothing, False)
                 Zus.PodstawaZdrowotna += PodstZdrowotnaAngaz

@@ -364,9 +364,9 @@ Public Class SODiR
         Writer.WriteAttributeString("wielkoscPracodawcy", Firma.DBValue("kodwielkoscpracodawcy", ""))
         ' statusPracodawcyZPC and statusPracodawcyIP are complements, so exactly one of them is
         ' "T". ZAZ is always "N".
-        Writer.WriteAttributeString("statusPracodawcyZPC", IIf(Firma.DBValue("PracChron_Status", "") = True, "T", "N"))
+        Writer.WriteAttributeString("statusPracodawcyZPC", IIf(Firma.DBValue("PracChron_Status", False) = True, "T", "N"))
         Writer.WriteAttributeString("statusPracodawcyZAZ", "N")
-        Writer.WriteAttributeString("statusPracodawcyIP", IIf(Firma.DBValue("PracChron_Status", "") = False, "T", "N"))
+        Writer.WriteAttributeString("statusPracodawcyIP", IIf(Firma.DBValue("PracChron_Status", False) = False, "T", "N"))
 
         Writer.WriteEndElement()
 

@@ -56,7 +56,7 @@ INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obli
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (35,N'Kwota odliczenia od podatku',6,105,41,0,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (36,N'Zastosuj próg podatkowy',6,105,155,0,1,0.00,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (37,N'Koszty autorskie',6,105,197,0,1,0.01,0,0,0,0)
-INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (38,N'Podstawa FP i FGŚP',1,103,57,0,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (38,N'Podstawa FP i FGŚP',1,103,57,1,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (39,N'Oddelegowanie za granicę',10,100,186,0,1,0.00,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (40,N'Zasiłek rodzinny',3,101,112,0,1,0.01,0,0,0,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (41,N'Zasiłek pielęgnacyjny',3,101,122,0,1,0.01,0,0,0,1)

@@ -1,0 +1,82 @@
+Imports Xunit
+Imports Lanlerix.Common
+Imports Lanlerix.Kadry.Logic
+
+' Working-time jobs (menu "Czas pracy") on a firm's Kadry database made by the program's script
+' (kadry.sql), through the SQL Server stand-in and the program's own logic.
+<Collection("SqlServer")>
+Public Class CzasPracyTests
+    Implements IDisposable
+
+    Private ReadOnly F As SqlServerFixture
+    Private ReadOnly Cs As String
+    Private Shared Licznik As Integer
+    Private ReadOnly Kultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    Public Sub New(ByVal Fixture As SqlServerFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+        F = Fixture
+        Licznik += 1
+        Dim Db As String = "CzasPracy" & Licznik & "_Kadry"
+        ADONET.ExecuteQuery(F.ConnectionString(""), "CREATE DATABASE [" & Db & "]", True)
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not System.IO.File.Exists(System.IO.Path.Combine(d, "003_KadryApplication", "src", "Data", "kadry.sql"))
+            d = System.IO.Path.GetDirectoryName(d.TrimEnd(System.IO.Path.DirectorySeparatorChar))
+        End While
+        Dim Script As String = System.IO.File.ReadAllText(System.IO.Path.Combine(d, "003_KadryApplication", "src", "Data", "kadry.sql"))
+        For Each batch As String In Script.Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(F.ConnectionString(Db), batch.Trim(), True)
+        Next
+        Cs = F.ConnectionString(Db)
+        Zmienne.DBServerName = F.ServerName : Zmienne.DatabaseName = Db
+        Zmienne.Authorization = 1 : Zmienne.Login = SqlServerFixture.Login : Zmienne.Password = SqlServerFixture.Password
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,etat1,dataprzyjecia,pracodawca_typ) VALUES ('Kowalski','Jan',0,1,1,'1/1/2020',1)")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Kultura
+    End Sub
+
+    ' Calendar wizard (K:kalendarz.definiowanie) and its assignment (pracownicy.kalendarze):
+    ' a five-day week of 8 hours; December 2026 has 23 weekdays.
+    <Fact>
+    Public Sub CalendarWizardAndAssignment()
+        Dim cp As New CzasPracy(Cs)
+        Dim KalID As Long = cp.KalendarzCreate("Standard", 2026, 0, False)
+        Assert.True(KalID > 0)
+        Assert.False(cp.KalendarzPracIS(1))
+        cp.SetKalID(enTypWyboruOsoby.Jeden, 1, KalID)
+        Assert.True(cp.KalendarzPracIS(1))
+        Dim kal As CzasPracy.structKalendarz = cp.KalendarzGetForPrac(1, 12, 2026, False)
+        Assert.Equal(23, kal.DniRobocze)
+        Assert.Equal(184D, kal.GodzinyRobocze)
+    End Sub
+
+    ' Absences screen (pracownicy.nieobecnosci): the whole-year view (month 0) and the month view
+    ' list an absence; working days and hours come from the employee's calendar.
+    <Fact>
+    Public Sub AbsencesOfTheYearAndOfTheMonth()
+        Dim cp As New CzasPracy(Cs)
+        cp.SetKalID(enTypWyboruOsoby.Jeden, 1, cp.KalendarzCreate("Standard", 2026, 0, False))
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do) VALUES (1,1,'12/7/2026','12/9/2026')")
+        Assert.Equal(1, cp.NieobecnosciListShort(1, 2026, 0).Rows.Count)
+        Assert.Equal(1, cp.NieobecnosciListShort(1, 2026, 12).Rows.Count)
+        Assert.Equal(0, cp.NieobecnosciDataForGrid(1, 2026, 11).Rows.Count)
+        Assert.Equal(3, cp.PoliczDniRobocze(1, #12/7/2026#, #12/9/2026#))
+        Assert.Equal(24D, cp.PoliczGodzinyRobocze(1, #12/7/2026#, #12/9/2026#, False))
+    End Sub
+
+    ' Attendance wizard (K:obecnosc.definiowanie, standard by the calendar): the month's working
+    ' time less the absence's three working days.
+    <Fact>
+    Public Sub StandardAttendanceLessAbsence()
+        Dim cp As New CzasPracy(Cs)
+        cp.SetKalID(enTypWyboruOsoby.Jeden, 1, cp.KalendarzCreate("Standard", 2026, 0, False))
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do) VALUES (1,1,'12/7/2026','12/9/2026')")
+        cp.ObecnoscStandardSetInMonth(enTypWyboruOsoby.Jeden, 1, 2026, 12, False)
+        Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinynormalne FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(20, CInt(dt.Rows(0)(0)))
+        Assert.Equal(160D, CDec(dt.Rows(0)(1)))
+    End Sub
+End Class

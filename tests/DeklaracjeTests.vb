@@ -1,0 +1,133 @@
+Imports Xunit
+Imports Lanlerix.Common
+Imports Lanlerix.Kadry.Logic
+
+' Declarations and exports on a firm made by the program's scripts (kadry.sql, firma.sql), through the
+' SQL Server stand-in: an employee with November's pay, the files written to the firm's export folder.
+<Collection("SqlServer")>
+Public Class DeklaracjeTests
+    Implements IDisposable
+
+    Private ReadOnly Cs As String
+    Private ReadOnly Eksport As String
+    Private Shared Licznik As Integer
+    Private ReadOnly Kultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Private ReadOnly Katalog As String = Environment.CurrentDirectory
+
+    Public Sub New(ByVal F As SqlServerFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+        Licznik += 1
+        Dim Db As String = "Dk" & Licznik
+        Dim Data As String = DataDir()
+        Skrypt(F, Db & "_Kadry", System.IO.Path.Combine(Data, "kadry.sql"))
+        Skrypt(F, Db & "_firma", System.IO.Path.Combine(Data, "firma.sql"))
+        Environment.CurrentDirectory = Data      ' the dictionaries are read from the program's folder
+        Cs = F.ConnectionString(Db & "_Kadry")
+        Zmienne.DBServerName = F.ServerName : Zmienne.DatabaseName = Db & "_Kadry" : Zmienne.FirmaDatabaseName = Db & "_firma"
+        Zmienne.Authorization = 1 : Zmienne.Login = SqlServerFixture.Login : Zmienne.Password = SqlServerFixture.Password
+        Eksport = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "dk_" & Guid.NewGuid().ToString("N")) & System.IO.Path.DirectorySeparatorChar
+        System.IO.Directory.CreateDirectory(Eksport)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO settings (systemgodzinowy,exportdir) VALUES (0,'" & Eksport & "')")
+        ADONET.ExecuteQuery(F.ConnectionString(Db & "_firma"), "UPDATE FIRMA SET NAZWA='Firma Testowa',NAZWA_SKROCONA='Firma Testowa',NIP='1234563218',REGON='123456785'")
+        ' A full-time employee (PESEL as the ZUS identifier, code 011000) whose ZUS and PIT columns the
+        ' personal-data form left empty, and her November pay.
+        ADONET.ExecuteQuery(Cs, "INSERT INTO kalendarz (nazwa,g1,g2,g3,g4,g5,g6,g7) VALUES ('Standard',8,8,8,8,8,0,0)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,dataurodz,pesel,kal_id,etat,etat1,dataprzyjecia,pracodawca_typ,prac_typ,zus_identyfikator,kod_ubezpieczenia,kasach_kod,doknumer) " &
+            "VALUES ('Nowak','Anna',1,'3/15/1985','85031512344',1,1,1,'1/5/2015',0,1,'P','011000','07R','ABC123456')")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,nazwa,wyplata_nr,podstawowy,wyp_rok,wyp_miesiac,zus_rok,zus_miesiac,us_rok,us_miesiac) VALUES (2026,11,0,'Płace',1,1,2026,11,2026,11,2026,11)")
+        For Each s As String() In New String()() {New String() {"Brutto", "45", "6000"}, New String() {"Podstawa emerytalno-rentowa", "54", "6000"}, New String() {"Podstawa chorobowo-wypadkowa", "55", "6000"},
+                                                 New String() {"Składka emerytalna (ubezpieczony)", "58", "585.6"}, New String() {"Składka emerytalna (płatnik)", "65", "585.6"}, New String() {"Podstawa zdrowotna", "56", "5177.4"},
+                                                 New String() {"Składka zdrowotna", "62", "465.97"}}
+            ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('" & s(0) & "'," & s(1) & ")")
+            ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) SELECT 1,1,MAX(id)," & s(2) & " FROM placeskladniki")
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Kultura
+        Environment.CurrentDirectory = Katalog
+        Try
+            System.IO.Directory.Delete(Eksport, True)
+        Catch
+        End Try
+    End Sub
+
+    Private Shared Sub Skrypt(ByVal F As SqlServerFixture, ByVal Db As String, ByVal Plik As String)
+        ADONET.ExecuteQuery(F.ConnectionString(""), "CREATE DATABASE [" & Db & "]", True)
+        For Each batch As String In System.IO.File.ReadAllText(Plik).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(F.ConnectionString(Db), batch.Trim(), True)
+        Next
+    End Sub
+
+    Private Shared Function DataDir() As String
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        While d IsNot Nothing
+            Dim f As String = System.IO.Path.Combine(d, "003_KadryApplication", "src", "Data")
+            If System.IO.Directory.Exists(f) Then Return f
+            d = System.IO.Path.GetDirectoryName(d.TrimEnd(System.IO.Path.DirectorySeparatorChar))
+        End While
+        Throw New System.IO.DirectoryNotFoundException("003_KadryApplication/src/Data")
+    End Function
+
+    Private Function Dokument(ByVal Plik As String) As System.Xml.XmlDocument
+        Assert.True(System.IO.File.Exists(Eksport & Plik), Plik)
+        Dim d As New System.Xml.XmlDocument
+        d.Load(Eksport & Plik)
+        Return d
+    End Function
+
+    ' ZUS KEDU job: DRA with the firm's totals and RCA with the employee's block, although her
+    ' "annual base exceeded" column was never set.
+    <Fact>
+    Public Sub ZusDraAndRcaCarryTheMonthsContributions()
+        Dim z As New ZUS
+        Assert.True(z.GenerateDeclariationForPrac("DRA", "01", 1, #11/1/2026#, ""))
+        Assert.True(z.GenerateDeclariationForPrac("RCA", "01", 1, #11/1/2026#, ""))
+        Dim dra As System.Xml.XmlDocument = Dokument("2026_11_DRA.xml")
+        Assert.Contains("1234563218", dra.DocumentElement.InnerXml)
+        Dim rca As System.Xml.XmlDocument = Dokument("2026_11_RCA.xml")
+        Assert.Contains("<p4>85031512344</p4>", rca.DocumentElement.InnerXml)
+        Assert.Contains("<p4>6000.00</p4>", rca.DocumentElement.InnerXml)
+    End Sub
+
+    ' An RSA without any absence holds nothing and its file is removed.
+    <Fact>
+    Public Sub EmptyRsaIsDeleted()
+        Dim msg As String = ""
+        Assert.False(New ZUS().GenerateDeclariationForPrac("RSA", "01", 1, #11/1/2026#, msg))
+        Assert.False(System.IO.File.Exists(Eksport & "2026_11_RSA.xml"))
+    End Sub
+
+    ' SODiR job: INF-D-P per employee and the WND summary, for a firm whose status of sheltered
+    ' employer was never set.
+    <Fact>
+    Public Sub SodirWritesInfdpAndWnd()
+        Call New SODiR().CreateSODIR("INFDP", False, 1, 2026, 11)
+        Dim inf As System.Xml.XmlDocument = Dokument("infdp8_11-2026_85031512344.xml")
+        Assert.Equal("Nowak", inf.SelectSingleNode("//daneEwidencyjne/@nazwisko").Value)
+        Dokument("wnd6_11-2026.xml")
+    End Sub
+
+    ' GUS Z-12 job: one line per employee employed in October, with October's and the year's pay.
+    <Fact>
+    Public Sub GusZ12LinesCarryOctoberPay()
+        ADONET.ExecuteQuery(Cs, "UPDATE placeokresy SET mies_id=10,wyp_miesiac=10,zus_miesiac=10,us_miesiac=10")
+        Dim l As List(Of String) = New GUS_Z12().WierszeZ12(-1, 2026, False)
+        Assert.Equal(2, l.Count)
+        Assert.StartsWith("Nowak Anna;K;1985;", l(1))
+        Assert.EndsWith(";6000,00;6000,00", l(1))
+    End Sub
+
+    ' Employee data transfer: the employee tables written to XML and loaded back.
+    <Fact>
+    Public Sub EmployeeExportLoadsBack()
+        Dim t(1, 1) As String
+        t(0, 0) = "pracownicy" : t(1, 0) = "SELECT * FROM pracownicy WHERE id=1"
+        t(0, 1) = "Urlopy" : t(1, 1) = "SELECT * FROM Urlopy WHERE prac_id=1"
+        Dim c As New DBXML
+        c.TablesSqlSave(Cs, t, Eksport & "prac.xml")
+        ADONET.ExecuteQuery(Cs, "DELETE FROM pracownicy")
+        c.TableLoad(Cs, Eksport & "prac.xml")
+        Assert.Equal("Nowak", ADONET.GetQuery(Cs, "SELECT nazwisko FROM pracownicy").Rows(0)(0))
+    End Sub
+End Class

@@ -34,7 +34,7 @@ Public Class DeklaracjeTests
         ADONET.ExecuteQuery(Cs, "INSERT INTO kalendarz (nazwa,g1,g2,g3,g4,g5,g6,g7) VALUES ('Standard',8,8,8,8,8,0,0)")
         ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,dataurodz,pesel,kal_id,etat,etat1,dataprzyjecia,pracodawca_typ,prac_typ,zus_identyfikator,kod_ubezpieczenia,kasach_kod,doknumer) " &
             "VALUES ('Nowak','Anna',1,'3/15/1985','85031512344',1,1,1,'1/5/2015',0,1,'P','011000','07R','ABC123456')")
-        ADONET.ExecuteQuery(Cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,nazwa,wyplata_nr,podstawowy,wyp_rok,wyp_miesiac,zus_rok,zus_miesiac,us_rok,us_miesiac) VALUES (2026,11,0,'Płace',1,1,2026,11,2026,11,2026,11)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,nazwa,wyplata_nr,podstawowy,zamkniety,wyp_dzien,wyp_rok,wyp_miesiac,zus_rok,zus_miesiac,us_rok,us_miesiac) VALUES (2026,11,0,'Płace',1,1,0,30,2026,11,2026,11,2026,11)")
         For Each s As String() In New String()() {New String() {"Brutto", "45", "6000"}, New String() {"Podstawa emerytalno-rentowa", "54", "6000"}, New String() {"Podstawa chorobowo-wypadkowa", "55", "6000"},
                                                  New String() {"Składka emerytalna (ubezpieczony)", "58", "585.6"}, New String() {"Składka emerytalna (płatnik)", "65", "585.6"}, New String() {"Podstawa zdrowotna", "56", "5177.4"},
                                                  New String() {"Składka zdrowotna", "62", "465.97"}}

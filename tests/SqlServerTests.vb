@@ -49,6 +49,8 @@ Public Class SqlServerTests
         Assert.Equal("19.00", CDec(dt.Rows(1)("stawka")).ToString(Globalization.CultureInfo.InvariantCulture))
         Assert.Equal(True, dt.Rows(1)("aktywny"))
         Assert.Equal(1, dt.Rows(1)("nr"))
+        ' CONVERT style 104 gives the dd.mm.yyyy date the lists show
+        Assert.Equal("07.03.2011 - 07.03.2011", ADONET.GetQuery(cs, "SELECT CONVERT(varchar(10),data,104) + ' - ' + CONVERT(varchar(10),data,104) FROM adresy WHERE id=1").Rows(0)(0))
         Assert.Equal("Krótka", ADONET.GetQuery(cs, "SELECT a.ulica FROM banki b INNER JOIN adresy a ON a.id = b.id_adres WHERE b.nazwa = 'pko'").Rows(0)(0))
         ' upper-cased statements compare case-insensitively, Polish letters too
         Assert.Equal(1, ADONET.GetQuery(cs, "SELECT ID FROM ADRESY WHERE ULICA = 'DŁUGA 5'").Rows.Count)

@@ -22,7 +22,11 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
         Dim firma As New Logic.Firma(False)
         ' The file name is built from the employee's and the company's short names.
         DocumentName = prac.Name_File & "_" & firma.NazwaSkrocona_File & "_zaswiadczenie_o_zarobkach"
+        ' Asked once before drawing: a dialog opened while the preview draws a page lets the
+        ' preview redraw into the same page and crashes the drawing.
+        Uwagi = InputBox("Wprowadź (ewentualną) dodatkową informację", "Dodatkowe informacje")
     End Sub
+    Private Uwagi As String = ""
     ''' <summary>
     ''' Zaswiadczenia:
     ''' 1 - standard
@@ -813,9 +817,9 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
         y += 5
         'InputBox:
         uwagi = ""
-        ' Asks on every run of PrintDetail. Cancel returns an empty string, the same as no
+        ' The note asked in Init. Cancel returns an empty string, the same as no
         ' note, and then the note box and its two extra rows are left out.
-        uwagi = InputBox("Wprowadź (ewentualną) dodatkową informację", "Dodatkowe informacje")
+        uwagi = Me.Uwagi
         Dim iloscL As Integer = 0
         ' The two extra rows reserve room for the 38-high note box drawn near the end.
         If uwagi <> "" Then iloscL = 2

@@ -56,12 +56,12 @@ Public Class frmDictionary
         ' Nothing has been picked yet, so beep and keep the dialog open.
         If lblOpis.Text = "" Then Beep() : Exit Sub
         _OK = True
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub cmdAnuluj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAnuluj.Click
         _OK = False
-        Me.Hide()
+        Me.DialogResult = DialogResult.Cancel
     End Sub
 
     Private Sub frmZusDictionary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -81,6 +81,6 @@ Public Class frmDictionary
     ''' </summary>
     Private Sub DsGrid1_ItemDblClick(ByVal ItemIndex As Integer, ByVal ColumnIndex As Integer) Handles DsGrid1.ItemDblClick
         _OK = True
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

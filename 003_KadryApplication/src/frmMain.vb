@@ -418,7 +418,7 @@ Public Class frmMain
                 "komornicy.dane", "urzedyskarbowe.dane", "banki.dane", "wzory.dokumentow.1", "wzory.dokumentow.2", _
                 "settings", "serwis", "program.settings", "place.analiza.roczna", "place.szablony", "md.zestawy", _
                 "me.dokumenty", ".md.zestawy.dokumenty", "pierwszy.start", _
-                "pracownicy.operacjegrupowe" 'Formularze w których nie ma pracownika
+                "pracownicy.operacjegrupowe", "pracownicy.grupy" 'Formularze w których nie ma pracownika
             Case Else
                 ' A CurrentID of -1 means no employee is selected, which is also the value the
                 ' designer gives it. Only the forms listed above open without an employee.

@@ -178,14 +178,13 @@ Public Class frmSplash
     End Sub
 
     Private Sub LicencjaSHow()
-        ' licencja.rtf must be in the application directory; LoadFile throws if it is not valid RTF.
-        If Not IO.File.Exists(MyApplication.CurrentDirectory() & "licencja.rtf") Then MsgBox("Brak pliku licencja.rtf", MsgBoxStyle.Exclamation) : Exit Sub
+        ' licencja.rtf must be in the application directory. LoadFile throws if the file is
+        ' missing or is not valid RTF.
         RichTextBox1.LoadFile(MyApplication.CurrentDirectory() & "licencja.rtf")
     End Sub
 
     Private Sub btnLicencja2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLicencja2.Click
         ' Opens the file in the program associated with .rtf, so it can be printed there.
-        If Not IO.File.Exists(MyApplication.CurrentDirectory() & "licencja.rtf") Then MsgBox("Brak pliku licencja.rtf", MsgBoxStyle.Exclamation) : Exit Sub
         System.Diagnostics.Process.Start(MyApplication.CurrentDirectory() & "licencja.rtf")
     End Sub
 

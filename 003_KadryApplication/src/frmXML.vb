@@ -335,7 +335,14 @@ Public Class frmXML
         ' GetAllowCommand.
         Select Case _XmlFileName.ToUpper
             Case "KADRYPRINTS.XML"
-                PrintStart(Me.PrintName)
+                ' A "WD:" entry opens its document template for editing, as in the side panel.
+                If Me.PrintName.ToUpper.StartsWith("WD:") Then
+                    Dim f As New frmWzoryDokumentow
+                    f.EditWzor(Me.PrintName.Substring(3))
+                    f.Close()
+                Else
+                    PrintStart(Me.PrintName)
+                End If
             Case "KADRYREPORTS.XML"
                 fMain.ShowForm("raport", Me.ReportName & ":" & Me.ReportCaption, False)
             Case Else

@@ -23,6 +23,6 @@ Public Class frmZusZmiany
     End Property
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Me.Hide()
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -181,6 +181,13 @@ Public Class Rewriter
                 Dim parts = SplitCommas(inner)
                 If parts.Count < 2 Then Continue For
                 typ = parts(0) : expr = parts(1)
+                ' Style 104 is the German/Polish date dd.mm.yyyy.
+                If parts.Count > 2 AndAlso Sql.Emit(parts(2)).Trim() = "104" Then
+                    Dim d = Sql.Tokenize($"strftime('%d.%m.%Y', {Sql.Emit(expr)})")
+                    t.RemoveRange(i, e - i + 1)
+                    t.InsertRange(i, d)
+                    Continue For
+                End If
             End If
             Dim r = CastTo(expr, typ)
             t.RemoveRange(i, e - i + 1)

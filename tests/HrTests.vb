@@ -1,0 +1,86 @@
+Imports Xunit
+Imports Lanlerix.Common
+Imports Lanlerix.Kadry.Logic
+
+' HR jobs (Kadry menu) on a firm's Kadry database made by the program's script (kadry.sql), through
+' the SQL Server stand-in: the employee record, the contracts and the tax-office grid.
+<Collection("SqlServer")>
+Public Class HrTests
+    Implements IDisposable
+
+    Private ReadOnly F As SqlServerFixture
+    Private ReadOnly Cs As String
+    Private Shared Licznik As Integer
+    Private ReadOnly Kultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    Public Sub New(ByVal Fixture As SqlServerFixture)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+        F = Fixture
+        Licznik += 1
+        Dim Db As String = "Hr" & Licznik & "_Kadry"
+        Assert.Equal(-1, ADONET.ExecuteQuery(F.ConnectionString(""), "CREATE DATABASE [" & Db & "]", True))
+        Dim Script As String = System.IO.File.ReadAllText(Skrypt())
+        For Each batch As String In Script.Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(F.ConnectionString(Db), batch.Trim(), True)
+        Next
+        Cs = F.ConnectionString(Db)
+        Zmienne.DBServerName = F.ServerName : Zmienne.DatabaseName = Db
+        Zmienne.Authorization = 1 : Zmienne.Login = SqlServerFixture.Login : Zmienne.Password = SqlServerFixture.Password
+        ADONET.ExecuteQuery(Cs, "INSERT INTO dzialy (name) VALUES ('Biuro')")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (numerkartoteki,nazwisko,imie1,pesel,dataurodz,dataprzyjecia,grupa_id,pracodawca_typ) VALUES ('7','Kowalski','Jan','44051401458','5/14/1944','1/1/2024',1,0)")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentThread.CurrentCulture = Kultura
+    End Sub
+
+    Private Shared Function Skrypt() As String
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        While d IsNot Nothing
+            Dim f As String = System.IO.Path.Combine(d, "003_KadryApplication", "src", "Data", "kadry.sql")
+            If System.IO.File.Exists(f) Then Return f
+            d = System.IO.Path.GetDirectoryName(d.TrimEnd(System.IO.Path.DirectorySeparatorChar))
+        End While
+        Throw New System.IO.FileNotFoundException("003_KadryApplication/src/Data/kadry.sql")
+    End Function
+
+    ' pracownicy.dane: a saved employee is found by PESEL, counts as employed and bumps the next card number.
+    <Fact>
+    Public Sub SavedEmployeeIsFoundByPeselAndCounted()
+        Dim k As New Kadry(Cs)
+        Assert.True(k.SprCzyJestPesel(" 44051401458 "))
+        Assert.False(k.SprCzyJestPesel(""))
+        Assert.Equal(1, k.PracownicyNieZwolnieniCount())
+        Assert.Equal("8", k.GetMaxNumerKartoteki())
+        Assert.Equal("KOWALSKI JAN", New Kadry.cPracownik(1).Name.ToUpper)
+    End Sub
+
+    ' pracownicy.umowy: only contracts (rodzaj 1) are listed, and the filter splits in force from ended.
+    <Fact>
+    Public Sub ContractsListFiltersOnTermination()
+        Dim k As New Kadry(Cs)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,dataumowy,rozwiazana) VALUES (1,1,'1/1/2024',0)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,dataumowy,rozwiazana) VALUES (1,1,'1/1/2023',1)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,dataumowy,umowa_id) VALUES (1,3,'6/1/2024',1)")
+        Assert.Equal(2, k.UmowyListShort(1, 0).Rows.Count)
+        Assert.StartsWith("Umowa z ", CStr(k.UmowyListShort(1, 1).Rows(0)("name")))
+        Assert.Contains("2024", CStr(k.UmowyListShort(1, 1).Rows(0)("name")))
+        Assert.Equal(1, k.UmowyListShort(1, 2).Rows.Count)
+    End Sub
+
+    ' pracownicy.urzedy: the form puts dictionaries on grid columns 2, 4, 5, 6 and 9 (bank, tax office,
+    ' PIT id, tax duty, place of work); the grid and its data must have those columns there.
+    <Fact>
+    Public Sub TaxOfficeGridHasTheColumnsTheFormFills()
+        Dim k As New Kadry(Cs)
+        Dim g As New Lanlerix.Controls.dsGrid
+        k.UrzedyInitGrid(g)
+        Assert.Equal(10, g.Columns.Count)
+        Assert.Equal("Bank", g.Columns(2).Text)
+        Assert.Equal("Urząd skarbowy", g.Columns(4).Text)
+        Assert.Equal("Miejsce pracy", g.Columns(9).Text)
+        Dim dt As DataTable = k.UrzedyDataForGrid(-1)
+        Assert.Equal(g.Columns.Count + 1, dt.Columns.Count)
+        Assert.Equal("bank_id", dt.Columns(3).ColumnName.ToLower)
+    End Sub
+End Class

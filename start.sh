@@ -34,6 +34,8 @@ if command -v cupsd >/dev/null; then
   lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_noopt.ppd
   lpadmin -d PDF
 fi
+# The program runs in the pl-PL culture; X input of Polish letters needs that C locale too.
+locale -a 2>/dev/null | grep -qi '^pl_PL.utf8$' || localedef -i pl_PL -f UTF-8 pl_PL.UTF-8 2>/dev/null || true
 export MONO_IOMAP=all LANG=pl_PL.UTF-8 LC_ALL=pl_PL.UTF-8
 cd 003_KadryApplication/src/bin/Debug
 if [ -n "${DISPLAY:-}" ]; then mono KadryApplication.exe "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" mono KadryApplication.exe "$@"; fi

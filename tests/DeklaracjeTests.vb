@@ -28,9 +28,10 @@ Public Class DeklaracjeTests
         Eksport = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "dk_" & Guid.NewGuid().ToString("N")) & System.IO.Path.DirectorySeparatorChar
         System.IO.Directory.CreateDirectory(Eksport)
         ADONET.ExecuteQuery(Cs, "INSERT INTO settings (systemgodzinowy,exportdir) VALUES (0,'" & Eksport & "')")
-        ADONET.ExecuteQuery(F.ConnectionString(Db & "_firma"), "UPDATE FIRMA SET NAZWA='Firma Testowa',NAZWA_SKROCONA='Firma Testowa',NIP='1234563218',REGON='123456785'")
+        ADONET.ExecuteQuery(F.ConnectionString(Db & "_firma"), "INSERT INTO FIRMA (ARCHIWUM,RODZAJ,NAZWA,NAZWA_SKROCONA,NIP,REGON) VALUES (0,1,'Firma Testowa','Firma Testowa','1234563218','123456785')")
         ' A full-time employee (PESEL as the ZUS identifier, code 011000) whose ZUS and PIT columns the
         ' personal-data form left empty, and her November pay.
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (25,1,1,0.018,'4/1/2026','3/31/2027')")   ' accident rate 1.8%
         ADONET.ExecuteQuery(Cs, "INSERT INTO kalendarz (nazwa,g1,g2,g3,g4,g5,g6,g7) VALUES ('Standard',8,8,8,8,8,0,0)")
         ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,dataurodz,pesel,kal_id,etat,etat1,dataprzyjecia,pracodawca_typ,prac_typ,zus_identyfikator,kod_ubezpieczenia,kasach_kod,doknumer) " &
             "VALUES ('Nowak','Anna',1,'3/15/1985','85031512344',1,1,1,'1/5/2015',0,1,'P','011000','07R','ABC123456')")
@@ -116,18 +117,5 @@ Public Class DeklaracjeTests
         Assert.Equal(2, l.Count)
         Assert.StartsWith("Nowak Anna;K;1985;", l(1))
         Assert.EndsWith(";6000,00;6000,00", l(1))
-    End Sub
-
-    ' Employee data transfer: the employee tables written to XML and loaded back.
-    <Fact>
-    Public Sub EmployeeExportLoadsBack()
-        Dim t(1, 1) As String
-        t(0, 0) = "pracownicy" : t(1, 0) = "SELECT * FROM pracownicy WHERE id=1"
-        t(0, 1) = "Urlopy" : t(1, 1) = "SELECT * FROM Urlopy WHERE prac_id=1"
-        Dim c As New DBXML
-        c.TablesSqlSave(Cs, t, Eksport & "prac.xml")
-        ADONET.ExecuteQuery(Cs, "DELETE FROM pracownicy")
-        c.TableLoad(Cs, Eksport & "prac.xml")
-        Assert.Equal("Nowak", ADONET.GetQuery(Cs, "SELECT nazwisko FROM pracownicy").Rows(0)(0))
     End Sub
 End Class

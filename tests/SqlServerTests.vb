@@ -54,6 +54,9 @@ Public Class SqlServerTests
         Assert.Equal("Krótka", ADONET.GetQuery(cs, "SELECT a.ulica FROM banki b INNER JOIN adresy a ON a.id = b.id_adres WHERE b.nazwa = 'pko'").Rows(0)(0))
         ' upper-cased statements compare case-insensitively, Polish letters too
         Assert.Equal(1, ADONET.GetQuery(cs, "SELECT ID FROM ADRESY WHERE ULICA = 'DŁUGA 5'").Rows.Count)
+        ' DELETE t FROM t JOIN …, as the pay calculation clears old results of removed components
+        Assert.Equal(1, ADONET.ExecuteQuery(cs, "DELETE adresy FROM adresy INNER JOIN banki ON banki.id_adres = adresy.id WHERE banki.nazwa = 'PKO' and adresy.ulica = 'Krótka'"))
+        Assert.Equal(2, ADONET.GetQuery(cs, "SELECT id FROM adresy").Rows.Count)
     End Sub
 
     ' ExecuteNonQuery counts: exact for DML, -1 for DDL and IF blocks, 0 when nothing matched (the update code's failure).

@@ -62,7 +62,8 @@ Partial Public Class Kadry
     ''' <summary>
     ''' The group's people for one month. Filtr -1 takes GroupID as one employee's id; otherwise
     ''' those employed at some time in the month of Data. OkresID above 0 keeps those with pay
-    ''' calculated in that period; Szukaj keeps surnames that start with it.
+    ''' calculated in that period; Szukaj is a further SQL condition of the caller's (e.g.
+    ''' "pracownicy.pracodawca_typ<>1" or "typzawodowy='Biuro'").
     ''' </summary>
     Public Function PracownicyIDFromGroupFIltr(ByVal GroupID As Long, ByVal Filtr As Integer, ByVal Data As Date, ByVal OkresID As Long, Optional ByVal Szukaj As String = "") As DataTable
         Dim Params As New List(Of SqlParameter)
@@ -82,10 +83,7 @@ Partial Public Class Kadry
             Sql &= " and id IN (SELECT prac_id FROM pl_obliczone WHERE okres_id=@okres)"
             Params.Add(LogicSql.P("@okres", OkresID))
         End If
-        If Szukaj <> "" Then
-            Sql &= " and nazwisko LIKE @szukaj"
-            Params.Add(LogicSql.P("@szukaj", Szukaj & "%"))
-        End If
+        If Szukaj <> "" Then Sql &= " and (" & Szukaj & ")"
         Sql &= " ORDER BY nazwisko,imie1"
         Return LogicSql.Query(ConnectionString, Sql, Params.ToArray)
     End Function

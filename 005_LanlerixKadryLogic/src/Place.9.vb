@@ -38,9 +38,9 @@ Partial Public Class Place
                 Return Val.Koszty
             Case enSkladnikiTraktujJako.PodstawaNaliczeniaPodatku
                 Return Val.PodstawaOpodatkowania
-            ' Both of these types return the tax alone, without the deductible health
+            ' These types (the last one is the contract tax of PIT-4) return the tax alone, without the deductible health
             ' contribution.
-            Case enSkladnikiTraktujJako.ZaliczkaNaPodatek, enSkladnikiTraktujJako.NaliczonyPodatek_Zdrowotne
+            Case enSkladnikiTraktujJako.ZaliczkaNaPodatek, enSkladnikiTraktujJako.NaliczonyPodatek_Zdrowotne, enSkladnikiTraktujJako.Podatek_przeniesiony_z_US
                 Return Val.Podatek
             Case enSkladnikiTraktujJako.NaliczonyPodatek
                 ' Adds the deductible health contribution back, e.g. Podatek 100 and

@@ -738,6 +738,7 @@ Public Class Session
                 Dim table = alias_
                 For j = 1 To restA.Count - 1
                     If restA(j).IsIdent AndAlso restA(j).Text.Equals(alias_, StringComparison.OrdinalIgnoreCase) Then
+                        If restA(j - 1).Is_("FROM", "JOIN") Then Exit For ' the target is named by its table, not an alias
                         Dim pj = If(restA(j - 1).Is_("AS"), j - 2, j - 1)
                         If pj > 0 AndAlso restA(pj).IsIdent AndAlso Not restA(pj).Is_("FROM", "JOIN", "ON") Then table = restA(pj).Text : Exit For
                     End If

@@ -31,6 +31,8 @@ Public Class Common : Inherits BaseLogic
         If ExportHome = "" Then : CurrentDir = MyApplication.CurrentDirectory() & "export\"
         Else : CurrentDir = ExportHome
         End If
+        ' A new installation has no export folder yet.
+        If Not System.IO.Directory.Exists(CurrentDir) Then System.IO.Directory.CreateDirectory(CurrentDir)
         Return CurrentDir
     End Function
 

@@ -113,7 +113,7 @@ Partial Public Class Place
                 Return 0
             Case enSkladnikiTraktujJako.ZusSklWypPFRON
                 Return 0
-            Case enSkladnikiTraktujJako.PrzychodAutorski, enSkladnikiTraktujJako.KosztyAutorskie
+            Case enSkladnikiTraktujJako.PrzychodAutorski, enSkladnikiTraktujJako.KosztyAutorskie, enSkladnikiTraktujJako.PIT4_NaPodstawie_art40
                 Return 0
 
             Case Else

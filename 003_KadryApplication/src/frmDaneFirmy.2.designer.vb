@@ -234,7 +234,7 @@ Partial Class frmDaneFirmy
         Me.dsNAZWA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsNAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsNAZWA.DbFieldName = "NAZWA"
         Me.dsNAZWA.ErrorMessage = ""
         Me.dsNAZWA.Location = New System.Drawing.Point(184, 40)
@@ -253,7 +253,7 @@ Partial Class frmDaneFirmy
         Me.dsNIP.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNIP.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNIP.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNIP.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsNIP.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsNIP.DbFieldName = "NIP"
         Me.dsNIP.ErrorMessage = ""
         Me.dsNIP.Location = New System.Drawing.Point(184, 128)
@@ -281,7 +281,7 @@ Partial Class frmDaneFirmy
         Me.dsNAZWASKR.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNAZWASKR.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNAZWASKR.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNAZWASKR.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsNAZWASKR.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsNAZWASKR.DbFieldName = "NAZWA_SKROCONA"
         Me.dsNAZWASKR.ErrorMessage = ""
         Me.dsNAZWASKR.Location = New System.Drawing.Point(184, 96)
@@ -309,7 +309,7 @@ Partial Class frmDaneFirmy
         Me.dsREGON.BorderColorActive = System.Drawing.Color.Blue
         Me.dsREGON.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsREGON.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsREGON.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsREGON.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsREGON.DbFieldName = "REGON"
         Me.dsREGON.ErrorMessage = ""
         Me.dsREGON.Location = New System.Drawing.Point(184, 160)
@@ -386,7 +386,7 @@ Partial Class frmDaneFirmy
         Me.dssymbol.BorderColorActive = System.Drawing.Color.Blue
         Me.dssymbol.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dssymbol.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dssymbol.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dssymbol.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dssymbol.DbFieldName = "symbol"
         Me.dssymbol.ErrorMessage = ""
         Me.dssymbol.Location = New System.Drawing.Point(184, 388)
@@ -483,7 +483,7 @@ Partial Class frmDaneFirmy
         Me.dsUprawnienieOrgan.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUprawnienieOrgan.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUprawnienieOrgan.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUprawnienieOrgan.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsUprawnienieOrgan.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsUprawnienieOrgan.DbFieldName = "UprawnienieOrgan"
         Me.dsUprawnienieOrgan.ErrorMessage = ""
         Me.dsUprawnienieOrgan.Location = New System.Drawing.Point(160, 96)
@@ -529,7 +529,7 @@ Partial Class frmDaneFirmy
         Me.dsUprawnienieData.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUprawnienieData.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUprawnienieData.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUprawnienieData.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsUprawnienieData.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsUprawnienieData.DbFieldName = "UprawnienieData"
         Me.dsUprawnienieData.ErrorMessage = ""
         Me.dsUprawnienieData.Location = New System.Drawing.Point(160, 130)
@@ -558,7 +558,7 @@ Partial Class frmDaneFirmy
         Me.dsUprawnienieNumer.BorderColorActive = System.Drawing.Color.Blue
         Me.dsUprawnienieNumer.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsUprawnienieNumer.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsUprawnienieNumer.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsUprawnienieNumer.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsUprawnienieNumer.DbFieldName = "UprawnienieNumer"
         Me.dsUprawnienieNumer.ErrorMessage = ""
         Me.dsUprawnienieNumer.Location = New System.Drawing.Point(160, 64)
@@ -594,7 +594,7 @@ Partial Class frmDaneFirmy
         Me.dsOrganZalozycielski.BorderColorActive = System.Drawing.Color.Blue
         Me.dsOrganZalozycielski.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsOrganZalozycielski.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsOrganZalozycielski.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsOrganZalozycielski.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsOrganZalozycielski.DbFieldName = "OrganZalozycielski"
         Me.dsOrganZalozycielski.ErrorMessage = ""
         Me.dsOrganZalozycielski.Location = New System.Drawing.Point(168, 64)
@@ -735,7 +735,7 @@ Partial Class frmDaneFirmy
         Me.dsREJESTR_NAZWA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsREJESTR_NAZWA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsREJESTR_NAZWA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsREJESTR_NAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsREJESTR_NAZWA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsREJESTR_NAZWA.DbFieldName = "REJESTR_NAZWA"
         Me.dsREJESTR_NAZWA.ErrorMessage = ""
         Me.dsREJESTR_NAZWA.Location = New System.Drawing.Point(168, 160)
@@ -773,7 +773,7 @@ Partial Class frmDaneFirmy
         Me.dsREJESTR_DATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsREJESTR_DATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsREJESTR_DATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsREJESTR_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsREJESTR_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsREJESTR_DATA.DbFieldName = "rejestr_data"
         Me.dsREJESTR_DATA.ErrorMessage = ""
         Me.dsREJESTR_DATA.Location = New System.Drawing.Point(168, 230)
@@ -792,7 +792,7 @@ Partial Class frmDaneFirmy
         Me.dsREJESTR_ORGAN.BorderColorActive = System.Drawing.Color.Blue
         Me.dsREJESTR_ORGAN.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsREJESTR_ORGAN.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsREJESTR_ORGAN.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsREJESTR_ORGAN.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsREJESTR_ORGAN.DbFieldName = "REJESTR_ORGAN"
         Me.dsREJESTR_ORGAN.ErrorMessage = ""
         Me.dsREJESTR_ORGAN.Location = New System.Drawing.Point(168, 192)
@@ -810,7 +810,7 @@ Partial Class frmDaneFirmy
         Me.dsDATAROZPDZIAL.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDATAROZPDZIAL.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDATAROZPDZIAL.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDATAROZPDZIAL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsDATAROZPDZIAL.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsDATAROZPDZIAL.DbFieldName = "DATAROZPDZIAL"
         Me.dsDATAROZPDZIAL.ErrorMessage = ""
         Me.dsDATAROZPDZIAL.Location = New System.Drawing.Point(168, 314)
@@ -828,7 +828,7 @@ Partial Class frmDaneFirmy
         Me.dsREJESTR_NUMER.BorderColorActive = System.Drawing.Color.Blue
         Me.dsREJESTR_NUMER.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsREJESTR_NUMER.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsREJESTR_NUMER.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsREJESTR_NUMER.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsREJESTR_NUMER.DbFieldName = "REJESTR_NUMER"
         Me.dsREJESTR_NUMER.ErrorMessage = ""
         Me.dsREJESTR_NUMER.Location = New System.Drawing.Point(168, 256)
@@ -866,7 +866,7 @@ Partial Class frmDaneFirmy
         Me.dsDataObowZus.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDataObowZus.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDataObowZus.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDataObowZus.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsDataObowZus.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsDataObowZus.DbFieldName = "DataObowZus"
         Me.dsDataObowZus.ErrorMessage = ""
         Me.dsDataObowZus.Location = New System.Drawing.Point(168, 346)
@@ -1092,7 +1092,7 @@ Partial Class frmDaneFirmy
         Me.dsREPREZENTANT.BorderColorActive = System.Drawing.Color.Blue
         Me.dsREPREZENTANT.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsREPREZENTANT.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsREPREZENTANT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsREPREZENTANT.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsREPREZENTANT.DbFieldName = "REPREZENTANT"
         Me.dsREPREZENTANT.ErrorMessage = ""
         Me.dsREPREZENTANT.Location = New System.Drawing.Point(176, 424)
@@ -1120,7 +1120,7 @@ Partial Class frmDaneFirmy
         Me.dsKOMISJA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOMISJA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOMISJA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOMISJA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsKOMISJA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsKOMISJA.DbFieldName = "KOMISJA"
         Me.dsKOMISJA.ErrorMessage = ""
         Me.dsKOMISJA.Location = New System.Drawing.Point(176, 392)
@@ -1158,7 +1158,7 @@ Partial Class frmDaneFirmy
         Me.dsSAD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsSAD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsSAD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsSAD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsSAD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsSAD.DbFieldName = "SAD"
         Me.dsSAD.ErrorMessage = ""
         Me.dsSAD.Location = New System.Drawing.Point(176, 360)
@@ -1186,7 +1186,7 @@ Partial Class frmDaneFirmy
         Me.dsBiurRach_Nazwaskr.BorderColorActive = System.Drawing.Color.Blue
         Me.dsBiurRach_Nazwaskr.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsBiurRach_Nazwaskr.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsBiurRach_Nazwaskr.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsBiurRach_Nazwaskr.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsBiurRach_Nazwaskr.DbFieldName = "BiurRach_Nazwaskr"
         Me.dsBiurRach_Nazwaskr.ErrorMessage = ""
         Me.dsBiurRach_Nazwaskr.Location = New System.Drawing.Point(176, 88)
@@ -1214,7 +1214,7 @@ Partial Class frmDaneFirmy
         Me.dsBiurRach_Nip.BorderColorActive = System.Drawing.Color.Blue
         Me.dsBiurRach_Nip.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsBiurRach_Nip.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsBiurRach_Nip.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsBiurRach_Nip.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsBiurRach_Nip.DbFieldName = "BiurRach_Nip"
         Me.dsBiurRach_Nip.ErrorMessage = ""
         Me.dsBiurRach_Nip.Location = New System.Drawing.Point(176, 24)
@@ -1242,7 +1242,7 @@ Partial Class frmDaneFirmy
         Me.dsBiurRach_Regon.BorderColorActive = System.Drawing.Color.Blue
         Me.dsBiurRach_Regon.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsBiurRach_Regon.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsBiurRach_Regon.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsBiurRach_Regon.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsBiurRach_Regon.DbFieldName = "BiurRach_Regon"
         Me.dsBiurRach_Regon.ErrorMessage = ""
         Me.dsBiurRach_Regon.Location = New System.Drawing.Point(176, 56)
@@ -1260,7 +1260,7 @@ Partial Class frmDaneFirmy
         Me.dsPracChron_DataOtrzym.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPracChron_DataOtrzym.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPracChron_DataOtrzym.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPracChron_DataOtrzym.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsPracChron_DataOtrzym.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsPracChron_DataOtrzym.DbFieldName = "PracChron_DataOtrzym"
         Me.dsPracChron_DataOtrzym.ErrorMessage = ""
         Me.dsPracChron_DataOtrzym.Location = New System.Drawing.Point(176, 154)
@@ -1289,7 +1289,7 @@ Partial Class frmDaneFirmy
         Me.dsPracChron_DataUtraty.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPracChron_DataUtraty.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPracChron_DataUtraty.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPracChron_DataUtraty.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsPracChron_DataUtraty.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsPracChron_DataUtraty.DbFieldName = "PracChron_DataUtraty"
         Me.dsPracChron_DataUtraty.ErrorMessage = ""
         Me.dsPracChron_DataUtraty.Location = New System.Drawing.Point(176, 186)
@@ -1395,7 +1395,7 @@ Partial Class frmDaneFirmy
         Me.dsTelefonTrans.BorderColorActive = System.Drawing.Color.Blue
         Me.dsTelefonTrans.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsTelefonTrans.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsTelefonTrans.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsTelefonTrans.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsTelefonTrans.DbFieldName = "TelefonTrans"
         Me.dsTelefonTrans.ErrorMessage = ""
         Me.dsTelefonTrans.Location = New System.Drawing.Point(560, 448)
@@ -1507,7 +1507,7 @@ Partial Class frmDaneFirmy
         Me.dsULICA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsULICA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsULICA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsULICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsULICA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsULICA.DbFieldName = "ULICA"
         Me.dsULICA.ErrorMessage = ""
         Me.dsULICA.Location = New System.Drawing.Point(120, 48)
@@ -1525,7 +1525,7 @@ Partial Class frmDaneFirmy
         Me.dsKOD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsKOD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsKOD.DbFieldName = "KOD"
         Me.dsKOD.ErrorMessage = ""
         Me.dsKOD.Location = New System.Drawing.Point(120, 144)
@@ -1543,7 +1543,7 @@ Partial Class frmDaneFirmy
         Me.dsMIASTO.BorderColorActive = System.Drawing.Color.Blue
         Me.dsMIASTO.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsMIASTO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsMIASTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsMIASTO.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsMIASTO.DbFieldName = "MIASTO"
         Me.dsMIASTO.ErrorMessage = ""
         Me.dsMIASTO.Location = New System.Drawing.Point(120, 112)
@@ -1561,7 +1561,7 @@ Partial Class frmDaneFirmy
         Me.dsPOCZTA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPOCZTA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPOCZTA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPOCZTA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsPOCZTA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsPOCZTA.DbFieldName = "POCZTA"
         Me.dsPOCZTA.ErrorMessage = ""
         Me.dsPOCZTA.Location = New System.Drawing.Point(296, 144)
@@ -1579,7 +1579,7 @@ Partial Class frmDaneFirmy
         Me.dsNRDOMU.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNRDOMU.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNRDOMU.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNRDOMU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsNRDOMU.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsNRDOMU.DbFieldName = "NRDOMU"
         Me.dsNRDOMU.ErrorMessage = ""
         Me.dsNRDOMU.Location = New System.Drawing.Point(120, 80)
@@ -1597,7 +1597,7 @@ Partial Class frmDaneFirmy
         Me.dsNRMIESZKANIA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsNRMIESZKANIA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsNRMIESZKANIA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsNRMIESZKANIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsNRMIESZKANIA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsNRMIESZKANIA.DbFieldName = "NRMIESZKANIA"
         Me.dsNRMIESZKANIA.ErrorMessage = ""
         Me.dsNRMIESZKANIA.Location = New System.Drawing.Point(352, 80)
@@ -1662,7 +1662,7 @@ Partial Class frmDaneFirmy
         Me.dsTELEFON1.BorderColorActive = System.Drawing.Color.Blue
         Me.dsTELEFON1.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsTELEFON1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsTELEFON1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsTELEFON1.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsTELEFON1.DbFieldName = "TELEFON"
         Me.dsTELEFON1.ErrorMessage = ""
         Me.dsTELEFON1.Location = New System.Drawing.Point(120, 364)
@@ -1690,7 +1690,7 @@ Partial Class frmDaneFirmy
         Me.dsTELEFON2.BorderColorActive = System.Drawing.Color.Blue
         Me.dsTELEFON2.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsTELEFON2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsTELEFON2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsTELEFON2.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsTELEFON2.DbFieldName = "FAX"
         Me.dsTELEFON2.ErrorMessage = ""
         Me.dsTELEFON2.Location = New System.Drawing.Point(336, 364)
@@ -1967,7 +1967,7 @@ Partial Class frmDaneFirmy
         Me.dsPFRONRej.BorderColorActive = System.Drawing.Color.Blue
         Me.dsPFRONRej.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsPFRONRej.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsPFRONRej.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsPFRONRej.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsPFRONRej.DbFieldName = "PFRONNrrejestru"
         Me.dsPFRONRej.ErrorMessage = ""
         Me.dsPFRONRej.Location = New System.Drawing.Point(152, 285)
@@ -2050,7 +2050,7 @@ Partial Class frmDaneFirmy
         Me.dsEKD.BorderColorActive = System.Drawing.Color.Blue
         Me.dsEKD.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsEKD.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsEKD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsEKD.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsEKD.DbFieldName = "EKD"
         Me.dsEKD.ErrorMessage = ""
         Me.dsEKD.Location = New System.Drawing.Point(152, 216)
@@ -2094,7 +2094,7 @@ Partial Class frmDaneFirmy
         Me.dspit_imie.BorderColorActive = System.Drawing.Color.Blue
         Me.dspit_imie.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dspit_imie.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dspit_imie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dspit_imie.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dspit_imie.DbFieldName = "pit_imie"
         Me.dspit_imie.ErrorMessage = ""
         Me.dspit_imie.Location = New System.Drawing.Point(152, 112)
@@ -2122,7 +2122,7 @@ Partial Class frmDaneFirmy
         Me.dspit_nazwisko.BorderColorActive = System.Drawing.Color.Blue
         Me.dspit_nazwisko.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dspit_nazwisko.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dspit_nazwisko.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dspit_nazwisko.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dspit_nazwisko.DbFieldName = "pit_nazwisko"
         Me.dspit_nazwisko.ErrorMessage = ""
         Me.dspit_nazwisko.Location = New System.Drawing.Point(152, 144)
@@ -2183,7 +2183,7 @@ Partial Class frmDaneFirmy
         Me.dsDZIALALSC.BorderColorActive = System.Drawing.Color.Blue
         Me.dsDZIALALSC.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsDZIALALSC.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsDZIALALSC.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsDZIALALSC.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsDZIALALSC.DbFieldName = "DZIALALSC"
         Me.dsDZIALALSC.ErrorMessage = ""
         Me.dsDZIALALSC.Location = New System.Drawing.Point(200, 312)
@@ -2231,7 +2231,7 @@ Partial Class frmDaneFirmy
         Me.dsWYREJ_DATA.BorderColorActive = System.Drawing.Color.Blue
         Me.dsWYREJ_DATA.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsWYREJ_DATA.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsWYREJ_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsWYREJ_DATA.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsWYREJ_DATA.DbFieldName = "WYREJ_DATA"
         Me.dsWYREJ_DATA.ErrorMessage = ""
         Me.dsWYREJ_DATA.Location = New System.Drawing.Point(144, 74)
@@ -2270,7 +2270,7 @@ Partial Class frmDaneFirmy
         Me.dsKOD_PRZES_DEK.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKOD_PRZES_DEK.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKOD_PRZES_DEK.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKOD_PRZES_DEK.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsKOD_PRZES_DEK.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsKOD_PRZES_DEK.DbFieldName = "KOD_PRZES_DEK"
         Me.dsKOD_PRZES_DEK.ErrorMessage = ""
         Me.dsKOD_PRZES_DEK.Location = New System.Drawing.Point(176, 224)
@@ -2302,7 +2302,7 @@ Partial Class frmDaneFirmy
         Me.dsnaglowek_dok.BorderColorActive = System.Drawing.Color.Blue
         Me.dsnaglowek_dok.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsnaglowek_dok.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsnaglowek_dok.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsnaglowek_dok.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsnaglowek_dok.DbFieldName = "naglowek_dok"
         Me.dsnaglowek_dok.ErrorMessage = ""
         Me.dsnaglowek_dok.Location = New System.Drawing.Point(176, 256)
@@ -2332,7 +2332,7 @@ Partial Class frmDaneFirmy
         Me.dsKRS_NUMER.BorderColorActive = System.Drawing.Color.Blue
         Me.dsKRS_NUMER.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsKRS_NUMER.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsKRS_NUMER.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsKRS_NUMER.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsKRS_NUMER.DbFieldName = "KRS_NUMER"
         Me.dsKRS_NUMER.ErrorMessage = ""
         Me.dsKRS_NUMER.Location = New System.Drawing.Point(152, 280)
@@ -2373,7 +2373,7 @@ Partial Class frmDaneFirmy
         Me.dsAdresyDzialalnosci.BorderColorActive = System.Drawing.Color.Blue
         Me.dsAdresyDzialalnosci.BorderColorInactive = System.Drawing.Color.CornflowerBlue
         Me.dsAdresyDzialalnosci.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.dsAdresyDzialalnosci.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.None
+        Me.dsAdresyDzialalnosci.CommandMode = Lanlerix.Controls.dsTextBox.enCommandMode.NONE
         Me.dsAdresyDzialalnosci.DbFieldName = "AdresyDzialalnosci"
         Me.dsAdresyDzialalnosci.ErrorMessage = ""
         Me.dsAdresyDzialalnosci.Location = New System.Drawing.Point(272, 352)

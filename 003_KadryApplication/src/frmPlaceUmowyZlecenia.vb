@@ -54,7 +54,7 @@ Partial Public Class frmPlaceUmowyZlecenia
 
         ' The offer to issue a bill comes only after OK succeeds from edit mode. A cancelled OK or
         ' another command skips it.
-        If Cancel = False And CU = Lanlerix.Controls.Stale.CommandMode.Edit And Command = Lanlerix.Controls.Stale.CommandType.OK Then
+        If Cancel = False And CU = Lanlerix.Controls.Stale.CommandMode.Edit And Command = Lanlerix.Controls.Stale.CommandType.Ok Then
             If MsgBox("Czy wystawić rachunek ?", MsgBoxStyle.YesNo, "Rachunki") = MsgBoxResult.Yes Then GoToRachunki()
         End If
 

@@ -52,7 +52,7 @@ Public Class frmWzoryDokumentow
 
     Public Overrides Sub CommandClick(ByVal Command As Lanlerix.Controls.Stale.CommandType, ByVal OptionalParameter As String, ByRef Cancel As Boolean)
         Select Case Command
-            Case Lanlerix.Controls.Stale.CommandType.Edit
+            Case Lanlerix.Controls.Stale.CommandType.EDIT
                 Edit()
                 ' Cancel is set only for EDIT, once this form has opened the file. Other commands
                 ' are left as they are.

@@ -412,7 +412,7 @@ Partial Public Class frmPlaceObliczanie
         ' of 0 then leaves 110.
         podstawa = (podstawaX + AktPodstOpodat) * Ustawienia(iProg - 1, 1)
 
-        koszty1 = ObliczonyPopGetSumaWgUS(Pracownik.ID, "placeskladniki.traktuj_jako=" & Logic.Place.enSkladnikiTraktujJako.KosztyUzysk, Logic.Place.enSkladnikOkresySum.SumaMiesiecBiezacy, 0)
+        koszty1 = ObliczonyPopGetSumaWgUS(Pracownik.ID, "placeskladniki.traktuj_jako=" & Logic.Place.enSkladnikiTraktujJako.UlgaPodatkowa, Logic.Place.enSkladnikOkresySum.SumaMiesiecBiezacy, 0) + ObliczonyGetWartosc(Logic.Place.enSkladnikiTraktujJako.UlgaPodatkowa)
         koszty = podstawa - koszty1
         koszty = koszty - PlaceLogic.UzObliczoneGetWartosc(Logic.Place.enSkladnikiTraktujJako.KosztyUZK, UZGrp)
         koszty = koszty - AktSklNetto

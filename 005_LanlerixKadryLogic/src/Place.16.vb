@@ -727,7 +727,7 @@ Partial Public Class Place
         WynagrodzeniePodlegająceUrlopKadry = 381
         WynagrodzenieZaOkresWyplata = 382
         Wynagrodzenie_z_tytułu_rekompensaty = 383
-        Wynikowe_na_konto_zusowe_roznica = 384
+        Wynikowe_na_konto_zusowe_roznica = ZusSklZdrowNaliczona
         Wyr_Sp_Urlopu_UP = 385
         WysokoscProgu = 386
         ZUS_do_koszt = 387

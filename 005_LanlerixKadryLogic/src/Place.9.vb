@@ -34,9 +34,9 @@ Partial Public Class Place
             Case enSkladnikiTraktujJako.Dochod
                 ' Income is gross less costs of earning, e.g. Brutto 1000 and Koszty 200 give 800.
                 Return Val.Brutto - Val.Koszty
-            Case enSkladnikiTraktujJako.KosztyUzyskania
+            Case enSkladnikiTraktujJako.KosztyUzyskania, enSkladnikiTraktujJako.KosztyUZK
                 Return Val.Koszty
-            Case enSkladnikiTraktujJako.PodstawaNaliczeniaPodatku
+            Case enSkladnikiTraktujJako.PodstawaNaliczeniaPodatku, enSkladnikiTraktujJako.PodstawaUZK
                 Return Val.PodstawaOpodatkowania
             ' These types (the last one is the contract tax of PIT-4) return the tax alone, without the deductible health
             ' contribution.

@@ -21,7 +21,7 @@ GO
 SET IDENTITY_INSERT placeskladniki ON
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (1,N'Podstawa średnia (urlop)',1,100,23,1,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (2,N'Podstawa średnia (choroba)',1,100,24,1,1,0.01,0,0,0,0)
-INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (3,N'Wynagrodzenie chorobowe',3,101,79,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (3,N'Wynagrodzenie chorobowe',3,101,79,0,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (4,N'Zasiłek chorobowy',3,101,132,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (5,N'Brutto',1,102,45,1,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (6,N'Podstawa opodatkowania',1,102,29,1,1,0.01,0,0,0,0)
@@ -83,7 +83,7 @@ INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obli
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (141,N'Zasiłek macierzyński',3,101,136,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (8001,N'Zasiłek macierzyński dodatkowy',3,101,136,0,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (8002,N'Zasiłek macierzyński (urlop na warunkach macierzyńskiego)',3,101,136,1,1,0.01,1,1,1,1)
-INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (9101,N'Składka FEP',4,104,213,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (9101,N'Składka FEP',4,104,213,0,1,0.01,0,0,0,0)
 SET IDENTITY_INSERT placeskladniki OFF
 GO
 UPDATE placeskladniki SET visible=1,visiblelistaskladnikow=1,staly=0,for_all=0,def_for_prac=0,typ_zaokres=0,kontrola=0,potracenie=0,srd_chor_typ=0,rozdysp_rp7=0,rozdysp_spec=0,dec_choroba=0,dec_urlop=0,dod_netto=0,dod_podstdo13=0,dod_potrwyplaty=0,dod_premia=0,dod_przychaut=0,dod_srddchoroba=0,dod_srdurlop=0,dod_stazpracy=0,dod_zus1=0,dod_zus2=0,dod_zus4=0,dod_pom1=0,dod_pom2=0,dod_pom3=0,dod_pom4=0,dod_pom5=0,dod_pom6=0,dod_pom7=0,dod_pom8=0,dod_pom9=0,dod_pom10=0,dod_pom11=0,dod_pom12=0,dod_pom13=0,dod_pom14=0,dod_pom15=0

@@ -38,6 +38,18 @@ Public Class Part005Tests
         Assert.Equal("(SELECT id FROM placeokresy WHERE zus_rok=2024 and zus_miesiac=3)", p.OkresyRozliczWMiesiacuGetSql(2024, 3, 0, Place.enSkladnikiWedlugTypu.ZUS))
     End Sub
 
+    ' A civil contract's amounts as the pay calculation and PIT-4 read them: its tax base and costs join the
+    ' month's payroll tax, its tax the PIT-4 total, and amounts of no civil contract read 0.
+    <Fact>
+    Public Sub CivilContractAmountsForTheJointTaxAndPit4()
+        Dim p As New Place()
+        Dim v As New Place.structUmowaZlecenieWynagrodzenie With {.Brutto = 1000D, .Koszty = 200D, .PodstawaOpodatkowania = 800D, .Podatek = 96D}
+        Assert.Equal(800D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.PodstawaUZK, v))
+        Assert.Equal(200D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.KosztyUZK, v))
+        Assert.Equal(96D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.Podatek_przeniesiony_z_US, v))
+        Assert.Equal(0D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.PIT4_NaPodstawie_art40, v))
+    End Sub
+
     ' Public holidays: Easter by the computus, the movable feasts after it, Epiphany from 2011 and
     ' Christmas Eve from 2025.
     <Fact>

@@ -155,8 +155,8 @@ Partial Public Class frmPlaceUmowyZleceniaRachunki
         Dim Stawka As Func(Of Place.enStaleFinansowe, Boolean, Decimal) = _
             Function(s, Ubezp) If(Ubezp, PlaceLogic.StalaFinansowaGet(s, NaDzien, False), 0D)
 
-        k = Oblicz(k, Stawka(Place.enStaleFinansowe.ubezpieczenie_emerytalne_procent, Umowa.UbezpSpol_EMER), _
-                   Stawka(Place.enStaleFinansowe.ubezpieczenie_rentowe_procent, Umowa.UbezpSpol_RENT), _
+        k = Oblicz(k, Stawka(Place.enStaleFinansowe.ubezpieczenie_emerytalne_procent, Umowa.UbezpSpol_EMER) / 2, _
+                   If(Umowa.UbezpSpol_RENT, 0.015D, 0D), _
                    Stawka(Place.enStaleFinansowe.ubezpieczenie_chorobowe_procent, Umowa.UbezpSpol_CHOR), _
                    Stawka(Place.enStaleFinansowe.ubezpieczenie_zdrowotne_procent, Umowa.UbezpSpol_ZDROW), _
                    Stawka(Place.enStaleFinansowe.ubezpieczenie_zdrowotne_procent_2, Umowa.UbezpSpol_ZDROW))

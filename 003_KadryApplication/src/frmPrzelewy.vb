@@ -193,13 +193,20 @@ Public Class frmPrzelewy
         End With
     End Sub
 
+    Private InChangeTyp As Boolean
     ''' <summary>
     ''' All three commands are re-enabled first and then narrowed per type, and the tax types allow
     ''' only the collective transfer. The title text is reset on every type change, replacing any
     ''' edit.
     ''' </summary>
     Private Sub ChangeTyp(ByVal Typ As Place.enPrzelewyTyp)
+        ' Execute("refresh") below calls back here while no period is checked; the guard ends that loop.
+        If InChangeTyp Then Exit Sub
         Me.Typ = Typ
+        ' The refresh reloads the period list, which drops its checks, so it runs before they are set.
+        InChangeTyp = True
+        Execute("refresh")
+        InChangeTyp = False
 
         With XPanelCommand1
             .Commands(0).Enabled = True
@@ -261,7 +268,7 @@ Public Class frmPrzelewy
                 txtSymbolFormularza.Enabled = False
                 lstOkresy.Enabled = False
         End Select
-        Execute("refresh")
+        DocumentsShow()
         XPanelCommand1.Invalidate()
     End Sub
 

@@ -211,6 +211,10 @@ Partial Public Class Place
             .ParameterCollection.Add(cmdParameter)
             cmdParameter = New System.Data.SqlClient.SqlParameter("@ZUSSKL_fgsp", SqlDbType.Money)
             .ParameterCollection.Add(cmdParameter)
+            ' Every parameter is put into each statement's text, so the amounts start at zero.
+            For Each p As System.Data.SqlClient.SqlParameter In .ParameterCollection
+                If p.SqlDbType = SqlDbType.Money Then p.Value = 0D
+            Next
         End With
     End Sub
 

@@ -111,24 +111,27 @@ Partial Public Class Kadry
 #End Region
 
 #Region " PracBadania "
+    ' The validity filter of an employee's examinations or trainings on the day @data: 1 valid, 2 out of
+    ' date, 3 not yet done, anything else all.
+    Private Shared Function WaznoscFiltr(ByVal Tabela As String, ByVal Filtr As Object) As String
+        Select Case CInt(Val(Filtr))
+            Case 1 : Return " and " & Tabela & ".datawaznosci>=@data"
+            Case 2 : Return " and " & Tabela & ".datawaznosci<@data"
+            Case 3 : Return " and " & Tabela & ".datawykonania IS NULL"
+        End Select
+        Return ""
+    End Function
+
     ' An employee's medical examinations. Filter on the day Data: 1 valid, 2 out of date, 3 not yet done.
     Public Function PracBadaniaListShort(ByVal PracID As Long, ByVal Filtr As Object, ByVal Data As Date) As DataTable
         Dim Sql As String = "SELECT pracownicybadania.id,badania.nazwa AS name FROM pracownicybadania LEFT JOIN badania ON pracownicybadania.badanie_id=badania.id WHERE pracownicybadania.prac_id=@prac_id"
-        Select Case CInt(Val(Filtr))
-            Case 1 : Sql &= " and pracownicybadania.datawaznosci>=@data"
-            Case 2 : Sql &= " and pracownicybadania.datawaznosci<@data"
-            Case 3 : Sql &= " and pracownicybadania.datawykonania IS NULL"
-        End Select
+        Sql &= WaznoscFiltr("pracownicybadania", Filtr)
         Sql &= " ORDER BY badania.nazwa,pracownicybadania.datawykonania"
         Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", PracID), LogicSql.P("@data", Data.Date))
     End Function
     Public Function PracBadaniaDataForGrid(ByVal PracID As Long, ByVal Filtr As Object, ByVal Data As Date) As DataTable
         Dim Sql As String = "SELECT pracownicybadania.id,badania.nazwa,pracownicybadania.datawykonania,pracownicybadania.datawaznosci,pracownicybadania.onreport FROM pracownicybadania LEFT JOIN badania ON pracownicybadania.badanie_id=badania.id WHERE pracownicybadania.prac_id=@prac_id"
-        Select Case CInt(Val(Filtr))
-            Case 1 : Sql &= " and pracownicybadania.datawaznosci>=@data"
-            Case 2 : Sql &= " and pracownicybadania.datawaznosci<@data"
-            Case 3 : Sql &= " and pracownicybadania.datawykonania IS NULL"
-        End Select
+        Sql &= WaznoscFiltr("pracownicybadania", Filtr)
         Sql &= " ORDER BY badania.nazwa,pracownicybadania.datawykonania"
         Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", PracID), LogicSql.P("@data", Data.Date))
     End Function
@@ -160,21 +163,13 @@ Partial Public Class Kadry
     ' An employee's trainings. Filter on the day Data: 1 valid, 2 out of date, 3 not yet done.
     Public Function SzkoleniaPracListShort(ByVal PracID As Long, ByVal Filtr As Object, ByVal Data As Date) As DataTable
         Dim Sql As String = "SELECT szkoleniapracownicy.id,szkolenia.nazwa AS name FROM szkoleniapracownicy LEFT JOIN szkolenia ON szkoleniapracownicy.szkolenie_id=szkolenia.id WHERE szkoleniapracownicy.prac_id=@prac_id"
-        Select Case CInt(Val(Filtr))
-            Case 1 : Sql &= " and szkoleniapracownicy.datawaznosci>=@data"
-            Case 2 : Sql &= " and szkoleniapracownicy.datawaznosci<@data"
-            Case 3 : Sql &= " and szkoleniapracownicy.datawykonania IS NULL"
-        End Select
+        Sql &= WaznoscFiltr("szkoleniapracownicy", Filtr)
         Sql &= " ORDER BY szkolenia.nazwa,szkoleniapracownicy.datawykonania"
         Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", PracID), LogicSql.P("@data", Data.Date))
     End Function
     Public Function SzkoleniaPracDataForGrid(ByVal PracID As Long, ByVal Filtr As Object, ByVal Data As Date) As DataTable
         Dim Sql As String = "SELECT szkoleniapracownicy.id,szkolenia.nazwa,szkoleniapracownicy.datawykonania,szkoleniapracownicy.datawaznosci,szkoleniapracownicy.ocena,szkoleniapracownicy.nrzaswiadczenia,szkoleniapracownicy.onreport FROM szkoleniapracownicy LEFT JOIN szkolenia ON szkoleniapracownicy.szkolenie_id=szkolenia.id WHERE szkoleniapracownicy.prac_id=@prac_id"
-        Select Case CInt(Val(Filtr))
-            Case 1 : Sql &= " and szkoleniapracownicy.datawaznosci>=@data"
-            Case 2 : Sql &= " and szkoleniapracownicy.datawaznosci<@data"
-            Case 3 : Sql &= " and szkoleniapracownicy.datawykonania IS NULL"
-        End Select
+        Sql &= WaznoscFiltr("szkoleniapracownicy", Filtr)
         Sql &= " ORDER BY szkolenia.nazwa,szkoleniapracownicy.datawykonania"
         Return LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", PracID), LogicSql.P("@data", Data.Date))
     End Function

@@ -83,7 +83,7 @@ Partial Public Class Place
         PodstawaMaksymalna = podstawa_maksymalna
         PodstawaZusRoczna = podstawa_maksymalna
         KwotaUlgiPodatkowej = ulga_podatkowa
-        KwotaZmniejszajacaPodatek = ulga_podatkowa
+        KwotaZmniejszajacaPodatek = kwota_wolna_od_podatku
         ProcentSkladkaEmerytalna = ubezpieczenie_emerytalne_procent
         zusEmerytPl = ubezpieczenie_emerytalne_procent
         ProcentSkladkaRentowa = ubezpieczenie_rentowe_procent

@@ -146,13 +146,13 @@ Partial Public Class Place
                         NewRow("wartosc") = "Tak"
                     End If
                 Case Else
-                    ' A system-computed threshold overrides the traktuj_jako text. Otherwise a
-                    ' numeric traktuj_jako is shown as is, an empty one as "Brak definicji" and
+                    ' A system-computed threshold overrides the value (wartosc) text. Otherwise a
+                    ' numeric value is shown as is, an empty one as "Brak definicji" and
                     ' any other text as "Definicja".
                     If Row("OBLICZANY_PROG") = 1 Then
                         NewRow("wartosc") = "Systemowy"
                     Else
-                        Dim Wart As String = CorrectNull(Row("traktuj_jako"), "")
+                        Dim Wart As String = CorrectNull(Row("wartosc"), "")
                         If IsNumeric(Wart) Then
                             NewRow("wartosc") = Wart
                         Else

@@ -21,7 +21,7 @@ Partial Public Class Place
     ''' <summary>Kinds used from 2008 on.</summary>
     Public Enum enSkladnikWedlugR2008
         SkladnikBHChorobowy = enSkladnikiTraktujJako.PodstSredniaChoroba
-        SkladnikZaokraglenieUPodatek = 252
+        SkladnikZaokraglenieUPodatek = enSkladnikiTraktujJako.ZaliczkaNaPodatek
     End Enum
 
     ''' <summary>Kinds used from 2013 on for the lowering of the sickness base.</summary>
@@ -41,14 +41,10 @@ Partial Public Class Place
     ''' Makes a standard component of the kind (its group, treat-as kind and the name of
     ''' SkladnikStandardGetNazwa) as a fixed amount on the first user level (10): pay adds to
     ''' gross, the payout, the tax and ZUS bases and the averages and is lowered by sickness; a
-    ''' deduction comes off the payout. Returns its id. UzyjIstniejacego takes an existing one of
-    ''' that kind and amount instead, when there is one.
+    ''' deduction comes off the payout. Returns its id. DefForPrac marks it standard for every
+    ''' employee (def_for_prac).
     ''' </summary>
-    Public Function SkladnikStandardAdd(ByVal Typ As enSkladnikiStandardowe, ByVal Nazwa As String, ByVal Kwota As Double, ByVal UzyjIstniejacego As Boolean) As Long
-        If UzyjIstniejacego Then
-            Dim Jest As DataTable = SkladnikiStandardoweGet(Typ, CDec(Kwota))
-            If Jest.Rows.Count > 0 Then Return CLng(Jest.Rows(0)("id"))
-        End If
+    Public Function SkladnikStandardAdd(ByVal Typ As enSkladnikiStandardowe, ByVal Nazwa As String, ByVal Kwota As Double, ByVal DefForPrac As Boolean) As Long
         Dim Grupa As Integer, TraktujJako As Integer, Potracenie As Boolean = False
         Select Case Typ
             Case enSkladnikiStandardowe.Dodatek, enSkladnikiStandardowe.DodatekPytanie : Grupa = 13 : TraktujJako = enSkladnikTraktujJako.Dodatek
@@ -60,8 +56,8 @@ Partial Public Class Place
         End Select
         If Nazwa = "" Then Nazwa = SkladnikStandardGetNazwa(Typ, CStr(Kwota))
         Dim DT As DataTable = LogicSql.Query(ConnectionString, _
-            "INSERT INTO placeskladniki (nazwa,wartosc,grupa_id,traktuj_jako,potracenie,visible,visiblelistaskladnikow,staly,systemowy,def_for_prac,poziom,obliczany_prog,kontrola,zaokr,typ_zaokres,dec_urlop,dec_choroba,dod_brutto,dod_podstopod,dod_zus1,dod_zus2,dod_zus3,dod_zus4,dod_srdurlop,dod_srddchoroba,dod_dowyplaty,dod_potrwyplaty) VALUES (@nazwa,@wartosc,@grupa,@tj,@potr,1,1,1,0,1,10,0,0,0.01,0,0,@p,@p,@p,@p,@p,@p,@p,@p,@p,@p,@potr); SELECT SCOPE_IDENTITY() AS ID", _
-            LogicSql.P("@nazwa", Nazwa), LogicSql.P("@wartosc", Formating.ToDBNumeric(CDec(Kwota))), LogicSql.P("@grupa", Grupa), LogicSql.P("@tj", TraktujJako), LogicSql.P("@potr", Potracenie), LogicSql.P("@p", Not Potracenie))
+            "INSERT INTO placeskladniki (nazwa,wartosc,grupa_id,traktuj_jako,potracenie,visible,visiblelistaskladnikow,staly,systemowy,def_for_prac,poziom,obliczany_prog,kontrola,zaokr,typ_zaokres,dec_urlop,dec_choroba,dod_brutto,dod_podstopod,dod_zus1,dod_zus2,dod_zus3,dod_zus4,dod_srdurlop,dod_srddchoroba,dod_dowyplaty,dod_potrwyplaty) VALUES (@nazwa,@wartosc,@grupa,@tj,@potr,1,1,1,0,@def,10,0,0,0.01,0,0,@p,@p,@p,@p,@p,@p,@p,@p,@p,@p,@potr); SELECT SCOPE_IDENTITY() AS ID", _
+            LogicSql.P("@nazwa", Nazwa), LogicSql.P("@wartosc", Formating.ToDBNumeric(CDec(Kwota))), LogicSql.P("@grupa", Grupa), LogicSql.P("@tj", TraktujJako), LogicSql.P("@potr", Potracenie), LogicSql.P("@p", Not Potracenie), LogicSql.P("@def", DefForPrac))
         If DT.Rows.Count = 0 Then Return 0
         Return CLng(ADONET.CorrectNull(DT.Rows(0)(0), 0))
     End Function

@@ -29,7 +29,7 @@ Public Class frmWydrukiDefiniowane
 
     Private Sub loadReports()
         ' CurrentDirectory is joined without a separator, so it must already end with one.
-        Dim path As String = MyApplication.CurrentDirectory & "defrep\"
+        Dim path As String = MyApplication.CurrentDirectory & "defrep" & System.IO.Path.DirectorySeparatorChar
         Dim s As String
         Dim files() As String = Nothing
         Try

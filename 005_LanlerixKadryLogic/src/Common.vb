@@ -17,7 +17,7 @@ Public Class Common : Inherits BaseLogic
 
     ''' <summary>
     ''' In VB, Nothing compares equal to "", so an unset export directory also falls back to
-    ''' "export\" under the current directory. A configured directory is returned as it is.
+    ''' "export" (and the system's separator) under the current directory. A configured directory is returned as it is.
     ''' </summary>
     ''' <summary>The folder of the document templates (the firm's settings).</summary>
     Function GetDocumentTemplatesPath() As String
@@ -28,7 +28,7 @@ Public Class Common : Inherits BaseLogic
         Dim Kad As New Kadry
         Dim ExportHome As String = Kad.ExportDirectory()
         Dim CurrentDir As String
-        If ExportHome = "" Then : CurrentDir = MyApplication.CurrentDirectory() & "export\"
+        If ExportHome = "" Then : CurrentDir = MyApplication.CurrentDirectory() & "export" & System.IO.Path.DirectorySeparatorChar
         Else : CurrentDir = ExportHome
         End If
         ' A new installation has no export folder yet.

@@ -202,7 +202,7 @@ Partial Public Class Kadry
     ''' <summary>The folder of the document templates, ending with a backslash.</summary>
     Public Function DocTemplatePath() As String
         Dim Sciezka As String = CStr(Ustawienie("pathdoctemplate", ""))
-        If Sciezka = "" Then Sciezka = MyApplication.CurrentDirectory() & "wzory\"
+        If Sciezka = "" Then Sciezka = MyApplication.CurrentDirectory() & "wzory" & System.IO.Path.DirectorySeparatorChar
         If Not Sciezka.EndsWith("\") AndAlso Not Sciezka.EndsWith("/") Then Sciezka &= "\"
         Return Sciezka
     End Function

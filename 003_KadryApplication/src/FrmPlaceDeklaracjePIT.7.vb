@@ -466,7 +466,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         End Select
 
         'normalny
-        If chkEdeklaracje.Checked Then
+        If chkEdeklaracje.Checked And chkEdeklaracje.Enabled Then
             Dim bCommonLogic As New Lanlerix.Kadry.Logic.CalritixCommon
             Try
                 ' Hashtable.Add throws on a duplicate key, so any earlier value is removed before

@@ -748,6 +748,7 @@ Public Class frmPrzelewy
             FilePrzelew = New IO.StreamWriter(File, False, System.Text.Encoding.GetEncoding(StronaKodowa))
             Me.ElectronicVar.FileError = False
         End If
+        FilePrzelew.NewLine = vbCrLf
         Return True
     End Function
 
@@ -866,7 +867,7 @@ Public Class frmPrzelewy
         s &= Przelew.OdbiorcaRachunekNumerBanku & ","
 
         s &= """" & Przelew.Tytulem & "|||"","
-        s &= ""","
+        s &= """"","
         s &= """"""
         s &= ",""51"""
         s &= ","""""
@@ -891,7 +892,7 @@ Public Class frmPrzelewy
         s &= "0,"
         s &= Przelew.OdbiorcaRachunekNumerBanku & ","
         s &= """" & Przelew.Tytulem & "|||"","
-        s &= ""","
+        s &= """"","
         s &= """"""
         s &= ",""51"""
 
@@ -928,7 +929,7 @@ Public Class frmPrzelewy
         s &= Przelew.ZleceniodawcaRachunekNumerBanku & ","
         s &= Przelew.OdbiorcaRachunekNumerBanku & ","
         s &= """" & Przelew.Tytulem & "|||"","
-        s &= """""" 'PIT
+        s &= """""," 'PIT
         s &= """""" 'PIT
         s &= ",""51"""
         s &= ",""41"""

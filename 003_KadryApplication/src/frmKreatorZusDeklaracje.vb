@@ -250,16 +250,15 @@ Public Class frmKreatorZusDeklaracje
                             KeyCommand = Keys(i)
                             Select Case PracownicyTyp
                                 Case 0, 1
-                                    Status = ZusLogic.GenerateDeclariationForGroup(KeyCommand, Identyfikator, -1, Data, iKomunikat)
+                                    Status = ZusLogic.GenerateDeclariationForGroup(KeyCommand, Identyfikator, -1, Data, iKomunikat) Or Status
                                 Case 2
-                                    Status = ZusLogic.GenerateDeclariationForGroup(KeyCommand, Identyfikator, pgi, Data, iKomunikat)
+                                    Status = ZusLogic.GenerateDeclariationForGroup(KeyCommand, Identyfikator, pgi, Data, iKomunikat) Or Status
                                 Case 3
-                                    Status = ZusLogic.GenerateDeclariationForPrac(KeyCommand, Identyfikator, Path, Data, iKomunikat)
+                                    Status = ZusLogic.GenerateDeclariationForPrac(KeyCommand, Identyfikator, Path, Data, iKomunikat) Or Status
                             End Select
 
                         Next
-                        ' Only the status of the last generated declaration decides whether a
-                        ' message is shown.
+                        ' A message is shown when any of the declarations was generated.
                         If Status Then
                             If iKomunikat <> "" Then
                                 MsgBox("Pominięto niektóre dokumenty z uwagi na brak danych do przygotowania tych dokumentów." & vbNewLine & "(" & iKomunikat & ")" & vbNewLine & Sciezka, MsgBoxStyle.Information, "Brak danych")

@@ -711,11 +711,11 @@ Public Class Base
         End Try
 
         'Plik
-        Dim Dir As String = System.Environment.GetEnvironmentVariable("TEMP") & "\"
+        Dim Dir As String = System.IO.Path.GetTempPath()
 
         ' The name is 15 random characters followed by the last four characters of the
         ' template name. For example, "umowa.rtf" keeps ".rtf", so the opening program matches
-        ' the template. Nothing here deletes these files from TEMP.
+        ' the template. Nothing here deletes these files from the temporary folder.
         FileName = Dir & Lanlerix.Common.IO.GetRandomName(15) & FileName.Substring(FileName.Length - 4, 4)
         ' Written back in the same windows-1250 encoding it was read with, so Polish
         ' characters round-trip unchanged. The False argument overwrites rather than appends.

@@ -38,7 +38,7 @@ Public Class CzasPracyTests
     End Sub
 
     ' Calendar wizard (K:kalendarz.definiowanie) and its assignment (pracownicy.kalendarze):
-    ' a five-day week of 8 hours; December 2026 has 23 weekdays.
+    ' a five-day week of 8 hours and the holidays of its year; December 2026 has 23 weekdays, two of them holidays.
     <Fact>
     Public Sub CalendarWizardAndAssignment()
         Dim cp As New CzasPracy(Cs)
@@ -48,8 +48,8 @@ Public Class CzasPracyTests
         cp.SetKalID(enTypWyboruOsoby.Jeden, 1, KalID)
         Assert.True(cp.KalendarzPracIS(1))
         Dim kal As CzasPracy.structKalendarz = cp.KalendarzGetForPrac(1, 12, 2026, False)
-        Assert.Equal(23, kal.DniRobocze)
-        Assert.Equal(184D, kal.GodzinyRobocze)
+        Assert.Equal(21, kal.DniRobocze)
+        Assert.Equal(168D, kal.GodzinyRobocze)
     End Sub
 
     ' Absences screen (pracownicy.nieobecnosci): the whole-year view (month 0) and the month view
@@ -76,7 +76,7 @@ Public Class CzasPracyTests
         cp.ObecnoscStandardSetInMonth(enTypWyboruOsoby.Jeden, 1, 2026, 12, False)
         Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinynormalne FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
         Assert.Equal(1, dt.Rows.Count)
-        Assert.Equal(20, CInt(dt.Rows(0)(0)))
-        Assert.Equal(160D, CDec(dt.Rows(0)(1)))
+        Assert.Equal(18, CInt(dt.Rows(0)(0)))
+        Assert.Equal(144D, CDec(dt.Rows(0)(1)))
     End Sub
 End Class

@@ -236,6 +236,8 @@ Public Class Part005DbTests
     Public Sub LeaveCalculatedStoredAndGranted()
         Dim cp As New CzasPracy(Cs)
         Nieobecnosc(CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy, "7/1/2024", "7/7/2024")
+        ' 3 years of earlier work in the employment history and 9 years 11 months here: 26 days the first time.
+        ADONET.ExecuteQuery(Cs, "INSERT INTO HistoriaZatrudnienia (prac_id,data_od,data_do) VALUES (1,'1/1/2010','12/31/2012')")
         cp.UrlopOblicz(1, #12/31/2024#, False, False, Date.MinValue)
         Dim u As CzasPracy.structUrlop = LeaveRow(cp)
         Assert.Equal(26D, u.Nalezny)

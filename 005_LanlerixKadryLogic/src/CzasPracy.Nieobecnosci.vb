@@ -512,6 +512,7 @@ Partial Public Class CzasPracy
     Public Function UrlopOblicz(ByVal PracID As Long, ByVal NaDzien As Date, ByVal SystemGodzinowy As Boolean, ByVal ShowInfo As Boolean, ByVal DataZwolnienia As Date) As String
         If PracID <= 0 Then Return ""
         Dim Rok As Integer = NaDzien.Year
+        Call New Kadry().StazOblicz(PracID, NaDzien)
         Dim Prac As New Kadry.cPracownik(PracID)
         Dim Etat As Decimal = EtatPracownika(Prac)
 

@@ -79,4 +79,15 @@ Public Class CzasPracyTests
         Assert.Equal(18, CInt(dt.Rows(0)(0)))
         Assert.Equal(144D, CDec(dt.Rows(0)(1)))
     End Sub
+
+    ' A new employee (pracownicy.dane) gets the default calendar of Konfiguracja -> Ustawienia.
+    <Fact>
+    Public Sub NewEmployeeGetsDefaultCalendar()
+        Dim cp As New CzasPracy(Cs)
+        cp.KalendarzCreate("Standard", 2026, 0, False)
+        Dim Domyslny As Long = cp.KalendarzCreate("Pół etatu", 2026, 1, False)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO settings (systemgodzinowy,notatnikautomat,def_kal_id) VALUES (0,0," & Domyslny & ")")
+        cp.SetStandardKal(enTypWyboruOsoby.Jeden, 1, 2026)
+        Assert.Equal(Domyslny, cp.GetPracKalId(1))
+    End Sub
 End Class

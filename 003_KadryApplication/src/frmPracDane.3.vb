@@ -209,6 +209,7 @@ L_Parent:
                     Dim p As Lanlerix.Kadry.Logic.Place
                     p = New Lanlerix.Kadry.Logic.Place
                     p.SkladnikiStandardoweAddToPrac(iCurrentID)
+                    Call New Lanlerix.Kadry.Logic.CzasPracy().SetStandardKal(Lanlerix.Kadry.Logic.enTypWyboruOsoby.Jeden, iCurrentID, Now.Year)
 
                     ' The salary wizard is offered only for Firma and type 5. The listed
                     ' non-registered types, and any other value, skip it.

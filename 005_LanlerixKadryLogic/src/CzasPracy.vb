@@ -285,6 +285,9 @@ Partial Public Class CzasPracy
     Public Sub SetStandardKal(ByVal OsobaTyp As enTypWyboruOsoby, ByVal GroupPracID As Long, ByVal Year As Integer)
         ' Uses the first calendar's ID as the standard one.
         Dim KalID As Long = KalendarzGetFirstID()
+        ' The default calendar of the settings (Konfiguracja -> Ustawienia) comes first.
+        Dim Domyslny As DataTable = LogicSql.Query(ConnectionString, "SELECT TOP 1 def_kal_id FROM settings ORDER BY id")
+        If Domyslny.Rows.Count > 0 AndAlso CLng(ADONET.CorrectNull(Domyslny.Rows(0)(0), 0)) > 0 Then KalID = CLng(Domyslny.Rows(0)(0))
         SetKalID(OsobaTyp, GroupPracID, KalID)
     End Sub
 

@@ -64,6 +64,9 @@ Public Class frmPracKalendarze
                         End With
                         lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.CurrentPracName
                     Case enViewMode.List
+                        ' "Edytuj dane" from the list, with no row chosen, edits the current employee's record.
+                        Manager.ParameterCollection("@id").Value = _PracID
+                        Manager.CommandClick(CommandType.Show, "", False)
                         DsGridList.Fill(KadryLogic.KalendarzePracDataForGrid(fMain.PracownicyWybor1.CurrentGroupID, Me.XPanelFiltr.CurrentIndex))
                         lblKryteria.Text = "Dla: " & fMain.PracownicyWybor1.CmbDzialy.Text
                 End Select

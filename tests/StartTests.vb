@@ -70,4 +70,14 @@ Public Class StartControlsTests
             c.NcPaint()
         End Using
     End Sub
+
+    ' A drop-down keeps its arrow after edit mode is switched off twice (form load and a save).
+    <Fact>
+    Public Sub ComboKeepsItsStyleThroughEdits()
+        Using c As New Combo
+            c.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+            c.EditMode = False : c.EditMode = True : c.EditMode = False : c.EditMode = False : c.EditMode = True
+            Assert.Equal(System.Windows.Forms.ComboBoxStyle.DropDownList, c.DropDownStyle)
+        End Using
+    End Sub
 End Class

@@ -421,8 +421,7 @@ Namespace Controls
                 Return _EditMode
             End Get
             Set(ByVal Value As Boolean)
-                _EditMode = Value
-                If Not DesignMode Then
+                If Not DesignMode AndAlso Value <> _EditMode Then
                     If Value Then
                         Me.DropDownStyle = Me.InternalDropDownStyle
                     Else
@@ -430,6 +429,7 @@ Namespace Controls
                         Me.DropDownStyle = ComboBoxStyle.Simple
                     End If
                 End If
+                _EditMode = Value
                 Invalidate()
             End Set
         End Property

@@ -71,4 +71,15 @@ Public Class Part003Tests
         Assert.Equal(91D, k.Netto)
     End Sub
 
+    ' pracownicy.umowy: a new contract's place of work is typed, not picked from the list; saving it
+    ' must give the typed text (it gave a null reference, error 91, and nothing was saved).
+    <Fact>
+    Public Sub NewContractTakesTypedPlaceOfWork()
+        Using f As New frmPracUmowy
+            Dim c As Lanlerix.Controls.dsComboBox = f.Controls.Find("dsmiejscepracy", True)(0)
+            c.EditMode = True
+            c.Text = "Warszawa, biuro"
+            Assert.Equal("'Warszawa, biuro'", c.DbStringValue)
+        End Using
+    End Sub
 End Class

@@ -114,6 +114,8 @@ Partial Class frmPracUmowy
         'dsOKRES_PRACY_typ
         '
         Me.dsOKRES_PRACY_typ.DbFieldName = "OKRES_PRACY_typ"
+        DirectCast(Me.dsOKRES_PRACY_typ, System.Windows.Forms.ComboBox).DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.dsOKRES_PRACY_typ.EditMode = False
         Me.dsOKRES_PRACY_typ.ErrorMessage = ""
         Me.dsOKRES_PRACY_typ.Location = New System.Drawing.Point(136, 70)
         Me.dsOKRES_PRACY_typ.Name = "dsOKRES_PRACY_typ"
@@ -204,6 +206,7 @@ Partial Class frmPracUmowy
         'dsmiejscepracy
         '
         Me.dsmiejscepracy.DbFieldName = "miejscepracy"
+        Me.dsmiejscepracy.EditMode = False
         Me.dsmiejscepracy.ErrorMessage = ""
         Me.dsmiejscepracy.Location = New System.Drawing.Point(136, 160)
         Me.dsmiejscepracy.Name = "dsmiejscepracy"
@@ -347,6 +350,8 @@ Partial Class frmPracUmowy
         'dsrozwiazana
         '
         Me.dsrozwiazana.DbFieldName = "rozwiazana"
+        Me.dsrozwiazana.EditMode = False
+        DirectCast(Me.dsrozwiazana, System.Windows.Forms.ComboBox).Items.AddRange(New Object() {"Tak", "Nie"})
         Me.dsrozwiazana.ErrorMessage = ""
         Me.dsrozwiazana.Location = New System.Drawing.Point(136, 10)
         Me.dsrozwiazana.Name = "dsrozwiazana"
@@ -367,6 +372,8 @@ Partial Class frmPracUmowy
         'dsrozw_typ
         '
         Me.dsrozw_typ.DbFieldName = "rozw_typ"
+        DirectCast(Me.dsrozw_typ, System.Windows.Forms.ComboBox).DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.dsrozw_typ.EditMode = False
         Me.dsrozw_typ.ErrorMessage = ""
         Me.dsrozw_typ.Location = New System.Drawing.Point(136, 40)
         Me.dsrozw_typ.Name = "dsrozw_typ"

@@ -83,4 +83,17 @@ Public Class HrTests
         Assert.Equal(g.Columns.Count + 1, dt.Columns.Count)
         Assert.Equal("bank_id", dt.Columns(3).ColumnName.ToLower)
     End Sub
+
+    ' K:menadzer.dokumentow: a document the employee already has gets the new state and dates, not a second copy.
+    <Fact>
+    Public Sub DocumentsWizardUpdatesADocumentTheEmployeeHas()
+        Dim k As New Kadry(Cs)
+        k.MdPracDokWprowadz(enTypWyboruOsoby.Jeden, 1, 5, 1, #1/10/2025#, #1/10/2026#)
+        k.MdPracDokWprowadz(enTypWyboruOsoby.Jeden, 1, 5, 4, #2/20/2025#, Nothing)
+        Dim t As DataTable = ADONET.GetQuery(Cs, "SELECT stan, data_wystawienia, data_waznosci FROM md_dokumentypracownika WHERE prac_id=1 AND dok_id=5")
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(4, CInt(t.Rows(0)(0)))
+        Assert.Equal(#2/20/2025#, CDate(t.Rows(0)(1)))
+        Assert.True(IsDBNull(t.Rows(0)(2)))
+    End Sub
 End Class

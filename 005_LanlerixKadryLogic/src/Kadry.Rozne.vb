@@ -656,8 +656,11 @@ Partial Public Class Kadry
     ''' <summary>A document of the personal file entered for the persons chosen.</summary>
     Public Sub MdPracDokWprowadz(ByVal OsobaTyp As enTypWyboruOsoby, ByVal ID As Long, ByVal DokumentID As Long, ByVal Stan As Integer, ByVal DataWystawienia As Object, ByVal DataWaznosci As Object)
         For Each PracID As Long In OsobyWyboru(OsobaTyp, ID)
-            LogicSql.Execute(ConnectionString, "INSERT INTO md_dokumentypracownika (prac_id,dok_id,stan,data_wystawienia,data_waznosci) VALUES (@p,@d,@s,@w,@z)", _
-                LogicSql.P("@p", PracID), LogicSql.P("@d", DokumentID), LogicSql.P("@s", Stan), LogicSql.P("@w", DataLubNic(DataWystawienia)), LogicSql.P("@z", DataLubNic(DataWaznosci)))
+            ' A document the person already has gets the new state and dates; only a missing one is added.
+            Dim Ps() As SqlParameter = {LogicSql.P("@p", PracID), LogicSql.P("@d", DokumentID), LogicSql.P("@s", Stan), LogicSql.P("@w", DataLubNic(DataWystawienia)), LogicSql.P("@z", DataLubNic(DataWaznosci))}
+            If LogicSql.Execute(ConnectionString, "UPDATE md_dokumentypracownika SET stan=@s,data_wystawienia=@w,data_waznosci=@z WHERE prac_id=@p AND dok_id=@d", Ps) = 0 Then
+                LogicSql.Execute(ConnectionString, "INSERT INTO md_dokumentypracownika (prac_id,dok_id,stan,data_wystawienia,data_waznosci) VALUES (@p,@d,@s,@w,@z)", Ps)
+            End If
         Next
     End Sub
 

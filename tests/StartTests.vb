@@ -80,4 +80,25 @@ Public Class StartControlsTests
             Assert.Equal(System.Windows.Forms.ComboBoxStyle.DropDownList, c.DropDownStyle)
         End Using
     End Sub
+
+    ' Form tasks: the second press of a double click on "Nowe dane" runs no second command (it hit
+    ' "Zachowaj zmiany" and saved an empty accident).
+    Private Class Zadania
+        Inherits Lanlerix.Controls.XPanelCommand
+        Public Sub Klik(ByVal Clicks As Integer)
+            OnMouseMove(New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.None, 0, 30, CaptionHeight + 10, 0))
+            OnMouseUp(New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, Clicks, 30, CaptionHeight + 10, 0))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub DoubleClickOnATaskRunsItOnce()
+        Dim Wykonane As New List(Of String)
+        Using p As New Zadania
+            p.Commands.Add("Nowe dane", "new", 1, True, True)
+            AddHandler p.CommandClick, Sub(n As String, ByRef c As Boolean) Wykonane.Add(n)
+            p.Klik(1) : p.Klik(2)
+        End Using
+        Assert.Equal(New String() {"new"}, Wykonane.ToArray())
+    End Sub
 End Class

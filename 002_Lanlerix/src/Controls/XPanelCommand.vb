@@ -231,7 +231,9 @@ Public Class XPanelCommand
     End Sub
 
     Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
-        If SelectedIndex = -1 Then Exit Sub
+        ' The second press of a double click is no new command: after "Nowe dane" the same place
+        ' holds "Zachowaj zmiany", which would save the empty record at once.
+        If SelectedIndex = -1 OrElse e.Clicks > 1 Then Exit Sub
         ProcessClick(SelectedIndex)
     End Sub
 

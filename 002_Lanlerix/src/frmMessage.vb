@@ -30,6 +30,12 @@ Public Class frmMessage
 
     End Sub
 
+    ''' <summary>Mono ignores Close while another form that is modal is the active one (the main window
+    ''' itself is shown modal), so the window is closed by disposing it, for every caller.</summary>
+    Public Shadows Sub Close()
+        Dispose()
+    End Sub
+
     Public Sub ShowMessage(ByVal Message As String, ByVal StatusPercent As Integer)
         ShowMessage(Message)
         ShowStatus(StatusPercent)

@@ -17,7 +17,7 @@ Module modMain
     ''' <summary>
     ''' Logging stays off until LogOpen; until then LogWrite and LogClose do nothing.
     ''' </summary>
-    Private log As New Log(Log.enLogType.WindowsLog)
+    Private log As New Log(Log.enLogType.Disabled)
 
     ''' <summary>
     ''' Order matters: licence, then the update check, then login, then the window thread, then the
@@ -25,6 +25,9 @@ Module modMain
     ''' is shown.
     ''' </summary>
     Sub Main()
+        ' Mono ends the program on an exception in a window's event (Windows shows it and goes on),
+        ' also in the licence dialog shown below.
+        AddHandler System.Windows.Forms.Application.ThreadException, AddressOf UIException
         GardaLin.TRACES.Init(GardaLin.DbManager.enProgram.Kadry, MyApplication.CurrentDirectory)
 
         Select Case KadryTyp
@@ -107,8 +110,7 @@ Module modMain
     End Sub
 
     Sub Start()
-        ' Mono ends the program on an exception in a window's event (Windows shows it and goes on).
-        AddHandler System.Windows.Forms.Application.ThreadException, AddressOf UIException
+
         fMain = New frmMain
         fMain.ShowDialog()
         CheckArchiwum()
@@ -381,7 +383,7 @@ Module modMain
     End Function
 
     Public Sub LogOpen()
-        log = New Log(Log.enLogType.TextFile)
+        log = New Log(Log.enLogType.Normal)
     End Sub
 
     Public Sub LogWrite(ByVal operacja As Log.enOperationID, ByVal obiekt As String)
@@ -750,7 +752,7 @@ Module modMain
 
         ' Logged before frmPrint is shown, so a print later cancelled in that dialog is still
         ' logged. The earlier aborts jump past this line and are not logged.
-        LogWrite(Log.enOperationID.Print, PrintName)
+        LogWrite(Log.enOperationID.drukowanie, PrintName)
 
         Dim fnew As New Wydruki.Base
 

@@ -98,6 +98,9 @@ Public Class Log
     Public Enum enLogType
         TextFile
         WindowsLog
+        ' Names the start-up code uses: Disabled writes nothing (no case below), Normal is the text file.
+        Disabled
+        Normal = TextFile
     End Enum
 
     ''' <summary>
@@ -112,6 +115,8 @@ Public Class Log
         Kreator
         ObliczPlace
         usunPlace
+        ' Name the print code uses for Print.
+        drukowanie = Print
     End Enum
 
     Public Function OperationName(ByVal OperationID As enOperationID) As String

@@ -33,8 +33,8 @@ Partial Public Class Print
     ''' <summary>The firm's name and address (and NIP, REGON) in small print at the top left.</summary>
     Protected Sub KadryFirmaShort(ByVal g As Graphics, ByVal y As Integer, ByVal NipRegon As Boolean)
         Dim f As New Firma(False)
-        y += DrawString(g, f.Nazwa, Fonts(enStandardFont.Tekst8B), Brushes.Black, 0, y, HorizontalAlignment.Left)
-        y += DrawString(g, AdresFirmy(f), Fonts(enStandardFont.Tekst6), Brushes.Black, 0, y, HorizontalAlignment.Left)
+        DrawString(g, f.Nazwa, Fonts(enStandardFont.Tekst8B), Brushes.Black, 0, y, HorizontalAlignment.Left)
+        DrawString(g, AdresFirmy(f), Fonts(enStandardFont.Tekst6), Brushes.Black, 0, y, HorizontalAlignment.Left)
         If NipRegon Then DrawString(g, "NIP: " & f.Nip & "   REGON: " & f.Regon, Fonts(enStandardFont.Tekst6), Brushes.Black, 0, y, HorizontalAlignment.Left)
     End Sub
 
@@ -60,19 +60,19 @@ Partial Public Class Print
         Dim f As New Firma(False)
         Dim top As Integer = y
         y += 4
-        y += DrawString(g, f.Nazwa, Fonts(enStandardFont.Tekst8B), Brushes.Black, 105, y, HorizontalAlignment.Center)
-        y += DrawString(g, AdresFirmy(f), Fonts(enStandardFont.Tekst8), Brushes.Black, 105, y, HorizontalAlignment.Center)
-        y += DrawString(g, "NIP: " & f.Nip & "  REGON: " & f.Regon, Fonts(enStandardFont.Tekst6), Brushes.Black, 105, y, HorizontalAlignment.Center)
+        DrawString(g, f.Nazwa, Fonts(enStandardFont.Tekst8B), Brushes.Black, 105, y, HorizontalAlignment.Center)
+        DrawString(g, AdresFirmy(f), Fonts(enStandardFont.Tekst8), Brushes.Black, 105, y, HorizontalAlignment.Center)
+        DrawString(g, "NIP: " & f.Nip & "  REGON: " & f.Regon, Fonts(enStandardFont.Tekst6), Brushes.Black, 105, y, HorizontalAlignment.Center)
         y += 4
         If Not WydrukBezRamek Then g.DrawRectangle(Pens.Black, 0, top, 210, y - top)
-        y += DrawString(g, "(pieczęć firmy)", Fonts(enStandardFont.Tekst6), Brushes.Gray, 105, y, HorizontalAlignment.Center)
+        DrawString(g, "(pieczęć firmy)", Fonts(enStandardFont.Tekst6), Brushes.Gray, 105, y, HorizontalAlignment.Center)
     End Sub
 
     ''' <summary>The firm's name and address as a short stamp at the left; y moves below it.</summary>
     Protected Sub FirmaPieczecShort(ByVal g As Graphics, ByRef y As Integer)
         Dim f As New Firma(False)
-        y += DrawString(g, f.Nazwa, Fonts(enStandardFont.Tekst8B), Brushes.Black, 0, y, HorizontalAlignment.Left)
-        y += DrawString(g, AdresFirmy(f), Fonts(enStandardFont.Tekst8), Brushes.Black, 0, y, HorizontalAlignment.Left)
+        DrawString(g, f.Nazwa, Fonts(enStandardFont.Tekst8B), Brushes.Black, 0, y, HorizontalAlignment.Left)
+        DrawString(g, AdresFirmy(f), Fonts(enStandardFont.Tekst8), Brushes.Black, 0, y, HorizontalAlignment.Left)
     End Sub
 
     ''' <summary>An employee's data block for a work certificate (names, birth, PESEL).</summary>
@@ -104,9 +104,9 @@ Partial Public Class Print
     ''' <summary>Name and address of an employee above a statement, at the top left; y moves below.</summary>
     Protected Sub KadryPracownikPodpis(ByVal g As Graphics, ByVal PracID As Long, ByRef y As Integer)
         Dim p As New Logic.Kadry.cPracownik(PracID)
-        y += DrawString(g, p.Imie & " " & p.Nazwisko, Fonts(enStandardFont.Tekst10B), Brushes.Black, 0, y, HorizontalAlignment.Left)
-        y += DrawString(g, AdresPracownika(p), Fonts(enStandardFont.Tekst8), Brushes.Black, 0, y, HorizontalAlignment.Left)
-        y += DrawString(g, "(imię i nazwisko, adres)", Fonts(enStandardFont.Tekst6), Brushes.Gray, 0, y, HorizontalAlignment.Left)
+        DrawString(g, p.Imie & " " & p.Nazwisko, Fonts(enStandardFont.Tekst10B), Brushes.Black, 0, y, HorizontalAlignment.Left)
+        DrawString(g, AdresPracownika(p), Fonts(enStandardFont.Tekst8), Brushes.Black, 0, y, HorizontalAlignment.Left)
+        DrawString(g, "(imię i nazwisko, adres)", Fonts(enStandardFont.Tekst6), Brushes.Gray, 0, y, HorizontalAlignment.Left)
     End Sub
 
 End Class

@@ -366,6 +366,8 @@ Partial Public Class Print
         _InGroup = False
         BeginPrint(e)
         If e.Cancel Then Return
+        ' Mono's preview draws a landscape page on the portrait paper size: the paper itself is turned instead.
+        If Landscape() Then priv_Print.DefaultPageSettings.PaperSize = New PaperSize("Landscape", Math.Max(PaperSize.Width, PaperSize.Height), Math.Min(PaperSize.Width, PaperSize.Height)) : priv_Print.DefaultPageSettings.Landscape = False
         CalculatePages(0)
     End Sub
 
@@ -382,6 +384,8 @@ Partial Public Class Print
 
     Private Sub priv_Print_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles priv_Print.PrintPage
         Dim g As Graphics = e.Graphics
+        ' libgdiplus places a printer's text in points whatever the page unit: draw there in points, scaled to 1/100 inch.
+        If Not priv_Print.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then g.PageUnit = GraphicsUnit.Point : g.ScaleTransform(0.72F, 0.72F)
         CurrentPage += 1
         Dim left As Integer = Margins.Left + ReportMargin.Horizontal
         Dim top As Integer = Margins.Top + ReportMargin.Vertical
@@ -514,22 +518,22 @@ Partial Public Class Print
         Return f
     End Function
 
-    ''' <summary>Draws a line of text anchored at x by the alignment and returns its height.</summary>
-    Public Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal Brush As Brush, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
+    ''' <summary>Draws a line of text anchored at x by the alignment; y moves below the line (pass y + 0 to keep it).</summary>
+    Public Sub DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal Brush As Brush, ByVal x As Single, ByRef y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left)
         If Text Is Nothing Then Text = ""
         g.DrawString(Text, Font, Brush, x, y, TextFormat(Align))
-        Return CInt(Math.Ceiling(g.MeasureString(Text, Font).Height))
-    End Function
-    Public Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
-        Return DrawString(g, Text, Font, Brushes.Black, x, y, Align)
-    End Function
+        y += CInt(Math.Ceiling(g.MeasureString(Text, Font).Height))
+    End Sub
+    Public Sub DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal x As Single, ByRef y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left)
+        DrawString(g, Text, Font, Brushes.Black, x, y, Align)
+    End Sub
     ''' <summary>Text placed in a rectangle by the alignment, Padding in from its edges.</summary>
     Public Sub DrawString(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal Brush As Brush, ByVal Rect As RectangleF, ByVal Align As ContentAlignment, Optional ByVal Padding As Integer = 0)
         g.DrawString(Text & "", Font, Brush, New RectangleF(Rect.X + Padding, Rect.Y + Padding, Rect.Width - 2 * Padding, Rect.Height - 2 * Padding), TextFormat(Align))
     End Sub
-    Public Function DrawString(ByVal g As Graphics, ByVal Text As String, ByVal x As Single, ByVal y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left) As Integer
-        Return DrawString(g, Text, StandardFont, Brushes.Black, x, y, Align)
-    End Function
+    Public Sub DrawString(ByVal g As Graphics, ByVal Text As String, ByVal x As Single, ByRef y As Single, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Left)
+        DrawString(g, Text, StandardFont, Brushes.Black, x, y, Align)
+    End Sub
 
     ''' <summary>Text with a grey shadow offset by Depth.</summary>
     Protected Sub DrawString3D(ByVal g As Graphics, ByVal Text As String, ByVal Font As Font, ByVal Brush As Brush, ByVal x As Single, ByVal y As Single, ByVal Align As HorizontalAlignment, ByVal Depth As Integer)
@@ -551,7 +555,7 @@ Partial Public Class Print
         If Lines Is Nothing Then Return
         Dim f As Font = Fonts(enStandardFont.TekstPismaBold)
         For Each s As String In Lines
-            y += DrawString(g, s, f, Brushes.Black, PageWidth \ 2, y, HorizontalAlignment.Center)
+            DrawString(g, s, f, Brushes.Black, PageWidth \ 2, y, HorizontalAlignment.Center)
         Next
     End Sub
     Public Sub Title(ByVal g As Graphics, ByVal Line As String, Optional ByRef y As Integer = 10)
@@ -713,7 +717,7 @@ Partial Public Class Print
         g.DrawLine(p, CSng(x - w \ 2), y + Space, CSng(x + w \ 2), y + Space)
         Dim ly As Integer = y + Space + 2
         For Each c As String In Caption
-            ly += DrawString(g, c, Fonts(enStandardFont.Tekst6), Brushes.Black, CSng(x), ly, HorizontalAlignment.Center)
+            DrawString(g, c, Fonts(enStandardFont.Tekst6), Brushes.Black, CSng(x), ly, HorizontalAlignment.Center)
         Next
         y = ly
     End Sub

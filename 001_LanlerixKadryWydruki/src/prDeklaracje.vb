@@ -129,7 +129,7 @@ Public Class prDeklaracje
         ' expression such as Y + 0, sees it moved down by 12 + TOY, which is 14 with the current
         ' offsets. Example: a cell whose label row starts at 50 gets its value drawn at 64.
         Y = Y + (12 + TOY)
-        DrawString(G, Value, DekFontValue, X, Y, fA)
+        DrawString(G, Value, DekFontValue, X, Y + 0, fA)
     End Sub
 
     Protected Sub DekDrawValue(ByVal G As Graphics, ByVal FieldNumber As Integer, ByVal Rect As Rectangle)
@@ -350,7 +350,7 @@ Public Class prDeklaracje
         DekFontValue = DekFontValueNormal
 
         Y = Y + DekRamkaHeight + 2
-        DrawString(G, PitName, DekFontNaglowekB, 5, Y, HorizontalAlignment.Left)
+        DrawString(G, PitName, DekFontNaglowekB, 5, Y + 0, HorizontalAlignment.Left)
         Y = Y + 5
     End Sub
 

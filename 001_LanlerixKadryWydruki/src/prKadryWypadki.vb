@@ -39,7 +39,7 @@ Public Class prKadryWypadki
 
         ' Column 0 must hold the date and column 1 the description.
         Dim dr As DataRow = ReportData.Rows(Me.CurrentDetail)
-        DrawString(g, fmtString(dr.Item(0).ToString, enFmt.enDate), ReportFont, 12, Reportww, HorizontalAlignment.Left)
+        DrawString(g, fmtString(dr.Item(0).ToString, enFmt.enDate), ReportFont, 12, Reportww + 0, HorizontalAlignment.Left)
 
         g.DrawLine(ReportPen, 1, Reportww, 120, Reportww)
 

@@ -232,4 +232,8 @@ Public Class prKadryBadaniaPracownikowKartaSzkolenia
         ' in place of 0.
         ReportData = LogicKadry.BadaniaPracownika(_PracID, BadanieID)
     End Sub
+
+    Public Overrides Function RequiredParameters() As String()
+        Return {"pracid", "currentid"}
+    End Function
 End Class

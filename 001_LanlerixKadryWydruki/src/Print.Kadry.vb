@@ -94,7 +94,7 @@ Partial Public Class Print
     Protected Sub KadryPracownikDO(ByVal g As Graphics, ByVal PracID As Long, ByRef y As Integer, ByVal Nr As Integer, ByVal Caption As String, ByVal Urodzenie As Boolean)
         Dim p As New Logic.Kadry.cPracownik(PracID)
         If Urodzenie Then
-            Dim d As Object = p.Field("dataurodzenia", "")
+            Dim d As Object = p.Field("dataurodz", "")
             DaneBlok(g, y, Nr, Caption, New String(,) {{"Imię i nazwisko", p.Imie & " " & p.Nazwisko}, {"PESEL", Tekst(p.Field("pesel", ""))}, {"Data urodzenia", IIf(IsDate(d), Format(d, "yyyy-MM-dd"), "")}, {"Adres", AdresPracownika(p)}}, PageWidth)
         Else
             KadryPracownikLong(g, PracID, y, Nr, Caption, PageWidth)

@@ -463,8 +463,10 @@ Partial Public Class Print
         Return CDate(Value).ToString("yyyy-MM-dd")
     End Function
 
-    Protected Function fmtNumber(ByVal Value As Decimal, ByVal Decimals As Integer) As String
-        Return Value.ToString("N" & Decimals)
+    ''' <summary>A number in N format; an unfilled field ("") stays empty.</summary>
+    Protected Function fmtNumber(ByVal Value As Object, ByVal Decimals As Integer) As String
+        If TypeOf Value Is String AndAlso Not IsNumeric(Value) Then Return ""
+        Return CDec(Value).ToString("N" & Decimals)
     End Function
 
     ''' <summary>Text of a value in a column format; an empty or non-numeric value stays as it is.</summary>

@@ -413,7 +413,7 @@ Public Class prKadrySzkoleniaWykonane
     MyBase.Init()
 
     ' pobieramy parametry
-    Dim pracid As Long = CType(Me.Parameters("currentid", ""), Long)
+    Dim pracid As Long = CType(Me.Parameters("currentid", 0), Long)
     Dim groupid As Long = CType(Me.Parameters("groupid", ""), Long)
     Dim groupidname As String = Me.Parameters("groupidname", "")
 
@@ -528,6 +528,10 @@ Public Class prKadrySzkoleniaPracownikowKartaSzkolenia
     ' pobramy dane
     Me.ReportData = LogicKadry.SzkoleniaPracownika(_PracID, curentid)
   End Sub
+
+  Public Overrides Function RequiredParameters() As String()
+    Return New String() {"pracid", "currentid"}
+  End Function
 
 
 End Class

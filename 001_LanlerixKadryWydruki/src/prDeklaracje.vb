@@ -54,6 +54,11 @@ Public Class prDeklaracje
         DeklaracjaWersja = Parameters("deklaracja.wersja", "")
     End Sub
 
+    ''' <summary>Only the declaration forms hand on the version (and the fields).</summary>
+    Public Overrides Function RequiredParameters() As String()
+        Return {"deklaracja.wersja"}
+    End Function
+
     ''' <summary>
     ''' Frames are always drawn for these forms. Only fills can be switched off, through
     ''' WydrukBezWypelnien.

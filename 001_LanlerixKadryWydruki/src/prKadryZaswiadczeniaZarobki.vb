@@ -189,11 +189,10 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
                 y += 5
         End Select
 
-        ' ile.mies and za.rok are read for every type and are required in the same way.
-        ' ile.mies.cofnij defaults to 0.
-        miesT = CType(Parameters("ile.mies", ""), Integer)
+        ' ile.mies, ile.mies.cofnij and za.rok default to 0 for the types not given them.
+        miesT = CType(Parameters("ile.mies", 0), Integer)
         miesTT = CType(Parameters("ile.mies.cofnij", 0), Integer)
-        zap2 = CType(Parameters("za.rok", ""), Integer)
+        zap2 = CType(Parameters("za.rok", 0), Integer)
         If Typ = 1 Then
             ' Type 1 can skip the latest miesTT months. The period is miesT whole months
             ' ending miesTT months before the month preceding the report month. Example: mies

@@ -50,7 +50,7 @@ Public Class prPlaceKartaWynagrodzenDEF
         _PracID = Parameters("pracid", "")
         _rok = Parameters("rok", "")
         _mies = Parameters("lista.miesiac", "")
-        _okresID = Parameters("okres.id", "")
+        _okresID = Parameters("okresid", "")
         _ListaTypID = Parameters("listatypid", "")
         ' Only list types from 1000 up are user-defined layouts; for lower ids the report stays
         ' unconfigured.

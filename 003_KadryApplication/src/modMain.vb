@@ -565,9 +565,10 @@ Module modMain
                     d = d.AddMonths(f)
                     d = d.AddDays(-1)
                     Parameters.Add("datawaznosci", d)
+                    Parameters.Add("dataforward", 0)
                 End If
 
-            Case "badania.waznosci", "szkolenia.waznosci", "umowy.o.prace.przeterminowane", "umowy.cywilne.przeterminowane"
+            Case "badania.waznosci", "szkolenia.waznosci", "umowy.o.prace.przeterminowane", "umowy.cywilne.przeterminowane", "umowy.o.prace.rozwiazania.bliskie"
                 If Not Parameters.ContainsKey("datawaznosci") Then
                     Dim d As Date = CType(Parameters("data"), Date)
                     Dim f As Integer = 0
@@ -700,7 +701,7 @@ Module modMain
                     If Not Parameters.ContainsKey("datado") Then
                         Parameters.Add("datado", GetDate("Podaj datę zakończenia urlopu", "Wniosek o urlop"))
                     End If
-                    Parameters.Add("fromcurrentid", False)
+                    If Not Parameters.ContainsKey("fromcurrentid") Then Parameters.Add("fromcurrentid", False)
                 Else
                     Parameters.Add("dataod", "")
                     Parameters.Add("datado", "")

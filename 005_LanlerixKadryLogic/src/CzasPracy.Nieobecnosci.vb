@@ -423,8 +423,8 @@ Partial Public Class CzasPracy
     End Function
 
     ''' <summary>
-    ''' Benefit days used in the year: the stored dnizasilkowe row when there is one (SaDniZasilkowe),
-    ''' else counted from the absences of the year.
+    ''' Benefit days used in the year: the stored dnizasilkowe row when there is one, else counted
+    ''' from the absences of the year; SaDniZasilkowe where there is a row or days were counted.
     ''' </summary>
     Public Function DniZasilkowe(ByVal PracID As Long, ByVal Rok As Integer) As structDniZasilkowe
         Dim Ret As New structDniZasilkowe
@@ -472,6 +472,7 @@ Partial Public Class CzasPracy
                     Ret.Wychowawcze += Dni
             End Select
         Next
+        Ret.SaDniZasilkowe = Ret.ChoroboweW + Ret.ChoroboweZ + Ret.Macierzynskie + Ret.MacierzynskieDod + Ret.MacierzynskieOjcowskie + Ret.Opiekuncze + Ret.OpiekunczeRodz + Ret.Rehabilitacyjne + Ret.Rodzicielski + Ret.Wychowawcze > 0
         Return Ret
     End Function
 

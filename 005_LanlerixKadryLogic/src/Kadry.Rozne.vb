@@ -257,8 +257,15 @@ Partial Public Class Kadry
 
     ''' <summary>Contracts of employment (in force) whose term ends by the end of the range.</summary>
     Public Function UmowyListPrzeterminowane(ByVal Data As Date, ByVal MiesForward As Integer) As DataTable
-        Return ListaTerminow("SELECT pracownicy.imie1 + ' ' + pracownicy.nazwisko AS pracownik,pracownicyumowy.okres_od,pracownicyumowy.okres_do FROM pracownicyumowy INNER JOIN pracownicy ON pracownicyumowy.prac_id=pracownicy.id " & _
+        Dim DT As DataTable = ListaTerminow("SELECT pracownicy.imie1 + ' ' + pracownicy.nazwisko AS pracownik,'' AS rodzaj,pracownicyumowy.okres_do,pracownicyumowy.okres_pracy_typ FROM pracownicyumowy INNER JOIN pracownicy ON pracownicyumowy.prac_id=pracownicy.id " & _
             "WHERE isnull(pracownicyumowy.rodzaj,1)=1 and isnull(pracownicyumowy.rozwiazana,0)=0 and pracownicyumowy.okres_do IS NOT NULL and pracownicyumowy.okres_do<=@do" & Zatrudnieni & " ORDER BY pracownicyumowy.okres_do", Data, MiesForward)
+        ' The kind of contract (okres_pracy_typ) by its name in the dictionary "umowyrodzaj".
+        Dim DC As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
+        For Each R As DataRow In DT.Rows
+            R("rodzaj") = DC.GetName("umowyrodzaj", ADONET.CorrectNull(R("okres_pracy_typ"), 0))
+        Next
+        DT.Columns.Remove("okres_pracy_typ")
+        Return DT
     End Function
 
     ''' <summary>Employed persons with no contract of employment in force on Data.</summary>

@@ -94,6 +94,7 @@ Partial Public Class Kadry
             Dim Etat As Decimal = EtatZWiersza(R)
             Dim PracodawcaTyp As Integer = CInt(Val(ADONET.CorrectNull(R("pracodawca_typ"), 0)))
             S.Osoby += 1 : S.Etaty += Etat
+            If UmowaAktualna(CLng(R("id"))).RodzajID = 1 Then S.OsobyNaCzasNIeokreslony += 1
             If Kobieta Then S.OsobyKobiety += 1 Else S.OsobyMezczyzni += 1
             If CBool(ADONET.CorrectNull(R("glownemiejscepracy"), True)) Then
                 S.OsobyGlowneMiejscePracy += 1

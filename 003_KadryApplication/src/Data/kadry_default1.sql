@@ -88,3 +88,24 @@ SET IDENTITY_INSERT placeskladniki OFF
 GO
 UPDATE placeskladniki SET visible=1,visiblelistaskladnikow=1,staly=0,for_all=0,def_for_prac=0,typ_zaokres=0,kontrola=0,potracenie=0,srd_chor_typ=0,rozdysp_rp7=0,rozdysp_spec=0,dec_choroba=0,dec_urlop=0,dod_netto=0,dod_podstdo13=0,dod_potrwyplaty=0,dod_premia=0,dod_przychaut=0,dod_srddchoroba=0,dod_srdurlop=0,dod_stazpracy=0,dod_zus1=0,dod_zus2=0,dod_zus4=0,dod_pom1=0,dod_pom2=0,dod_pom3=0,dod_pom4=0,dod_pom5=0,dod_pom6=0,dod_pom7=0,dod_pom8=0,dod_pom9=0,dod_pom10=0,dod_pom11=0,dod_pom12=0,dod_pom13=0,dod_pom14=0,dod_pom15=0
 GO
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (1,1,0,0,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (2,1,0,120000,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (6,1,1,0.12,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (7,1,1,0.32,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (11,1,0,300,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (12,1,0,250,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (13,1,0,300,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (14,1,1,0.2,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (15,2,1,0.1952,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (16,2,1,0.08,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (17,2,1,0.0245,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (18,2,1,0.0245,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (19,2,1,0.001,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (20,2,1,0.09,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (21,2,1,0,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (22,2,0,282600,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (23,2,0,5652,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (39,4,0,4806,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (42,5,2,12,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (43,5,2,3,'2026-01-01','2026-12-31')
+GO

@@ -32,7 +32,7 @@ Partial Public Class frmPlaceObliczanie
         Me.Cursor = Cursors.WaitCursor
         ' List checks mark progress: each employee is checked when reached, so all marks are
         ' cleared first.
-        For Each i In PracList.CheckedIndices
+        For Each i In New ArrayList(PracList.CheckedIndices)
             PracList.SetItemChecked(i, False)
         Next
         PracList.SetItemChecked(0, False)

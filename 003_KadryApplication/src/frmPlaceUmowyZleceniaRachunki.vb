@@ -174,11 +174,11 @@ Partial Public Class frmPlaceUmowyZleceniaRachunki
         With Manager.ParameterCollection
             .Item("@ZUSSKL_emer").Value = k.Emer
             .Item("@ZUSSKL_rent").Value = k.Rent
-            .Item("@ZUSSKL_rent2").Value = 0D
+            .Item("@ZUSSKL_rent2").Value = Grosz(k.Brutto * If(Umowa.UbezpSpol_RENT, 0.065D, 0D))
             .Item("@ZUSSKL_chor").Value = k.Chor
-            .Item("@ZUSSKL_wyp").Value = 0D
-            .Item("@ZUSSKL_fp").Value = 0D
-            .Item("@ZUSSKL_fgsp").Value = 0D
+            .Item("@ZUSSKL_wyp").Value = Grosz(k.Brutto * Stawka(Place.enStaleFinansowe.ubezpieczenie_wypadkowe_procent, Umowa.UbezpSpol_WYPAD))
+            .Item("@ZUSSKL_fp").Value = Grosz(k.Brutto * Stawka(Place.enStaleFinansowe.ubezpieczenie_fundusz_pracy_procent, Umowa.ubezpspol_FP))
+            .Item("@ZUSSKL_fgsp").Value = Grosz(k.Brutto * Stawka(Place.enStaleFinansowe.ubezpieczenie_fundusz_gsp_procent, Umowa.ubezpspol_FGSP))
             .Item("@ZUSSKL_zdrownalicz").Value = k.ZdrowNalicz
             .Item("@ZUSSKL_zdrowodlicz").Value = k.ZdrowOdlicz
         End With

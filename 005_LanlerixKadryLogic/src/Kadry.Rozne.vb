@@ -228,12 +228,13 @@ Partial Public Class Kadry
     End Function
 
     ''' <summary>
-    ''' What must be set before the work starts: True when there is no working-time calendar, or
-    ''' an employee employed on Data has none assigned.
+    ''' What the first-start wizard sets up and Data's year lacks: True when there is no working-time
+    ''' calendar, no public holidays of the year, no pay periods of the year or no accident rate on Data.
     ''' </summary>
     Public Function TestyWaznosciWymagane(ByVal Data As Date) As Boolean
-        If ADONET.GetQuery(ConnectionString, "SELECT TOP 1 id FROM kalendarz", False, "ADO.NET").Rows.Count = 0 Then Return True
-        Return LogicSql.Query(ConnectionString, "SELECT TOP 1 id FROM pracownicy WHERE isnull(kal_id,0)=0 and (dataprzyjecia IS NULL OR dataprzyjecia<=@d) and (datazwolnienia IS NULL OR datazwolnienia>=@d)", LogicSql.P("@d", Data.Date)).Rows.Count > 0
+        Dim Czas As New CzasPracy(ConnectionString), Pl As New Place
+        Return Czas.KalendarzList().Rows.Count = 0 OrElse Not Czas.isSwietaStandardowe(Data.Year) OrElse Pl.OkresyList(Data.Year).Rows.Count = 0 _
+            OrElse Pl.StalaFinansowaGet(Place.enStaleFinansowe.ubezpieczenie_wypadkowe_procent, Data, False) = 0
     End Function
 
 #End Region

@@ -29,7 +29,7 @@ Partial Class frmKalWyjatki
                 'kalendarze
                 tempDT = czas.KalendarzListWszystkie
 
-                dsKAL_ID.SetData(tempDT, False)
+                dsKAL_ID.SetData(tempDT, True)
                 ' Grid column 2 looks up its values in the same calendar list that feeds the combo
                 ' box.
                 DsGridList.Columns(2).Dictionary = tempDT

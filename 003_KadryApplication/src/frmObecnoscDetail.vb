@@ -288,7 +288,11 @@ Public Class frmObecnoscDetail
     End Sub
 
     Private Sub dsGodzinyRazem_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles dsGodzinyRazem.Validated
-        ' Entering a total also overwrites the normative hours field with the same value.
-        dsGodzin.Value = dsGodzinyRazem.Value
+        ' Entering a total sets the normative hours to the total less the overtime.
+        Dim Godziny As Decimal = dsGodzinyRazem.Value
+        For Each N As Lanlerix.Controls.dsTextBox In New Lanlerix.Controls.dsTextBox() {dsN0, dsN1, dsN2, dsN3}
+            Godziny = IIf([Global].SystemGodzinowy, CzasPracy.OdejmijGodziny(Godziny, N.Value), Godziny - N.Value)
+        Next
+        dsGodzin.Value = Godziny
     End Sub
 End Class

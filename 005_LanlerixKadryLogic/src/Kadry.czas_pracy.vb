@@ -232,6 +232,7 @@ Partial Public Class CzasPracy
 		Dim Data As Date
 		Dim frmOutput As frmMessage = Nothing
 		Dim bShowMessage As Boolean = IIf(OsobaTyp = enTypWyboruOsoby.Jeden, False, True)
+		Dim Sprawdzeni As New List(Of Long)
 
 		If bShowMessage Then
 			frmOutput = New frmMessage
@@ -267,6 +268,7 @@ Partial Public Class CzasPracy
 							Data = DataOd.AddDays(i)
 							Me.ObecnoscDetailSetPrac(iPracID, Data, TestWolne, TestUmow, Godziny, NadGodziny0, NadGodziny1, NadGodziny2, NadGodziny3, GodzinyRazem, GodzinyNocne, bMacierzynskiDod, GodzinyOdpracowane)
 						Next
+						Sprawdzeni.Add(iPracID)
 					End If
 					iPracownikID += 1
 					If bShowMessage Then
@@ -297,6 +299,7 @@ Partial Public Class CzasPracy
 						frmOutput.ShowStatus(CInt(i / iLiczbaDni * 100))
 					End If
 				Next
+				Sprawdzeni.Add(GroupPracID)
 		End Select
 
 
@@ -304,6 +307,10 @@ Partial Public Class CzasPracy
 			frmOutput.ShowStatus(100)
 			frmOutput.Close()
 		End If
+		' The overtime test covers the whole year: once per person, after the progress window is gone.
+		For Each ID As Long In Sprawdzeni
+			Me.TestNadgodzin(ID, DataOd.Year)
+		Next
 
 	End Sub
 
@@ -439,9 +446,6 @@ Partial Public Class CzasPracy
 		sSQL &= Common.Formating.ToDBNumeric(GodzinyRazem) & ","
 		sSQL &= Common.Formating.ToDBNumeric(GodzinyOdpracowane) & ")"
 		Common.ADONET.ExecuteQuery(Me.ConnectionString, sSQL, False)
-
-		' The overtime test covers the whole year and runs after every inserted day.
-		Me.TestNadgodzin(PracID, Data.Year)
 
 	End Sub
 

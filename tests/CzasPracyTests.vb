@@ -80,6 +80,20 @@ Public Class CzasPracyTests
         Assert.Equal(144D, CDec(dt.Rows(0)(1)))
     End Sub
 
+    ' Absences screen: an absence saved after the month's attendance details clears its days and
+    ' the month is added up again.
+    <Fact>
+    Public Sub AbsenceAfterAttendanceDetails()
+        Dim cp As New CzasPracy(Cs)
+        cp.SetKalID(enTypWyboruOsoby.Jeden, 1, cp.KalendarzCreate("Standard", 2026, 0, False))
+        cp.ObecnoscDetailSet(enTypWyboruOsoby.Jeden, 1, #12/1/2026#, #12/31/2026#, True, False)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do) VALUES (1,1,'12/7/2026','12/9/2026')")
+        cp.ObecnoscPoNieobecnosci(1, #12/7/2026#, #12/9/2026#, False)
+        Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinyrazem FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
+        Assert.Equal(18, CInt(dt.Rows(0)(0)))
+        Assert.Equal(144D, CDec(dt.Rows(0)(1)))
+    End Sub
+
     ' A new employee (pracownicy.dane) gets the default calendar of Konfiguracja -> Ustawienia.
     <Fact>
     Public Sub NewEmployeeGetsDefaultCalendar()

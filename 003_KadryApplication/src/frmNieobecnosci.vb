@@ -59,8 +59,10 @@ Public Class frmNieobecnosci
             End If
             Policz()
         End If
+        Dim Zapis As Boolean = Command = Lanlerix.Controls.Stale.CommandType.OK AndAlso Manager.EditMode
 
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
+        If Zapis AndAlso Not Cancel AndAlso Not Manager.EditMode Then CzasPracyLogic.ObecnoscPoNieobecnosci(_PracID, CDate(dsdata_od.Text), CDate(dsdata_do.Text), [Global].SystemGodzinowy)
     End Sub
 
     ''' <summary>

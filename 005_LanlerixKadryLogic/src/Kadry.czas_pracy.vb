@@ -315,6 +315,23 @@ Partial Public Class CzasPracy
 	End Sub
 
 	''' <summary>
+	''' After an absence Od..DoDnia is saved: its days that hold attendance details are entered
+	''' again from the calendar (an absence that reduces attendance clears them) and each such
+	''' month of the attendance is added up again from its details (ObecnoscSetImport).
+	''' </summary>
+	Public Sub ObecnoscPoNieobecnosci(ByVal PracID As Long, ByVal Od As Date, ByVal DoDnia As Date, ByVal SystemGodzinowy As Boolean)
+		Dim Dni As DataTable = LogicSql.Query(ConnectionString, "SELECT data FROM ObecnosciDetail WHERE prac_id=@p and data>=@od and data<=@do", LogicSql.P("@p", PracID), LogicSql.P("@od", Od.Date), LogicSql.P("@do", DoDnia.Date))
+		Dim Miesiace As New List(Of Date)
+		For Each R As DataRow In Dni.Rows
+			Me.ObecnoscDetailSetPrac(PracID, CDate(R(0)), True, False)
+			If Not Miesiace.Contains(DateSerial(CDate(R(0)).Year, CDate(R(0)).Month, 1)) Then Miesiace.Add(DateSerial(CDate(R(0)).Year, CDate(R(0)).Month, 1))
+		Next
+		For Each M As Date In Miesiace
+			Me.ObecnoscSetImport(PracID, M.Year, M.Month, SystemGodzinowy)
+		Next
+	End Sub
+
+	''' <summary>
 	''' Checks four parental leave types in the month. The result is True only when the user
 	''' answers Yes, and No is the default button.
 	''' </summary>

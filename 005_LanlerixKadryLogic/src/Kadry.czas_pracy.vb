@@ -232,6 +232,7 @@ Partial Public Class CzasPracy
 		Dim Data As Date
 		Dim frmOutput As frmMessage = Nothing
 		Dim bShowMessage As Boolean = IIf(OsobaTyp = enTypWyboruOsoby.Jeden, False, True)
+		Dim Sprawdzeni As New List(Of Long)
 
 		If bShowMessage Then
 			frmOutput = New frmMessage
@@ -267,6 +268,7 @@ Partial Public Class CzasPracy
 							Data = DataOd.AddDays(i)
 							Me.ObecnoscDetailSetPrac(iPracID, Data, TestWolne, TestUmow, Godziny, NadGodziny0, NadGodziny1, NadGodziny2, NadGodziny3, GodzinyRazem, GodzinyNocne, bMacierzynskiDod, GodzinyOdpracowane)
 						Next
+						Sprawdzeni.Add(iPracID)
 					End If
 					iPracownikID += 1
 					If bShowMessage Then
@@ -297,6 +299,7 @@ Partial Public Class CzasPracy
 						frmOutput.ShowStatus(CInt(i / iLiczbaDni * 100))
 					End If
 				Next
+				Sprawdzeni.Add(GroupPracID)
 		End Select
 
 
@@ -304,7 +307,28 @@ Partial Public Class CzasPracy
 			frmOutput.ShowStatus(100)
 			frmOutput.Close()
 		End If
+		' The overtime test covers the whole year: once per person, after the progress window is gone.
+		For Each ID As Long In Sprawdzeni
+			Me.TestNadgodzin(ID, DataOd.Year)
+		Next
 
+	End Sub
+
+	''' <summary>
+	''' After an absence Od..DoDnia is saved: its days that hold attendance details are entered
+	''' again from the calendar (an absence that reduces attendance clears them) and each such
+	''' month of the attendance is added up again from its details (ObecnoscSetImport).
+	''' </summary>
+	Public Sub ObecnoscPoNieobecnosci(ByVal PracID As Long, ByVal Od As Date, ByVal DoDnia As Date, ByVal SystemGodzinowy As Boolean)
+		Dim Dni As DataTable = LogicSql.Query(ConnectionString, "SELECT data FROM ObecnosciDetail WHERE prac_id=@p and data>=@od and data<=@do", LogicSql.P("@p", PracID), LogicSql.P("@od", Od.Date), LogicSql.P("@do", DoDnia.Date))
+		Dim Miesiace As New List(Of Date)
+		For Each R As DataRow In Dni.Rows
+			Me.ObecnoscDetailSetPrac(PracID, CDate(R(0)), True, False)
+			If Not Miesiace.Contains(DateSerial(CDate(R(0)).Year, CDate(R(0)).Month, 1)) Then Miesiace.Add(DateSerial(CDate(R(0)).Year, CDate(R(0)).Month, 1))
+		Next
+		For Each M As Date In Miesiace
+			Me.ObecnoscSetImport(PracID, M.Year, M.Month, SystemGodzinowy)
+		Next
 	End Sub
 
 	''' <summary>
@@ -439,9 +463,6 @@ Partial Public Class CzasPracy
 		sSQL &= Common.Formating.ToDBNumeric(GodzinyRazem) & ","
 		sSQL &= Common.Formating.ToDBNumeric(GodzinyOdpracowane) & ")"
 		Common.ADONET.ExecuteQuery(Me.ConnectionString, sSQL, False)
-
-		' The overtime test covers the whole year and runs after every inserted day.
-		Me.TestNadgodzin(PracID, Data.Year)
 
 	End Sub
 

@@ -101,4 +101,25 @@ Public Class SerwisTests
         Assert.Equal(New Integer() {11, 5}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray())
     End Sub
 
+    ' Serwis → Naprawa, "Sprawdź": the server's DBCC CHECKDB on the firm's two databases, a damaged
+    ' file reported as damaged.
+    <Fact>
+    Public Sub SprawdzBazyFirmy()
+        Zmienne.FirmaDatabaseName = "Serwis" & Licznik & "_firma"
+        Assert.Equal(-1, ADONET.ExecuteQuery(F.ConnectionString(""), "CREATE DATABASE [" & Zmienne.FirmaDatabaseName & "]", True))
+        Dim Plik As String = CStr(ADONET.GetQuery(F.ConnectionString(""), "SELECT filename FROM sysdatabases WHERE name = '" & Zmienne.DatabaseName & "'").Rows(0)(0))
+        Using fs As New System.IO.FileStream(Plik, System.IO.FileMode.Open)
+            fs.Position = 4096 * 3 : fs.Write(New Byte(99) {}, 0, 100)
+        End Using
+        Dim Okno As New KadryApplication.frmSerwis
+        Dim t As Type = GetType(KadryApplication.frmSerwis)
+        Dim Flagi As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        CType(t.GetProperty("txtServer", Flagi).GetValue(Okno), Windows.Forms.TextBox).Text = F.ServerName
+        t.GetMethod("TestAndRepairDB", Flagi).Invoke(Okno, New Object() {False})
+        Dim Wynik As String = CType(t.GetProperty("txtDBCheckOut", Flagi).GetValue(Okno), Windows.Forms.TextBox).Text
+        Assert.Contains("CHECKDB found 0 allocation errors and 0 consistency errors in database '" & Zmienne.FirmaDatabaseName & "'", Wynik)
+        Assert.DoesNotContain("0 consistency errors in database '" & Zmienne.DatabaseName & "'", Wynik)
+        Assert.Contains("consistency errors in database '" & Zmienne.DatabaseName & "'", Wynik)
+    End Sub
+
 End Class

@@ -231,7 +231,33 @@ Public Class frmSerwis
     Private Sub cmdRepairDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRepairDB.Click
         TestAndRepairDB(True)
     End Sub
+    ''' <summary>DBCC CHECKDB on the firm's two databases, with autokorekata a repair that loses no data;
+    ''' the server's messages (or its errors) for each go to the box of this tab.</summary>
     Private Sub TestAndRepairDB(ByVal autokorekata As Boolean)
+        Dim Wynik As String = ""
+        For Each DbName As String In New String() {Zmienne.FirmaDatabaseName, Zmienne.DatabaseName}
+            Using cn As New SqlClient.SqlConnection(Lanlerix.Common.ADONET.BuildConnection(ServerName, "master", (Zmienne.Authorization <> 0), Zmienne.Login, Zmienne.Password))
+                AddHandler cn.InfoMessage, Sub(s As Object, e As SqlClient.SqlInfoMessageEventArgs) Wynik &= Komunikaty(e.Errors)
+                Dim cmd As New SqlClient.SqlCommand("DBCC CHECKDB (@db" & If(autokorekata, ", REPAIR_REBUILD", "") & ")", cn)
+                cmd.Parameters.AddWithValue("@db", DbName)
+                Try
+                    cn.Open()
+                    cmd.ExecuteNonQuery()
+                Catch ex As SqlClient.SqlException
+                    Wynik &= Komunikaty(ex.Errors)
+                End Try
+            End Using
+        Next
+        txtDBCheckOut.Text = Wynik
     End Sub
+
+    ''' <summary>One line per message (under Mono the joined Message repeats them).</summary>
+    Private Function Komunikaty(ByVal Errors As SqlClient.SqlErrorCollection) As String
+        Dim s As String = ""
+        For Each e As SqlClient.SqlError In Errors
+            s &= e.Message & vbCrLf
+        Next
+        Return s
+    End Function
 
 End Class

@@ -588,11 +588,43 @@ Public Class Session
                 Done(0, 0, 0)
             Case "PRINT"
                 W.Info(0, CStr(Scalar("SELECT " & RW.Rewrite(t.GetRange(1, t.Count - 1)))))
-            Case "BEGIN", "COMMIT", "ROLLBACK", "SAVE", "GO", "RETURN", "DBCC", "GRANT", "DENY", "REVOKE", "CHECKPOINT"
+            Case "DBCC"
+                If Words(t, 1) = "CHECKDB" Then CheckDb(t)
+                Done(0, 0, 0)
+            Case "BEGIN", "COMMIT", "ROLLBACK", "SAVE", "GO", "RETURN", "GRANT", "DENY", "REVOKE", "CHECKPOINT"
                 Done(0, 0, 0)
             Case Else
                 Throw New SqlError(102, $"Incorrect syntax near '{t(0).Text}'.", 15)
         End Select
+    End Sub
+
+    ''' <summary>DBCC CHECKDB [(name | @var [, REPAIR_…])]: SQLite's integrity check of the database's file,
+    ''' after a REINDEX when a repair is asked for; each problem is an error, then the summary.</summary>
+    Private Sub CheckDb(t As List(Of Tok))
+        Dim name = CurrentDb
+        If t.Count > 3 AndAlso t(2).P("(") Then name = If(t(3).Text.StartsWith("@"), CStr(Vars(t(3).Text)), t(3).Name)
+        Dim db = Server.Find(name)
+        If db Is Nothing Then Throw New SqlError(2520, $"Could not find database '{name}'. The database either does not exist, or was dropped before a statement tried to use it.")
+        Dim problems As New List(Of String)
+        Try
+            Using c = Server.Open(db.Item2), cmd = c.CreateCommand()
+                SqlFunctions.Register(c)
+                If t.Any(Function(x) x.U.StartsWith("REPAIR_")) Then cmd.CommandText = "REINDEX" : cmd.ExecuteNonQuery()
+                cmd.CommandText = "PRAGMA integrity_check"
+                Using r = cmd.ExecuteReader()
+                    While r.Read()
+                        If r.GetString(0) <> "ok" Then problems.Add(r.GetString(0))
+                    End While
+                End Using
+            End Using
+        Catch ex As SqliteException
+            problems.Add(ex.Message)
+        End Try
+        For Each p In problems
+            W.Info(8939, $"Table error: database '{db.Item1}': {p}", True, 16)
+        Next
+        W.Info(8989, $"CHECKDB found 0 allocation errors and {problems.Count} consistency errors in database '{db.Item1}'.", problems.Count > 0, If(problems.Count > 0, 16, 0))
+        W.Info(2528, "DBCC execution completed. If DBCC printed error messages, contact your system administrator.")
     End Sub
 
     Private Function OpenedOn(name As String) As Boolean

@@ -886,7 +886,12 @@ Public Class frmMain
                 Dim f As String = p.NotepadFile
                 If f <> "" Then
                     If System.IO.File.Exists(f) Then
-                        Process.Start(f)
+                        Try
+                            Process.Start(f)
+                        Catch ex As Exception
+                            ' No program to open it with (Mono): reported like a missing file, the firm opens on.
+                            MsgBox("Nie można otworzyć pliku notatnika: " & f, MsgBoxStyle.Exclamation)
+                        End Try
                     Else
                         MsgBox("Nie znaleziono pliku notatnika: " & f, MsgBoxStyle.Exclamation)
                     End If

@@ -49,7 +49,7 @@ Module modMain
         Dim pArgs() As String = System.Environment.GetCommandLineArgs
         ' The demo switch runs the basic (Micro) licence as Standard with the DemoKadry program,
         ' which also logs in as administrator without a password below.
-        If KadryTyp = enKadryTyp.Micro And pArgs(0) = "-d" Then
+        If KadryTyp = enKadryTyp.Micro And pArgs.Length > 1 AndAlso pArgs(1) = "-d" Then
             KadryTyp = enKadryTyp.Standard
             Licencja.Program = GardaLin.cLicencjonowanie.enProgram.DemoKadry
             LegalUser = cLicencjonowanie.LegalUser
@@ -93,7 +93,8 @@ Module modMain
 
     Public LegalUser As String = ""
 
-    Public KadryTyp As enKadryTyp = enKadryTyp.Standard
+    ' The demo switch starts on the basic (Micro) licence, which Main then runs as Standard.
+    Public KadryTyp As enKadryTyp = If(System.Environment.GetCommandLineArgs.Contains("-d"), enKadryTyp.Micro, enKadryTyp.Standard)
     Public KadryProducentCalritix As Boolean = False
 
     Public NoweLicencjonowanie As Boolean = False 'czy kadry mają być uruchamiane z nowego licencjonowania

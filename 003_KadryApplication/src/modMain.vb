@@ -94,7 +94,7 @@ Module modMain
     Public LegalUser As String = ""
 
     ' The demo switch starts on the basic (Micro) licence, which Main then runs as Standard.
-    Public KadryTyp As enKadryTyp = If(System.Environment.GetCommandLineArgs.Contains("-d"), enKadryTyp.Micro, enKadryTyp.Standard)
+    Public KadryTyp As enKadryTyp = If(System.Environment.GetCommandLineArgs.ElementAtOrDefault(1) = "-d", enKadryTyp.Micro, enKadryTyp.Standard)
     Public KadryProducentCalritix As Boolean = False
 
     Public NoweLicencjonowanie As Boolean = False 'czy kadry mają być uruchamiane z nowego licencjonowania

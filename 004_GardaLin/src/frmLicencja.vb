@@ -181,6 +181,17 @@ Public Class frmLicencja
         ShowContact(cLic.GetstructLicencja(Lic).Producent)
     End Sub
 
+    ''' <summary>Mono runs Tab and Enter (the OK button) outside the window procedure, where an error
+    ''' would end the program instead of reaching Application.ThreadException as on Windows.</summary>
+    Protected Overrides Function ProcessDialogKey(ByVal keyData As System.Windows.Forms.Keys) As Boolean
+        Try
+            Return MyBase.ProcessDialogKey(keyData)
+        Catch ex As Exception
+            System.Windows.Forms.Application.OnThreadException(ex)
+            Return True
+        End Try
+    End Function
+
 
 
     Public Version As String = ""

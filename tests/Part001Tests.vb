@@ -131,6 +131,19 @@ Public Class Part001Tests
     End Sub
 
     <Fact>
+    Public Sub LandscapePrintoutPreviewsOnALandscapePage()
+        If Not New PrinterSettings().IsValid Then Return
+        Dim r As New Rows(40, 20)
+        r.OrientationPortrait = False
+        Dim c As New PreviewPrintController
+        r.Doc.PrintController = c
+        r.Doc.Print()
+        Dim img As Image = c.GetPreviewPageInfo()(0).Image
+        Assert.True(img.Width > img.Height)
+        Assert.Equal(1169 - 100, r.PageWidth)
+    End Sub
+
+    <Fact>
     Public Sub DetailTallerThanAPageTakesAPageOfItsOwn()
         Dim r As New Rows(3, 5000)
         Assert.Equal(3, Pages(r.Doc))

@@ -369,4 +369,21 @@ Public Class Part005DbTests
         Assert.Equal(56D, cp.NieobecnosciCzasWRoku(-21, 2024, False, Typy, True))      ' 5 days and 30-31 Dec
         Assert.Equal(0D, cp.NieobecnosciCzasWRoku(-22, 2024, False, Typy, True))
     End Sub
+    ' New firm (kadry_default1.sql): the year's constants the pay calculation reads are there, and the
+    ' first-start wizard is wanted at start only until the year has its holidays, periods and accident rate.
+    <Fact>
+    Public Sub NewFirmConstantsAndFirstStartWizard()
+        For Each batch As String In System.IO.File.ReadAllText(Skrypt().Replace("kadry.sql", "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
+        Next
+        Dim p As New Place()
+        Assert.Equal(0.1952D, p.StalaFinansowaGet(Place.enStaleFinansowe.ubezpieczenie_emerytalne_procent, #12/1/2026#, False))
+        Assert.Equal(4806D, p.StalaFinansowaGet(Place.enStaleFinansowe.Wynagrodzenie_minimalne, #12/1/2026#, False))
+        Dim k As New Kadry(Cs)
+        Assert.True(k.TestyWaznosciWymagane(#12/14/2026#))
+        Call New CzasPracy(Cs).WolneWKalendarzuSet(0, 2026)
+        Okres(2026, 12)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (25,2,1,0.018,'4/1/2026','3/31/2027')")
+        Assert.False(k.TestyWaznosciWymagane(#12/14/2026#))
+    End Sub
 End Class

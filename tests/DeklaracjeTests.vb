@@ -91,6 +91,19 @@ Public Class DeklaracjeTests
         Assert.Contains("<p4>6000.00</p4>", rca.DocumentElement.InnerXml)
     End Sub
 
+    ' With the export folder left empty in the settings, the exports write into "export" in the
+    ' program's folder (the working directory), made as a real folder.
+    <Fact>
+    Public Sub DefaultExportFolderIsBesideTheProgram()
+        Dim Dir As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "ex_" & Guid.NewGuid().ToString("N"))
+        System.IO.Directory.CreateDirectory(Dir)
+        Environment.CurrentDirectory = Dir
+        ADONET.ExecuteQuery(Cs, "UPDATE settings SET exportdir=''")
+        System.IO.File.WriteAllText(New Common().GetExportPath() & "2026_11_DRA.xml", "")
+        Assert.True(System.IO.File.Exists(System.IO.Path.Combine(Dir, "export", "2026_11_DRA.xml")))
+        System.IO.Directory.Delete(Dir, True)
+    End Sub
+
     ' An RSA without any absence holds nothing and its file is removed.
     <Fact>
     Public Sub EmptyRsaIsDeleted()

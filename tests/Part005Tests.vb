@@ -30,6 +30,19 @@ Public Class Part005Tests
         Assert.Equal(160.5D, k.ConvertFromSystemGodzinowy().GodzinyRobocze)
     End Sub
 
+    ' Financial constants are keyed by their dictionary names: the annual tax scale PIT-40 reads
+    ' (74-83) has names of its own, so these constants neither go missing nor collide.
+    <Fact>
+    Public Sub AnnualTaxScaleConstantsHaveTheirOwnNames()
+        Dim dic As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
+        Dim names As New List(Of String)
+        For id As Integer = Place.enStaleFinansowe.IPIT1_PK1 To Place.enStaleFinansowe.IPIT1_PS5
+            names.Add(dic.GetName("zmienne.finansowe", CStr(id)).Replace(" ", "_").ToLower)
+        Next
+        Assert.DoesNotContain("", names)
+        Assert.Equal(10, names.Distinct().Count())
+    End Sub
+
     ' Pay periods are picked for a tax month by their US columns and for a ZUS month by their ZUS ones.
     <Fact>
     Public Sub PeriodsOfAMonthFilterOnTheColumnsOfTheirType()

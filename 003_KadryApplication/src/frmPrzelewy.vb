@@ -965,7 +965,7 @@ Public Class frmPrzelewy
                 ' "/OKR/24M03".
                 s &= """/TI/N" & Przelew.Podatkowy_NIPfirmy & "/OKR/" & Przelew.Podatkowy_Rok & "M" & Przelew.Podatkowy_Miesiac & "/SFP/" & Przelew.Podatkowy_SymbolFormularza & "|"
                 s &= "/TXT/PODATEK.DOCHODOWY||"
-                s &= """"
+                s &= ""","
             Case Else
                 s &= """" & Przelew.Tytulem & "|||"","
         End Select

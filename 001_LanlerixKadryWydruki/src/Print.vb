@@ -662,11 +662,11 @@ Partial Public Class Print
         y += RamkaWysokosc
     End Sub
 
-    ''' <summary>A caption band across a form, 0 to Right; y moves below it.</summary>
+    ''' <summary>A caption band across a form, 0 to Right; a left caption starts right of the numbered strip (RamkaGrupujacaLewa) drawn over the band's left end; y moves below it.</summary>
     Protected Sub RamkaGrupujacaGorna(ByVal g As Graphics, ByVal Caption As String, ByRef y As Integer, ByVal Right As Integer, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Center)
         Box(g, 0, y, Right, RamkaWysokosc, enWypelnienie.Lekkie)
         Dim a As ContentAlignment = IIf(Align = HorizontalAlignment.Left, ContentAlignment.MiddleLeft, IIf(Align = HorizontalAlignment.Right, ContentAlignment.MiddleRight, ContentAlignment.MiddleCenter))
-        g.DrawString(Caption & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(2, y, Right - 4, RamkaWysokosc), TextFormat(a))
+        g.DrawString(Caption & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(RamkaWysokosc + 2, y, Right - RamkaWysokosc - 4, RamkaWysokosc), TextFormat(a))
         y += RamkaWysokosc
     End Sub
 

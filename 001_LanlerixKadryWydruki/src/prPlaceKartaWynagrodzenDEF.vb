@@ -54,7 +54,7 @@ Public Class prPlaceKartaWynagrodzenDEF
         _ListaTypID = Parameters("listatypid", "")
         ' Only list types from 1000 up are user-defined layouts; for lower ids the report stays
         ' unconfigured.
-        If _ListaTypID < 1000 Then MsgBox("To nie jest lista definiowana") : Exit Sub
+        If _ListaTypID < 1000 Then MsgBox("To nie jest lista definiowana") : StopPrinting = True : Exit Sub
         _ObliczanaTakWyplacanaNie = Parameters("lista.obliczana", "")
         listatypdanych = Parameters("lista.typdanych", "")
         'konfigurancja raportu---------------------------------------------

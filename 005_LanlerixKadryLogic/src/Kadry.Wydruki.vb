@@ -36,7 +36,7 @@ Partial Public Class Kadry
             For Each K As DataRow In Kinds.Rows
                 Dim Last As DataTable = LogicSql.Query(ConnectionString, "SELECT TOP 1 datawykonania,datawaznosci FROM " & Wpisy & " WHERE prac_id=@p and " & KolRodzaju & "=@k" & IIf(OnReport, " and onreport=1", "") & " ORDER BY datawaznosci DESC", LogicSql.P("@p", P("id")), LogicSql.P("@k", K("id")))
                 If Last.Rows.Count > 0 AndAlso Not IsDBNull(Last.Rows(0)(1)) AndAlso CDate(Last.Rows(0)(1)) >= Data Then Continue For
-                Ret.Rows.Add(K("nazwa"), P("name"), IIf(Last.Rows.Count > 0, Last.Rows(0)(0), DBNull.Value), IIf(Last.Rows.Count > 0, Last.Rows(0)(1), DBNull.Value))
+                Ret.Rows.Add(K("nazwa"), P("name"), If(Last.Rows.Count > 0, Last.Rows(0)(0), DBNull.Value), If(Last.Rows.Count > 0, Last.Rows(0)(1), DBNull.Value))
             Next
         Next
         Return Ret

@@ -61,7 +61,7 @@ Public Class SerwisTests
         ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyrodzina (prac_id,nazwisko,imie1,pokrewienstwo,dataurodz) VALUES (1,'Nowak','Ola','11','6/1/2026')")
         ADONET.ExecuteQuery(Cs, "INSERT INTO urlopy (prac_id,rok_id,nalezny,z_zeszlego,razem_nalezny,wykorzystane,pozostalo,urlopuzupelniajacy,urlopszkoleniowy,urlopszkoleniowy_nalezny) VALUES (1,2026,160,40,200,16,184,0,2,6)")
         ADONET.ExecuteQuery(Cs, "INSERT INTO obecnosci (prac_id,rok,miesiac,nadgodziny0,nadgodziny1,nadgodziny2,nadgodziny3) VALUES (1,2026,3,1,2,0,0)")
-        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do,dninb,dninbr,godzinnbr) VALUES (1,0,'3/2/2026','3/4/2026',3,3,24)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do,dninb,dninbr,godzinnbr) VALUES (1,35,'3/2/2026','3/4/2026',3,3,24)")
         For Each typ As Integer In New Integer() {0, 1, 2}
             ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyumowy (prac_id,okres_pracy_typ,datazatrudnienia,okres_od,okres_do) VALUES (1," & typ & ",'1/5/2026','1/5/2026','6/30/2026')")
         Next

@@ -63,6 +63,7 @@ Public Class frmRaport
                 Parametry.Add("miesiac", fMain.DateTimePicker1.Value.Date.Month)
 
                 Raporty.SetParameters(Parametry)
+                Raporty.Name = _Name
 
                 Dim dtTable As DataTable
                 dtTable = Raporty.DataTable

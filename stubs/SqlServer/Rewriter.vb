@@ -331,6 +331,8 @@ Public Class Rewriter
         Next
     End Sub
 
+    Private Shared ReadOnly BareName As New Regex("^[A-Za-z_][A-Za-z0-9_]*$")
+
     ''' <summary>Unnamed expressions of the statement's own select list get an alias the server sends as "".</summary>
     Private Sub NamePass(t As List(Of Tok))
         Dim i = t.FindIndex(Function(x) x.Is_("SELECT"))
@@ -338,7 +340,10 @@ Public Class Rewriter
         Dim its = Items(t, i)
         For j = its.Count - 1 To 0 Step -1
             Dim s = its(j).Item1, e = its(j).Item2
-            If e <= s OrElse Named(t.GetRange(s, e - s)) Then Continue For
+            If e <= s Then Continue For
+            ' A bare column (col, t.col) is named as the query spells it, as SQL Server does.
+            If (e - s = 1 OrElse (e - s = 3 AndAlso t(s + 1).P("."))) AndAlso (t(e - 1).Kind = TokKind.Quoted OrElse (BareName.IsMatch(t(e - 1).Text) AndAlso Not Sql.Keywords.Contains(t(e - 1).U))) Then t.InsertRange(e, {New Tok(TokKind.Word, "AS"), New Tok(TokKind.Quoted, t(e - 1).Text)}) : Continue For
+            If Named(t.GetRange(s, e - s)) Then Continue For
             t.InsertRange(e, {New Tok(TokKind.Word, "AS"), New Tok(TokKind.Quoted, NoName & j)})
         Next
     End Sub

@@ -339,7 +339,7 @@ L_Parent:
 
         Dim d1 As Lanlerix.Kadry.Logic.Kadry
         d1 = New Lanlerix.Kadry.Logic.Kadry
-        DsPracodawca_typ_dla.SetData(d1.PracownicyNameFromGrup(-14))
+        DsPracodawca_typ_dla.SetData(d1.PracownicyNameFromGrup(-15))
         d1.PracownikFillManager(Manager)
         ' The manager binds the fields on all six tab pages.
         Manager.AddControls(TabPage1, TabPage2, TabPage3, TabPage4, TabPage5, TabPage6)

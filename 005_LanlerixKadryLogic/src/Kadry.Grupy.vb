@@ -27,7 +27,8 @@ Partial Public Class Kadry
         Select Case GroupID
             Case -2 : Return "(datazwolnienia IS NULL OR datazwolnienia>=" & Formating.ToDBDate(Now.Date, True) & ")"
             Case -13 : Return "isnull(pracodawca_typ,0)=0"
-            Case -14 : Return "pracodawca_typ IN (1,2,3)"
+            Case -14 : Return "isnull(pracodawca_typ,0) NOT IN (1,2,3)"
+            Case -15 : Return "pracodawca_typ IN (1,2,3)"
             Case -21 : Return "stanowisko_robotnicze=1"
             Case -22 : Return "isnull(stanowisko_robotnicze,0)=0"
             Case -23 : Return "isnull(prac_typ,0) IN (0,1)"
@@ -97,7 +98,8 @@ Partial Public Class Kadry
         Select Case GroupID
             Case -2 : Return "Zatrudnieni"
             Case -13 : Return "Pracownicy"
-            Case -14 : Return "Właściciele i wspólnicy"
+            Case -14 : Return "Bez właścicieli i wspólników"
+            Case -15 : Return "Właściciele i wspólnicy"
             Case -21 : Return "Stanowiska robotnicze"
             Case -22 : Return "Stanowiska nierobotnicze"
             Case -23 : Return "Umowy o pracę"

@@ -50,6 +50,16 @@ Public Class Part005Tests
         Assert.Equal(0D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.PIT4_NaPodstawie_art40, v))
     End Sub
 
+    ' RMUA and PIT-8AR read a civil contract's health contribution and flat-rate tax, with no error box.
+    <Fact>
+    Public Sub RmuaAndPit8arKindsOfACivilContract()
+        Dim p As New Place()
+        Dim v As New Place.structUmowaZlecenieWynagrodzenie With {.Zuszdrowotne = 90D, .PodatekZryczaltowany = 24D}
+        Assert.Equal(90D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.SkladkaZdrow_P, v))
+        Assert.Equal(0D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.SklRentyPl_Z, v))
+        Assert.Equal(24D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.PIT8AR_art13, v))
+    End Sub
+
     ' Public holidays: Easter by the computus, the movable feasts after it, Epiphany from 2011 and
     ' Christmas Eve from 2025.
     <Fact>
@@ -259,7 +269,7 @@ Public Class Part005DbTests
         ADONET.ExecuteQuery(Cs, "INSERT INTO dzialy (name) VALUES ('Biuro')")
         ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,grupa_id,pracodawca_typ) VALUES ('Kowalski','Jan',1,1)")
         Assert.Equal(1, k.PracownicyIDFromGroup(1).Rows.Count)
-        Assert.Equal(1, k.PracownicyIDFromGroup(-14).Rows.Count)
+        Assert.Equal(1, k.PracownicyIDFromGroup(-15).Rows.Count)
         Assert.Equal(2, k.PracownicyIDFromGroup(-1).Rows.Count)
         k.PracChoosenIdSave("2")
         Assert.Equal(2L, CLng(k.PracownicyIDFromGroup(-11).Rows(0)(0)))
@@ -296,6 +306,23 @@ Public Class Part005DbTests
         Assert.Equal("Najem", Rodzaje(0))
         Assert.Equal(800D, Kwoty(0))
         Assert.Equal("", Rodzaje(1))
+    End Sub
+
+    ' Seed components: the pay analysis's basic view shows gross, contributions, health, advance and
+    ' net, and the ROR wizard and the loan instalment find their system components.
+    <Fact>
+    Public Sub SeedComponentsOfTheBasicAnalysisAndOfTheWizards()
+        For Each batch As String In System.IO.File.ReadAllText(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Skrypt()), "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
+        Next
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) SELECT 1,1,id,1 FROM placeskladniki")
+        Dim Nazwy As New List(Of String)
+        For Each r As DataRow In New Place().SkladnikiAnalizaDet(1, 1, 0).Rows
+            Nazwy.Add(CStr(r("nazwa")))
+        Next
+        Assert.Equal("Brutto|Składka emerytalna (ubezpieczony)|Składka rentowa (ubezpieczony)|Składka chorobowa (ubezpieczony)|Suma składek ubezpieczonego|Składka zdrowotna|Zaliczka na podatek|Do wypłaty razem|Do wypłaty", String.Join("|", Nazwy))
+        Assert.Equal(32L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.DochodyRPO))
+        Assert.Equal(31L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.PotraceniePozyczkaKredytMies))
     End Sub
 
     ' Months before January are read from December of the year before (earnings certificate).

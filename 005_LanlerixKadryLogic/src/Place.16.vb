@@ -532,8 +532,8 @@ Partial Public Class Place
         ZasilkiWyplacaneZUS = ZasilkiWyplacaZUS
         ChorobowyZasilekChorobowy = ZasilekChorobowy
         ChorobowyZasilelUopieka = ZasilekOpiekunczy
-        Choroby_80 = WynChorob
-        Choroby_100 = WynChorob100
+        Choroby_80 = ZasilekChorobowy
+        Choroby_100 = ZasilekChorobowy100
         ZasilekRehabilitacyjny_100 = ZasilekRehabilitacyjny100
         PodNetto = Podstnetto
         PodStaz = PodstStazPracy
@@ -630,7 +630,7 @@ Partial Public Class Place
         EkwPozostale = 284
         EkwZZ = 285
         EkwiwalentCzesciowy = EkwiwalentZaUrlop
-        GodzinyNocne = 287
+        GodzinyNocne = Nadgodz5
         Honoraria = 288
         IleMiesiecyWStaluZwolnienieZPodatku = 289
         KPWynagDzien = 290
@@ -725,12 +725,12 @@ Partial Public Class Place
         WynagrodzenieChorobowe_Rehabilitacja = 379
         WynagrodzenieOświadczenieNFZPodlegajaceOUS = 380
         WynagrodzeniePodlegająceUrlopKadry = 381
-        WynagrodzenieZaOkresWyplata = 382
+        WynagrodzenieZaOkresWyplata = Brutto
         Wynagrodzenie_z_tytułu_rekompensaty = 383
         Wynikowe_na_konto_zusowe_roznica = NaliczonyPodatek
         Wyr_Sp_Urlopu_UP = 385
         WysokoscProgu = 386
-        ZUS_do_koszt = 387
+        ZUS_do_koszt = ZusSklSumaUB
         Z_chorob = 388
         Z_sam_naucz_szkola = 389
         Z_sam_wychow_dzieck = 390

@@ -46,10 +46,10 @@ Partial Public Class Place
         ' Names the pay calculation, the PIT declarations and the printouts use for the same values
         ListaPlac = Stadardowa
         UmowaZlecenie = UmowZlecen
-        Rachunek = UmowZlecen
         ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
         Premia = 4
         Zasilek = 5
+        Rachunek = 6
     End Enum
 
     Public Enum enSkladnikWg

@@ -26,10 +26,10 @@ Partial Public Class Place
 
     ''' <summary>Kinds used from 2013 on for the lowering of the sickness base.</summary>
     Public Enum enSkladnikWedlugR2013
-        Skl_PoDod_FP7 = 248
-        RyczaltHospVeh = 249
-        RyczałtDiety = 250
-        ZUSFirmowaSIWAProc = 251
+        Skl_PoDod_FP7 = 439
+        RyczaltHospVeh = 440
+        RyczałtDiety = 441
+        ZUSFirmowaSIWAProc = 442
     End Enum
 
     ''' <summary>ZUS amounts are rounded to the grosz, half up.</summary>

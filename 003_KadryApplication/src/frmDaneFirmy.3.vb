@@ -232,8 +232,8 @@ ByRef Cancel As Boolean)
 
     Private Sub AdresyEdit(ByVal EditMOde As Boolean)
         If EditMOde Then
-            ' Create or Edit is chosen from the ID of the first address row.
-            Dim ID As Long = CLng(Me.dsgAdresy.Items(0).Column(2))
+            ' Create or Edit is chosen from the ID of the address row shown.
+            Dim ID As Long = CLng(Me.dsgAdresy.Items(Me._AdresLastIndex).Column(2))
             If ID = 0 Then
                 Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Add, "", False)
             Else
@@ -246,7 +246,7 @@ ByRef Cancel As Boolean)
     End Sub
 
     Private Sub AdresDelete()
-        Dim ID As Long = CLng(Me.dsgAdresy.Items(0).Column(2))
+        Dim ID As Long = CLng(Me.dsgAdresy.Items(Me._AdresLastIndex).Column(2))
         ' An ID of 0 has no stored address, so there is nothing to delete.
         If ID > 0 Then
             Dim Cancel As Boolean = False

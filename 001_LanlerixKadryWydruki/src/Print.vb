@@ -270,8 +270,9 @@ Partial Public Class Print
         End Get
     End Property
 
+    ''' <summary>Millimetres (the declaration forms' measures) in the page's 1/100 inch.</summary>
     Protected Function Scale(ByVal Value As Integer) As Integer
-        Return Value
+        Return CInt(Value * 100 / 25.4)
     End Function
 #End Region
 
@@ -384,12 +385,12 @@ Partial Public Class Print
 
     Private Sub priv_Print_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles priv_Print.PrintPage
         Dim g As Graphics = e.Graphics
-        ' libgdiplus places a printer's text in points whatever the page unit: draw there in points, scaled to 1/100 inch.
-        If Not priv_Print.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then g.PageUnit = GraphicsUnit.Point : g.ScaleTransform(0.72F, 0.72F)
         CurrentPage += 1
         Dim left As Integer = Margins.Left + ReportMargin.Horizontal
         Dim top As Integer = Margins.Top + ReportMargin.Vertical
         Dim outer As Drawing2D.GraphicsState = g.Save()
+        ' libgdiplus places a printer's text in points whatever the page unit: draw there in points, scaled to 1/100 inch.
+        If Not priv_Print.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then g.PageUnit = GraphicsUnit.Point : g.ScaleTransform(0.72F, 0.72F)
         g.TranslateTransform(left, top)
 
         PageInit(g)

@@ -246,6 +246,34 @@ Public Class Part005DbTests
         Assert.Equal(5, cp.NieobecnosciwMiesiacuDni(1, 2024, 8, CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy))
     End Sub
 
+    ' Benefit-days card: with no stored dnizasilkowe row the days are counted from the absences.
+    <Fact>
+    Public Sub BenefitDaysCountedFromAbsences()
+        Nieobecnosc(CzasPracy.enNieobecnosciTypy.NieobzpowoduchorobyWyn, "5/27/2024", "5/29/2024")
+        Dim z As CzasPracy.structDniZasilkowe = New CzasPracy(Cs).DniZasilkowe(1, 2024)
+        Assert.True(z.SaDniZasilkowe)
+        Assert.Equal(3, z.ChoroboweW)
+    End Sub
+
+    ' Contract prints: the expiring list names the kind of contract, the headcount counts the indefinite ones.
+    <Fact>
+    Public Sub ContractKindInExpiringListAndHeadcount()
+        Dim k As New Kadry(Cs)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,dataprzyjecia,pracodawca_typ,prac_typ) VALUES ('Kowalski','Jan',0,1,'1/5/2015',0,1)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,okres_pracy_typ,okres_od,okres_do) VALUES (1,1,2,'1/1/2024','6/30/2024'),(2,1,1,'1/5/2015',NULL)")
+        Assert.Equal("czas określony", k.UmowyListPrzeterminowane(#6/1/2024#, 0).Rows(0)(1))
+        Assert.Equal(1, k.GetZatrudnienie(#6/1/2024#, False, False).OsobyNaCzasNIeokreslony)
+    End Sub
+
+    ' Missing-examinations list: an employee with no examination of a kind is listed without dates.
+    <Fact>
+    Public Sub MissingExaminationListsEmployeeWithoutEntry()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO badania (nazwa,okreswaznoscimies) VALUES ('Okresowe',24)")
+        Dim dt As DataTable = New Kadry(Cs).BadaniaListWgTerminuWaznosciBrak(#6/1/2024#, 0, 0, False)
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.True(IsDBNull(dt.Rows(0)("datawaznosci")))
+    End Sub
+
     Private Function LeaveRow(ByVal cp As CzasPracy) As CzasPracy.structUrlop
         Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT nalezny,wykorzystane,pozostalo FROM urlopy WHERE prac_id=1 and rok_id=2024")
         Assert.Equal(1, dt.Rows.Count)

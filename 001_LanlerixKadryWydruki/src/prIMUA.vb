@@ -424,12 +424,12 @@ Public Class prIMUA
     Public Overrides Sub Init()
         MyBase.Init()
 
-        rok = CInt(Parameters("dek.rok", ""))
+        rok = CInt(Parameters("dek.rok", Parameters("rok", "")))
         Dim mies As Integer = 0
 
-        Dim PracTyp As Integer = CInt(Parameters("prac.typ", ""))
-        Dim KrID As Integer = CInt(Parameters("group.id", ""))
-        Dim PracID As Long = CLng(Parameters("prac.id", ""))
+        Dim PracTyp As Integer = CInt(Parameters("prac.typ", 3))
+        Dim KrID As Integer = CInt(Parameters("group.id", Parameters("groupid", "")))
+        Dim PracID As Long = CLng(Parameters("prac.id", Parameters("pracid", "")))
 
         Dim Kad As New Logic.Kadry
 
@@ -489,7 +489,7 @@ Public Class prIMUA
             PracID = CLng(Dr.Item(0))
             Select Case Typ
                 Case enTyp.rmuaMiesieczne
-                    GenerateRmuaForPrac(PracID, CInt(Parameters("dek.mies", "")))
+                    GenerateRmuaForPrac(PracID, CInt(Parameters("dek.mies", Parameters("miesiac", ""))))
 
                     ' The status shows the total before this step is added, so the first value
                     ' shown is 0 and 100 is shown after the loop.

@@ -132,10 +132,10 @@ Public Class prRMUA
         Dim grID As Integer
         Dim pracTyp As Integer
 
-        rok = CInt(Parameters("dek.rok"))
-        pracTyp = CInt(Parameters("prac.typ"))
-        grID = CInt(Parameters("group.id"))
-        Dim PracID As Long = CLng(Parameters("prac.id"))
+        rok = CInt(Parameters("dek.rok", Parameters("rok")))
+        pracTyp = CInt(Parameters("prac.typ", 3))
+        grID = CInt(Parameters("group.id", Parameters("groupid")))
+        Dim PracID As Long = CLng(Parameters("prac.id", Parameters("pracid")))
         Dim logicK As New Logic.Kadry
         Select Case pracTyp
             Case 0, 1
@@ -182,7 +182,7 @@ Public Class prRMUA
                 Case enTyp.rmuaMiesieczne
                     ' Monthly mode uses the single month from dek.mies. Yearly mode below
                     ' produces up to three pages per employee for each of 12 months.
-                    GenerateRmuaForPrac(PracID, CInt(Parameters("dek.mies")))
+                    GenerateRmuaForPrac(PracID, CInt(Parameters("dek.mies", Parameters("miesiac"))))
 
                     frm.ShowStatus(step1)
                     step1 += pr

@@ -246,6 +246,19 @@ Public Class Part001DbTests
         Next
     End Sub
 
+    ''' <summary>Makes a firm's Kadry and firma databases and points the program at them; returns the Kadry connection.</summary>
+    Private Function UseFirm(ByVal Name As String) As String
+        CreateDb(Name & "_Kadry", "kadry.sql")
+        CreateDb(Name & "_Firma", "firma.sql")
+        Lanlerix.Kadry.Logic.Zmienne.DBServerName = F.ServerName
+        Lanlerix.Kadry.Logic.Zmienne.DatabaseName = Name & "_Kadry"
+        Lanlerix.Kadry.Logic.Zmienne.FirmaDatabaseName = Name & "_Firma"
+        Lanlerix.Kadry.Logic.Zmienne.Authorization = 1
+        Lanlerix.Kadry.Logic.Zmienne.Login = SqlServerFixture.Login
+        Lanlerix.Kadry.Logic.Zmienne.Password = SqlServerFixture.Password
+        Return F.ConnectionString(Name & "_Kadry")
+    End Function
+
     Private Class Report
         Inherits prDefReport
         Public ReadOnly Property Doc As PrintDocument
@@ -267,15 +280,7 @@ Public Class Part001DbTests
 
     <Fact>
     Public Sub DefinedReportReadsTheDatabaseIntoPages()
-        CreateDb("P001_Kadry", "kadry.sql")
-        CreateDb("P001_Firma", "firma.sql")
-        Lanlerix.Kadry.Logic.Zmienne.DBServerName = F.ServerName
-        Lanlerix.Kadry.Logic.Zmienne.DatabaseName = "P001_Kadry"
-        Lanlerix.Kadry.Logic.Zmienne.FirmaDatabaseName = "P001_Firma"
-        Lanlerix.Kadry.Logic.Zmienne.Authorization = 1
-        Lanlerix.Kadry.Logic.Zmienne.Login = SqlServerFixture.Login
-        Lanlerix.Kadry.Logic.Zmienne.Password = SqlServerFixture.Password
-        Dim cs As String = F.ConnectionString("P001_Kadry")
+        Dim cs As String = UseFirm("P001")
         For i As Integer = 1 To 65
             ' 60 full-time persons and 5 half-time ones, which the report's parameter leaves out.
             Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,etat) VALUES ('Osoba" & i & "','A'," & IIf(i <= 60, "1", "0.5") & ")")
@@ -296,5 +301,21 @@ Public Class Part001DbTests
         Finally
             IO.File.Delete(xml)
         End Try
+    End Sub
+
+    ' IMUA from the employee's Dane ZUS panel (pracownicy.zus.print) gets no wizard parameters,
+    ' only what WydrukiHashTable takes from the main window: the selected employee and month.
+    <Fact>
+    Public Sub ImuaFromThePanelTakesTheMainWindowsMonth()
+        Dim cs As String = UseFirm("P001I")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,kod_ubezpieczenia) VALUES ('Kowalski','Jan','011000')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,12,0,1,1,2026,12)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Podstawa chorobowo-wypadkowa',55)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,1500)")
+        Dim r As New prIMUA
+        r.ParametersSet(New Hashtable From {{"pracid", 1L}, {"groupid", -1}, {"rok", 2026}, {"miesiac", 12}})
+        r.Init()
+        ' One entry of 12/2026 on one page.
+        Assert.Equal(1, GetType(Print).GetField("MaxPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r))
     End Sub
 End Class

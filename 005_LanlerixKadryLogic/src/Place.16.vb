@@ -512,7 +512,7 @@ Partial Public Class Place
         ZUS_skladkazdrow_pobrana = ZusSklZdrow
         NadplaconaSklUbezpZdrow = ZusSklZdrowOdliczana
         SkladkaZdrowotnaOdliczana = ZusSklZdrowOdliczana
-        SkladkaZdrowotna = ZusSklZdrowOdliczana
+        SkladkaZdrowotna = ZusSklZdrow
         Zus_skl_zdrow_odl_od_zal_na_pod = ZusSklZdrowOdliczana
         PotrVyplataPodstawa2 = DoWyplatyRazem
         PotrVyplataPodstawa1 = DoWyplaty

@@ -350,7 +350,13 @@ Public Class BaseKreator
         ' Sprawdzenie czy koniec wykonywania kreatora
         If CurrentStep > MaxStep Then
             ' Zmiana kroku
-            StepChange(OldStep, CurrentStep, Key)
+            ' An error in the last step (a print started from it) is shown, and the wizard still
+            ' closes: left open, hidden and modal, it would keep the main window disabled.
+            Try
+                StepChange(OldStep, CurrentStep, Key)
+            Catch ex As Exception
+                System.Windows.Forms.Application.OnThreadException(ex)
+            End Try
 
             Me.Close()
             Return

@@ -150,6 +150,29 @@ Public Class Part001Tests
         Assert.Equal(New Integer() {1, 2, 3}, r.Placed.Select(Function(t) t.Item1).ToArray())
     End Sub
 
+    ' A fixed-page printout (as the list of pay components) that draws two details a page and
+    ' steps CurrentDetail itself.
+    Private Class TwoAPage
+        Inherits Rows
+        Public Drawn As New List(Of Integer)
+        Public Sub New()
+            MyBase.New(0, 20)
+            CalculatePagesMode = enCalculatePagesMode.Fixed
+            MaxPage = 2
+        End Sub
+        Protected Overrides Sub PrintDetail(ByVal g As Graphics)
+            Drawn.AddRange({CurrentDetail, CurrentDetail + 1})
+            CurrentDetail += 2
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub FixedPageKeepsTheDetailItsPrintoutSteppedTo()
+        Dim r As New TwoAPage
+        Assert.Equal(2, Pages(r.Doc))
+        Assert.Equal(New Integer() {0, 1, 2, 3}, r.Drawn.ToArray())
+    End Sub
+
     ' Printouts pass parameter values (Object) to the engine's overloaded drawing helpers; such a
     ' call is bound at run time and must find them.
     Private Class ObjectText

@@ -405,7 +405,7 @@ Partial Public Class Print
             Dim Last As Integer = _DetailsCount
             If Page + 1 < _PageFirstDetail.Count Then Last = _PageFirstDetail(Page + 1)
             For d As Integer = _PageFirstDetail(Page) To Last - 1
-                CurrentDetail = d
+                If CalculatePagesMode <> enCalculatePagesMode.Fixed Then CurrentDetail = d
                 If d < _GroupStarts.Count AndAlso _GroupStarts(d) Then
                     If _InGroup Then DrawSection(g, enSections.EndGroup, y, AddressOf PrintEndGroup)
                     DrawSection(g, enSections.StartGroup, y, AddressOf PrintStartGroup)

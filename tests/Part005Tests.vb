@@ -52,15 +52,15 @@ Public Class Part005Tests
     End Sub
 
     ' A civil contract's amounts as the pay calculation and PIT-4 read them: its tax base and costs join the
-    ' month's payroll tax, its tax the PIT-4 total, and amounts of no civil contract read 0.
+    ' month's payroll tax, its tax the PIT-4 total and the PIT-4/4R contract advances (without flat-rate tax).
     <Fact>
     Public Sub CivilContractAmountsForTheJointTaxAndPit4()
         Dim p As New Place()
-        Dim v As New Place.structUmowaZlecenieWynagrodzenie With {.Brutto = 1000D, .Koszty = 200D, .PodstawaOpodatkowania = 800D, .Podatek = 96D}
+        Dim v As New Place.structUmowaZlecenieWynagrodzenie With {.Brutto = 1000D, .Koszty = 200D, .PodstawaOpodatkowania = 800D, .Podatek = 96D, .PodatekZryczaltowany = 36D}
         Assert.Equal(800D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.PodstawaUZK, v))
         Assert.Equal(200D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.KosztyUZK, v))
         Assert.Equal(96D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.Podatek_przeniesiony_z_US, v))
-        Assert.Equal(0D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.PIT4_NaPodstawie_art40, v))
+        Assert.Equal(60D, p.UzObliczoneGetWartosc(Place.enSkladnikiTraktujJako.PIT4_NaPodstawie_art40, v))
     End Sub
 
     ' RMUA and PIT-8AR read a civil contract's health contribution and flat-rate tax, with no error box.

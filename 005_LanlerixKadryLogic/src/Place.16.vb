@@ -657,7 +657,7 @@ Partial Public Class Place
         OprocentowanieUbezpieczenWlasciwych = 311
         PIT4_DoZwrotuNad = 312
         PIT4_Komornicze = 313
-        PIT4_NaPodstawie_art40 = 314
+        PIT4_NaPodstawie_art40 = ZaliczkaNaPodatekBezZryczaltowanego
         PIT4_Nastepujace = ZaliczkaNaPodatek
         PIT4_PracodawcaPIT36blokada = 316
         PIT4_PrzekazPodAgWyk = ZaliczkaNaPodatek

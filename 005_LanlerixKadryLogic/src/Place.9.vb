@@ -113,7 +113,7 @@ Partial Public Class Place
                 Return 0
             Case enSkladnikiTraktujJako.ZusSklWypPFRON
                 Return 0
-            Case enSkladnikiTraktujJako.PrzychodAutorski, enSkladnikiTraktujJako.KosztyAutorskie, enSkladnikiTraktujJako.PIT4_NaPodstawie_art40, enSkladnikiTraktujJako.SklRentyPl_Z, enSkladnikiTraktujJako.SklChorob_UB_Z
+            Case enSkladnikiTraktujJako.PrzychodAutorski, enSkladnikiTraktujJako.KosztyAutorskie, enSkladnikiTraktujJako.SklRentyPl_Z, enSkladnikiTraktujJako.SklChorob_UB_Z
                 Return 0
 
             Case Else

@@ -58,7 +58,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         ZwolnieniaNaZasadachWgTabeli = GetKwotaUZ(PracID, 77, DokRok, DokOdMiesiac, DokDoMiesiac, SqlWhereBezPodatkuZryczaltowanego)
         Dim EmeryturyRentyZFunduszuSwiadczenZaOsobyZwolnionaUZ As Decimal = GetKwotaUZ(PracID, 62, DokRok, DokOdMiesiac, DokDoMiesiac, SqlWhereBezPodatkuZryczaltowanego)
         Dim EmeryturyRentyZFunduszuSwiadczenPorownawczychUZ As Decimal = GetKwotaUZ(PracID, 154, DokRok, DokOdMiesiac, DokDoMiesiac, SqlWhereBezPodatkuZryczaltowanego)
-        Dim Tmp As structUmowaZlecenieWynagrodzenie = Place.UZObliczoneGet(PracID, DokRok, DokOdMiesiac, DokDoMiesiac, enUmowaZleceiaTyp.Zlecenie, enSkladnikiWedlugTypu.TypZrodlowy, SqlWhereBezPodatkuZryczaltowanego)
+        Dim Tmp As structUmowaZlecenieWynagrodzenie = Place.UZObliczoneGet(PracID, DokRok, DokOdMiesiac, DokDoMiesiac, enUmowaZleceiaTyp.UmowaONaDzieloIPrzeniesieniemPrawAutorskich, enSkladnikiWedlugTypu.TypZrodlowy, SqlWhereBezPodatkuZryczaltowanego)
         PrzychodAut = Tmp.Brutto
         KosztyAut = Tmp.Koszty
         DochodAut = PrzychodAut - KosztyAut
@@ -66,7 +66,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
 
         ' This filter repeats SqlWhereBezPodatkuZryczaltowanego and adds KWOTA_koszty=0. Keep the
         ' two in step, or the part without costs stops being a subset of PrzychodAut.
-        Tmp = Place.UZObliczoneGet(PracID, DokRok, DokOdMiesiac, DokDoMiesiac, enUmowaZleceiaTyp.Zlecenie, enSkladnikiWedlugTypu.TypZrodlowy, " and podatek_zryczaltowany_typ=0 and KWOTA_koszty=0")
+        Tmp = Place.UZObliczoneGet(PracID, DokRok, DokOdMiesiac, DokDoMiesiac, enUmowaZleceiaTyp.UmowaONaDzieloIPrzeniesieniemPrawAutorskich, enSkladnikiWedlugTypu.TypZrodlowy, " and podatek_zryczaltowany_typ=0 and KWOTA_koszty=0")
         PrzychodAutBezKosztow = Tmp.Brutto
 
         Dim LekarzStazysta, LekarzStazystaKoszty As Decimal

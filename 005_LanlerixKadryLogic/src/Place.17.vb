@@ -205,8 +205,8 @@ Partial Public Class Place
         NieOkreslony = Wszystkie
         OdJuzOpodatkowana = Wszystkie
         OdZrodlaPrzychodu = Wszystkie
-        Opcja_A = Wszystkie
-        Opcja_B = Wszystkie
+        Opcja_A = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
+        Opcja_B = KontraktMenadzerski
         ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
         Odebrana = 6
         Przyjelo = 7

@@ -616,7 +616,7 @@ Public Class prIMUA
 
         Me.RamkaPodwojna(g, "Identyfikator ZUS", Pracownik.ZusIdentyfikatorWithName, cols(0), cols(1), cols(3), Y, HorizontalAlignment.Left)
         ' The employee field must convert to Boolean, otherwise CBool throws.
-        Me.RamkaPodwojna(g, "Przekroczenie rocznej podstawy ZUS", CStr(IIf(CBool(Pracownik.Field("PODST_ROCZNA_PRZEKROCZ", "")), "Tak", "Nie")), cols(3), cols(5), cols(6), Y, HorizontalAlignment.Left)
+        Me.RamkaPodwojna(g, "Przekroczenie rocznej podstawy ZUS", CStr(IIf(CBool(Pracownik.Field("PODST_ROCZNA_PRZEKROCZ", 0)), "Tak", "Nie")), cols(3), cols(5), cols(6), Y, HorizontalAlignment.Left)
         RamkaAddWysokosc(Y)
 
         Y += 5

@@ -336,7 +336,7 @@ Public Class prRMUA
         RamkaPodwojna(g, "Wymiar etatu", pracK.WymiarEtatuString, cols(4), cols(5), cols(6), Y, HorizontalAlignment.Left)
         RamkaAddWysokosc(Y)
         RamkaPodwojna(g, "Identyfikator ZUS", pracK.ZusIdentyfikatorWithName, cols(0), cols(1), cols(3), Y, HorizontalAlignment.Left)
-        RamkaPodwojna(g, "Przekroczenie rocznej podstawy ZUS", IIf(CBool(pracK.Field("PODST_ROCZNA_PRZEKROCZ", "")), "Tak", "Nie"), cols(3), cols(5), cols(6), Y, HorizontalAlignment.Left)
+        RamkaPodwojna(g, "Przekroczenie rocznej podstawy ZUS", IIf(CBool(pracK.Field("PODST_ROCZNA_PRZEKROCZ", 0)), "Tak", "Nie"), cols(3), cols(5), cols(6), Y, HorizontalAlignment.Left)
 
         RamkaAddWysokosc(Y)
 

@@ -18,6 +18,10 @@ Public Class prPrzelew
     Dim szerpsz As Integer = sc(170)
     Dim szerpb As Integer = sc(340)
     Dim FntUSE As Font
+    ''' <summary>The transfer is handed on by the transfers form (place.przelewy).</summary>
+    Public Overrides Function RequiredParameters() As String()
+        Return New String() {"wstrzeliwany"}
+    End Function
     Public Overrides Sub Init()
         _Wstrzeliwany = Parameters("wstrzeliwany", "")
         _TypPodatki = Parameters("typ.podatki", False)

@@ -323,8 +323,10 @@ Partial Public Class CzasPracy
 		Dim Dni As DataTable = LogicSql.Query(ConnectionString, "SELECT data FROM ObecnosciDetail WHERE prac_id=@p and data>=@od and data<=@do", LogicSql.P("@p", PracID), LogicSql.P("@od", Od.Date), LogicSql.P("@do", DoDnia.Date))
 		Dim Miesiace As New List(Of Date)
 		For Each R As DataRow In Dni.Rows
-			Me.ObecnoscDetailSetPrac(PracID, CDate(R(0)), True, False)
-			If Not Miesiace.Contains(DateSerial(CDate(R(0)).Year, CDate(R(0)).Month, 1)) Then Miesiace.Add(DateSerial(CDate(R(0)).Year, CDate(R(0)).Month, 1))
+			Dim Dzien As Date = CDate(R(0))
+			Me.ObecnoscDetailSetPrac(PracID, Dzien, True, False)
+			Dim Miesiac As Date = DateSerial(Dzien.Year, Dzien.Month, 1)
+			If Not Miesiace.Contains(Miesiac) Then Miesiace.Add(Miesiac)
 		Next
 		For Each M As Date In Miesiace
 			Me.ObecnoscSetImport(PracID, M.Year, M.Month, SystemGodzinowy)

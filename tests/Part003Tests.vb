@@ -82,4 +82,19 @@ Public Class Part003Tests
             Assert.Equal("'Warszawa, biuro'", c.DbStringValue)
         End Using
     End Sub
+
+    ' listy.plac.definiowanie: a picked layout is shown in view mode, where the combos (orientation,
+    ' rows, columns) must stand as Simple, their text in a text box: as a DropDownList the view-mode
+    ' paint covered it and the layout showed its name alone.
+    <Fact>
+    Public Sub PayListLayoutCombosShowTheirValuesInViewMode()
+        Using f As New frmPlaceDefListy
+            f.Show()
+            Dim c As Lanlerix.Controls.dsComboBox = f.Controls.Find("dsWierszy", True)(0)
+            c.Text = "4"
+            Assert.False(c.EditMode)
+            Assert.Equal(Windows.Forms.ComboBoxStyle.Simple, c.DropDownStyle)
+            Assert.Equal("4", c.Text)
+        End Using
+    End Sub
 End Class

@@ -53,14 +53,15 @@ Public Class frmPlaceDefListy
     End Sub 'Execute
 
     ''' <summary>
-    ''' Only the parameter is used here; it shadows the EditMode field. Outside edit mode the combos
-    ''' are forced back to DropDownList.
+    ''' Only the parameter is used here; it shadows the EditMode field. On leaving edit mode the combos
+    ''' are forced back to DropDownList, which their EditMode setter keeps for the next edit while it
+    ''' shows them as Simple (a DropDownList in view mode is painted over blank).
     ''' </summary>
     Protected Overrides Sub ChangeEditMode(ByVal EditMode As Boolean)
         lstListy.Enabled = Not EditMode
         lstSkladniki.Enabled = EditMode
 
-        If Not EditMode Then
+        If Not EditMode AndAlso dsColumn.EditMode Then
             dsOrientacja.DropDownStyle = ComboBoxStyle.DropDownList
             dsWierszy.DropDownStyle = ComboBoxStyle.DropDownList
             dsColumn.DropDownStyle = ComboBoxStyle.DropDownList

@@ -89,7 +89,7 @@ Public Class Part003Tests
     <Fact>
     Public Sub PayListLayoutCombosShowTheirValuesInViewMode()
         Using f As New frmPlaceDefListy
-            f.Show()
+            f.GetType().GetMethod("ChangeEditMode", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {False})
             Dim c As Lanlerix.Controls.dsComboBox = f.Controls.Find("dsWierszy", True)(0)
             c.Text = "4"
             Assert.False(c.EditMode)

@@ -97,4 +97,15 @@ Public Class Part003Tests
             Assert.Equal("4", c.Text)
         End Using
     End Sub
+
+    ' place.analiza.roczna and the components picker: the group list draws each row with LineLimit,
+    ' which leaves out a line taller than the row, so rows of 13 pixels opened blank.
+    <Fact>
+    Public Sub ComponentGroupListShowsItsEntries()
+        Using f As New frmSkladnikiList, b As New Drawing.Bitmap(100, 30), g = Drawing.Graphics.FromImage(b)
+            Dim c As Windows.Forms.ComboBox = f.Controls.Find("cmbGrupy", True)(0)
+            g.DrawString("Dodatki", c.Font, Drawing.Brushes.Black, New Drawing.RectangleF(0, 0, 100, c.ItemHeight), New Drawing.StringFormat(Drawing.StringFormatFlags.LineLimit))
+            Assert.Contains(Enumerable.Range(0, 3000), Function(i) b.GetPixel(i Mod 100, i \ 100).A > 0)
+        End Using
+    End Sub
 End Class

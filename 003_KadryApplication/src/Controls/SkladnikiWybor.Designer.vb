@@ -36,7 +36,7 @@ Partial Class SkladnikiWybor
         Me.cmbGrupy.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cmbGrupy.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cmbGrupy.ItemHeight = 13
+        Me.cmbGrupy.ItemHeight = Me.cmbGrupy.Font.Height + 2
         Me.cmbGrupy.MaxDropDownItems = 25
         Me.cmbGrupy.Name = "cmbGrupy"
         Me.cmbGrupy.Size = New System.Drawing.Size(296, 21)

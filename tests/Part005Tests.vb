@@ -290,6 +290,18 @@ Public Class Part005DbTests
         Assert.Equal(1, k.GetZatrudnienie(#6/1/2024#, False, False).OsobyNaCzasNIeokreslony)
     End Sub
 
+    ' Defined pay card: a column of the defined layout sums its component calculated in the month's periods.
+    <Fact>
+    Public Sub DefinedPayCardColumnSumsItsComponentInTheMonth()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,nazwa,podstawowy,wyp_rok,wyp_miesiac) VALUES (2024,12,0,'Stand. płace',1,2024,12)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,5,1354.84),(1,1,17,24.39)")
+        Dim kolumny(82) As Collection
+        kolumny(2) = New Collection From {"I|5", "I|17"}
+        Dim dt As DataTable = New Place().KartaWynagrodzenDefiniowanaGet(1, 1001, 2024, 12, 0, True, 0, kolumny, False)
+        Assert.Equal("12", dt.Rows(0)("val1"))
+        Assert.Equal(1379.23D, CDec(dt.Rows(0)("val2")))
+    End Sub
+
     ' Missing-examinations list: an employee with no examination of a kind is listed without dates.
     <Fact>
     Public Sub MissingExaminationListsEmployeeWithoutEntry()

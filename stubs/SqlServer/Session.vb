@@ -541,6 +541,8 @@ Public Class Session
 
     Private Sub ExecSimple(t As List(Of Tok))
         If t.Count = 0 Then Return
+        ' A query in parentheses, (SELECT …), runs as SQL Server runs it: as the query inside.
+        If t.Count > 2 AndAlso t(0).P("(") AndAlso t(1).Is_("SELECT") AndAlso t.Last().P(")") Then t = t.GetRange(1, t.Count - 2)
         Dim kw = t(0).U
         If kw.StartsWith("SP_") OrElse kw.StartsWith("XP_") Then kw = "EXEC" : t = New List(Of Tok)({New Tok(TokKind.Word, "EXEC")}.Concat(t))
         Select Case kw

@@ -205,7 +205,7 @@ Public Class Sql
         Dim start = i
         Dim consumeAll = (w = "CREATE" OrElse w = "ALTER") AndAlso i + 1 < t.Count AndAlso t(i + 1).Is_("VIEW", "FUNCTION", "PROCEDURE", "PROC", "TRIGGER")
         Dim sawValues = False, sawSelect = False, sawSet = False
-        Dim dd = 0, cc = 0
+        Dim dd = If(t(i).P("("), 1, 0), cc = 0 ' (SELECT …): the query in the parentheses is this statement
         i += 1
         While i < t.Count
             Dim k = t(i)

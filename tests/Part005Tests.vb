@@ -290,6 +290,14 @@ Public Class Part005DbTests
         Assert.Equal(1, k.GetZatrudnienie(#6/1/2024#, False, False).OsobyNaCzasNIeokreslony)
     End Sub
 
+    ' Headcount print: those hired and released in the year and in the month of the date are counted.
+    <Fact>
+    Public Sub HeadcountCountsHiredAndReleasedInYearAndMonth()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,etat1,dataprzyjecia,datazwolnienia,pracodawca_typ,prac_typ) VALUES ('Kowalski','Jan',0,1,1,'3/1/2024','6/10/2024',0,1)")
+        Dim z As Kadry.structZatrudnienie = New Kadry(Cs).GetZatrudnienie(#6/30/2024#, False, False)
+        Assert.Equal({1, 0, 1, 1}, {z.PrzyjeciwRoku, z.PrzyjeciwMiesiacu, z.ZwolnieniwRoku, z.ZwolnieniwMiesiacu})
+    End Sub
+
     ' Defined pay card: a column of the defined layout sums its component calculated in the month's periods.
     <Fact>
     Public Sub DefinedPayCardColumnSumsItsComponentInTheMonth()

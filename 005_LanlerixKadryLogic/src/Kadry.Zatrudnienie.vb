@@ -123,7 +123,14 @@ Partial Public Class Kadry
 
     ''' <summary>Those employed on the day (the flags as in ZatrudnieniNaDzienListID).</summary>
     Public Function GetZatrudnienie(ByVal Data As Date, ByVal UsunWychowawcze As Boolean, Optional ByVal UsunUczniow As Boolean = True) As structZatrudnienie
-        Return ZatrudnienieZListy(ZatrudnieniNaDzienListID(Data, UsunWychowawcze, UsunUczniow))
+        Dim S As structZatrudnienie = ZatrudnienieZListy(ZatrudnieniNaDzienListID(Data, UsunWychowawcze, UsunUczniow))
+        ' Those hired and released in the year and the month of Data, as the staff reports of the same names count them
+        Dim R As New Reports : R.SetParameters(New Hashtable From {{"rok", Data.Year}, {"miesiac", Data.Month}})
+        R.Name = "pracownicy.zatrudnieni.rok" : S.PrzyjeciwRoku = R.DataTable.Rows.Count
+        R.Name = "pracownicy.zatrudnieni.mies" : S.PrzyjeciwMiesiacu = R.DataTable.Rows.Count
+        R.Name = "pracownicy.zwolnieni.rok" : S.ZwolnieniwRoku = R.DataTable.Rows.Count
+        R.Name = "pracownicy.zwolnieni.mies" : S.ZwolnieniwMiesiacu = R.DataTable.Rows.Count
+        Return S
     End Function
 
     ''' <summary>

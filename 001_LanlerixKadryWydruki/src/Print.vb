@@ -712,9 +712,9 @@ Partial Public Class Print
         RamkaTabela(g, Captions, Cols, Align, t, RowHeight, y, Font)
     End Sub
 
-    ''' <summary>A dotted signature line centred at x with its caption lines below; y moves below it.</summary>
+    ''' <summary>A dotted signature line centred at x (0: three quarters of the width) with its caption lines below; y moves below it.</summary>
     Public Sub Podpisy(ByVal g As Graphics, ByVal Caption() As String, ByRef y As Integer, Optional ByVal x As Double = -1, Optional ByVal Space As Integer = 50)
-        If x < 0 Then x = PageWidth * 3 \ 4
+        If x <= 0 Then x = PageWidth * 3 \ 4
         Dim w As Integer = 200
         Dim p As New Pen(Color.Black) With {.DashStyle = Drawing2D.DashStyle.Dot}
         g.DrawLine(p, CSng(x - w \ 2), y + Space, CSng(x + w \ 2), y + Space)

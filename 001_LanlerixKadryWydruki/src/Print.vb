@@ -653,9 +653,9 @@ Partial Public Class Print
         y += h
     End Sub
 
-    ''' <summary>Group frame of Rows form rows: number and caption in a band above, and a frame round the rows from 0 to Right; y moves below the band.</summary>
+    ''' <summary>Group frame of Rows form rows, the caption band (number and caption) the first of them, and a frame round the rows under it from 0 to Right; y moves below the band.</summary>
     Protected Sub RamkiGrupujace(ByVal g As Graphics, ByVal Nr As Object, ByVal Caption As String, ByRef y As Integer, ByVal Rows As enRamkiIloscWierszy, ByVal Right As Integer)
-        RamkiGrupujace2(g, Nr, Caption, y, RamkaWysokosc * CInt(Rows), Right)
+        RamkiGrupujace2(g, Nr, Caption, y, RamkaWysokosc * (CInt(Rows) - 1), Right)
     End Sub
     Protected Sub RamkiGrupujace2(ByVal g As Graphics, ByVal Nr As Object, ByVal Caption As String, ByRef y As Integer, ByVal Height As Integer, ByVal Right As Integer)
         Box(g, 0, y, Right, RamkaWysokosc, enWypelnienie.Mocne)

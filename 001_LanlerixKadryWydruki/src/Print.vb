@@ -665,18 +665,18 @@ Partial Public Class Print
         y += RamkaWysokosc
     End Sub
 
-    ''' <summary>A caption band across a form, 0 to Right; a left caption starts right of the numbered strip (RamkaGrupujacaLewa) drawn over the band's left end; y moves below it.</summary>
+    ''' <summary>A caption band across a form, 0 to Right; y moves below it.</summary>
     Protected Sub RamkaGrupujacaGorna(ByVal g As Graphics, ByVal Caption As String, ByRef y As Integer, ByVal Right As Integer, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Center)
         Box(g, 0, y, Right, RamkaWysokosc, enWypelnienie.Lekkie)
         Dim a As ContentAlignment = IIf(Align = HorizontalAlignment.Left, ContentAlignment.MiddleLeft, IIf(Align = HorizontalAlignment.Right, ContentAlignment.MiddleRight, ContentAlignment.MiddleCenter))
-        g.DrawString(Caption & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(RamkaWysokosc + 2, y, Right - RamkaWysokosc - 4, RamkaWysokosc), TextFormat(a))
+        g.DrawString(Caption & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(2, y, Right - 4, RamkaWysokosc), TextFormat(a))
         y += RamkaWysokosc
     End Sub
 
-    ''' <summary>A numbered strip on the left edge of a group of rows (the rows start right of it).</summary>
+    ''' <summary>A numbered strip along the left edge of a group of rows, in the margin left of x = 0 where the rows start.</summary>
     Public Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Height As Integer)
-        Box(g, 0, y, RamkaWysokosc, Height, enWypelnienie.Mocne)
-        g.DrawString(Nr & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(0, y, RamkaWysokosc, Height), TextFormat(ContentAlignment.MiddleCenter))
+        Box(g, -RamkaWysokosc, y, 0, Height, enWypelnienie.Mocne)
+        g.DrawString(Nr & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(-RamkaWysokosc, y, RamkaWysokosc, Height), TextFormat(ContentAlignment.MiddleCenter))
     End Sub
     Public Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Rows As enRamkiIloscWierszy)
         RamkaGrupujacaLewa(g, Nr, y, RamkaWysokosc * CInt(Rows))

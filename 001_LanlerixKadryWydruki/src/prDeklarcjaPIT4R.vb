@@ -275,7 +275,8 @@ Public Class prDeklarcjaPIT4R
     Private Sub SekcjaDrawValue2(ByVal g As Graphics, ByVal Y As Integer, ByVal FieldNumber As Integer, ByVal Kolumna As Integer)
         Dim str As String = Parameters("P" & FieldNumber, "")
         Dim x As Integer
-        Dim y2 As Integer = Y + 10
+        ' The value box is a whole month row high and bottom-aligned: it starts so that its bottom is the bottom of the first sub-row.
+        Dim y2 As Integer = Y + _nsHeaderHeight + _nsHeaderMies + _nsBasicHeight2 - _nsBasicHeight
 
         ' Kolumna 1-24 maps to four sub-rows: 1-6 count for I-VI, 7-12 advances for I-VI,
         ' 13-18 count for VII-XII, 19-24 advances for VII-XII. The Case Is tests run top to

@@ -340,5 +340,20 @@ Public Class Part001DbTests
         r.Init()
         ' One entry of 12/2026 on one page.
         Assert.Equal(1, GetType(Print).GetField("MaxPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r))
+        ' Drawn on a preview page, nothing lies in the paper's left 16 hundredths of an inch: the
+        ' payer's signature (x = 0) goes to three quarters of the width, not half off the left edge.
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim doc As PrintDocument = CType(GetType(Print).GetProperty("priv_Print", flags).GetValue(r), PrintDocument)
+        doc.PrintController = New PreviewPrintController
+        Using bmp As New Bitmap(827, 1169), g As Graphics = Graphics.FromImage(bmp)
+            g.Clear(Color.White)
+            GetType(PrintDocument).GetMethod("OnBeginPrint", flags).Invoke(doc, {New PrintEventArgs})
+            GetType(PrintDocument).GetMethod("OnPrintPage", flags).Invoke(doc, {New PrintPageEventArgs(g, New Rectangle(40, 40, 747, 1089), New Rectangle(0, 0, 827, 1169), Nothing)})
+            For y As Integer = 0 To bmp.Height - 1
+                For x As Integer = 0 To 15
+                    Assert.True(bmp.GetPixel(x, y).R > 200, "drawn at " & x & "," & y)
+                Next
+            Next
+        End Using
     End Sub
 End Class

@@ -1275,7 +1275,7 @@ Public Class prDeklaracje
         S = CurrentPage
         DrawString(G, S, DekFontNaglowek, cols(1) + 10, NumerY + TOY, HorizontalAlignment.Left)
         w = G.MeasureString(S, DekFontNaglowek).Width
-        DrawString(G, "/" & CStr(MaxPage), Fonts(enStandardFont.Tekst6), cols(1) + 5 + w, NumerY + 10, HorizontalAlignment.Left)
+        DrawString(G, "/" & CStr(MaxPage), Fonts(enStandardFont.Tekst6), cols(1) + 10 + w, NumerY + 10, HorizontalAlignment.Left)
     End Sub
 
     Protected Sub Dek_AdnotacjeUS(ByVal G As Graphics, ByRef Y As Integer, ByVal Wysokosc As Integer, ByVal Litera As String, ByVal StartNumer As Integer, ByVal DeklaracjaType As enDeklaracja)

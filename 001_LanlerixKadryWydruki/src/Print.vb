@@ -653,9 +653,9 @@ Partial Public Class Print
         y += h
     End Sub
 
-    ''' <summary>Group frame of Rows form rows: number and caption in a band above, and a frame round the rows from 0 to Right; y moves below the band.</summary>
+    ''' <summary>Group frame of Rows form rows, the caption band (number and caption) the first of them, and a frame round the rows under it from 0 to Right; y moves below the band.</summary>
     Protected Sub RamkiGrupujace(ByVal g As Graphics, ByVal Nr As Object, ByVal Caption As String, ByRef y As Integer, ByVal Rows As enRamkiIloscWierszy, ByVal Right As Integer)
-        RamkiGrupujace2(g, Nr, Caption, y, RamkaWysokosc * CInt(Rows), Right)
+        RamkiGrupujace2(g, Nr, Caption, y, RamkaWysokosc * (CInt(Rows) - 1), Right)
     End Sub
     Protected Sub RamkiGrupujace2(ByVal g As Graphics, ByVal Nr As Object, ByVal Caption As String, ByRef y As Integer, ByVal Height As Integer, ByVal Right As Integer)
         Box(g, 0, y, Right, RamkaWysokosc, enWypelnienie.Mocne)
@@ -665,18 +665,18 @@ Partial Public Class Print
         y += RamkaWysokosc
     End Sub
 
-    ''' <summary>A caption band across a form, 0 to Right; a left caption starts right of the numbered strip (RamkaGrupujacaLewa) drawn over the band's left end; y moves below it.</summary>
+    ''' <summary>A caption band across a form, 0 to Right; y moves below it.</summary>
     Protected Sub RamkaGrupujacaGorna(ByVal g As Graphics, ByVal Caption As String, ByRef y As Integer, ByVal Right As Integer, Optional ByVal Align As HorizontalAlignment = HorizontalAlignment.Center)
         Box(g, 0, y, Right, RamkaWysokosc, enWypelnienie.Lekkie)
         Dim a As ContentAlignment = IIf(Align = HorizontalAlignment.Left, ContentAlignment.MiddleLeft, IIf(Align = HorizontalAlignment.Right, ContentAlignment.MiddleRight, ContentAlignment.MiddleCenter))
-        g.DrawString(Caption & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(RamkaWysokosc + 2, y, Right - RamkaWysokosc - 4, RamkaWysokosc), TextFormat(a))
+        g.DrawString(Caption & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(2, y, Right - 4, RamkaWysokosc), TextFormat(a))
         y += RamkaWysokosc
     End Sub
 
-    ''' <summary>A numbered strip on the left edge of a group of rows (the rows start right of it).</summary>
+    ''' <summary>A numbered strip along the left edge of a group of rows, in the margin left of x = 0 where the rows start.</summary>
     Public Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Height As Integer)
-        Box(g, 0, y, RamkaWysokosc, Height, enWypelnienie.Mocne)
-        g.DrawString(Nr & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(0, y, RamkaWysokosc, Height), TextFormat(ContentAlignment.MiddleCenter))
+        Box(g, -RamkaWysokosc, y, 0, Height, enWypelnienie.Mocne)
+        g.DrawString(Nr & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(-RamkaWysokosc, y, RamkaWysokosc, Height), TextFormat(ContentAlignment.MiddleCenter))
     End Sub
     Public Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Rows As enRamkiIloscWierszy)
         RamkaGrupujacaLewa(g, Nr, y, RamkaWysokosc * CInt(Rows))
@@ -712,9 +712,9 @@ Partial Public Class Print
         RamkaTabela(g, Captions, Cols, Align, t, RowHeight, y, Font)
     End Sub
 
-    ''' <summary>A dotted signature line centred at x with its caption lines below; y moves below it.</summary>
+    ''' <summary>A dotted signature line centred at x (0: three quarters of the width) with its caption lines below; y moves below it.</summary>
     Public Sub Podpisy(ByVal g As Graphics, ByVal Caption() As String, ByRef y As Integer, Optional ByVal x As Double = -1, Optional ByVal Space As Integer = 50)
-        If x < 0 Then x = PageWidth * 3 \ 4
+        If x <= 0 Then x = PageWidth * 3 \ 4
         Dim w As Integer = 200
         Dim p As New Pen(Color.Black) With {.DashStyle = Drawing2D.DashStyle.Dot}
         g.DrawLine(p, CSng(x - w \ 2), y + Space, CSng(x + w \ 2), y + Space)

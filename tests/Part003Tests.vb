@@ -98,6 +98,19 @@ Public Class Part003Tests
         End Using
     End Sub
 
+    ' place.umowyzleceniarachunki: a saved bill shows its payment form by name in view mode; the
+    ' combo stood in edit mode as a DropDown, which dropped the value the bill holds.
+    <Fact>
+    Public Sub CivilContractBillShowsItsPaymentFormInViewMode()
+        Using f As New frmPlaceUmowyZleceniaRachunki
+            Dim c As Lanlerix.Controls.dsComboBox = f.Controls.Find("dsformaplatnosci", True)(0)
+            c.SetData(New String() {"Gotówka", "Przelew"}, New String() {"0", "1"})
+            c.Value = 1
+            Assert.Equal(Windows.Forms.ComboBoxStyle.Simple, c.DropDownStyle)
+            Assert.Equal("Przelew", c.Text)
+        End Using
+    End Sub
+
     ' place.analiza.roczna and the components picker: the group list draws each row with LineLimit,
     ' which leaves out a line taller than the row, so rows of 13 pixels opened blank.
     <Fact>

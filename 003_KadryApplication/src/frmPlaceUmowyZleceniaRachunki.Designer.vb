@@ -265,6 +265,8 @@ Partial Class frmPlaceUmowyZleceniaRachunki
         '
         'dsformaplatnosci
         '
+        Me.dsformaplatnosci.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.dsformaplatnosci.EditMode = False
         Me.dsformaplatnosci.DbFieldName = "formaplatnosci"
         Me.dsformaplatnosci.ErrorMessage = ""
         Me.dsformaplatnosci.Location = New System.Drawing.Point(500, 130)
@@ -285,6 +287,8 @@ Partial Class frmPlaceUmowyZleceniaRachunki
         '
         'dspodatek_zryczaltowany_typ
         '
+        Me.dspodatek_zryczaltowany_typ.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.dspodatek_zryczaltowany_typ.EditMode = False
         Me.dspodatek_zryczaltowany_typ.DbFieldName = "podatek_zryczaltowany_typ"
         Me.dspodatek_zryczaltowany_typ.ErrorMessage = ""
         Me.dspodatek_zryczaltowany_typ.Location = New System.Drawing.Point(500, 160)

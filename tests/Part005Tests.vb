@@ -368,6 +368,18 @@ Public Class Part005DbTests
         Assert.Equal(31L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.PotraceniePozyczkaKredytMies))
     End Sub
 
+    ' Annual analysis (place.analiza.roczna): two chosen components of one name each get a column
+    ' with their own amounts (the second column's name clashed with the first).
+    <Fact>
+    Public Sub AnnualAnalysisOfTwoComponentsOfOneName()
+        Okres(2024, 3)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa) VALUES ('Wynagrodzenie zasadnicze'),('Wynagrodzenie zasadnicze')")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,5000),(1,1,2,7000)")
+        Dim t As DataTable = New Place().SkladnikiAnalizaRoczna(1, 2024, Place.enSkladnikiWedlugTypu.miesieczne, New Collection From {"1", "2"})
+        Assert.Equal(5000D, t.Rows(2)(2))
+        Assert.Equal(7000D, t.Rows(2)(3))
+    End Sub
+
     ' Months before January are read from December of the year before (earnings certificate).
     <Fact>
     Public Sub AmountsBeforeJanuaryComeFromThePreviousYear()

@@ -366,6 +366,8 @@ Public Class Part005DbTests
         Assert.Equal("Brutto|Składka emerytalna (ubezpieczony)|Składka rentowa (ubezpieczony)|Składka chorobowa (ubezpieczony)|Suma składek ubezpieczonego|Składka zdrowotna|Zaliczka na podatek|Do wypłaty razem|Do wypłaty", String.Join("|", Nazwy))
         Assert.Equal(32L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.DochodyRPO))
         Assert.Equal(31L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.PotraceniePozyczkaKredytMies))
+        Assert.Equal(37L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.WlasneKUP))           ' pay wizard: zero author costs
+        Assert.Equal(36L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.WysokoscProgu))       ' pay wizard: apply threshold N
     End Sub
 
     ' Months before January are read from December of the year before (earnings certificate).

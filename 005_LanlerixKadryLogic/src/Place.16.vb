@@ -654,8 +654,8 @@ Partial Public Class Place
         ODDZIELNIK16WynagrodzenieZaUrlopowanieSpełniającychWarunekUszczerbkuNaZdrowiu = 308
         OdliczenieZa1Miesiac = 309
         OdprawaPośmiertnaSuplementowaPodlegająObowiązkowemuubezpieczeniuSpołecznemu = 310
-        OprocentowanieUbezpieczenWlasciwych = 311
-        PIT4_DoZwrotuNad = 312
+        OprocentowanieUbezpieczenWlasciwych = PodstawaZUSZdrow
+        PIT4_DoZwrotuNad = ZwrotPodatku
         PIT4_Komornicze = 313
         PIT4_NaPodstawie_art40 = ZaliczkaNaPodatekBezZryczaltowanego
         PIT4_Nastepujace = ZaliczkaNaPodatek
@@ -729,7 +729,7 @@ Partial Public Class Place
         Wynagrodzenie_z_tytułu_rekompensaty = 383
         Wynikowe_na_konto_zusowe_roznica = NaliczonyPodatek
         Wyr_Sp_Urlopu_UP = 385
-        WysokoscProgu = 386
+        WysokoscProgu = ZastosujProgPodatkowy
         ZUS_do_koszt = ZusSklSumaUB
         Z_chorob = 388
         Z_sam_naucz_szkola = 389
@@ -781,7 +781,7 @@ Partial Public Class Place
         Zwrot_wypłaconych_zasiłków_vat23 = 435
         Zwrot_wypłaconych_świadczeń_socjalnych = 436
         Świadczenie_pielęgnacyjne = 437
-        WlasneKUP = 438
+        WlasneKUP = KosztyAutorskie
     End Enum
 
 #End Region

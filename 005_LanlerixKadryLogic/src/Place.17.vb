@@ -111,7 +111,7 @@ Partial Public Class Place
         ProgVSkladkaProc = podatek_procent_5
         ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
         DziecPracOd4111WielkoscPowyzejProc = 70
-        EkwiwUrlopObliczZOdDniWoln = 71
+        EkwiwUrlopObliczZOdDniWoln = ekwiwalent_za_urlop_Etat
         EkwiwalentPomniejszenieUS = 72
         EkwiwalentPomniejszenieZUS = 73
         IPIT1_PK1 = 74

@@ -370,6 +370,14 @@ Public Class Part005DbTests
         Assert.Equal(36L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.WysokoscProgu))       ' pay wizard: apply threshold N
     End Sub
 
+    ' Print catalogue 'Umowy zlecenia według grup' (and its siblings for the other kinds): the list
+    ' keeps the contracts of the kind the catalogue names, as umowyzlecenia.rodzaj stores it.
+    <Fact>
+    Public Sub CivilContractListsByKind()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,datarozpoczecia,datazakonczenia) VALUES (1,1,'12/1/2026','12/31/2026')")
+        Assert.Equal(1, New Place().UmowyZleceniaReport(2026, True, 1, Place.enUmowaZleceiaTyp.Odebrana).Rows.Count)
+        Assert.Equal(0, New Place().UmowyZleceniaReport(2026, True, 1, Place.enUmowaZleceiaTyp.Wykonywana).Rows.Count)
+    End Sub
     ' Months before January are read from December of the year before (earnings certificate).
     <Fact>
     Public Sub AmountsBeforeJanuaryComeFromThePreviousYear()

@@ -208,11 +208,11 @@ Partial Public Class Place
         Opcja_A = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
         Opcja_B = KontraktMenadzerski
         ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
-        Odebrana = 6
-        Przyjelo = 7
-        Przyjmuje = 8
-        Wykonuje = 9
-        Wykonywana = 10
+        Odebrana = UmowaZlecenie
+        Przyjelo = UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich
+        Przyjmuje = KontraktMenadzerski
+        Wykonuje = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
+        Wykonywana = UmowaoDzielo
     End Enum
 
     ''' <summary>

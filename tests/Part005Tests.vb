@@ -386,6 +386,8 @@ Public Class Part005DbTests
         Assert.Equal("Brutto|Składka emerytalna (ubezpieczony)|Składka rentowa (ubezpieczony)|Składka chorobowa (ubezpieczony)|Suma składek ubezpieczonego|Składka zdrowotna|Zaliczka na podatek|Do wypłaty razem|Do wypłaty", String.Join("|", Nazwy))
         Assert.Equal(32L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.DochodyRPO))
         Assert.Equal(31L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.PotraceniePozyczkaKredytMies))
+        Assert.Equal(37L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.WlasneKUP))           ' pay wizard: zero author costs
+        Assert.Equal(36L, New Place().PodajIdzTraktujJako(Place.enSkladnikiTraktujJako.WysokoscProgu))       ' pay wizard: apply threshold N
     End Sub
 
     ' Annual analysis (place.analiza.roczna): two chosen components of one name each get a column
@@ -398,6 +400,15 @@ Public Class Part005DbTests
         Dim t As DataTable = New Place().SkladnikiAnalizaRoczna(1, 2024, Place.enSkladnikiWedlugTypu.miesieczne, New Collection From {"1", "2"})
         Assert.Equal(5000D, t.Rows(2)(2))
         Assert.Equal(7000D, t.Rows(2)(3))
+    End Sub
+
+    ' Print catalogue 'Umowy zlecenia według grup' (and its siblings for the other kinds): the list
+    ' keeps the contracts of the kind the catalogue names, as umowyzlecenia.rodzaj stores it.
+    <Fact>
+    Public Sub CivilContractListsByKind()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,datarozpoczecia,datazakonczenia) VALUES (1,1,'12/1/2026','12/31/2026')")
+        Assert.Equal(1, New Place().UmowyZleceniaReport(2026, True, 1, Place.enUmowaZleceiaTyp.Odebrana).Rows.Count)
+        Assert.Equal(0, New Place().UmowyZleceniaReport(2026, True, 1, Place.enUmowaZleceiaTyp.Wykonywana).Rows.Count)
     End Sub
 
     ' Months before January are read from December of the year before (earnings certificate).
@@ -471,7 +482,7 @@ Public Class Part005DbTests
         Assert.Equal(56D, cp.NieobecnosciCzasWRoku(-21, 2024, False, Typy, True))      ' 5 days and 30-31 Dec
         Assert.Equal(0D, cp.NieobecnosciCzasWRoku(-22, 2024, False, Typy, True))
     End Sub
-    ' New firm (kadry_default1.sql): the year's constants the pay calculation reads are there, and the
+    ' New firm (kadry_default1.sql): the year's constants the pay calculation and PIT-40 read are there, and the
     ' first-start wizard is wanted at start only until the year has its holidays, periods and accident rate.
     <Fact>
     Public Sub NewFirmConstantsAndFirstStartWizard()
@@ -481,6 +492,8 @@ Public Class Part005DbTests
         Dim p As New Place()
         Assert.Equal(0.1952D, p.StalaFinansowaGet(Place.enStaleFinansowe.ubezpieczenie_emerytalne_procent, #12/1/2026#, False))
         Assert.Equal(4806D, p.StalaFinansowaGet(Place.enStaleFinansowe.Wynagrodzenie_minimalne, #12/1/2026#, False))
+        Assert.Equal(3600D, p.StalaFinansowaGet(Place.enStaleFinansowe.KwotaZmniejszajacaPodatek, #12/31/2026#, False))
+        Assert.Equal(0.32D, p.StalaFinansowaGet(Place.enStaleFinansowe.IPIT1_PS2, #12/1/2026#, False))
         Dim k As New Kadry(Cs)
         Assert.True(k.TestyWaznosciWymagane(#12/14/2026#))
         Call New CzasPracy(Cs).WolneWKalendarzuSet(0, 2026)

@@ -111,19 +111,19 @@ Partial Public Class Place
         ProgVSkladkaProc = podatek_procent_5
         ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
         DziecPracOd4111WielkoscPowyzejProc = 70
-        EkwiwUrlopObliczZOdDniWoln = 71
+        EkwiwUrlopObliczZOdDniWoln = ekwiwalent_za_urlop_Etat
         EkwiwalentPomniejszenieUS = 72
         EkwiwalentPomniejszenieZUS = 73
-        IPIT1_PK1 = podatek_prog_1
-        IPIT1_PK2 = podatek_prog_2
-        IPIT1_PK3 = podatek_prog_3
-        IPIT1_PK4 = podatek_prog_4
-        IPIT1_PK5 = podatek_prog_5
-        IPIT1_PS1 = podatek_procent_1
-        IPIT1_PS2 = podatek_procent_2
-        IPIT1_PS3 = podatek_procent_3
-        IPIT1_PS4 = podatek_procent_4
-        IPIT1_PS5 = podatek_procent_5
+        IPIT1_PK1 = 74
+        IPIT1_PK2 = 75
+        IPIT1_PK3 = 76
+        IPIT1_PK4 = 77
+        IPIT1_PK5 = 78
+        IPIT1_PS1 = 79
+        IPIT1_PS2 = 80
+        IPIT1_PS3 = 81
+        IPIT1_PS4 = 82
+        IPIT1_PS5 = 83
         Koszty20PrawMax = 84
         Koszty20PrawMin = 85
         Koszty20PrawPlus = 86
@@ -208,11 +208,11 @@ Partial Public Class Place
         Opcja_A = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
         Opcja_B = KontraktMenadzerski
         ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
-        Odebrana = 6
-        Przyjelo = 7
-        Przyjmuje = 8
-        Wykonuje = 9
-        Wykonywana = 10
+        Odebrana = UmowaZlecenie
+        Przyjelo = UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich
+        Przyjmuje = KontraktMenadzerski
+        Wykonuje = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
+        Wykonywana = UmowaoDzielo
     End Enum
 
     ''' <summary>

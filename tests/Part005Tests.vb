@@ -413,6 +413,20 @@ Public Class Part005DbTests
         Assert.Equal(0, k.GetPelnozatrudnieniZwolnieni(2023, False))
     End Sub
 
+    ' GUS Z-06 job, total row: the pay of those on a contract of employment, manual posts apart; a
+    ' civil contractor taken on in the year is no hire.
+    <Fact>
+    Public Sub GusTotalRowIsTheContractsOfEmployment()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,etat1,dataprzyjecia,glownemiejscepracy,pracodawca_typ,prac_typ) VALUES ('Zlecony','Jan',0,1,1,'12/1/2024',1,0,2)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Brutto',45)")
+        Okres(2024, 12)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,5000)")
+        Dim p As New Place()
+        Assert.Equal(5000D, p.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.Brutto, 2024, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok))
+        Assert.Equal(0D, p.GetObliczonaKwotaExt(-22, Place.enSkladnikiTraktujJako.Brutto, 2024, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok))
+        Assert.Equal(0, New Kadry(Cs).GetPelnozatrudnieniPrzyjeci(2024))
+    End Sub
+
     ' Sickness paid late: days of a February absence first paid in March.
     <Fact>
     Public Sub AbsenceDaysPaidInALaterMonth()
@@ -451,7 +465,6 @@ Public Class Part005DbTests
     ' GUS Z-06 job: hours not worked in the year, by the listed absence types, manual posts apart.
     <Fact>
     Public Sub HoursNotWorkedInTheYearByGroup()
-        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET stanowisko_robotnicze=1 WHERE id=1")
         Nieobecnosc(CzasPracy.enNieobecnosciTypy.Chorobowe, "3/4/2024", "3/8/2024")
         Nieobecnosc(CzasPracy.enNieobecnosciTypy.UrlopWypoczynkowy, "12/30/2024", "1/3/2025")
         Dim cp As New CzasPracy(Cs)

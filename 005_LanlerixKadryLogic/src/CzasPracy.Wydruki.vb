@@ -149,8 +149,8 @@ Partial Public Class CzasPracy
 
     ''' <summary>
     ''' GUS Z-06 time not worked in the year: the working hours (by each person's calendar) of the
-    ''' absences of the types Typy within the year, summed over the group's persons (-21 manual,
-    ''' -22 non-manual posts). Ogolem marks the report's total row; the types alone decide the sum.
+    ''' absences of the types Typy within the year, summed over the group's persons (-21 all,
+    ''' -22 manual posts). Ogolem marks the report's total row; the types alone decide the sum.
     ''' </summary>
     Public Function NieobecnosciCzasWRoku(ByVal GroupID As Long, ByVal Rok As Integer, ByVal SystemGodzinowy As Boolean, ByVal Typy() As enNieobecnosciTypy, ByVal Ogolem As Boolean) As Decimal
         Dim Od As Date = DateSerial(Rok, 1, 1), DoDnia As Date = DateSerial(Rok, 12, 31)

@@ -6,7 +6,8 @@ Imports Lanlerix.Common
 ''' A group id chooses employees this way: a positive id is a department (dzialy.id, the
 ''' pracownicy.grupa_id column); -1 (and 0 or any id not listed) is everybody; -2 those employed
 ''' today; -11 the persons picked by hand (PracChoosenIdSave); -13 employees proper (pracodawca_typ 0); -14 owners, partners and co-operating persons
-''' (pracodawca_typ 1-3); -21 manual (stanowisko_robotnicze=1) and -22 non-manual posts; -23 persons
+''' (pracodawca_typ 1-3); the GUS Z-06 groups: -20 apprentices (pracodawca_typ 5), -21 its total (a contract
+''' of employment, apprentices apart) and -22 manual posts (stanowisko_robotnicze=1); -23 persons
 ''' with a contract of employment (prac_typ 0 or 1); -24 persons with a civil contract (prac_typ 0 or 2).
 ''' </summary>
 Partial Public Class Kadry
@@ -29,8 +30,9 @@ Partial Public Class Kadry
             Case -13 : Return "isnull(pracodawca_typ,0)=0"
             Case -14 : Return "isnull(pracodawca_typ,0) NOT IN (1,2,3)"
             Case -15 : Return "pracodawca_typ IN (1,2,3)"
-            Case -21 : Return "stanowisko_robotnicze=1"
-            Case -22 : Return "isnull(stanowisko_robotnicze,0)=0"
+            Case -20 : Return "pracodawca_typ=5"
+            Case -21 : Return "isnull(prac_typ,0) IN (0,1) and isnull(pracodawca_typ,0)<>5"
+            Case -22 : Return "stanowisko_robotnicze=1"
             Case -23 : Return "isnull(prac_typ,0) IN (0,1)"
             Case -24 : Return "isnull(prac_typ,0) IN (0,2)"
             Case -11 : Return WybraniPracownicySql()
@@ -100,8 +102,9 @@ Partial Public Class Kadry
             Case -13 : Return "Pracownicy"
             Case -14 : Return "Bez właścicieli i wspólników"
             Case -15 : Return "Właściciele i wspólnicy"
-            Case -21 : Return "Stanowiska robotnicze"
-            Case -22 : Return "Stanowiska nierobotnicze"
+            Case -20 : Return "Uczniowie"
+            Case -21 : Return "Umowy o pracę bez uczniów"
+            Case -22 : Return "Stanowiska robotnicze"
             Case -23 : Return "Umowy o pracę"
             Case -24 : Return "Umowy cywilnoprawne"
             Case Else : Return "Wszyscy"

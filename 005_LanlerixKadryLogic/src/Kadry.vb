@@ -381,6 +381,7 @@ Partial Public Class Kadry
             SQL &= " DATAPRZYJECIA<=" & ToDBDate(Data, True)
             SQL &= " and (DATAZWOLNIENIA>=" & ToDBDate(Data, True) & " or DATAZWOLNIENIA is null or DATAZWOLNIENIA='')"
         End If
+        SQL &= " and isnull(prac_typ,0)<>2"
 
         If TylkoStanowiskaRObotnicze Then
             SQL &= " and stanowisko_robotnicze=1"
@@ -512,7 +513,7 @@ Partial Public Class Kadry
         Dim SQL As String = ""
 
         SQL = "SELECT id FROM pracownicy" & _
-              " WHERE glownemiejscepracy=1 and etat=1 and etat1=1 and pracodawca_typ<>5" & _
+              " WHERE glownemiejscepracy=1 and etat=1 and etat1=1 and pracodawca_typ<>5 and isnull(prac_typ,0)<>2" & _
               " and year(DATAPRZYJECIA)=" & ROk
 
         If UwzgKobiety Then SQL &= " and plec=1"

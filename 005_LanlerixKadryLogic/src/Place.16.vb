@@ -596,7 +596,7 @@ Partial Public Class Place
         BIC_B_zus = 250
         BIC_Chor_wynagrodz = 251
         Brutto2 = 252
-        Brutto_ZUS = 253
+        Brutto_ZUS = ZusSklSumaUB
         ChorobBezprawne = 254
         ChorobStale = 255
         ChorobowaPotracenieBrutto = 256

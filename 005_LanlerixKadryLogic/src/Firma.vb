@@ -27,7 +27,7 @@ Public Class Firma
         ' Names the pay calculation, the PIT declarations and the printouts use for the same values
         OsobaFizyczna = Fizyczna
         ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
-        prywatna = 2
+        prywatna = Fizyczna
     End Enum
 
 #Region "CZĘŚĆ OGÓLNA"

@@ -115,7 +115,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
                     End Select
 
                 Case FrmPlaceDeklaracjePIT.enDeklaracjaTyp.PIT4R, FrmPlaceDeklaracjePIT.enDeklaracjaTyp.PIT8AR
-                    Param.Add("P" & lPrefix, pFirma.Nazwisko & " " & pFirma.Imie & " " & IIf(pFirma.DataUrodzenia = Nothing, "", pFirma.DataUrodzenia))
+                    Param.Add("P" & lPrefix, pFirma.Nazwisko & " " & pFirma.Imie & " " & pFirma.DataUrodzenia)
                     lPrefix = lPrefix + 1
 
                 Case Else

@@ -207,12 +207,12 @@ Partial Public Class Place
         OdZrodlaPrzychodu = Wszystkie
         Opcja_A = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
         Opcja_B = KontraktMenadzerski
-        ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
-        Odebrana = 6
-        Przyjelo = 7
-        Przyjmuje = 8
-        Wykonuje = 9
-        Wykonywana = 10
+        ' Names the lists by group of the print catalogue (umowa.zlecenie.lista.dzial.1 to .5) use
+        Odebrana = UmowaZlecenie
+        Przyjelo = UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich
+        Przyjmuje = KontraktMenadzerski
+        Wykonuje = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
+        Wykonywana = UmowaoDzielo
     End Enum
 
     ''' <summary>

@@ -3,7 +3,7 @@ Imports Lanlerix.Common
 ''' <summary>
 ''' Employment counts for GUS, PFRON and SODiR. The day tables (Decimal(5,1)) hold in column 0
 ''' persons and in column 1 full-time equivalents (etat / etat1); row 0 everybody counted, row 1
-''' women, row 2 the disabled, rows 3-5 the disabled by degree (last digit of
+''' the able-bodied, row 2 the disabled, rows 3-5 the disabled by degree (last digit of
 ''' kod_ubezpieczenia: 3 severe, 2 moderate, 1 light).
 ''' </summary>
 Partial Public Class Kadry
@@ -37,11 +37,11 @@ Partial Public Class Kadry
             Dim Etat As Decimal = EtatZWiersza(R)
             Dim Wiersze As New List(Of Integer)
             Wiersze.Add(0)
-            If CInt(Val(ADONET.CorrectNull(R("plec"), 0))) = 1 Then Wiersze.Add(1)
             Select Case StopienNiepelnosprawnosci(ADONET.CorrectNull(R("kod_ubezpieczenia"), ""))
                 Case 3 : Wiersze.Add(2) : Wiersze.Add(3)
                 Case 2 : Wiersze.Add(2) : Wiersze.Add(4)
                 Case 1 : Wiersze.Add(2) : Wiersze.Add(5)
+                Case Else : Wiersze.Add(1)
             End Select
             For Each W As Integer In Wiersze
                 TB(W, 0) += 1

@@ -22,8 +22,9 @@ Public Class prDniZasilkowePrac
         Zas = LogicCzasPracy.DniZasilkowe(PracID, Rok)
 
         ' With no benefit days in the year, printing stops in Init, so no sheet is produced for
-        ' this employee.
+        ' this employee; a single print says so.
         If Not Zas.SaDniZasilkowe Then
+            If Not WydrukGrupowy Then MsgBox("Nie znaleziono danych spełniających wymagane kryteria", MsgBoxStyle.Information, "Brak danych")
             StopPrinting = True
             Exit Sub
         End If

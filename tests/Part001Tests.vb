@@ -341,4 +341,23 @@ Public Class Part001DbTests
         ' One entry of 12/2026 on one page.
         Assert.Equal(1, GetType(Print).GetField("MaxPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r))
     End Sub
+
+    ' "Umowy zlecenia według grup" (umowa.zlecenie.lista.dzial.1) asks for its kind by the name Odebrana.
+    <Fact>
+    Public Sub CivilContractsByGroupListTheirKind()
+        Dim cs As String = UseFirm("P001U")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Wiśniewski','Piotr')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,datarozpoczecia,datazakonczenia) VALUES (1,1,'2026-12-01','2026-12-31')")
+        Assert.Equal(1, New Lanlerix.Kadry.Logic.Place().UmowyZleceniaReport(2026, False, -1, Lanlerix.Kadry.Logic.Place.enUmowaZleceiaTyp.Odebrana).Rows.Count)
+    End Sub
+
+    ' Average employment (srednie.zatrudnienie, PFRON): the second row counts the able-bodied.
+    <Fact>
+    Public Sub AverageEmploymentCountsTheAbleBodied()
+        Dim cs As String = UseFirm("P001S")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,kod_ubezpieczenia,pracodawca_typ,dataprzyjecia) VALUES ('Kowalski','Jan',0,'011000',0,'2026-01-01')")
+        Dim tb(,) As Decimal = New Lanlerix.Kadry.Logic.Kadry().SrednieZatrudnienieNaDzien(#12/1/2026#, False)
+        Assert.Equal(1D, tb(0, 0))
+        Assert.Equal(1D, tb(1, 0))
+    End Sub
 End Class

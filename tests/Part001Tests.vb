@@ -349,6 +349,8 @@ Public Class Part001DbTests
         Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Wiśniewski','Piotr')")
         Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,datarozpoczecia,datazakonczenia) VALUES (1,1,'2026-12-01','2026-12-31')")
         Assert.Equal(1, New Lanlerix.Kadry.Logic.Place().UmowyZleceniaReport(2026, False, -1, Lanlerix.Kadry.Logic.Place.enUmowaZleceiaTyp.Odebrana).Rows.Count)
+        ' The income certificate from civil contracts (zaswiadczenie.o.zarobkach.7) prints the contract's dates as dates.
+        Assert.Equal(CStr(#12/31/2026#), New Lanlerix.Kadry.Logic.Place().UmowyZleceniaGet(1).DataDo)
     End Sub
 
     ' Average employment (srednie.zatrudnienie, PFRON): the second row counts the able-bodied.

@@ -63,9 +63,9 @@ Partial Public Class Place
             U.Temat = ADONET.CorrectNull(.Item("temat"), "")
             U.Rodzaj = CInt(ADONET.CorrectNull(.Item("rodzaj"), 0))
             U.WynagrodzenieOpis = ADONET.CorrectNull(.Item("wynagrodzenieopis"), "")
-            U.DATAZawarcia = ADONET.CorrectNull(.Item("datazawarcia"), "").ToString
-            U.DataOD = ADONET.CorrectNull(.Item("datarozpoczecia"), "").ToString
-            U.DataDo = ADONET.CorrectNull(.Item("datazakonczenia"), "").ToString
+            U.DATAZawarcia = ADONET.CorrectNull(.Item("datazawarcia"), "")
+            U.DataOD = ADONET.CorrectNull(.Item("datarozpoczecia"), "")
+            U.DataDo = ADONET.CorrectNull(.Item("datazakonczenia"), "")
             U.UbezpSpol_EMER = CBool(ADONET.CorrectNull(.Item("ubezpspol_emer"), False))
             U.UbezpSpol_RENT = CBool(ADONET.CorrectNull(.Item("ubezpspol_rent"), False))
             U.UbezpSpol_CHOR = CBool(ADONET.CorrectNull(.Item("ubezpspol_chor"), False))

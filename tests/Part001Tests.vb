@@ -356,4 +356,23 @@ Public Class Part001DbTests
             Next
         End Using
     End Sub
+
+    ' The income certificate from civil contracts (zaswiadczenie.o.zarobkach.7) prints the contract's dates as dates.
+    <Fact>
+    Public Sub CivilContractDatesReadAsDates()
+        Dim cs As String = UseFirm("P001U")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Wiśniewski','Piotr')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,datarozpoczecia,datazakonczenia) VALUES (1,1,'2026-12-01','2026-12-31')")
+        Assert.Equal(CStr(#12/31/2026#), New Lanlerix.Kadry.Logic.Place().UmowyZleceniaGet(1).DataDo)
+    End Sub
+
+    ' Average employment (srednie.zatrudnienie, PFRON): the second row counts the able-bodied.
+    <Fact>
+    Public Sub AverageEmploymentCountsTheAbleBodied()
+        Dim cs As String = UseFirm("P001S")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,kod_ubezpieczenia,pracodawca_typ,dataprzyjecia) VALUES ('Kowalski','Jan',0,'011000',0,'2026-01-01')")
+        Dim tb(,) As Decimal = New Lanlerix.Kadry.Logic.Kadry().SrednieZatrudnienieNaDzien(#12/1/2026#, False)
+        Assert.Equal(1D, tb(0, 0))
+        Assert.Equal(1D, tb(1, 0))
+    End Sub
 End Class

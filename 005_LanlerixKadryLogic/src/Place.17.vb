@@ -207,7 +207,7 @@ Partial Public Class Place
         OdZrodlaPrzychodu = Wszystkie
         Opcja_A = UmowaoUdzialwPracachOrganowStanowiacychOsobPrawnych
         Opcja_B = KontraktMenadzerski
-        ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
+        ' Names the lists by group of the print catalogue (umowa.zlecenie.lista.dzial.1 to .5) use
         Odebrana = UmowaZlecenie
         Przyjelo = UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich
         Przyjmuje = KontraktMenadzerski

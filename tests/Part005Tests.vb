@@ -450,6 +450,19 @@ Public Class Part005DbTests
         Assert.Equal(0, New Kadry(Cs).GetPelnozatrudnieniPrzyjeci(2024))
     End Sub
 
+    ' GUS DG-1 job: gross, the insured's contributions and the tax advance are the kinds the pay
+    ' calculation writes; the employer's Labour Fund contribution is no part of the gross.
+    <Fact>
+    Public Sub Dg1ReadsTheCalculatedGrossContributionsAndAdvance()
+        Okres(2026, 12)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Brutto',45),('Suma składek ubezpieczonego',77),('Zaliczka na podatek',39),('Składka na Fundusz Pracy',75)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,5000),(1,1,2,685.5),(1,1,3,188),(1,1,4,122.5)")
+        Dim p As New Place(), Kw = Function(t As Place.enSkladnikiTraktujJako) p.GetObliczonaKwotaExt(-13, t, 2026, 12, 12, Place.enSkladnikiWedlugTypu.Wszystkie, Place.enOkresTyp.Miesiac)
+        Assert.Equal(5000D, Kw(Place.enSkladnikiTraktujJako.SkInb_BRUTTO_minus_NZAL_minus_DEL) - Kw(Place.enSkladnikiTraktujJako.SkInb__PLATNIK__FP))
+        Assert.Equal(685.5D, Kw(Place.enSkladnikiTraktujJako.WAR_skladki_ZUS))
+        Assert.Equal(188D, Kw(Place.enSkladnikiTraktujJako.WAR_PODATEK_DOCHODOWY))
+    End Sub
+
     ' Sickness paid late: days of a February absence first paid in March.
     <Fact>
     Public Sub AbsenceDaysPaidInALaterMonth()

@@ -488,9 +488,9 @@ Partial Public Class Place
         Składka_zdrowotna_potrącona_ZUS = ZusSklZdrow
         Skladka_na_Fundusz_Pracy_ZUS = ZusSklFP
         Skladka_na_Fundusz_Gwarantowanych_Swiadczen_Pracowniczych_ZUS = ZusSklFGSP
-        SkInb__PLATNIK__FP = ZusSklFP
-        SkInb__PLATNIK__FGSP = ZusSklFGSP
-        SkInb__PLATNIK__PPE = ZusSklPPE
+        SkInb__PLATNIK__FP = 438
+        SkInb__PLATNIK__FGSP = 439
+        SkInb__PLATNIK__PPE = 440
         KUprzywileje = KosztyUzyskania
         KosztyUzyskaniaWlasne = KosztyUzyskania
         KosztyUzysk = KosztyUzyskania
@@ -649,7 +649,7 @@ Partial Public Class Place
         NaKosztyUzyskaniaPrzychodu = KosztyUzyskania
         Nadgodziny = 304
         NagrodaJubileuszowaZrównującaSięZpit91 = 305
-        NaleznaSkladkaNaUbezpieczenieSpoleczneIInneRozlicz = 306
+        NaleznaSkladkaNaUbezpieczenieSpoleczneIInneRozlicz = ZusSklSumaUB
         ODDZIELNIK14WynagrodzenieDodatkoweDlaPracownikowokreślonychWUstawieZdnia27Sierpnia1997rOrehabilitacjiZawodowejISpołecznejOrazZatrudnianiuOsóbNiepełnosprawnychPodlegającewynagrodzenieZaUrlopowanie = 307
         ODDZIELNIK16WynagrodzenieZaUrlopowanieSpełniającychWarunekUszczerbkuNaZdrowiu = 308
         OdliczenieZa1Miesiac = 309
@@ -677,7 +677,7 @@ Partial Public Class Place
         RekompPrNauczInne_L = 331
         RekompPrNauczInne_O = 332
         RekompensataZaPracęWSWiecieDodatkoweZasilekRodzinny = 333
-        SkInb_BRUTTO_minus_NZAL_minus_DEL = 334
+        SkInb_BRUTTO_minus_NZAL_minus_DEL = Brutto
         SkInb__PLATNIK__PPK = 335
         SkInb__PLATNIK__PRACZ = 336
         SkInb__PRACOWNIK__PPE = 337
@@ -715,8 +715,8 @@ Partial Public Class Place
         UbezpZdrow7 = 369
         UrlopSanator = 370
         UrlopUlgaZmienne = 371
-        WAR_PODATEK_DOCHODOWY = 372
-        WAR_skladki_ZUS = 373
+        WAR_PODATEK_DOCHODOWY = ZaliczkaNaPodatek
+        WAR_skladki_ZUS = ZusSklSumaUB
         WymagDoPodstawy9 = 374
         WynUmStypendium = 375
         WynagrodzenieChorobowe_Absencja_80 = 376

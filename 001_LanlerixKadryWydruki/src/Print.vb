@@ -360,6 +360,8 @@ Partial Public Class Print
 #Region " Printing "
     Private _Printing As Boolean
     Private _InGroup As Boolean
+    ' Page y of the section being drawn, for a table that must end above the footer.
+    Private _SectionTop As Integer
 
     Private Sub priv_Print_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles priv_Print.BeginPrint
         CurrentPage = 0
@@ -378,6 +380,7 @@ Partial Public Class Print
         If h <= 0 Then Return
         Dim state As Drawing2D.GraphicsState = g.Save()
         g.TranslateTransform(0, y)
+        _SectionTop = y
         Draw(g)
         g.Restore(state)
         y += h
@@ -415,6 +418,7 @@ Partial Public Class Print
                     ' A fixed page draws its one detail whatever the detail height.
                     Dim state As Drawing2D.GraphicsState = g.Save()
                     g.TranslateTransform(0, y)
+                    _SectionTop = y
                     PrintDetail(g)
                     g.Restore(state)
                     y += _sHeights(enSections.Detail)
@@ -673,8 +677,9 @@ Partial Public Class Print
         y += RamkaWysokosc
     End Sub
 
-    ''' <summary>A numbered strip along the left edge of a group of rows, in the margin left of x = 0 where the rows start.</summary>
+    ''' <summary>A numbered strip along the left edge of a group of rows, in the margin left of x = 0 where the rows start, ending above the footer.</summary>
     Public Sub RamkaGrupujacaLewa(ByVal g As Graphics, ByVal Nr As Object, ByVal y As Integer, ByVal Height As Integer)
+        Height = Math.Min(Height, PageHeight - _sHeights(enSections.Footer) - _SectionTop - y)
         Box(g, -RamkaWysokosc, y, 0, Height, enWypelnienie.Mocne)
         g.DrawString(Nr & "", Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(-RamkaWysokosc, y, RamkaWysokosc, Height), TextFormat(ContentAlignment.MiddleCenter))
     End Sub
@@ -682,7 +687,7 @@ Partial Public Class Print
         RamkaGrupujacaLewa(g, Nr, y, RamkaWysokosc * CInt(Rows))
     End Sub
 
-    ''' <summary>A table of a DataTable: caption row and one row per data row; y moves below it.</summary>
+    ''' <summary>A table of a DataTable: caption row and one row per data row, as many as end above the footer; y moves below it.</summary>
     Public Sub RamkaTabela(ByVal g As Graphics, ByVal Captions() As String, ByVal Cols() As Integer, ByVal Align() As ContentAlignment, ByVal Data As DataTable, ByVal RowHeight As Integer, ByRef y As Integer, Optional ByVal Font As Font = Nothing)
         If Font Is Nothing Then Font = Fonts(enStandardFont.Tekst8)
         FillTableRow(g, New SolidBrush(ColorWypelnieniaJasnego), Pens.Black, Cols, y, RowHeight, False, True)
@@ -690,6 +695,7 @@ Partial Public Class Print
         y += RowHeight
         If Data Is Nothing Then Return
         For Each r As DataRow In Data.Rows
+            If _SectionTop + y + RowHeight > PageHeight - _sHeights(enSections.Footer) Then Exit For
             DrawTableRow(g, Pens.Black, Cols, y, RowHeight, True, True)
             DrawTableRowText(g, Brushes.Black, Font, r.ItemArray, Cols, Align, y, RowHeight)
             y += RowHeight

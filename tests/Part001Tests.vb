@@ -342,6 +342,11 @@ Public Class Part001DbTests
         Assert.Equal(1, GetType(Print).GetField("MaxPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r))
         ' Drawn on a preview page, nothing lies in the paper's left 16 hundredths of an inch: the
         ' payer's signature (x = 0) goes to three quarters of the width, not half off the left edge.
+        AssertFirstPageBlank(r, 0, 15, 0, 1168)
+    End Sub
+
+    ''' <summary>Draws a printout's first page on an A4 preview bitmap and asserts that nothing is drawn in x0..x1, y0..y1.</summary>
+    Private Shared Sub AssertFirstPageBlank(ByVal r As Print, ByVal x0 As Integer, ByVal x1 As Integer, ByVal y0 As Integer, ByVal y1 As Integer)
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
         Dim doc As PrintDocument = CType(GetType(Print).GetProperty("priv_Print", flags).GetValue(r), PrintDocument)
         doc.PrintController = New PreviewPrintController
@@ -349,12 +354,23 @@ Public Class Part001DbTests
             g.Clear(Color.White)
             GetType(PrintDocument).GetMethod("OnBeginPrint", flags).Invoke(doc, {New PrintEventArgs})
             GetType(PrintDocument).GetMethod("OnPrintPage", flags).Invoke(doc, {New PrintPageEventArgs(g, New Rectangle(40, 40, 747, 1089), New Rectangle(0, 0, 827, 1169), Nothing)})
-            For y As Integer = 0 To bmp.Height - 1
-                For x As Integer = 0 To 15
+            For y As Integer = y0 To y1
+                For x As Integer = x0 To x1
                     Assert.True(bmp.GetPixel(x, y).R > 200, "drawn at " & x & "," & y)
                 Next
             Next
         End Using
+    End Sub
+
+    ' The blank questionnaire (pracownicy.kwestionariusz.pusty): page 1's 20-row employment table
+    ' and its numbered strip end above the footer, so no line crosses the footer band.
+    <Fact>
+    Public Sub BlankQuestionnaireTableEndsAboveTheFooter()
+        UseFirm("P001K")
+        Dim r As New prKadryKwestionariuszOsobowyPusty
+        r.ParametersSet(New Hashtable From {{"data", #12/14/2026#}})
+        ' The footer band (under its top line at 1114, above the bottom margin at 1129) left of its page number.
+        AssertFirstPageBlank(r, 15, 600, 1115, 1128)
     End Sub
 
     ' The income certificate from civil contracts (zaswiadczenie.o.zarobkach.7) prints the contract's dates as dates.

@@ -17,8 +17,8 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
 
     Public Overrides Sub Init()
         MyBase.Init()
-        ' The firm's data block of types 4, 6, 8 and 10 (six form rows) is three rows taller than the stamp of the others.
-        If Typ = 4 OrElse Typ = 6 OrElse Typ = 8 OrElse Typ = 10 Then Me(enSections.Title) += 3 * RamkaWysokosc
+        ' The firm's data block of types 4, 6, 8 and 10 (six form rows) is three rows taller than the stamp the 140 of New fits (set, not added: a group print runs Init once per employee).
+        If Typ = 4 OrElse Typ = 6 OrElse Typ = 8 OrElse Typ = 10 Then Me(enSections.Title) = 140 + 3 * RamkaWysokosc
 
         Dim prac As New Logic.Kadry.cPracownik(Parameters("pracid", ""))
         Dim firma As New Logic.Firma(False)

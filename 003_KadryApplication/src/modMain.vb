@@ -510,10 +510,10 @@ Module modMain
 
             Case "badania.skierowanie"
                 Dim p As New cSkierowanieNaBadania
-                ' If GetParameters fails, the name is cleared. A wzor that Val reads as 0 selects
-                ' the "badania.skierowanie.new" layout.
+                ' If GetParameters fails (the details form cancelled), the name is cleared. Otherwise
+                ' a wzor that Val reads as 0 selects the "badania.skierowanie.new" layout.
                 If p.GetParameters(CLng(Parameters("pracid")), Parameters) = False Then PrintName = ""
-                If Val(Parameters("wzor")) = 0 Then PrintName = "badania.skierowanie.new"
+                If PrintName <> "" AndAlso Val(Parameters("wzor")) = 0 Then PrintName = "badania.skierowanie.new"
 
             Case "umowa.zlecenie"
                 ' On the bills form the contract id comes from the form and replaces any caller

@@ -495,7 +495,7 @@ Public Class Part005DbTests
         Assert.Equal(56D, cp.NieobecnosciCzasWRoku(-21, 2024, False, Typy, True))      ' 5 days and 30-31 Dec
         Assert.Equal(0D, cp.NieobecnosciCzasWRoku(-22, 2024, False, Typy, True))
     End Sub
-    ' New firm (kadry_default1.sql): the year's constants the pay calculation and PIT-40 read are there, and the
+    ' New firm (kadry_default1.sql): the year's constants the pay calculation, PIT-40 and the income certificates read are there, and the
     ' first-start wizard is wanted at start only until the year has its holidays, periods and accident rate.
     <Fact>
     Public Sub NewFirmConstantsAndFirstStartWizard()
@@ -507,6 +507,7 @@ Public Class Part005DbTests
         Assert.Equal(4806D, p.StalaFinansowaGet(Place.enStaleFinansowe.Wynagrodzenie_minimalne, #12/1/2026#, False))
         Assert.Equal(3600D, p.StalaFinansowaGet(Place.enStaleFinansowe.KwotaZmniejszajacaPodatek, #12/31/2026#, False))
         Assert.Equal(0.32D, p.StalaFinansowaGet(Place.enStaleFinansowe.IPIT1_PS2, #12/1/2026#, False))
+        Assert.True(p.StaleFinansoweGetHT(False, #12/1/2026#).ContainsKey("K" & CInt(Place.enStaleFinansowe.ZaswiadczeniaOZarobkachMetodaKasowa)))
         Dim k As New Kadry(Cs)
         Assert.True(k.TestyWaznosciWymagane(#12/14/2026#))
         Call New CzasPracy(Cs).WolneWKalendarzuSet(0, 2026)

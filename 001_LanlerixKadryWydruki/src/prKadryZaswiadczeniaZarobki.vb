@@ -25,8 +25,14 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
         ' Asked once before drawing: a dialog opened while the preview draws a page lets the
         ' preview redraw into the same page and crashes the drawing.
         Uwagi = InputBox("Wprowadź (ewentualną) dodatkową informację", "Dodatkowe informacje")
+        ' The cash-basis flag for the report month decides two things. It picks the wording
+        ' ("W okresie" against "Za okres", "Wypłacone" against "Należne"), and it picks
+        ' whether amounts are read as Kasowa or Wyplata. Read here for the same reason: a missing
+        ' constant is reported in a message box.
+        koniec = LogicPlace.ZaswiadczeniaOZarobkachMetodaKasowa(DateSerial(CType(Parameters("rok", ""), Integer), CType(Parameters("miesiac", ""), Integer), 1))
     End Sub
     Private Uwagi As String = ""
+    Private koniec As Boolean
     ''' <summary>
     ''' Zaswiadczenia:
     ''' 1 - standard
@@ -127,7 +133,6 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
         Dim uwagi As String
         Dim ileLinii, zap1, zap2, miesT, miesTT As Integer
         Dim zMies, zRok As Integer
-        Dim koniec As Boolean
 
 
         Dim y As Integer = 0
@@ -216,10 +221,6 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
             datado = DateSerial(rok, mies - 1, 1)
             datado = DateSerial(datado.Year, datado.Month, DateTime.DaysInMonth(datado.Year, datado.Month))
         End If
-        ' The cash-basis flag for the report month decides two things. It picks the wording
-        ' ("W okresie" against "Za okres", "Wypłacone" against "Należne"), and it picks
-        ' whether amounts are read as Kasowa or Wyplata.
-        koniec = LogicPlace.ZaswiadczeniaOZarobkachMetodaKasowa(DateSerial(rok, mies, 1))
         ' zap1 marks the top of the income section. The left group frame drawn near the end
         ' starts here and is ileLinii * 19 high, so every row drawn in between must also be
         ' counted in ileLinii. Example: type 1 with 3 months and no deductions counts 2 + 5 +

@@ -117,6 +117,7 @@ INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALU
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (42,5,2,12,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (43,5,2,3,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (45,1,0,3600,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (48,5,3,0,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (74,1,0,0,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (75,1,0,120000,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (76,1,0,0,'2026-01-01','2026-12-31')

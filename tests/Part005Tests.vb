@@ -280,13 +280,15 @@ Public Class Part005DbTests
         Assert.Equal(3, z.ChoroboweW)
     End Sub
 
-    ' Contract prints: the expiring list names the kind of contract, the headcount counts the indefinite ones.
+    ' Contract prints: the expiring list and the list of those without one name the kind of contract, the headcount counts the indefinite ones.
     <Fact>
     Public Sub ContractKindInExpiringListAndHeadcount()
         Dim k As New Kadry(Cs)
         ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,dataprzyjecia,pracodawca_typ,prac_typ) VALUES ('Kowalski','Jan',0,1,'1/5/2015',0,1)")
         ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,okres_pracy_typ,okres_od,okres_do) VALUES (1,1,2,'1/1/2024','6/30/2024'),(2,1,1,'1/5/2015',NULL)")
         Assert.Equal("czas określony", k.UmowyListPrzeterminowane(#6/1/2024#, 0).Rows(0)(1))
+        Dim b As DataRow = k.UmowyListPrzeterminowaneBrak(#7/1/2024#).Rows(0)
+        Assert.Equal("czas określony", b(1)) : Assert.Equal(#6/30/2024#, b(2))
         Assert.Equal(1, k.GetZatrudnienie(#6/1/2024#, False, False).OsobyNaCzasNIeokreslony)
     End Sub
 

@@ -258,21 +258,25 @@ Partial Public Class Kadry
 
     ''' <summary>Contracts of employment (in force) whose term ends by the end of the range.</summary>
     Public Function UmowyListPrzeterminowane(ByVal Data As Date, ByVal MiesForward As Integer) As DataTable
-        Dim DT As DataTable = ListaTerminow("SELECT pracownicy.imie1 + ' ' + pracownicy.nazwisko AS pracownik,'' AS rodzaj,pracownicyumowy.okres_do,pracownicyumowy.okres_pracy_typ FROM pracownicyumowy INNER JOIN pracownicy ON pracownicyumowy.prac_id=pracownicy.id " & _
-            "WHERE isnull(pracownicyumowy.rodzaj,1)=1 and isnull(pracownicyumowy.rozwiazana,0)=0 and pracownicyumowy.okres_do IS NOT NULL and pracownicyumowy.okres_do<=@do" & Zatrudnieni & " ORDER BY pracownicyumowy.okres_do", Data, MiesForward)
-        ' The kind of contract (okres_pracy_typ) by its name in the dictionary "umowyrodzaj".
+        Return RodzajeUmow(ListaTerminow("SELECT pracownicy.imie1 + ' ' + pracownicy.nazwisko AS pracownik,'' AS rodzaj,pracownicyumowy.okres_do,pracownicyumowy.okres_pracy_typ FROM pracownicyumowy INNER JOIN pracownicy ON pracownicyumowy.prac_id=pracownicy.id " & _
+            "WHERE isnull(pracownicyumowy.rodzaj,1)=1 and isnull(pracownicyumowy.rozwiazana,0)=0 and pracownicyumowy.okres_do IS NOT NULL and pracownicyumowy.okres_do<=@do" & Zatrudnieni & " ORDER BY pracownicyumowy.okres_do", Data, MiesForward))
+    End Function
+
+    ''' <summary>The kind of contract (okres_pracy_typ) by its name in the dictionary "umowyrodzaj", put in rodzaj.</summary>
+    Private Shared Function RodzajeUmow(ByVal DT As DataTable) As DataTable
         Dim DC As New Lanlerix.Common.Xml.Dictionary("Kadrydictionary.xml")
         For Each R As DataRow In DT.Rows
-            R("rodzaj") = DC.GetName("umowyrodzaj", ADONET.CorrectNull(R("okres_pracy_typ"), 0))
+            If Not IsDBNull(R("okres_pracy_typ")) Then R("rodzaj") = DC.GetName("umowyrodzaj", R("okres_pracy_typ"))
         Next
         DT.Columns.Remove("okres_pracy_typ")
         Return DT
     End Function
 
-    ''' <summary>Employed persons with no contract of employment in force on Data.</summary>
+    ''' <summary>Employed persons with no contract of employment in force on Data, with the kind and end of their last one (empty: none).</summary>
     Public Function UmowyListPrzeterminowaneBrak(ByVal Data As Date) As DataTable
-        Return LogicSql.Query(ConnectionString, "SELECT imie1 + ' ' + nazwisko AS pracownik,dataprzyjecia FROM pracownicy WHERE isnull(pracodawca_typ,0)=0 and isnull(prac_typ,0) IN (0,1) and (datazwolnienia IS NULL OR datazwolnienia>=@od) " & _
-            "and id NOT IN (SELECT prac_id FROM pracownicyumowy WHERE isnull(rodzaj,1)=1 and isnull(rozwiazana,0)=0 and (okres_od IS NULL OR okres_od<=@od) and (okres_do IS NULL OR okres_do>=@od)) ORDER BY nazwisko,imie1", LogicSql.P("@od", Data.Date))
+        Return RodzajeUmow(LogicSql.Query(ConnectionString, "SELECT pracownicy.imie1 + ' ' + pracownicy.nazwisko AS pracownik,'' AS rodzaj,u.okres_do,u.okres_pracy_typ FROM pracownicy LEFT JOIN pracownicyumowy u ON u.id=(SELECT TOP 1 id FROM pracownicyumowy WHERE prac_id=pracownicy.id and isnull(rodzaj,1)=1 ORDER BY okres_od DESC,id DESC) " & _
+            "WHERE isnull(pracownicy.pracodawca_typ,0)=0 and isnull(pracownicy.prac_typ,0) IN (0,1) and (pracownicy.datazwolnienia IS NULL OR pracownicy.datazwolnienia>=@od) " & _
+            "and pracownicy.id NOT IN (SELECT prac_id FROM pracownicyumowy WHERE isnull(rodzaj,1)=1 and isnull(rozwiazana,0)=0 and (okres_od IS NULL OR okres_od<=@od) and (okres_do IS NULL OR okres_do>=@od)) ORDER BY pracownicy.nazwisko,pracownicy.imie1", LogicSql.P("@od", Data.Date)))
     End Function
 
     ''' <summary>Contracts being ended (rozw_data) within the range.</summary>

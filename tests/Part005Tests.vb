@@ -280,13 +280,15 @@ Public Class Part005DbTests
         Assert.Equal(3, z.ChoroboweW)
     End Sub
 
-    ' Contract prints: the expiring list names the kind of contract, the headcount counts the indefinite ones.
+    ' Contract prints: the expiring list and the list of those without one name the kind of contract, the headcount counts the indefinite ones.
     <Fact>
     Public Sub ContractKindInExpiringListAndHeadcount()
         Dim k As New Kadry(Cs)
         ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,dataprzyjecia,pracodawca_typ,prac_typ) VALUES ('Kowalski','Jan',0,1,'1/5/2015',0,1)")
         ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,okres_pracy_typ,okres_od,okres_do) VALUES (1,1,2,'1/1/2024','6/30/2024'),(2,1,1,'1/5/2015',NULL)")
         Assert.Equal("czas określony", k.UmowyListPrzeterminowane(#6/1/2024#, 0).Rows(0)(1))
+        Dim b As DataRow = k.UmowyListPrzeterminowaneBrak(#7/1/2024#).Rows(0)
+        Assert.Equal("czas określony", b(1)) : Assert.Equal(#6/30/2024#, b(2))
         Assert.Equal(1, k.GetZatrudnienie(#6/1/2024#, False, False).OsobyNaCzasNIeokreslony)
     End Sub
 
@@ -508,7 +510,7 @@ Public Class Part005DbTests
         Assert.Equal(56D, cp.NieobecnosciCzasWRoku(-21, 2024, False, Typy, True))      ' 5 days and 30-31 Dec
         Assert.Equal(0D, cp.NieobecnosciCzasWRoku(-22, 2024, False, Typy, True))
     End Sub
-    ' New firm (kadry_default1.sql): the year's constants the pay calculation and PIT-40 read are there, and the
+    ' New firm (kadry_default1.sql): the year's constants the pay calculation, PIT-40 and the income certificates read are there, and the
     ' first-start wizard is wanted at start only until the year has its holidays, periods and accident rate.
     <Fact>
     Public Sub NewFirmConstantsAndFirstStartWizard()
@@ -520,6 +522,7 @@ Public Class Part005DbTests
         Assert.Equal(4806D, p.StalaFinansowaGet(Place.enStaleFinansowe.Wynagrodzenie_minimalne, #12/1/2026#, False))
         Assert.Equal(3600D, p.StalaFinansowaGet(Place.enStaleFinansowe.KwotaZmniejszajacaPodatek, #12/31/2026#, False))
         Assert.Equal(0.32D, p.StalaFinansowaGet(Place.enStaleFinansowe.IPIT1_PS2, #12/1/2026#, False))
+        Assert.True(p.StaleFinansoweGetHT(False, #12/1/2026#).ContainsKey("K" & CInt(Place.enStaleFinansowe.ZaswiadczeniaOZarobkachMetodaKasowa)))
         Dim k As New Kadry(Cs)
         Assert.True(k.TestyWaznosciWymagane(#12/14/2026#))
         Call New CzasPracy(Cs).WolneWKalendarzuSet(0, 2026)

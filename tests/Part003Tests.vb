@@ -83,6 +83,20 @@ Public Class Part003Tests
         End Using
     End Sub
 
+    ' pracownicy.dane, "Nowe dane" after an employee was shown: the marital status default (6) is in no
+    ' list entry, and under Mono the combo kept the shown entry's text with no item picked; saving gave
+    ' a null reference (error 91) and no employee. The empty pick is stored as null.
+    <Fact>
+    Public Sub NewEmployeeSavesMaritalStatusDefaultAsNull()
+        Using f As New frmPracDane
+            Dim c As Lanlerix.Controls.dsComboBox = f.Controls.Find("dsSTANCYWILNY", True)(0)
+            c.SetData(New String() {"Kawaler / panna"}, New String() {"0"})
+            c.EditMode = False : c.Value = 0
+            c.Value = c.DefaultValue : c.EditMode = True
+            Assert.Equal("null", c.DbStringValue)
+        End Using
+    End Sub
+
     ' listy.plac.definiowanie: a picked layout is shown in view mode, where the combos (orientation,
     ' rows, columns) must stand as Simple, their text in a text box: as a DropDownList the view-mode
     ' paint covered it and the layout showed its name alone.

@@ -27,7 +27,7 @@ Namespace Controls
         End Function
         Public Shared Function GetFormatToDB(ByVal TypeName As String, ByVal Value As Object) As String
             Dim IsTrue As Boolean = True
-            If IsDBNull(Value) Then Return "null"
+            If IsDBNull(Value) OrElse Value Is Nothing Then Return "null"
             Select Case TypeNameCollapse(TypeName)
                 Case enTypeCollapse.dsNumberInteger, enTypeCollapse.dsNumber, enTypeCollapse.dsNumberPrecision
                     Dim NumText As String = Value.ToString.Trim.Replace(",", ".")

@@ -254,7 +254,8 @@ Partial Public Class Place
                 tmp = tmp.Substring(2)
                 ret.Columns.Add(TraktyjJakoGetName(tmp), GetType(Decimal))
             Else
-                ret.Columns.Add(Skladnik(tmp)("nazwa") & If(ret.Columns.Contains(Skladnik(tmp)("nazwa")), " (" & tmp & ")", ""), GetType(Decimal))
+                Dim Nazwa As String = Skladnik(tmp)("nazwa")
+                ret.Columns.Add(Nazwa & If(ret.Columns.Contains(Nazwa), " (" & tmp & ")", ""), GetType(Decimal))
             End If
 
             WartoscKolumn(i - 1) = 0

@@ -486,9 +486,9 @@ Partial Public Class frmPlaceObliczanie
                 If (mRow.Item("Tryb") = 1 Or mRow.Item("Tryb") = 3) AndAlso ((mRow.Item("roks_o") = _currentOkres.Rok And mRow.Item("miess_o") <= _currentOkres.Miesiac) Or mRow.Item("roks_o") < _currentOkres.Rok) Then
                     zapis = CDec(mRow.Item("rata_o"))
                     ' The balance grows by the instalment minus the amount already calculated as a
-                    ' component. Example: rata_o 300 against a component of 250 adds 50 to stan_o.
-                    ' The full instalment is returned either way.
-                    SQL = "UPDATE pl_pozycz SET stan_o=stan_o+" & ToDBNumeric(zapis - zapisAll)
+                    ' component, stored negative as a deduction. Example: rata_o 300 against a
+                    ' component of -250 adds 50 to stan_o. The full instalment is returned either way.
+                    SQL = "UPDATE pl_pozycz SET stan_o=stan_o+" & ToDBNumeric(zapis + zapisAll)
                     SQL += " WHERE prac_id=" & Pracownik.ID
                     ADONET.ExecuteQuery(GetConnectionString, SQL)
                     wynik = zapis
@@ -500,7 +500,7 @@ Partial Public Class frmPlaceObliczanie
                 ' the fixed one.
                 If (mRow.Item("Tryb") = 2 Or mRow.Item("Tryb") = 3) AndAlso ((mRow.Item("roks") = _currentOkres.Rok And mRow.Item("miess") <= _currentOkres.Miesiac) Or mRow.Item("roks") < _currentOkres.Rok) Then
                     zapis = CDec(mRow.Item("rata"))
-                    SQL = "UPDATE pl_pozycz SET stan=stan+" & ToDBNumeric(zapis - zapisAll)
+                    SQL = "UPDATE pl_pozycz SET stan=stan+" & ToDBNumeric(zapis + zapisAll)
                     SQL += " WHERE prac_id=" & Pracownik.ID
                     ADONET.ExecuteQuery(GetConnectionString, SQL)
                     wynik = zapis

@@ -85,7 +85,7 @@ Partial Public Class Place
                                             "placepracownicyskladniki", _
                                             New String() {"prac_id", "skl_id", "wyplata_nr", "wartosc", "typ"}, _
                                             New String() {PracID, SklID, DefNumer, ToDBNumeric(Wartosc), Typ}, _
-                                            PustePola, PusteWartosci, SqlBuilder.enSqlBuilderType.Insert, 0)
+                                            PustePola, PusteWartosci, SqlBuilder.enSqlBuilderType.InsertOrNone, 0)
 
         Dim IsInfo As Boolean = False
         If SQL <> "" Then

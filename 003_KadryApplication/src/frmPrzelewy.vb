@@ -455,7 +455,8 @@ Public Class frmPrzelewy
                         DokumentID = Me.DokumentItmID(lstDokumenty.SelectedItems(i))
                         Select Case Me.Typ
                             Case Place.enPrzelewyTyp.ZaWyplaty, Place.enPrzelewyTyp.ZaUmowyZlecenia, Place.enPrzelewyTyp.ZaZaliczki
-                                prz.OdbiorcaNazwa = Me.DokumentBank(DokumentID).Nazwa
+                                ' "Nie wybrany" (bank id 0) has no bank row and a Nothing name, which the files upper-case.
+                                prz.OdbiorcaNazwa = Me.DokumentBank(DokumentID).Nazwa & ""
                                 ' In the collective transfer the payee is the employees' bank; its
                                 ' number gets a "__" prefix and a "wg. dyspozycji" suffix.
                                 prz.OdbiorcaRachunek = "__" & Me.DokumentBank(DokumentID).Numer & "wg. dyspozycji"

@@ -85,8 +85,8 @@ Partial Public Class frmPlaceUmowyZleceniaRachunki
                 Manager.ParameterCollection("@prac_id").Value = _PracID
                 Manager.ParameterCollection("@umowa_id").Value = _UmowaID
                 Manager.ParameterCollection("@OKRES_ID").Value = fMain.CurrentOkresID
-                ' A bill is of the kind of its contract.
-                If _UmowaID <> 0 Then Manager.ParameterCollection("@rodzaj").Value = CInt(PlaceLogic.UmowyZleceniaGet(_UmowaID).Rodzaj)
+                ' A bill is of the kind of its contract; with no contract 0, as the manager puts every parameter into its SQL.
+                Manager.ParameterCollection("@rodzaj").Value = CInt(PlaceLogic.UmowyZleceniaGet(_UmowaID).Rodzaj)
                 FillList(PlaceLogic.UmowyZleceniaRachunkiListShort(_PracID, _UmowaID, fMain.CurrentOkresID), False)
             Case enViewMode.List
                 DsGridList.Fill(PlaceLogic.UmowyZleceniaRachunkiDataForGrid(_PracID, _UmowaID, fMain.CurrentOkresID))

@@ -86,6 +86,31 @@ Public Class Part001Tests
         Assert.Equal(7, n)
     End Sub
 
+    ' A group print (CallPrint once per employee) previews one printout again: the second
+    ' preview window holds its pages too, so it can move to page 3 of the 7.
+    <Fact>
+    Public Sub SecondPreviewOfAPrintoutHoldsItsPages()
+        If Not New PrinterSettings().IsValid Then Return
+        Dim p As New TestPrintDoc
+        p.ParametersSet(New Hashtable From {{"pracownicy.criteria", 0}})
+        p.Init()
+        Dim shown As New List(Of Integer)
+        Dim t As New Windows.Forms.Timer With {.Interval = 500}
+        AddHandler t.Tick, Sub()
+                               For Each d In Windows.Forms.Application.OpenForms.OfType(Of Windows.Forms.PrintPreviewDialog)().Where(Function(f) f.Visible).ToList()
+                                   d.PrintPreviewControl.Refresh()
+                                   d.PrintPreviewControl.StartPage = 3
+                                   shown.Add(d.PrintPreviewControl.StartPage)
+                                   d.Close()
+                               Next
+                           End Sub
+        t.Start()
+        p.Preview()
+        p.Preview()
+        t.Stop()
+        Assert.Equal(New Integer() {3, 3}, shown.ToArray())
+    End Sub
+
     ' A printout of fixed-height details that records where each one was drawn.
     Private Class Rows
         Inherits Print

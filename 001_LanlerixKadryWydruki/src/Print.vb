@@ -458,6 +458,8 @@ Partial Public Class Print
     ''' <summary>Shows the document in the print preview window.</summary>
     Public Sub Preview()
         Dim d As New PrintPreviewDialog
+        ' Mono's preview reuses a status-dialog controller already on the document, so a second preview of this printout (a group print) drew into the first one's and stayed blank.
+        priv_Print.PrintController = New StandardPrintController
         d.Document = priv_Print
         d.Size = New Size(900, 700)
         d.WindowState = FormWindowState.Maximized

@@ -135,4 +135,15 @@ Public Class Part003Tests
             Assert.Contains(Enumerable.Range(0, 3000), Function(i) b.GetPixel(i Mod 100, i \ 100).A > 0)
         End Using
     End Sub
+
+    ' pracownicy.swiadectwapracy: the form loads (and fills its list) at its designed size, where its
+    ' 400-pixel detail panel left the list less than one row; Mono then scrolled past the only item
+    ' picked, and the next fill and every paint failed (GetItemRectangle index out of range).
+    <Fact>
+    Public Sub EmploymentCertificateListHoldsItsFirstItem()
+        Using f As New frmPracSwiadectwaPracy
+            Dim l As Windows.Forms.ListBox = f.Controls.Find("ListBox1", True)(0)
+            Assert.InRange(l.ClientSize.Height, l.ItemHeight, Integer.MaxValue)
+        End Using
+    End Sub
 End Class

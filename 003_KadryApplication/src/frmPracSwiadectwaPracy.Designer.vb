@@ -285,7 +285,7 @@ Partial Class frmPracSwiadectwaPracy
         '
         Me.Panel1.Controls.AddRange(New System.Windows.Forms.Control() {Me.dsDATA, Me.lblDATA, Me.DsDane0, Me.Label2, Me.dsDATAOD, Me.lblDATAOD, Me.dsDATADO, Me.lblDATADO, Me.dsDANE1, Me.lblDANE, Me.btnGenerate, Me.dscbSPTyp, Me.Label1, Me.DsRozwiazanie, Me.Label3})
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(810, 472)
+        Me.ClientSize = New System.Drawing.Size(810, 480)
         Me.DockPadding.Top = 33
         Me.Name = "frmPracSwiadectwaPracy"
         Me.Text = "Świadectwa pracy"

@@ -66,6 +66,18 @@ Public Class CzasPracyTests
         Assert.Equal(24D, cp.PoliczGodzinyRobocze(1, #12/7/2026#, #12/9/2026#, False))
     End Sub
 
+    ' Working-time list print (ewidencja.czasu.pracy.lista.mies): an absence cell is "days;hours",
+    ' as the print's summary rows split and add it up.
+    <Fact>
+    Public Sub AbsenceSummaryCellSplitsIntoDaysAndHours()
+        Dim cp As New CzasPracy(Cs)
+        cp.SetKalID(enTypWyboruOsoby.Jeden, 1, cp.KalendarzCreate("Standard", 2026, 0, False))
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do) VALUES (1,1,'12/7/2026','12/9/2026')")
+        Dim Czesci() As String = cp.NieobecnosciPodsumowaniaGrup(1, 2026, 12, False)(Array.IndexOf(cp.NieobecnosciSymbole, "C")).Split(";"c)
+        Assert.Equal(3, CInt(Czesci(0)))
+        Assert.Equal(24D, CDec(Czesci(1)))
+    End Sub
+
     ' Attendance wizard (K:obecnosc.definiowanie, standard by the calendar): the month's working
     ' time less the absence's three working days.
     <Fact>

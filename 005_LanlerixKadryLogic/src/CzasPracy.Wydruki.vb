@@ -19,7 +19,7 @@ Partial Public Class CzasPracy
         Return New String() {"U", "UŻ", "UO", "C", "SR", "M", "R", "T", "O", "UW", "UB", "NU", "NN"}
     End Function
 
-    ''' <summary>For each symbol of NieobecnosciSymbole the month's absences: working days, and hours in brackets.</summary>
+    ''' <summary>For each symbol of NieobecnosciSymbole the month's absences: "days;hours", as the list's summary splits it.</summary>
     Public Function NieobecnosciPodsumowaniaGrup(ByVal PracID As Long, ByVal Rok As Integer, ByVal Mies As Integer, ByVal SystemGodzinowy As Boolean) As String()
         Return Podsumowanie(PracID, DateSerial(Rok, Mies, 1), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)), SystemGodzinowy)
     End Function
@@ -40,7 +40,7 @@ Partial Public Class CzasPracy
         Next
         Dim Ret(Symbole.Length - 1) As String
         For I As Integer = 0 To Symbole.Length - 1
-            Ret(I) = IIf(Dni(I) = 0 AndAlso Godz(I) = 0, "", Dni(I) & " (" & Godz(I) & ")")
+            Ret(I) = IIf(Dni(I) = 0 AndAlso Godz(I) = 0, "", Dni(I) & ";" & Godz(I))
         Next
         Return Ret
     End Function

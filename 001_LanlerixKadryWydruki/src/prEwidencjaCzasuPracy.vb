@@ -116,6 +116,8 @@ Public Class prEwidencjaCzasuPracy
                 ' The absence list prints portrait, with date from 0–100, date to 100–200 and type
                 ' 200–700.
                 priv_Print.DefaultPageSettings.Landscape = False
+                ' The list's two header rows (Nieobecnosci starts with no room for them).
+                Me(enSections.StartPage) = 2 * Reportww
 
                 ReportHeaders1 = New String() {"Lista nieobecności za " & _rok & ", dla: " & _PracName}
                 ReportHeaders2 = New String() {"Data od", "Data do", "Rodzaj"}

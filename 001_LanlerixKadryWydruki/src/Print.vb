@@ -666,7 +666,8 @@ Partial Public Class Print
     Protected Sub RamkiGrupujace2(ByVal g As Graphics, ByVal Nr As Object, ByVal Caption As String, ByRef y As Integer, ByVal Height As Integer, ByVal Right As Integer)
         Box(g, 0, y, Right, RamkaWysokosc, enWypelnienie.Mocne)
         ' A number of 0 or "" leaves the caption unnumbered (captions such as "2. W okresie..." carry their own).
-        Dim t As String = IIf(CStr(Nr & "") = "" OrElse CStr(Nr & "") = "0", "", Nr & ". ") & Caption
+        Dim n As String = Nr & ""
+        Dim t As String = IIf(n = "" OrElse n = "0", "", n & ". ") & Caption
         g.DrawString(t, Fonts(enStandardFont.Tekst8B), Brushes.Black, New RectangleF(2, y, Right - 4, RamkaWysokosc), TextFormat(ContentAlignment.MiddleLeft))
         If Not WydrukBezRamek Then g.DrawRectangle(Pens.Black, 0, y + RamkaWysokosc, Right, Height)
         y += RamkaWysokosc

@@ -34,7 +34,11 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
         koniec = LogicPlace.ZaswiadczeniaOZarobkachMetodaKasowa(DateSerial(CType(Parameters("rok", ""), Integer), CType(Parameters("miesiac", ""), Integer), 1))
         ' Type 9's health-contribution rates in force on 31 December of the chosen year, as percentages
         ' (0.09 prints as 9.00), read here for the same reason.
-        If Typ = 9 Then zdr_proc = LogicPlace.StalaFinansowaGet(enStaleFinansowe.Sk_zdro_procent, DateSerial(CType(Parameters("za.rok", 0), Integer), 12, 31), True) * 100 : zdr_proc_pod = LogicPlace.StalaFinansowaGet(enStaleFinansowe.Sk_zdro_procent_pod, DateSerial(CType(Parameters("za.rok", 0), Integer), 12, 31), True) * 100
+        If Typ = 9 Then
+            Dim KoniecRoku As Date = DateSerial(CType(Parameters("za.rok", 0), Integer), 12, 31)
+            zdr_proc = LogicPlace.StalaFinansowaGet(enStaleFinansowe.Sk_zdro_procent, KoniecRoku, True) * 100
+            zdr_proc_pod = LogicPlace.StalaFinansowaGet(enStaleFinansowe.Sk_zdro_procent_pod, KoniecRoku, True) * 100
+        End If
     End Sub
     Private Uwagi As String = ""
     Private zdr_proc, zdr_proc_pod As Decimal
@@ -684,7 +688,6 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
                 Else
                     TypSkl = enSkladnikiWedlugTypu.Wyplata
                 End If
-                Dim data As DateTime = DateSerial(zap2, 12, 31)
                 Dim zus_sk_zdr_nal As Decimal = LogicPlace.GetObliczonaKwotaExt(pracid, enSkladnikiTraktujJako.ZUS_skl_zdrow, zap2, 1, 12, TypSkl, enOkresTyp.MR, False, 0, "")
                 Dim zus_sk_zdr_nal_pod As Decimal = LogicPlace.GetObliczonaKwotaExt(pracid, enSkladnikiTraktujJako.Zus_skl_zdrow_odl_od_zal_na_pod, zap2, 1, 12, TypSkl, enOkresTyp.MR, False, 0, "")
                 Dim zus_sk_zdr_pot As Decimal = LogicPlace.GetObliczonaKwotaExt(pracid, enSkladnikiTraktujJako.ZUS_skladkazdrow_pobrana, zap2, 1, 12, TypSkl, enOkresTyp.MR, False, 0, "")

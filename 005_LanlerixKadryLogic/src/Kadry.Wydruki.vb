@@ -68,12 +68,12 @@ Partial Public Class Kadry
         Return LogicSql.Query(ConnectionString, SqlSzkolenia & "szkoleniapracownicy.datawykonania IS NOT NULL and (@k=0 OR szkoleniapracownicy.szkolenie_id=@k) and pracownicy.id IN (" & GetSqlPracownicyIDFromGroup(GroupID) & ") ORDER BY szkolenia.nazwa,szkoleniapracownicy.datawykonania", LogicSql.P("@k", SzkolenieID))
     End Function
 
-    ''' <summary>An employee's examinations (name, done, valid to), one kind or all (0).</summary>
+    ''' <summary>An employee's examinations (name, done, valid to): the entry of id BadanieID (the form's current row), or all (0).</summary>
     Public Function BadaniaPracownika(ByVal PracID As Long, ByVal BadanieID As Long) As DataTable
-        Return LogicSql.Query(ConnectionString, "SELECT badania.nazwa,pracownicybadania.datawykonania,pracownicybadania.datawaznosci FROM pracownicybadania LEFT JOIN badania ON pracownicybadania.badanie_id=badania.id WHERE pracownicybadania.prac_id=@p and (@k=0 OR pracownicybadania.badanie_id=@k) ORDER BY pracownicybadania.datawykonania", LogicSql.P("@p", PracID), LogicSql.P("@k", BadanieID))
+        Return LogicSql.Query(ConnectionString, "SELECT badania.nazwa,pracownicybadania.datawykonania,pracownicybadania.datawaznosci FROM pracownicybadania LEFT JOIN badania ON pracownicybadania.badanie_id=badania.id WHERE pracownicybadania.prac_id=@p and (@k=0 OR pracownicybadania.id=@k) ORDER BY pracownicybadania.datawykonania", LogicSql.P("@p", PracID), LogicSql.P("@k", BadanieID))
     End Function
     Public Function SzkoleniaPracownika(ByVal PracID As Long, ByVal SzkolenieID As Long) As DataTable
-        Return LogicSql.Query(ConnectionString, "SELECT szkolenia.nazwa,szkoleniapracownicy.nrzaswiadczenia,szkoleniapracownicy.datawykonania,szkoleniapracownicy.datawaznosci FROM szkoleniapracownicy LEFT JOIN szkolenia ON szkoleniapracownicy.szkolenie_id=szkolenia.id WHERE szkoleniapracownicy.prac_id=@p and (@k=0 OR szkoleniapracownicy.szkolenie_id=@k) ORDER BY szkoleniapracownicy.datawykonania", LogicSql.P("@p", PracID), LogicSql.P("@k", SzkolenieID))
+        Return LogicSql.Query(ConnectionString, "SELECT szkolenia.nazwa,szkoleniapracownicy.nrzaswiadczenia,szkoleniapracownicy.datawykonania,szkoleniapracownicy.datawaznosci FROM szkoleniapracownicy LEFT JOIN szkolenia ON szkoleniapracownicy.szkolenie_id=szkolenia.id WHERE szkoleniapracownicy.prac_id=@p and (@k=0 OR szkoleniapracownicy.id=@k) ORDER BY szkoleniapracownicy.datawykonania", LogicSql.P("@p", PracID), LogicSql.P("@k", SzkolenieID))
     End Function
 
     Public Function WyposazenieDlaOsoby(ByVal PracID As Long) As DataTable

@@ -39,3 +39,38 @@ Public Class WydrukiTests
         Assert.Empty(missing)
     End Sub
 End Class
+
+' Employee prints on a firm's Kadry database made by kadry.sql, through the SQL Server stand-in.
+<Collection("SqlServer")>
+Public Class WydrukiDbTests
+    Private ReadOnly Cs As String
+
+    Public Sub New(ByVal Fixture As SqlServerFixture)
+        Dim Db As String = "Wydr" & Guid.NewGuid().ToString("N").Substring(0, 8) & "_Kadry"
+        Lanlerix.Common.ADONET.ExecuteQuery(Fixture.ConnectionString(""), "CREATE DATABASE [" & Db & "]", True)
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not IO.File.Exists(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", "kadry.sql"))
+            d = IO.Path.GetDirectoryName(d.TrimEnd(IO.Path.DirectorySeparatorChar))
+        End While
+        For Each batch As String In IO.File.ReadAllText(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", "kadry.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then Lanlerix.Common.ADONET.ExecuteQuery(Fixture.ConnectionString(Db), batch.Trim(), True)
+        Next
+        Cs = Fixture.ConnectionString(Db)
+    End Sub
+
+    ' badania.pracownika.karta / szkolenia.pracownika.karta get the form's current row (currentid):
+    ' the card shows that entry, not the entry whose kind has that id; 0 (the history) lists all.
+    <Fact>
+    Public Sub CardsShowTheSelectedEntry()
+        For Each t As String() In {New String() {"badania", "pracownicybadania", "badanie_id"}, New String() {"szkolenia", "szkoleniapracownicy", "szkolenie_id"}}
+            Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO " & t(0) & " (nazwa) VALUES ('A'),('B'),('C')")
+            Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO " & t(1) & " (prac_id," & t(2) & ",datawykonania) VALUES (1,2,'3/10/2025'),(1,3,'6/20/2025')")
+        Next
+        Dim k As New Lanlerix.Kadry.Logic.Kadry(Cs)
+        For Each dt As DataTable In {k.BadaniaPracownika(1, 1), k.SzkoleniaPracownika(1, 1)}
+            Assert.Equal({"B"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray)
+        Next
+        Assert.Equal("C", k.BadaniaPracownika(1, 2).Rows(0)(0))
+        Assert.Equal(2, k.SzkoleniaPracownika(1, 0).Rows.Count)
+    End Sub
+End Class

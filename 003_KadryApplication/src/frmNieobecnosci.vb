@@ -12,6 +12,8 @@ Public Class frmNieobecnosci
     Private CzasPracyLogic As New Lanlerix.Kadry.Logic.CzasPracy
     Private _PracID As Long
     Private _Data As Date
+    ' The absence's dates when the Manager starts an edit or a delete (Nothing for a new one).
+    Private _PoprzednieOd, _PoprzednieDo As Date
 
     Public Sub New()
         MyBase.New()
@@ -62,7 +64,17 @@ Public Class frmNieobecnosci
         Dim Zapis As Boolean = Command = Lanlerix.Controls.Stale.CommandType.OK AndAlso Manager.EditMode
 
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
-        If Zapis AndAlso Not Cancel AndAlso Not Manager.EditMode Then CzasPracyLogic.ObecnoscPoNieobecnosci(_PracID, CDate(dsdata_od.Text), CDate(dsdata_do.Text), [Global].SystemGodzinowy)
+        If Zapis AndAlso Not Cancel AndAlso Not Manager.EditMode Then CzasPracyLogic.ObecnoscPoNieobecnosci(_PracID, CDate(dsdata_od.Text), CDate(dsdata_do.Text), [Global].SystemGodzinowy, _PoprzednieOd, _PoprzednieDo)
+        ' A deleted absence covers no day (its end before its start): its previous days get their attendance back.
+        If Command = Lanlerix.Controls.Stale.CommandType.Delete AndAlso Not Cancel AndAlso _PoprzednieOd > Date.MinValue Then CzasPracyLogic.ObecnoscPoNieobecnosci(_PracID, _PoprzednieDo.AddDays(1), _PoprzednieDo, [Global].SystemGodzinowy, _PoprzednieOd, _PoprzednieDo)
+    End Sub
+
+    Private Sub Manager_BeforeOperation(ByVal Command As Lanlerix.Controls.Stale.CommandType) Handles Manager.BeforeOperation
+        If Command = Lanlerix.Controls.Stale.CommandType.Add Then _PoprzednieOd = Nothing
+        If (Command = Lanlerix.Controls.Stale.CommandType.Edit OrElse Command = Lanlerix.Controls.Stale.CommandType.Delete) AndAlso IsDate(dsdata_od.Text) AndAlso IsDate(dsdata_do.Text) Then
+            _PoprzednieOd = CDate(dsdata_od.Text)
+            _PoprzednieDo = CDate(dsdata_do.Text)
+        End If
     End Sub
 
     ''' <summary>

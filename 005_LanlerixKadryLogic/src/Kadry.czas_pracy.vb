@@ -317,9 +317,12 @@ Partial Public Class CzasPracy
 	''' <summary>
 	''' After an absence Od..DoDnia is saved: its days that hold attendance details are entered
 	''' again from the calendar (an absence that reduces attendance clears them) and each such
-	''' month of the attendance is added up again from its details (ObecnoscSetImport).
+	''' month of the attendance is added up again from its details (ObecnoscSetImport). After an
+	''' edit or a delete (no days: DoDnia before Od) the days of its previous dates PoprzednieOd..
+	''' PoprzednieDo that it no longer covers and that hold no details get them back from the
+	''' calendar, as the attendance wizard enters them, in the months kept in detail.
 	''' </summary>
-	Public Sub ObecnoscPoNieobecnosci(ByVal PracID As Long, ByVal Od As Date, ByVal DoDnia As Date, ByVal SystemGodzinowy As Boolean)
+	Public Sub ObecnoscPoNieobecnosci(ByVal PracID As Long, ByVal Od As Date, ByVal DoDnia As Date, ByVal SystemGodzinowy As Boolean, Optional ByVal PoprzednieOd As Date = Nothing, Optional ByVal PoprzednieDo As Date = Nothing)
 		Dim Dni As DataTable = LogicSql.Query(ConnectionString, "SELECT data FROM ObecnosciDetail WHERE prac_id=@p and data>=@od and data<=@do", LogicSql.P("@p", PracID), LogicSql.P("@od", Od.Date), LogicSql.P("@do", DoDnia.Date))
 		Dim Miesiace As New List(Of Date)
 		For Each R As DataRow In Dni.Rows
@@ -328,6 +331,20 @@ Partial Public Class CzasPracy
 			Dim Miesiac As Date = DateSerial(Dzien.Year, Dzien.Month, 1)
 			If Not Miesiace.Contains(Miesiac) Then Miesiace.Add(Miesiac)
 		Next
+		If PoprzednieOd > Date.MinValue Then
+			Dim Wpisane As New List(Of Date)
+			For Each R As DataRow In LogicSql.Query(ConnectionString, "SELECT data FROM ObecnosciDetail WHERE prac_id=@p and data>=@od and data<@do", LogicSql.P("@p", PracID), LogicSql.P("@od", DateSerial(PoprzednieOd.Year, PoprzednieOd.Month, 1)), LogicSql.P("@do", DateSerial(PoprzednieDo.Year, PoprzednieDo.Month + 1, 1))).Rows
+				Wpisane.Add(CDate(R(0)).Date)
+			Next
+			For i As Integer = 0 To DateDiff(DateInterval.Day, PoprzednieOd.Date, PoprzednieDo.Date)
+				Dim Dzien As Date = PoprzednieOd.Date.AddDays(i)
+				If (Dzien < Od.Date OrElse Dzien > DoDnia.Date) AndAlso Not Wpisane.Contains(Dzien) AndAlso Wpisane.Exists(Function(D) D.Year = Dzien.Year AndAlso D.Month = Dzien.Month) Then
+					Me.ObecnoscDetailSetPrac(PracID, Dzien, True, False)
+					Dim Miesiac As Date = DateSerial(Dzien.Year, Dzien.Month, 1)
+					If Not Miesiace.Contains(Miesiac) Then Miesiace.Add(Miesiac)
+				End If
+			Next
+		End If
 		For Each M As Date In Miesiace
 			Me.ObecnoscSetImport(PracID, M.Year, M.Month, SystemGodzinowy)
 		Next

@@ -287,8 +287,9 @@ Public Class frmObecnoscDetail
         ShowStatus()
     End Sub
 
-    Private Sub dsGodzinyRazem_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles dsGodzinyRazem.Validated
-        ' Entering a total sets the normative hours to the total less the overtime.
+    Private Sub dsGodzinyRazem_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles dsGodzinyRazem.Validated, dsN0.Validated, dsN1.Validated, dsN2.Validated, dsN3.Validated
+        ' Entering a total or an overtime sets the normative hours to the total less the overtime,
+        ' so the total typed before or after the overtime gives the same day.
         Dim Godziny As Decimal = dsGodzinyRazem.Value
         For Each N As Lanlerix.Controls.dsTextBox In New Lanlerix.Controls.dsTextBox() {dsN0, dsN1, dsN2, dsN3}
             Godziny = IIf([Global].SystemGodzinowy, CzasPracy.OdejmijGodziny(Godziny, N.Value), Godziny - N.Value)

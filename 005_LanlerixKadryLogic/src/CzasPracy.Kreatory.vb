@@ -18,7 +18,8 @@ Partial Public Class CzasPracy
 
     ''' <summary>
     ''' A new calendar with the week of the scheme; Przypisz gives it to every employee (kal_id).
-    ''' The holidays of Rok are the common exceptions (WolneWKalendarzuSet). Returns the new id.
+    ''' The holidays of Rok are the common exceptions (WolneWKalendarzuSet); a year no date has (an
+    ''' empty one, 0) adds none. Returns the new id.
     ''' </summary>
     Public Function KalendarzCreate(ByVal Nazwa As String, ByVal Rok As Integer, ByVal Schemat As Integer, ByVal Przypisz As Boolean) As Long
         Dim G() As Decimal = KalendarzSchematTygodnia(Schemat)
@@ -26,7 +27,7 @@ Partial Public Class CzasPracy
             LogicSql.P("@n", Nazwa), LogicSql.P("@g1", G(0)), LogicSql.P("@g2", G(1)), LogicSql.P("@g3", G(2)), LogicSql.P("@g4", G(3)), LogicSql.P("@g5", G(4)), LogicSql.P("@g6", G(5)), LogicSql.P("@g7", G(6)))
         If DT.Rows.Count = 0 Then Return 0
         Dim ID As Long = CLng(ADONET.CorrectNull(DT.Rows(0)(0), 0))
-        If ID > 0 Then WolneWKalendarzuSet(0, Rok)
+        If ID > 0 AndAlso Rok > 0 AndAlso Rok < 10000 Then WolneWKalendarzuSet(0, Rok)
         If ID > 0 AndAlso Przypisz Then SetKalID(enTypWyboruOsoby.Wszyscy, 0, ID)
         Return ID
     End Function

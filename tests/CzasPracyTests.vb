@@ -50,6 +50,8 @@ Public Class CzasPracyTests
         Dim kal As CzasPracy.structKalendarz = cp.KalendarzGetForPrac(1, 12, 2026, False)
         Assert.Equal(21, kal.DniRobocze)
         Assert.Equal(168D, kal.GodzinyRobocze)
+        ' The year left empty on the last step (0): the calendar is saved, without holidays.
+        Assert.True(cp.KalendarzCreate("Bez roku", 0, 0, False) > 0)
     End Sub
 
     ' Absences screen (pracownicy.nieobecnosci): the whole-year view (month 0) and the month view
@@ -104,6 +106,27 @@ Public Class CzasPracyTests
         Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinyrazem FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
         Assert.Equal(18, CInt(dt.Rows(0)(0)))
         Assert.Equal(144D, CDec(dt.Rows(0)(1)))
+    End Sub
+
+    ' Absences screen: an absence shortened, then deleted, gives its days back to the month's
+    ' attendance details from the calendar.
+    <Fact>
+    Public Sub AbsenceShortenedAndDeletedGivesAttendanceBack()
+        Dim cp As New CzasPracy(Cs)
+        cp.SetKalID(enTypWyboruOsoby.Jeden, 1, cp.KalendarzCreate("Standard", 2026, 0, False))
+        cp.ObecnoscDetailSet(enTypWyboruOsoby.Jeden, 1, #12/1/2026#, #12/31/2026#, True, False)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do) VALUES (1,1,'12/14/2026','12/16/2026')")
+        cp.ObecnoscPoNieobecnosci(1, #12/14/2026#, #12/16/2026#, False)
+        ADONET.ExecuteQuery(Cs, "UPDATE nieobecnosci SET data_do='12/15/2026' WHERE prac_id=1")
+        cp.ObecnoscPoNieobecnosci(1, #12/14/2026#, #12/15/2026#, False, #12/14/2026#, #12/16/2026#)
+        Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinyrazem FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
+        Assert.Equal(19, CInt(dt.Rows(0)(0)))
+        Assert.Equal(152D, CDec(dt.Rows(0)(1)))
+        ADONET.ExecuteQuery(Cs, "DELETE FROM nieobecnosci WHERE prac_id=1")
+        cp.ObecnoscPoNieobecnosci(1, #12/16/2026#, #12/15/2026#, False, #12/14/2026#, #12/15/2026#)
+        dt = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinyrazem FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
+        Assert.Equal(21, CInt(dt.Rows(0)(0)))
+        Assert.Equal(168D, CDec(dt.Rows(0)(1)))
     End Sub
 
     ' A new employee (pracownicy.dane) gets the default calendar of Konfiguracja -> Ustawienia.

@@ -95,7 +95,7 @@ Public Class CzasPracyTests
     End Sub
 
     ' Absences screen: an absence saved after the month's attendance details clears its days and
-    ' the month is added up again.
+    ' the month is added up again; shortened or deleted, it gives the days back.
     <Fact>
     Public Sub AbsenceAfterAttendanceDetails()
         Dim cp As New CzasPracy(Cs)
@@ -106,24 +106,14 @@ Public Class CzasPracyTests
         Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinyrazem FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
         Assert.Equal(18, CInt(dt.Rows(0)(0)))
         Assert.Equal(144D, CDec(dt.Rows(0)(1)))
-    End Sub
-
-    ' Absences screen: an absence shortened, then deleted, gives its days back to the month's
-    ' attendance details from the calendar.
-    <Fact>
-    Public Sub AbsenceShortenedAndDeletedGivesAttendanceBack()
-        Dim cp As New CzasPracy(Cs)
-        cp.SetKalID(enTypWyboruOsoby.Jeden, 1, cp.KalendarzCreate("Standard", 2026, 0, False))
-        cp.ObecnoscDetailSet(enTypWyboruOsoby.Jeden, 1, #12/1/2026#, #12/31/2026#, True, False)
-        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do) VALUES (1,1,'12/14/2026','12/16/2026')")
-        cp.ObecnoscPoNieobecnosci(1, #12/14/2026#, #12/16/2026#, False)
-        ADONET.ExecuteQuery(Cs, "UPDATE nieobecnosci SET data_do='12/15/2026' WHERE prac_id=1")
-        cp.ObecnoscPoNieobecnosci(1, #12/14/2026#, #12/15/2026#, False, #12/14/2026#, #12/16/2026#)
-        Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinyrazem FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
+        ' Shortened to 7-8.12, then deleted: the days it no longer covers get their attendance back.
+        ADONET.ExecuteQuery(Cs, "UPDATE nieobecnosci SET data_do='12/8/2026' WHERE prac_id=1")
+        cp.ObecnoscPoNieobecnosci(1, #12/7/2026#, #12/8/2026#, False, #12/7/2026#, #12/9/2026#)
+        dt = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinyrazem FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
         Assert.Equal(19, CInt(dt.Rows(0)(0)))
         Assert.Equal(152D, CDec(dt.Rows(0)(1)))
         ADONET.ExecuteQuery(Cs, "DELETE FROM nieobecnosci WHERE prac_id=1")
-        cp.ObecnoscPoNieobecnosci(1, #12/16/2026#, #12/15/2026#, False, #12/14/2026#, #12/15/2026#)
+        cp.ObecnoscPoNieobecnosci(1, #12/9/2026#, #12/8/2026#, False, #12/7/2026#, #12/8/2026#)
         dt = ADONET.GetQuery(Cs, "SELECT dniprzepracowane,godzinyrazem FROM obecnosci WHERE prac_id=1 and rok=2026 and miesiac=12")
         Assert.Equal(21, CInt(dt.Rows(0)(0)))
         Assert.Equal(168D, CDec(dt.Rows(0)(1)))

@@ -84,7 +84,6 @@ Partial Public Class CzasPracy
     ''' <summary>The row of the year, filled with the days counted from the absences of the year.</summary>
     Public Sub DniZasilkoweAdd(ByVal PracID As Long, ByVal Rok As Integer)
         Dim D As structDniZasilkowe = DniZasilkowe(PracID, Rok)
-        If D.SaDniZasilkowe Then Exit Sub
         LogicSql.Execute(ConnectionString, "INSERT INTO dnizasilkowe (prac_id,rok,chorobowew,chorobowez,macierzynskie,opiekuncze,rehabilitacyjne,wychowawcze,macierzynskiedod,macierzynskieojcowskie,opiekunczerodz,rodzicielski) VALUES (@p,@r,@cw,@cz,@m,@o,@re,@w,@md,@mo,@or,@ro)", _
             LogicSql.P("@p", PracID), LogicSql.P("@r", Rok), LogicSql.P("@cw", D.ChoroboweW), LogicSql.P("@cz", D.ChoroboweZ), LogicSql.P("@m", D.Macierzynskie), LogicSql.P("@o", D.Opiekuncze), _
             LogicSql.P("@re", D.Rehabilitacyjne), LogicSql.P("@w", D.Wychowawcze), LogicSql.P("@md", D.MacierzynskieDod), LogicSql.P("@mo", D.MacierzynskieOjcowskie), LogicSql.P("@or", D.OpiekunczeRodz), LogicSql.P("@ro", D.Rodzicielski))

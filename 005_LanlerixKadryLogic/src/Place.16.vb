@@ -43,13 +43,12 @@ Partial Public Class Place
         Pelna = 3
         UmowZlecen = 100
         Definiowana = 1000
-        ' Names the pay calculation, the PIT declarations and the printouts use for the same values
+        ' Names the pay-list print (prPlaceListaPlac) uses for the same layouts
         ListaPlac = Stadardowa
-        UmowaZlecenie = UmowZlecen
-        ' Values the pay calculation, the PIT declarations and the printouts ask for, added at the end
-        Premia = 4
-        Zasilek = 5
-        Rachunek = 6
+        UmowaZlecenie = Pelna
+        Premia = Skrocona
+        Zasilek = UmowZlecen
+        Rachunek = Rozszerzona
     End Enum
 
     Public Enum enSkladnikWg

@@ -96,4 +96,15 @@ Public Class HrTests
         Assert.Equal(#2/20/2025#, CDate(t.Rows(0)(1)))
         Assert.True(IsDBNull(t.Rows(0)(2)))
     End Sub
+
+    ' Czas pracy → Dni zasiłkowe (pracownicy.dnizasilkowe): for an employee whose days come from a sick
+    ' absence the year's row is stored, so the form's refresh finds it instead of calling itself again.
+    <Fact>
+    Public Sub BenefitDaysRowIsStoredForASickAbsence()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do) VALUES (1,1,'12/7/2026','12/11/2026')")
+        Call New CzasPracy(Cs).DniZasilkoweAdd(1, 2026)
+        Dim t As DataTable = ADONET.GetQuery(Cs, "SELECT chorobowew FROM dnizasilkowe WHERE prac_id=1 AND rok=2026")
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal(5, CInt(t.Rows(0)(0)))
+    End Sub
 End Class

@@ -416,4 +416,19 @@ Public Class Part001DbTests
         Assert.Equal(1D, tb(0, 0))
         Assert.Equal(1D, tb(1, 0))
     End Sub
+
+    ' Płace → Listy płac, a 'Lista płac pełna' list (deflista 3) printed (listaplac): its 53 columns
+    ' are laid out, so the page draws instead of failing with an index out of the array's bounds.
+    <Fact>
+    Public Sub FullPayListPrints()
+        Dim cs As String = UseFirm("P001L")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeokresy (nazwa,rok_id,mies_id,typ,wyplata_nr,podstawowy,zamkniety,wyp_dzien,wyp_miesiac,wyp_rok,zus_rok,zus_miesiac,us_rok,us_miesiac) VALUES ('12/2026',2026,12,0,1,1,0,31,12,2026,2026,12,2026,12)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_listaplac (deflista_id,okres_id,numer,nazwa,data,val1,val9) VALUES (3,1,'1/PL/12/2026','Lista płac (p)','2026-12-31','LP','Dni chor.')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_listaplac_d (lista_id,row,prac_id,val1,val2,val9) VALUES (1,1,1,'1','Kowalczyk',5)")
+        Dim r As New prPlaceListaPlac(0)
+        r.ParametersSet(New Hashtable From {{"currentid", 1L}, {"orientacja.pionowa", False}})
+        r.Init()
+        Dim doc As PrintDocument = CType(GetType(Print).GetProperty("priv_Print", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r), PrintDocument)
+        Assert.Equal(1, Part001Tests.Pages(doc))
+    End Sub
 End Class

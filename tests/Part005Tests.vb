@@ -465,13 +465,13 @@ Public Class Part005DbTests
         Assert.Equal(188D, Kw(Place.enSkladnikiTraktujJako.WAR_PODATEK_DOCHODOWY))
     End Sub
 
-    ' Sickness paid late: days of a February absence first paid in March.
+    ' Sickness paid late: a February absence paid in March is paid for all its days to March's end.
     <Fact>
     Public Sub AbsenceDaysPaidInALaterMonth()
         ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do,platna_rok,platna_mies) VALUES (1," & CInt(CzasPracy.enNieobecnosciTypy.Chorobowe) & ",'2/26/2024','3/4/2024',2024,3)")
         Dim n As CzasPracy.structNieobecnosc = New CzasPracy(Cs).NieobecnosciGet(1, 2024, 3, CzasPracy.enGrupyNieobecnosci.NieUwzgledniaj, CzasPracy.enNieobecnosciTypy.Chorobowe, "")
         Assert.Equal(4D, n.DniNieobecnosci)
-        Assert.Equal(4D, n.DniNieobecnosciOpoznione)
+        Assert.Equal(8D, n.DniNieobecnosciOpoznione)
     End Sub
     ' RMUA job: the breaks in contributions are the month's coded absences, cut to the month.
     <Fact>
@@ -529,5 +529,17 @@ Public Class Part005DbTests
         Okres(2026, 12)
         ADONET.ExecuteQuery(Cs, "INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (25,2,1,0.018,'4/1/2026','3/31/2027')")
         Assert.False(k.TestyWaznosciWymagane(#12/14/2026#))
+    End Sub
+    ' Pay calculation job, sick pay and benefits: a new firm's system components are of the kinds
+    ' GetZasilek's cases price (sick pay 80%, sickness benefit, maternity) and the daily sickness base it reads.
+    <Fact>
+    Public Sub NewFirmBenefitComponentsAreTheKindsTheCalculationPrices()
+        For Each batch As String In System.IO.File.ReadAllText(Skrypt().Replace("kadry.sql", "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
+        Next
+        For Each t As Place.enSkladnikiTraktujJako In {Place.enSkladnikiTraktujJako.ZasilekChorobowyNaDziecko, Place.enSkladnikiTraktujJako.ZasilekWGranicachPoOdliczeniach,
+                                                       Place.enSkladnikiTraktujJako.ZasilekPielegnacyjny5_3, Place.enSkladnikiTraktujJako.PodstawaChorobowa}
+            Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and traktuj_jako=" & CInt(t), True).Rows)
+        Next
     End Sub
 End Class

@@ -399,13 +399,17 @@ Partial Public Class frmPlaceObliczanie
                     End If
                 End If
             ' All benefit types are computed by GetZasilek, which also receives Skladnik by
-            ' reference. This happens only in the primary period, and only when there are sick
-            ' days or corrections.
+            ' reference (the last names are the kinds its cases price). This happens only in the
+            ' primary period, and only when there are sick days or corrections.
             Case enSkladnikiTraktujJako.ChorobowyZasilekChorobowy, enSkladnikiTraktujJako.ChorobowyZasilelUopieka, enSkladnikiTraktujJako.ChorobowaPotracenieBrutto, enSkladnikiTraktujJako.ChorobStale,
                 enSkladnikiTraktujJako.ChorobBezprawne, enSkladnikiTraktujJako.UrlopSanator, enSkladnikiTraktujJako.SwiadczenieRehabilitacyjne, enSkladnikiTraktujJako.ZasilekOpiekunczy,
                 enSkladnikiTraktujJako.ZasilekOpiekunczyRat, enSkladnikiTraktujJako.ZasilekMacierzynski, enSkladnikiTraktujJako.ZasilekMacierzynskiStale, enSkladnikiTraktujJako.ZasilekOjcowski,
                 enSkladnikiTraktujJako.ZasilekRodzicielski, enSkladnikiTraktujJako.ZasilekWychowawczy, enSkladnikiTraktujJako.ChorobowyWyrownanie, enSkladnikiTraktujJako.ZasilekChorobowyWyrownanie,
-                enSkladnikiTraktujJako.ZasilekOpiekunczyWyrownanie, enSkladnikiTraktujJako.SwiadczenieRehabilitacyjneWyrownanie
+                enSkladnikiTraktujJako.ZasilekOpiekunczyWyrownanie, enSkladnikiTraktujJako.SwiadczenieRehabilitacyjneWyrownanie,
+                enSkladnikiTraktujJako.ZasilekChorobowyNaDziecko, enSkladnikiTraktujJako.ZasilekChorobowyNaDziecko2, enSkladnikiTraktujJako.ZasileKOpiekuncze1do28, enSkladnikiTraktujJako.ZasilekOpiekunczy80,
+                enSkladnikiTraktujJako.ZasileKOpiekunczeINNY, enSkladnikiTraktujJako.ZasilekWGranicachRwnLimit, enSkladnikiTraktujJako.ZasilekWGranicachMniejLimit, enSkladnikiTraktujJako.ZasilekWGranicachMniejLimit3012,
+                enSkladnikiTraktujJako.ZasilekConajmnie50, enSkladnikiTraktujJako.ZasilekWGranicach60, enSkladnikiTraktujJako.ChouloparesEkwiwalent, enSkladnikiTraktujJako.EkwOdDniWolnych,
+                enSkladnikiTraktujJako.ZasilekWspolnieZInnaOs, enSkladnikiTraktujJako.ZasilekMacierzynskiInny
                 If _currentOkres.Podstawowy = True Then
                     If PracNieobecnosci.DniChoroby > 0 Or PracNieobecnosciWyrownaniaSa = True Then
                         Wart = GetZasilek(Traktuj_jako, SklDef("id"), ADONET.CorrectNull(SklDef("ppwartosc"), 0), Skladnik)

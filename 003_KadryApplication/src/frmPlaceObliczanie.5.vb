@@ -53,7 +53,7 @@ Partial Public Class frmPlaceObliczanie
                 End Select
             Case Place.enSkladnikiTraktujJako.ZasilekChorobowyNaDziecko2
                 CheckPodstawa = False
-                NaleznyRodzaj = 1
+                NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby100Wyn
                 ile = 1
                 atscT2 = "331"
                 Dni = CzasPracyLogic.NieobecnosciGet(Pracownik.ID, _currentOkres.Rok, _currentOkres.Miesiac, CzasPracy.enGrupyNieobecnosci.Chorobowy, NaleznyRodzaj, atscT2).DniNieobecnosciOpoznione
@@ -64,7 +64,7 @@ Partial Public Class frmPlaceObliczanie
                 ' own, then added. The same base dni2 is used for both.
                 Wynik = Zaokr(Zaokr(dni2 * ile, 0.01) * Dni, 0.01)
 
-                NaleznyRodzaj = 1
+                NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby100Wyn
                 ile = 1
                 atscT2 = "333"
 
@@ -74,7 +74,7 @@ Partial Public Class frmPlaceObliczanie
                 Return Wynik
             Case Place.enSkladnikiTraktujJako.ZasileKOpiekuncze1do28
                 CheckPodstawa = False
-                NaleznyRodzaj = 30
+                NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby70Wyn
                 ile = 0.7
                 atscT2 = "331"
             Case Place.enSkladnikiTraktujJako.ZasilekOpiekunczy80
@@ -84,14 +84,14 @@ Partial Public Class frmPlaceObliczanie
                 atscT2 = "332"
             Case Place.enSkladnikiTraktujJako.ZasileKOpiekunczeINNY
                 CheckPodstawa = False
-                NaleznyRodzaj = 1
+                NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby100Wyn
                 ile = 1
                 atscT2 = "334"
             Case Place.enSkladnikiTraktujJako.ZasilekWGranicachPoOdliczeniach
                 If ID = 50003 Then
                     Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.Zas100)
                 Else
-                    NaleznyRodzaj = 2
+                    NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.NieobzpowoduchorobyZas
                     ile = 0.8
                     atscT2 = "313"
                     oplDni = True
@@ -100,7 +100,7 @@ Partial Public Class frmPlaceObliczanie
                     Opoznione = True
                 End If
             Case Place.enSkladnikiTraktujJako.ZasilekWGranicachRwnLimit
-                NaleznyRodzaj = 31
+                NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby70Zas
                 ile = 0.7
                 atscT2 = "313"
                 oplDni = True
@@ -108,13 +108,13 @@ Partial Public Class frmPlaceObliczanie
                 If ID = 50004 Then
                     Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.Zas50)
                 Else
-                    NaleznyRodzaj = 3
+                    NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby100Zas
                     ile = 1
                     atscT2 = "314"
                     oplDni = True
                 End If
             Case Place.enSkladnikiTraktujJako.ZasilekWGranicachMniejLimit3012
-                NaleznyRodzaj = 3
+                NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby100Zas
                 ile = 1
                 atscT2 = "313"
                 oplDni = True
@@ -122,19 +122,19 @@ Partial Public Class frmPlaceObliczanie
                 If ID = 50005 Then
                     Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.ZasUzawodowy)
                 Else
-                    NaleznyRodzaj = 8
+                    NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny
                     ile = 0.75
                     oplDni = True
                 End If
             Case Place.enSkladnikiTraktujJako.ZasilekConajmnie50
-                NaleznyRodzaj = 33
+                NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny90
                 ile = 0.9
                 oplDni = True
             Case Place.enSkladnikiTraktujJako.ZasilekWGranicach60
                 If ID = 50006 Then
                     Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.Zas60)
                 Else
-                    NaleznyRodzaj = 9
+                    NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny100
                     ile = 1
                     oplDni = True
                 End If
@@ -142,14 +142,14 @@ Partial Public Class frmPlaceObliczanie
                 If ID = 50002 Then
                     Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.Zas25)
                 Else
-                    NaleznyRodzaj = 4
+                    NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Urlopopiekunczy
                     ile = 0.8
                     oplDni = True
 
                     ' Days of kinds 4 and 41 are summed here. Because Dni is then nonzero, the
                     ' general day query below is skipped for this case.
                     Dni = CzasPracyLogic.NieobecnosciGet(Pracownik.ID, _currentOkres.Rok, _currentOkres.Miesiac, CzasPracy.enGrupyNieobecnosci.Chorobowy, NaleznyRodzaj, atscT2).DniNieobecnosci
-                    NaleznyRodzaj = 41
+                    NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.UrlopopiekunczyCzlonek
                     Dni = Dni + CzasPracyLogic.NieobecnosciGet(Pracownik.ID, _currentOkres.Rok, _currentOkres.Miesiac, CzasPracy.enGrupyNieobecnosci.Chorobowy, NaleznyRodzaj, atscT2).DniNieobecnosci
                 End If
             Case Place.enSkladnikiTraktujJako.ZasilekPielegnacyjny5_3
@@ -164,9 +164,9 @@ Partial Public Class frmPlaceObliczanie
                             ile = SklWartosc
                         End If
 
-                        NaleznyRodzaj = 38
+                        NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.UrlopMacierzynskiDodatkowy
                     Case 8002
-                        NaleznyRodzaj = 39
+                        NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.UrlopOjcowski
                     Case 50000
                         Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.NieSkl)
                     Case 50001
@@ -174,10 +174,10 @@ Partial Public Class frmPlaceObliczanie
                     Case 60000
                         Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.WyrownanieWyplaty)
                     Case Else
-                        NaleznyRodzaj = 5
+                        NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.Urlopmacierzynski
                 End Select
             Case Place.enSkladnikiTraktujJako.ChouloparesEkwiwalent
-                NaleznyRodzaj = 42
+                NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.UrlopMacierzynski80
                 ile = 0.8
                 oplDni = True
             Case Place.enSkladnikiTraktujJako.EkwOdDniWolnych
@@ -185,7 +185,7 @@ Partial Public Class frmPlaceObliczanie
                     Case 60001
                         Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.EkwOdDniWolnychZakłady20osob)
                     Case Else
-                        NaleznyRodzaj = 43
+                        NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.UrlopMacierzynskiDod80
                         ile = 0.8
                         If SklWartosc < 1 And SklWartosc > 0 Then
                             ' A value strictly between 0 and 1 scales the 0.8 rate. For example,
@@ -199,7 +199,7 @@ Partial Public Class frmPlaceObliczanie
                     Case 60002
                         Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.ZasilekWspolnieZInnaOs)
                     Case Else
-                        NaleznyRodzaj = 44
+                        NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.UrlopRodzicielski80
                         ile = 0.8
                         If SklWartosc < 1 And SklWartosc > 0 Then
                             ile = ile * SklWartosc
@@ -211,7 +211,7 @@ Partial Public Class frmPlaceObliczanie
                     Case 60003
                         Return SprGetWyrownanie(Skladnik.Nazwa, Logic.CzasPracy.enNieobecnosciTypy.ZasilekMacierzynski)
                     Case Else
-                        NaleznyRodzaj = 45
+                        NaleznyRodzaj = CzasPracy.enNieobecnosciTypy.UrlopRodzicielski60
                         ile = 0.6
                         If SklWartosc < 1 And SklWartosc > 0 Then
                             ile = ile * SklWartosc

@@ -179,11 +179,11 @@ Partial Public Class CzasPracy
     ''' <summary>The same for the month Mies of Rok.</summary>
     Public Function NieobecnosciGet(ByVal PracID As Long, ByVal Rok As Integer, ByVal Mies As Integer, ByVal Grupa As enGrupyNieobecnosci, ByVal Typ As enNieobecnosciTypy, ByVal KodNieobecnosci As String, Optional ByVal SystemGodzinowy As Boolean = False) As structNieobecnosc
         Dim Ret As structNieobecnosc = NieobecnosciGet(PracID, DateSerial(Rok, Mies, 1), DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)), Grupa, Typ, KodNieobecnosci, SystemGodzinowy)
-        Dim Sql As String = "SELECT data_od,data_do FROM nieobecnosci WHERE prac_id=@id and platna_rok=@r and platna_mies=@m and data_od<@od" & SqlTypy(Grupa, Typ)
+        Dim Sql As String = "SELECT data_od,data_do FROM nieobecnosci WHERE prac_id=@id and platna_rok=@r and platna_mies=@m and data_od<=@od" & SqlTypy(Grupa, Typ)
         If KodNieobecnosci <> "" Then Sql &= " and kodnieobecnosci=@kod"
-        For Each R As DataRow In LogicSql.Query(ConnectionString, Sql, LogicSql.P("@id", PracID), LogicSql.P("@r", Rok), LogicSql.P("@m", Mies), LogicSql.P("@od", DateSerial(Rok, Mies, 1)), LogicSql.P("@kod", KodNieobecnosci)).Rows
+        For Each R As DataRow In LogicSql.Query(ConnectionString, Sql, LogicSql.P("@id", PracID), LogicSql.P("@r", Rok), LogicSql.P("@m", Mies), LogicSql.P("@od", DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies))), LogicSql.P("@kod", KodNieobecnosci)).Rows
             Dim DoDnia As Date = CDate(R("data_do"))
-            If DoDnia >= DateSerial(Rok, Mies, 1) Then DoDnia = DateSerial(Rok, Mies, 1).AddDays(-1)
+            If DoDnia > DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies)) Then DoDnia = DateSerial(Rok, Mies, Date.DaysInMonth(Rok, Mies))
             Ret.DniNieobecnosciOpoznione += DniWspolne(CDate(R("data_od")), DoDnia, CDate(R("data_od")), DoDnia)
         Next
         Return Ret

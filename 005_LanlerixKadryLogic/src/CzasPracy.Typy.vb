@@ -54,7 +54,7 @@ Partial Public Class CzasPracy
         Public KodNieobecnosci As String
         Public KodChoroby As String
         Public DniNieobecnosci As Decimal
-        ''' <summary>Days of absences of earlier months first paid in this one (platna_rok, platna_mies).</summary>
+        ''' <summary>Days (to the month's end) of the absences paid in this month (platna_rok, platna_mies), also of earlier months.</summary>
         Public DniNieobecnosciOpoznione As Decimal
         Public DniNieobecnosciRobocze As Decimal
         Public GodzinyNieobecnosciRobocze As Decimal

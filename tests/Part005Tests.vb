@@ -542,4 +542,16 @@ Public Class Part005DbTests
             Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and traktuj_jako=" & CInt(t), True).Rows)
         Next
     End Sub
+    ' Pay calculation job, sickness base: the pay wizard's standard pay counts to the month's
+    ' sickness base ("Podstawa średnia (choroba)"), which the sick pay of a later month averages.
+    <Fact>
+    Public Sub StandardPayCountsToTheSicknessBase()
+        Okres(2026, 10)
+        Dim p As New Place()
+        Dim Id As Long = p.SkladnikStandardAdd(Place.enSkladnikiStandardowe.Zasadnicza, "", 5000, False)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc,skl_wartosc2) VALUES (1,1," & Id & ",5000,5000)")
+        Dim Ob As New CzasPracy.StructObecnoscGodziny With {.DniPrzepracowane = 22}
+        Dim Kal As New CzasPracy.structKalendarz With {.DniRobocze = 22}
+        Assert.Equal(5000D, p.SrednieDzienneWynagrodzenieChorobaOblicz(1, 1, Ob, New CzasPracy.structNieobecnosciObliczeniowe, Kal))
+    End Sub
 End Class

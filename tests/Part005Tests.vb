@@ -554,4 +554,17 @@ Public Class Part005DbTests
         Dim Kal As New CzasPracy.structKalendarz With {.DniRobocze = 22}
         Assert.Equal(5000D, p.SrednieDzienneWynagrodzenieChorobaOblicz(1, 1, Ob, New CzasPracy.structNieobecnosciObliczeniowe, Kal))
     End Sub
+    ' Pay calculation job, leave: the standard pay is cut for leave hours (dec_urlop), and a new firm
+    ' pays the paid leave back from the fixed pay (the leave base and leave pay kinds the calculation reads).
+    <Fact>
+    Public Sub StandardPayIsCutForLeaveAndANewFirmPaysItBack()
+        For Each batch As String In System.IO.File.ReadAllText(Skrypt().Replace("kadry.sql", "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
+        Next
+        Dim Id As Long = New Place().SkladnikStandardAdd(Place.enSkladnikiStandardowe.Zasadnicza, "", 7000, False)
+        Assert.True(CBool(ADONET.GetQuery(Cs, "SELECT dec_urlop FROM placeskladniki WHERE id=" & Id, True).Rows(0)(0)))
+        For Each t As Place.enSkladnikiTraktujJako In {Place.enSkladnikiTraktujJako.Skl_ilos_godz, Place.enSkladnikiTraktujJako.UrlopWynagrodzenieStale}
+            Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and traktuj_jako=" & CInt(t), True).Rows)
+        Next
+    End Sub
 End Class

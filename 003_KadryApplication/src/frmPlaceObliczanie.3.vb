@@ -44,7 +44,7 @@ Partial Public Class frmPlaceObliczanie
             Case "0561", "0570"
                 ' Codes 0561 and 0570 use 30% of the minimum wage, rounded to 2 places. Example:
                 ' 4000 gives 1200.00.
-                TmpDec = Zaokr(Convert.ToDouble(0.3) * Convert.ToDouble(StalaGetWartoscEx(Place.enStaleFinansowe.kwota_minimalna)), 2)
+                TmpDec = Zaokr(Convert.ToDouble(0.3) * Convert.ToDouble(StalaGetWartoscEx(Place.enStaleFinansowe.kwota_minimalna)), 0.01)
             Case Else
                 TmpDec = StalaGetWartoscEx(Place.enStaleFinansowe.Podstawa_skladek_emerytal_rent_chorob)
         End Select
@@ -52,7 +52,7 @@ Partial Public Class frmPlaceObliczanie
         If PracNieobecnosci.DniChoroby > 0 Then 'zakladam ze dzien choroby - nic posulugiwany sie podstawa pelna zus
             ' The base is prorated over the calendar days not spent sick, rounded after
             ' multiplying. Example: 1200 / 30 * (30 - 6) = 960.00.
-            TmpDec = Zaokr((TmpDec / Kalendarz(Pracownik.ID).DniKalendarzowe) * (Kalendarz(Pracownik.ID).DniKalendarzowe - PracNieobecnosci.DniChoroby), 2)
+            TmpDec = Zaokr((TmpDec / Kalendarz(Pracownik.ID).DniKalendarzowe) * (Kalendarz(Pracownik.ID).DniKalendarzowe - PracNieobecnosci.DniChoroby), 0.01)
         End If
 
 
@@ -186,7 +186,7 @@ Partial Public Class frmPlaceObliczanie
         'obliczanie ilosci godzin do wyplaty
         GodzTmp = PracNieobecnosci.GodzinyUrlopuZWynagrodzeniem
 
-        NetoRata = Zaokr((GodzTmp * TmpDec) / 100, 2)
+        NetoRata = Zaokr((GodzTmp * TmpDec) / 100, 0.01)
         Wynik = NetoRata
 
         GetWynagrodzenieZaUrlopStale = Wynik
@@ -310,8 +310,8 @@ Partial Public Class frmPlaceObliczanie
 
         ' Four decimals on the scaled rate equal six decimals on the real hourly rate, matching
         ' the precision named in the prompt. Example: 2512.34567 becomes 2512.3457.
-        SumaSkl = Zaokr(SumaSkl, 4)
-        NetoRata = Zaokr((GodzTmp * SumaSkl) / 100, 2)
+        SumaSkl = Zaokr(SumaSkl, 0.0001)
+        NetoRata = Zaokr((GodzTmp * SumaSkl) / 100, 0.01)
         Wynik = NetoRata
 
         GetWynagrodzenieZaUrlopZmienne = Wynik

@@ -692,7 +692,7 @@ Partial Public Class Place
         SklRentyPl_Z = 346
         SklWypadkowa_P_Z = 347
         Skl_NieobecnosciZaNiepelnosprawnego = 348
-        Skl_ilos_godz = 349
+        Skl_ilos_godz = PodstSredniaUrlopStale
         Skl_kredyt = Rata
         Skl_kredyt_stala = RataOszczedzania
         Skl_zdrowot_chorob_temp = ZusPodstChorob

@@ -40,9 +40,9 @@ Partial Public Class Place
     ''' <summary>
     ''' Makes a standard component of the kind (its group, treat-as kind and the name of
     ''' SkladnikStandardGetNazwa) as a fixed amount on the first user level (10): pay adds to
-    ''' gross, the payout, the tax and ZUS bases and the averages and is lowered by sickness; a
-    ''' deduction comes off the payout. Returns its id. DefForPrac marks it standard for every
-    ''' employee (def_for_prac).
+    ''' gross, the payout, the tax and ZUS bases and the averages and is lowered by sickness and
+    ''' leave; a deduction comes off the payout. Returns its id. DefForPrac marks it standard for
+    ''' every employee (def_for_prac).
     ''' </summary>
     Public Function SkladnikStandardAdd(ByVal Typ As enSkladnikiStandardowe, ByVal Nazwa As String, ByVal Kwota As Double, ByVal DefForPrac As Boolean) As Long
         Dim Grupa As Integer, TraktujJako As Integer, Potracenie As Boolean = False
@@ -56,7 +56,7 @@ Partial Public Class Place
         End Select
         If Nazwa = "" Then Nazwa = SkladnikStandardGetNazwa(Typ, CStr(Kwota))
         Dim DT As DataTable = LogicSql.Query(ConnectionString, _
-            "INSERT INTO placeskladniki (nazwa,wartosc,grupa_id,traktuj_jako,potracenie,visible,visiblelistaskladnikow,staly,systemowy,def_for_prac,poziom,obliczany_prog,kontrola,zaokr,typ_zaokres,srd_chor_typ,dec_urlop,dec_choroba,dod_brutto,dod_podstopod,dod_zus1,dod_zus2,dod_zus3,dod_zus4,dod_srdurlop,dod_srddchoroba,dod_dowyplaty,dod_potrwyplaty) VALUES (@nazwa,@wartosc,@grupa,@tj,@potr,1,1,1,0,@def,10,0,0,0.01,0,0,0,@p,@p,@p,@p,@p,@p,@p,@p,@p,@p,@potr); SELECT SCOPE_IDENTITY() AS ID", _
+            "INSERT INTO placeskladniki (nazwa,wartosc,grupa_id,traktuj_jako,potracenie,visible,visiblelistaskladnikow,staly,systemowy,def_for_prac,poziom,obliczany_prog,kontrola,zaokr,typ_zaokres,srd_chor_typ,dec_urlop,dec_choroba,dod_brutto,dod_podstopod,dod_zus1,dod_zus2,dod_zus3,dod_zus4,dod_srdurlop,dod_srddchoroba,dod_dowyplaty,dod_potrwyplaty) VALUES (@nazwa,@wartosc,@grupa,@tj,@potr,1,1,1,0,@def,10,0,0,0.01,0,0,@p,@p,@p,@p,@p,@p,@p,@p,@p,@p,@p,@potr); SELECT SCOPE_IDENTITY() AS ID", _
             LogicSql.P("@nazwa", Nazwa), LogicSql.P("@wartosc", Formating.ToDBNumeric(CDec(Kwota))), LogicSql.P("@grupa", Grupa), LogicSql.P("@tj", TraktujJako), LogicSql.P("@potr", Potracenie), LogicSql.P("@p", Not Potracenie), LogicSql.P("@def", DefForPrac))
         If DT.Rows.Count = 0 Then Return 0
         Return CLng(ADONET.CorrectNull(DT.Rows(0)(0), 0))

@@ -103,12 +103,15 @@ INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obli
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (77,N'Świadczenie rehabilitacyjne 100%',3,101,138,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (78,N'Zasiłek macierzyński 80%',3,101,220,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (79,N'Średnie dzienne wynagrodzenie (rehabilitacja)',1,100,200,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (80,N'Podstawa średnia (urlop) - składniki stałe',1,100,157,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (81,N'Wynagrodzenie za urlop',2,101,156,1,1,0.01,1,1,1,1)
 SET IDENTITY_INSERT placeskladniki OFF
 GO
 UPDATE placeskladniki SET visible=1,visiblelistaskladnikow=1,staly=0,for_all=0,def_for_prac=0,typ_zaokres=0,kontrola=0,potracenie=0,srd_chor_typ=0,rozdysp_rp7=0,rozdysp_spec=0,dec_choroba=0,dec_urlop=0,dod_netto=0,dod_podstdo13=0,dod_potrwyplaty=0,dod_premia=0,dod_przychaut=0,dod_srddchoroba=0,dod_srdurlop=0,dod_stazpracy=0,dod_zus1=0,dod_zus2=0,dod_zus4=0,dod_pom1=0,dod_pom2=0,dod_pom3=0,dod_pom4=0,dod_pom5=0,dod_pom6=0,dod_pom7=0,dod_pom8=0,dod_pom9=0,dod_pom10=0,dod_pom11=0,dod_pom12=0,dod_pom13=0,dod_pom14=0,dod_pom15=0
 UPDATE placeskladniki SET potracenie=1,dod_potrwyplaty=1 WHERE id IN (30,31,33)
 UPDATE placeskladniki SET potracenie=1 WHERE id=62
 UPDATE placeskladniki SET rozdysp_rp7=1 WHERE traktuj_jako=54
+UPDATE placeskladniki SET dod_zus1=1,dod_zus2=1,dod_zus4=1,dod_srddchoroba=1 WHERE id=81
 GO
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (1,1,0,0,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (2,1,0,120000,'2026-01-01','2026-12-31')

@@ -465,13 +465,13 @@ Public Class Part005DbTests
         Assert.Equal(188D, Kw(Place.enSkladnikiTraktujJako.WAR_PODATEK_DOCHODOWY))
     End Sub
 
-    ' Sickness paid late: days of a February absence first paid in March.
+    ' Sickness paid late: a February absence paid in March is paid for all its days to March's end.
     <Fact>
     Public Sub AbsenceDaysPaidInALaterMonth()
         ADONET.ExecuteQuery(Cs, "INSERT INTO nieobecnosci (prac_id,typ,data_od,data_do,platna_rok,platna_mies) VALUES (1," & CInt(CzasPracy.enNieobecnosciTypy.Chorobowe) & ",'2/26/2024','3/4/2024',2024,3)")
         Dim n As CzasPracy.structNieobecnosc = New CzasPracy(Cs).NieobecnosciGet(1, 2024, 3, CzasPracy.enGrupyNieobecnosci.NieUwzgledniaj, CzasPracy.enNieobecnosciTypy.Chorobowe, "")
         Assert.Equal(4D, n.DniNieobecnosci)
-        Assert.Equal(4D, n.DniNieobecnosciOpoznione)
+        Assert.Equal(8D, n.DniNieobecnosciOpoznione)
     End Sub
     ' RMUA job: the breaks in contributions are the month's coded absences, cut to the month.
     <Fact>
@@ -529,5 +529,42 @@ Public Class Part005DbTests
         Okres(2026, 12)
         ADONET.ExecuteQuery(Cs, "INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (25,2,1,0.018,'4/1/2026','3/31/2027')")
         Assert.False(k.TestyWaznosciWymagane(#12/14/2026#))
+    End Sub
+    ' Pay calculation job, sick pay and benefits: a new firm's system components are of the kinds
+    ' GetZasilek's cases price (sick pay 80%, sickness benefit, maternity) and the daily sickness base it reads.
+    <Fact>
+    Public Sub NewFirmBenefitComponentsAreTheKindsTheCalculationPrices()
+        For Each batch As String In System.IO.File.ReadAllText(Skrypt().Replace("kadry.sql", "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
+        Next
+        For Each t As Place.enSkladnikiTraktujJako In {Place.enSkladnikiTraktujJako.ZasilekChorobowyNaDziecko, Place.enSkladnikiTraktujJako.ZasilekWGranicachPoOdliczeniach,
+                                                       Place.enSkladnikiTraktujJako.ZasilekPielegnacyjny5_3, Place.enSkladnikiTraktujJako.PodstawaChorobowa}
+            Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and traktuj_jako=" & CInt(t), True).Rows)
+        Next
+    End Sub
+    ' Pay calculation job, sickness base: the pay wizard's standard pay counts to the month's
+    ' sickness base ("Podstawa średnia (choroba)"), which the sick pay of a later month averages.
+    <Fact>
+    Public Sub StandardPayCountsToTheSicknessBase()
+        Okres(2026, 10)
+        Dim p As New Place()
+        Dim Id As Long = p.SkladnikStandardAdd(Place.enSkladnikiStandardowe.Zasadnicza, "", 5000, False)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc,skl_wartosc2) VALUES (1,1," & Id & ",5000,5000)")
+        Dim Ob As New CzasPracy.StructObecnoscGodziny With {.DniPrzepracowane = 22}
+        Dim Kal As New CzasPracy.structKalendarz With {.DniRobocze = 22}
+        Assert.Equal(5000D, p.SrednieDzienneWynagrodzenieChorobaOblicz(1, 1, Ob, New CzasPracy.structNieobecnosciObliczeniowe, Kal))
+    End Sub
+    ' Pay calculation job, leave: the standard pay is cut for leave hours (dec_urlop), and a new firm
+    ' pays the paid leave back from the fixed pay (the leave base and leave pay kinds the calculation reads).
+    <Fact>
+    Public Sub StandardPayIsCutForLeaveAndANewFirmPaysItBack()
+        For Each batch As String In System.IO.File.ReadAllText(Skrypt().Replace("kadry.sql", "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
+        Next
+        Dim Id As Long = New Place().SkladnikStandardAdd(Place.enSkladnikiStandardowe.Zasadnicza, "", 7000, False)
+        Assert.True(CBool(ADONET.GetQuery(Cs, "SELECT dec_urlop FROM placeskladniki WHERE id=" & Id, True).Rows(0)(0)))
+        For Each t As Place.enSkladnikiTraktujJako In {Place.enSkladnikiTraktujJako.Skl_ilos_godz, Place.enSkladnikiTraktujJako.UrlopWynagrodzenieStale}
+            Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and traktuj_jako=" & CInt(t), True).Rows)
+        Next
     End Sub
 End Class

@@ -21,7 +21,7 @@ GO
 SET IDENTITY_INSERT placeskladniki ON
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (1,N'Podstawa średnia (urlop)',1,100,23,1,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (2,N'Podstawa średnia (choroba)',1,100,24,1,1,0.01,0,0,0,0)
-INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (3,N'Wynagrodzenie chorobowe',3,101,79,0,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (3,N'Wynagrodzenie chorobowe',3,101,79,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (4,N'Brutto',1,102,45,1,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (5,N'Zasiłek chorobowy',3,101,132,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (6,N'Podstawa opodatkowania',1,102,29,1,1,0.01,0,0,0,0)
@@ -67,9 +67,9 @@ INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obli
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (46,N'Składka zdrowotna',5,109,62,1,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (47,N'Dodatek rodzinny - rehabilitacja dziecka powyżej 5 lat',3,101,171,0,1,0.01,0,0,0,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (48,N'Dodatek rodzinny - nauka poza miejscem zamieszkania (podwyższony)',3,101,172,0,1,0.01,0,0,0,1)
-INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (49,N'Zasiłek macierzyński dodatkowy 80%',3,101,221,0,1,0.01,1,1,1,1)
-INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (50,N'Zasiłek rodzicielski 80%',3,101,222,0,1,0.01,1,1,1,1)
-INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (51,N'Zasiłek rodzicielski 60%',3,101,223,0,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (49,N'Zasiłek macierzyński dodatkowy 80%',3,101,221,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (50,N'Zasiłek rodzicielski 80%',3,101,222,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (51,N'Zasiłek rodzicielski 60%',3,101,223,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (52,N'Podstawa emerytalno-rentowa (właściciel)',7,103,54,0,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (53,N'Podstawa chorobowo-wypadkowa (właściciel)',7,103,55,0,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (54,N'Składka emerytalna (właściciel)',7,104,58,0,1,0.01,0,0,0,0)
@@ -86,15 +86,32 @@ INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obli
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (73,N'Do wypłaty razem',8,113,51,1,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (141,N'Zasiłek macierzyński',3,101,136,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (155,N'Do wypłaty',8,115,52,1,1,0.01,0,0,0,0)
-INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (8001,N'Zasiłek macierzyński dodatkowy',3,101,136,0,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (8001,N'Zasiłek macierzyński dodatkowy',3,101,136,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (8002,N'Zasiłek macierzyński (urlop na warunkach macierzyńskiego)',3,101,136,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (9101,N'Składka FEP',4,104,213,0,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (64,N'Średnie dzienne wynagrodzenie (choroba)',1,100,33,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (65,N'Wynagrodzenie chorobowe 100%',3,101,80,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (66,N'Wynagrodzenie chorobowe 70%',3,101,162,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (67,N'Wynagrodzenie chorobowe (FGŚP)',3,101,81,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (68,N'Wynagrodzenie chorobowe 100% (FGŚP)',3,101,82,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (69,N'Zasiłek chorobowy 100%',3,101,133,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (70,N'Zasiłek chorobowy 100% (ubezpieczenie chorobowe)',3,101,134,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (72,N'Zasiłek chorobowy 70%',3,101,163,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (74,N'Zasiłek opiekuńczy',3,101,135,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (75,N'Świadczenie rehabilitacyjne',3,101,137,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (76,N'Świadczenie rehabilitacyjne 90%',3,101,185,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (77,N'Świadczenie rehabilitacyjne 100%',3,101,138,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (78,N'Zasiłek macierzyński 80%',3,101,220,1,1,0.01,1,1,1,1)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (79,N'Średnie dzienne wynagrodzenie (rehabilitacja)',1,100,200,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (80,N'Podstawa średnia (urlop) - składniki stałe',1,100,157,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (81,N'Wynagrodzenie za urlop',2,101,156,1,1,0.01,1,1,1,1)
 SET IDENTITY_INSERT placeskladniki OFF
 GO
 UPDATE placeskladniki SET visible=1,visiblelistaskladnikow=1,staly=0,for_all=0,def_for_prac=0,typ_zaokres=0,kontrola=0,potracenie=0,srd_chor_typ=0,rozdysp_rp7=0,rozdysp_spec=0,dec_choroba=0,dec_urlop=0,dod_netto=0,dod_podstdo13=0,dod_potrwyplaty=0,dod_premia=0,dod_przychaut=0,dod_srddchoroba=0,dod_srdurlop=0,dod_stazpracy=0,dod_zus1=0,dod_zus2=0,dod_zus4=0,dod_pom1=0,dod_pom2=0,dod_pom3=0,dod_pom4=0,dod_pom5=0,dod_pom6=0,dod_pom7=0,dod_pom8=0,dod_pom9=0,dod_pom10=0,dod_pom11=0,dod_pom12=0,dod_pom13=0,dod_pom14=0,dod_pom15=0
 UPDATE placeskladniki SET potracenie=1,dod_potrwyplaty=1 WHERE id IN (30,31,33)
 UPDATE placeskladniki SET potracenie=1 WHERE id=62
 UPDATE placeskladniki SET rozdysp_rp7=1 WHERE traktuj_jako=54
+UPDATE placeskladniki SET dod_zus1=1,dod_zus2=1,dod_zus4=1,dod_srddchoroba=1 WHERE id=81
 GO
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (1,1,0,0,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (2,1,0,120000,'2026-01-01','2026-12-31')

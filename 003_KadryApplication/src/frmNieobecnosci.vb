@@ -1,5 +1,6 @@
 Imports Lanlerix.Controls
 Imports KadryApplication.Controls
+Imports Lanlerix.Kadry.Logic
 
 ''' <summary>
 ''' Absences (nieobecności: sickness, leave, care …) of the selected employee in the year of the
@@ -94,7 +95,31 @@ Public Class frmNieobecnosci
         dsmies_id.Value = Od.Month
         If dsplatna_rok.Text.Trim = "" Then dsplatna_rok.Value = Od.Year
         If dsplatna_mies.Text.Trim = "" Then dsplatna_mies.Value = Od.Month
+        If dskodnieobecnosci.Text.Trim = "" Then dskodnieobecnosci.Value = KodZusDomyslny(Val(dstyp.Value & ""))
     End Sub
+
+    ''' <summary>
+    ''' The ZUS code an absence of this type is paid and declared under when none is typed: the
+    ''' pay calculation and the ZUS declarations take each type with its codes (ZUS.4.vb), the
+    ''' first of them being the plain case. Other types have no code.
+    ''' </summary>
+    Private Shared Function KodZusDomyslny(ByVal Typ As Integer) As String
+        Select Case Typ
+            Case CzasPracy.enNieobecnosciTypy.NieobzpowoduchorobyWyn, CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby100Wyn, CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby70Wyn
+                Return "331"
+            Case CzasPracy.enNieobecnosciTypy.NieobzpowoduchorobyZas, CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby100Zas, CzasPracy.enNieobecnosciTypy.Nieobzpowoduchoroby70Zas
+                Return "313"
+            Case CzasPracy.enNieobecnosciTypy.Urlopopiekunczy, CzasPracy.enNieobecnosciTypy.UrlopopiekunczyCzlonek
+                Return "312"
+            Case CzasPracy.enNieobecnosciTypy.Urlopmacierzynski, CzasPracy.enNieobecnosciTypy.UrlopMacierzynski80, CzasPracy.enNieobecnosciTypy.UrlopMacierzynskiDodatkowy, CzasPracy.enNieobecnosciTypy.UrlopMacierzynskiDod80, CzasPracy.enNieobecnosciTypy.UrlopRodzicielski60, CzasPracy.enNieobecnosciTypy.UrlopRodzicielski80, CzasPracy.enNieobecnosciTypy.UrlopOjcowski
+                Return "311"
+            Case CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny, CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny90
+                Return "321"
+            Case CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny100
+                Return "322"
+        End Select
+        Return ""
+    End Function
 
     ''' <summary>
     ''' Both ends count: an absence from the 1st to the 3rd lasts 3 days.

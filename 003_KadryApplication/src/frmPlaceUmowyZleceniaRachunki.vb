@@ -245,6 +245,8 @@ Partial Public Class frmPlaceUmowyZleceniaRachunki
 
         dsformaplatnosci.SetData(New String() {"Gotówka", "Przelew"}, New String() {"0", "1"})
         dspodatek_zryczaltowany_typ.SetData(New String() {"Nie", "Tak", "Tak - nierezydent"}, New String() {"0", "1", "2"})
+        ' A new bill is not flat-rate unless chosen: the PIT queries read podatek_zryczaltowany_typ=0.
+        dspodatek_zryczaltowany_typ.DefaultValue = "0"
     End Sub
 
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)

@@ -190,10 +190,12 @@ Partial Public Class Place
         ' Names the pay calculation, the PIT declarations and the printouts use for the same values
         Zlecenie = UmowaZlecenie
         UmowaOUzlecenie = UmowaZlecenie
-        ZlecenieZwykle = UmowaZlecenie
         ZleceniePPD = UmowaZlecenie
-        ZlecenieStudenckie = UmowaZlecenie
-        EmeryciRencisci = UmowaZlecenie
+        ' Kinds of mandate this version never stores (a mandate is always UmowaZlecenie): the
+        ' pensioner income certificates add them beside Zlecenie, so they match no bill.
+        ZlecenieZwykle = -1
+        ZlecenieStudenckie = -2
+        EmeryciRencisci = -3
         UmowaONaDzielo = UmowaoDzielo
         Dzielo = UmowaoDzielo
         UmowaONaDzieloIPrzeniesieniemPrawAutorskich = UmowaoDzieloWrazzPrzeniesieniemPrawAutorskich

@@ -131,4 +131,34 @@ Public Class DeklaracjeTests
         Assert.StartsWith("Nowak Anna;K;1985;", l(1))
         Assert.EndsWith(";6000,00;6000,00", l(1))
     End Sub
+    ' Income certificates 6 and 8 (the pensioner's income, zaswiadczenie.o.zarobkach.6/.8) add the bills
+    ' of the mandate kinds they read, and those of Zlecenie and Dzielo with contributions: a mandate bill
+    ' as this version stores it (UmowaZlecenie) is among them once, not three times.
+    <Fact>
+    Public Sub PensionerIncomeCertificateCountsAMandateBillOnce()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,numer) VALUES (1,1,'1/2026')")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO umowyzleceniarachunki (prac_id,umowa_id,okres_id,rodzaj,kwota_brutto,kwota_zussklubezp,podatek_zryczaltowany_typ) VALUES (1,1,1,1,2000,274.2,0)")
+        Dim p As New Place, Kwota As Decimal
+        For Each t As Place.enUmowaZleceiaTyp In {Place.enUmowaZleceiaTyp.EmeryciRencisci, Place.enUmowaZleceiaTyp.ZlecenieStudenckie, Place.enUmowaZleceiaTyp.ZlecenieZwykle}
+            Kwota += p.UZObliczoneGet(1, 2026, 11, 11, t, Place.enSkladnikiWedlugTypu.Wyplata, "").Brutto
+        Next
+        For Each t As Place.enUmowaZleceiaTyp In {Place.enUmowaZleceiaTyp.Zlecenie, Place.enUmowaZleceiaTyp.Dzielo}
+            Kwota += p.UZObliczoneGet(1, 2026, 11, 11, t, Place.enSkladnikiWedlugTypu.Wyplata, " and KWOTA_zussklubezp>0").Brutto
+        Next
+        Assert.Equal(2000D, Kwota)
+    End Sub
+
+    ' place.umowyzleceniarachunki, "Nowe dane": a new bill with "Podatek zryczałt." left as offered is
+    ' saved as 0 ("Nie"), the bills the PIT-11 takes (podatek_zryczaltowany_typ=0); a NULL gave a zero PIT-11.
+    <Fact>
+    Public Sub NewBillIsSavedAsNotFlatRate()
+        Using f As New KadryApplication.frmPlaceUmowyZleceniaRachunki
+            Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            f.GetType().GetMethod("frm_Load", flags).Invoke(f, {f, EventArgs.Empty})
+            Dim m As Lanlerix.Controls.dsTextBoxManager = f.GetType().GetProperty("Manager", flags).GetValue(f)
+            m.CommandClick(Lanlerix.Controls.Stale.CommandType.Add, "", False)
+            Dim c As Lanlerix.Controls.dsComboBox = f.Controls.Find("dspodatek_zryczaltowany_typ", True)(0)
+            Assert.Equal("0", c.DbStringValue)
+        End Using
+    End Sub
 End Class

@@ -245,7 +245,9 @@ Partial Public Class frmPlaceUmowyZleceniaRachunki
 
         dsformaplatnosci.SetData(New String() {"Gotówka", "Przelew"}, New String() {"0", "1"})
         dspodatek_zryczaltowany_typ.SetData(New String() {"Nie", "Tak", "Tak - nierezydent"}, New String() {"0", "1", "2"})
-        ' A new bill is not flat-rate unless chosen: the PIT queries read podatek_zryczaltowany_typ=0.
+        ' A new bill is paid in cash and not flat-rate unless chosen: the bill's printout and the payout
+        ' totals read formaplatnosci 0 or 1, the PIT queries podatek_zryczaltowany_typ=0.
+        dsformaplatnosci.DefaultValue = "0"
         dspodatek_zryczaltowany_typ.DefaultValue = "0"
     End Sub
 

@@ -150,6 +150,7 @@ Public Class DeklaracjeTests
 
     ' place.umowyzleceniarachunki, "Nowe dane": a new bill with "Podatek zryczałt." left as offered is
     ' saved as 0 ("Nie"), the bills the PIT-11 takes (podatek_zryczaltowany_typ=0); a NULL gave a zero PIT-11.
+    ' Its form of payment is saved as 0 ("Gotówka"), which the bill's printout reads as a number.
     <Fact>
     Public Sub NewBillIsSavedAsNotFlatRate()
         Using f As New KadryApplication.frmPlaceUmowyZleceniaRachunki
@@ -159,6 +160,7 @@ Public Class DeklaracjeTests
             m.CommandClick(Lanlerix.Controls.Stale.CommandType.Add, "", False)
             Dim c As Lanlerix.Controls.dsComboBox = f.Controls.Find("dspodatek_zryczaltowany_typ", True)(0)
             Assert.Equal("0", c.DbStringValue)
+            Assert.Equal("0", CType(f.Controls.Find("dsformaplatnosci", True)(0), Lanlerix.Controls.dsComboBox).DbStringValue)
         End Using
     End Sub
 End Class

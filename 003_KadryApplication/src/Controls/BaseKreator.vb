@@ -358,6 +358,10 @@ Public Class BaseKreator
                 System.Windows.Forms.Application.OnThreadException(ex)
             End Try
 
+            ' A wizard that hid itself to print is ended through its result: Mono ignores its Close
+            ' while the main window, itself modal, is the active one, and the dialog would end with
+            ' the main window still disabled.
+            Me.DialogResult = DialogResult.OK
             Me.Close()
             Return
         End If

@@ -146,4 +146,56 @@ Public Class Part003Tests
             Assert.InRange(l.ClientSize.Height, l.ItemHeight, Integer.MaxValue)
         End Using
     End Sub
+
+    ' zus.deklaracje (RMUA, IMUA) and the other wizards that hide themselves to print: the last step
+    ' hides the modal wizard and shows the modal print dialog, after which the window manager makes
+    ' the main window, itself modal, the active one (as openbox does). Mono then ignored the wizard's
+    ' Close; its dialog ended with the main window still disabled and no window on screen.
+    Private Class HidingWizard
+        Inherits KadryApplication.Controls.BaseKreator
+        Public Sub New()
+            InitBase()
+        End Sub
+        Public Overrides Sub StepChange(ByVal OldStep As Integer, ByVal NewStep As Integer, ByVal Key As String)
+            Me.Hide()
+            Using d As New Windows.Forms.Form
+                AddHandler d.Shown, Sub() d.BeginInvoke(Sub() d.DialogResult = Windows.Forms.DialogResult.OK)
+                d.ShowDialog()
+            End Using
+        End Sub
+        Public Sub Finish()
+            UpdateStep(1)
+        End Sub
+    End Class
+
+    Private Declare Function XOpenDisplay Lib "libX11" (ByVal Name As IntPtr) As IntPtr
+    Private Declare Function XDefaultRootWindow Lib "libX11" (ByVal Display As IntPtr) As IntPtr
+    Private Declare Function XInternAtom Lib "libX11" (ByVal Display As IntPtr, ByVal Name As String, ByVal OnlyIfExists As Boolean) As IntPtr
+    Private Declare Function XChangeProperty Lib "libX11" (ByVal Display As IntPtr, ByVal Window As IntPtr, ByVal Prop As IntPtr, ByVal Type As IntPtr, ByVal Format As Integer, ByVal Mode As Integer, ByRef Data As IntPtr, ByVal Count As Integer) As Integer
+    Private Declare Function XDeleteProperty Lib "libX11" (ByVal Display As IntPtr, ByVal Window As IntPtr, ByVal Prop As IntPtr) As Integer
+    Private Declare Function XSync Lib "libX11" (ByVal Display As IntPtr, ByVal Discard As Boolean) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11" (ByVal Display As IntPtr) As Integer
+
+    <Fact>
+    Public Sub WizardThatHidItselfToPrintEnablesTheMainWindowAgain()
+        Dim enabled As Boolean
+        Dim x As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Dim active As IntPtr = XInternAtom(x, "_NET_ACTIVE_WINDOW", False)
+        Using main As New Windows.Forms.Form, w As New HidingWizard
+            AddHandler w.Shown, Sub() w.BeginInvoke(Sub()
+                                                         XChangeProperty(x, XDefaultRootWindow(x), active, New IntPtr(33), 32, 0, main.Handle, 1)
+                                                         XSync(x, False)
+                                                         w.Finish()
+                                                     End Sub)
+            AddHandler main.Shown, Sub()
+                                       w.ShowDialog()
+                                       enabled = main.Enabled
+                                       main.DialogResult = Windows.Forms.DialogResult.OK
+                                   End Sub
+            main.ShowDialog()
+        End Using
+        XDeleteProperty(x, XDefaultRootWindow(x), active)
+        XCloseDisplay(x)
+        Assert.True(enabled)
+    End Sub
 End Class

@@ -538,9 +538,19 @@ Public Class Part005DbTests
             If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
         Next
         For Each t As Place.enSkladnikiTraktujJako In {Place.enSkladnikiTraktujJako.ZasilekChorobowyNaDziecko, Place.enSkladnikiTraktujJako.ZasilekWGranicachPoOdliczeniach,
-                                                       Place.enSkladnikiTraktujJako.ZasilekPielegnacyjny5_3, Place.enSkladnikiTraktujJako.PodstawaChorobowa}
+                                                       Place.enSkladnikiTraktujJako.ZasilekPielegnacyjny5_3, Place.enSkladnikiTraktujJako.PodstawaChorobowa,
+                                                       Place.enSkladnikiTraktujJako.DniChoroby, Place.enSkladnikiTraktujJako.DniUrlopu}
             Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and traktuj_jako=" & CInt(t), True).Rows)
         Next
+    End Sub
+    ' Płace → Listy płac, contract list (Lista umów zleceń): its people are those with a bill in the
+    ' period, not those with calculated pay.
+    <Fact>
+    Public Sub ContractPayListTakesThePeopleWithABill()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO umowyzleceniarachunki (prac_id,okres_id,kwota_brutto) VALUES (1,24,3000)")
+        Dim k As New Kadry(Cs)
+        Assert.Equal(1, k.PracownicyIDFromGroupFIltr(-2, 5, Nothing, 24).Rows.Count)
+        Assert.Equal(0, k.PracownicyIDFromGroupFIltr(-2, 4, Nothing, 24).Rows.Count)
     End Sub
     ' Pay calculation job, sickness base: the pay wizard's standard pay counts to the month's
     ' sickness base ("Podstawa średnia (choroba)"), which the sick pay of a later month averages.

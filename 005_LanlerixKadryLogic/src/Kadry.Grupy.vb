@@ -65,7 +65,7 @@ Partial Public Class Kadry
     ''' <summary>
     ''' The group's people for one month. Filtr -1 takes GroupID as one employee's id; otherwise
     ''' those employed at some time in the month of Data. OkresID above 0 keeps those with pay
-    ''' calculated in that period; Szukaj is a further SQL condition of the caller's (e.g.
+    ''' calculated in that period (Filtr 5, the contract pay lists: with a bill in it); Szukaj is a further SQL condition of the caller's (e.g.
     ''' "pracownicy.pracodawca_typ<>1" or "typzawodowy='Biuro'").
     ''' </summary>
     Public Function PracownicyIDFromGroupFIltr(ByVal GroupID As Long, ByVal Filtr As Integer, ByVal Data As Date, ByVal OkresID As Long, Optional ByVal Szukaj As String = "") As DataTable
@@ -83,7 +83,7 @@ Partial Public Class Kadry
             End If
         End If
         If OkresID > 0 Then
-            Sql &= " and id IN (SELECT prac_id FROM pl_obliczone WHERE okres_id=@okres)"
+            Sql &= " and id IN (SELECT prac_id FROM " & IIf(Filtr = 5, "umowyzleceniarachunki", "pl_obliczone") & " WHERE okres_id=@okres)"
             Params.Add(LogicSql.P("@okres", OkresID))
         End If
         If Szukaj <> "" Then Sql &= " and (" & Szukaj & ")"

@@ -283,15 +283,7 @@ Public Class Part001DbTests
     End Sub
 
     Private Sub CreateDb(ByVal Db As String, ByVal Script As String)
-        Lanlerix.Common.ADONET.ExecuteQuery(F.ConnectionString(""), "CREATE DATABASE [" & Db & "]", True)
-        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
-        While Not IO.File.Exists(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", Script))
-            d = IO.Path.GetDirectoryName(d.TrimEnd(IO.Path.DirectorySeparatorChar))
-        End While
-        Dim text As String = IO.File.ReadAllText(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", Script))
-        For Each batch As String In text.Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
-            If batch.Trim() <> "" Then Lanlerix.Common.ADONET.ExecuteQuery(F.ConnectionString(Db), batch.Trim(), True)
-        Next
+        F.CreateDatabase(Db, Script)
     End Sub
 
     ''' <summary>Makes a firm's Kadry and firma databases and points the program at them; returns the Kadry connection.</summary>
@@ -370,10 +362,15 @@ Public Class Part001DbTests
         AssertFirstPageBlank(r, 0, 15, 0, 1168)
     End Sub
 
+    ''' <summary>The printout's document (Print.priv_Print).</summary>
+    Private Shared Function Dokument(ByVal r As Print) As PrintDocument
+        Return CType(GetType(Print).GetProperty("priv_Print", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r), PrintDocument)
+    End Function
+
     ''' <summary>Draws a printout's first page on an A4 preview bitmap and asserts that nothing is drawn in x0..x1, y0..y1.</summary>
     Private Shared Sub AssertFirstPageBlank(ByVal r As Print, ByVal x0 As Integer, ByVal x1 As Integer, ByVal y0 As Integer, ByVal y1 As Integer)
         Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-        Dim doc As PrintDocument = CType(GetType(Print).GetProperty("priv_Print", flags).GetValue(r), PrintDocument)
+        Dim doc As PrintDocument = Dokument(r)
         doc.PrintController = New PreviewPrintController
         Using bmp As New Bitmap(827, 1169), g As Graphics = Graphics.FromImage(bmp)
             g.Clear(Color.White)
@@ -428,7 +425,6 @@ Public Class Part001DbTests
         Dim r As New prPlaceListaPlac(0)
         r.ParametersSet(New Hashtable From {{"currentid", 1L}, {"orientacja.pionowa", False}})
         r.Init()
-        Dim doc As PrintDocument = CType(GetType(Print).GetProperty("priv_Print", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r), PrintDocument)
-        Assert.Equal(1, Part001Tests.Pages(doc))
+        Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
     End Sub
 End Class

@@ -377,9 +377,7 @@ Public Class Part005DbTests
     ' net, and the ROR wizard and the loan instalment find their system components.
     <Fact>
     Public Sub SeedComponentsOfTheBasicAnalysisAndOfTheWizards()
-        For Each batch As String In System.IO.File.ReadAllText(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Skrypt()), "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
-            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
-        Next
+        SqlServerFixture.RunScript(Cs, "kadry_default1.sql")
         ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) SELECT 1,1,id,1 FROM placeskladniki")
         Dim Nazwy As New List(Of String)
         For Each r As DataRow In New Place().SkladnikiAnalizaDet(1, 1, 0).Rows
@@ -514,9 +512,7 @@ Public Class Part005DbTests
     ' first-start wizard is wanted at start only until the year has its holidays, periods and accident rate.
     <Fact>
     Public Sub NewFirmConstantsAndFirstStartWizard()
-        For Each batch As String In System.IO.File.ReadAllText(Skrypt().Replace("kadry.sql", "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
-            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
-        Next
+        SqlServerFixture.RunScript(Cs, "kadry_default1.sql")
         Dim p As New Place()
         Assert.Equal(0.1952D, p.StalaFinansowaGet(Place.enStaleFinansowe.ubezpieczenie_emerytalne_procent, #12/1/2026#, False))
         Assert.Equal(4806D, p.StalaFinansowaGet(Place.enStaleFinansowe.Wynagrodzenie_minimalne, #12/1/2026#, False))
@@ -534,9 +530,7 @@ Public Class Part005DbTests
     ' GetZasilek's cases price (sick pay 80%, sickness benefit, maternity) and the daily sickness base it reads.
     <Fact>
     Public Sub NewFirmBenefitComponentsAreTheKindsTheCalculationPrices()
-        For Each batch As String In System.IO.File.ReadAllText(Skrypt().Replace("kadry.sql", "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
-            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
-        Next
+        SqlServerFixture.RunScript(Cs, "kadry_default1.sql")
         For Each t As Place.enSkladnikiTraktujJako In {Place.enSkladnikiTraktujJako.ZasilekChorobowyNaDziecko, Place.enSkladnikiTraktujJako.ZasilekWGranicachPoOdliczeniach,
                                                        Place.enSkladnikiTraktujJako.ZasilekPielegnacyjny5_3, Place.enSkladnikiTraktujJako.PodstawaChorobowa,
                                                        Place.enSkladnikiTraktujJako.DniChoroby, Place.enSkladnikiTraktujJako.DniUrlopu}
@@ -568,9 +562,7 @@ Public Class Part005DbTests
     ' pays the paid leave back from the fixed pay (the leave base and leave pay kinds the calculation reads).
     <Fact>
     Public Sub StandardPayIsCutForLeaveAndANewFirmPaysItBack()
-        For Each batch As String In System.IO.File.ReadAllText(Skrypt().Replace("kadry.sql", "kadry_default1.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
-            If batch.Trim() <> "" Then ADONET.ExecuteQuery(Cs, batch.Trim(), True)
-        Next
+        SqlServerFixture.RunScript(Cs, "kadry_default1.sql")
         Dim Id As Long = New Place().SkladnikStandardAdd(Place.enSkladnikiStandardowe.Zasadnicza, "", 7000, False)
         Assert.True(CBool(ADONET.GetQuery(Cs, "SELECT dec_urlop FROM placeskladniki WHERE id=" & Id, True).Rows(0)(0)))
         For Each t As Place.enSkladnikiTraktujJako In {Place.enSkladnikiTraktujJako.Skl_ilos_godz, Place.enSkladnikiTraktujJako.UrlopWynagrodzenieStale}

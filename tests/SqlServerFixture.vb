@@ -55,6 +55,24 @@ Public Class SqlServerFixture
         Return Lanlerix.Common.ADONET.BuildConnection(ServerName, Database, True, Login, Password)
     End Function
 
+    ''' <summary>Makes the database Db from one of the program's scripts (RunScript); returns its connection string.</summary>
+    Public Function CreateDatabase(ByVal Db As String, ByVal Script As String) As String
+        Lanlerix.Common.ADONET.ExecuteQuery(ConnectionString(""), "CREATE DATABASE [" & Db & "]", True)
+        RunScript(ConnectionString(Db), Script)
+        Return ConnectionString(Db)
+    End Function
+
+    ''' <summary>Runs one of the program's SQL scripts (003_KadryApplication/src/Data), batch by batch at its GO lines, on Cs.</summary>
+    Public Shared Sub RunScript(ByVal Cs As String, ByVal Script As String)
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not IO.File.Exists(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", Script))
+            d = IO.Path.GetDirectoryName(d.TrimEnd(IO.Path.DirectorySeparatorChar))
+        End While
+        For Each batch As String In IO.File.ReadAllText(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", Script)).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
+            If batch.Trim() <> "" Then Lanlerix.Common.ADONET.ExecuteQuery(Cs, batch.Trim(), True)
+        Next
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             If Not Proc.HasExited Then Proc.Kill()

@@ -46,16 +46,7 @@ Public Class WydrukiDbTests
     Private ReadOnly Cs As String
 
     Public Sub New(ByVal Fixture As SqlServerFixture)
-        Dim Db As String = "Wydr" & Guid.NewGuid().ToString("N").Substring(0, 8) & "_Kadry"
-        Lanlerix.Common.ADONET.ExecuteQuery(Fixture.ConnectionString(""), "CREATE DATABASE [" & Db & "]", True)
-        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
-        While Not IO.File.Exists(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", "kadry.sql"))
-            d = IO.Path.GetDirectoryName(d.TrimEnd(IO.Path.DirectorySeparatorChar))
-        End While
-        For Each batch As String In IO.File.ReadAllText(IO.Path.Combine(d, "003_KadryApplication", "src", "Data", "kadry.sql")).Replace(vbCrLf, vbLf).Split(New String() {vbLf & "GO" & vbLf}, StringSplitOptions.None)
-            If batch.Trim() <> "" Then Lanlerix.Common.ADONET.ExecuteQuery(Fixture.ConnectionString(Db), batch.Trim(), True)
-        Next
-        Cs = Fixture.ConnectionString(Db)
+        Cs = Fixture.CreateDatabase("Wydr" & Guid.NewGuid().ToString("N").Substring(0, 8) & "_Kadry", "kadry.sql")
     End Sub
 
     ' badania.pracownika.karta / szkolenia.pracownika.karta get the form's current row (currentid):

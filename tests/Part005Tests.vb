@@ -280,7 +280,8 @@ Public Class Part005DbTests
         Assert.Equal(3, z.ChoroboweW)
     End Sub
 
-    ' Contract prints: the expiring list and the list of those without one name the kind of contract, the headcount counts the indefinite ones.
+    ' Contract prints: the expiring list and the list of those without one name the kind of contract, the headcount counts the indefinite ones
+    ' and, for GUS Z-06, the full-timers on a fixed-term contract (Anna, a woman, in her column too).
     <Fact>
     Public Sub ContractKindInExpiringListAndHeadcount()
         Dim k As New Kadry(Cs)
@@ -289,7 +290,8 @@ Public Class Part005DbTests
         Assert.Equal("czas określony", k.UmowyListPrzeterminowane(#6/1/2024#, 0).Rows(0)(1))
         Dim b As DataRow = k.UmowyListPrzeterminowaneBrak(#7/1/2024#).Rows(0)
         Assert.Equal("czas określony", b(1)) : Assert.Equal(#6/30/2024#, b(2))
-        Assert.Equal(1, k.GetZatrudnienie(#6/1/2024#, False, False).OsobyNaCzasNIeokreslony)
+        Dim z As Kadry.structZatrudnienie = k.GetZatrudnienie(#6/1/2024#, False, False)
+        Assert.Equal({1, 1, 1, 0}, {z.OsobyNaCzasNIeokreslony, z.pelnozatrudnieniokresowe, z.pelnozatrudnieniokresowekobiety, z.niepelnozatrudnieniokresowe})
     End Sub
 
     ' Headcount print: those hired and released in the year and in the month of the date are counted.

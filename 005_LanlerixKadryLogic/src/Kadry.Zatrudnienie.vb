@@ -94,7 +94,10 @@ Partial Public Class Kadry
             Dim Etat As Decimal = EtatZWiersza(R)
             Dim PracodawcaTyp As Integer = CInt(Val(ADONET.CorrectNull(R("pracodawca_typ"), 0)))
             S.Osoby += 1 : S.Etaty += Etat
-            If UmowaAktualna(CLng(R("id"))).RodzajID = 1 Then S.OsobyNaCzasNIeokreslony += 1
+            Dim Umowa As structUmowaoPrace = UmowaAktualna(CLng(R("id")))
+            ' Okresowa: a contract of employment in force on any term but the indefinite one (kind 1)
+            Dim Okresowa As Boolean = Umowa.ID <> 0 AndAlso Umowa.RodzajID <> 1
+            If Umowa.RodzajID = 1 Then S.OsobyNaCzasNIeokreslony += 1
             If Kobieta Then S.OsobyKobiety += 1 Else S.OsobyMezczyzni += 1
             If CBool(ADONET.CorrectNull(R("glownemiejscepracy"), True)) Then
                 S.OsobyGlowneMiejscePracy += 1
@@ -109,9 +112,13 @@ Partial Public Class Kadry
             ElseIf Etat >= 1 Then
                 S.Pelnozatrudnieni += 1
                 If Kobieta Then S.PelnozatrudnieniKobiety += 1 Else S.PelnozatrudnieniMezczyzni += 1
+                If Okresowa Then S.pelnozatrudnieniokresowe += 1
+                If Okresowa AndAlso Kobieta Then S.pelnozatrudnieniokresowekobiety += 1
             Else
                 S.NiePelnozatrudnieni += 1
                 If Kobieta Then S.NiePelnozatrudnieniKobiety += 1 Else S.NiePelnozatrudnieniMezczyzni += 1
+                If Okresowa Then S.niepelnozatrudnieniokresowe += 1
+                If Okresowa AndAlso Kobieta Then S.niepelnozatrudnieniokresowekobiety += 1
             End If
             If StopienNiepelnosprawnosci(ADONET.CorrectNull(R("kod_ubezpieczenia"), "")) > 0 Then
                 S.Niepelnosprawni += 1 : S.NiepelnosprawniEtaty += Etat

@@ -294,12 +294,14 @@ Public Class Part005DbTests
         Assert.Equal({1, 1, 1, 0}, {z.OsobyNaCzasNIeokreslony, z.pelnozatrudnieniokresowe, z.pelnozatrudnieniokresowekobiety, z.niepelnozatrudnieniokresowe})
     End Sub
 
-    ' Headcount print: those hired and released in the year and in the month of the date are counted.
+    ' Headcount print: those hired and released in the year and in the month of the date are counted,
+    ' and a woman on a civil contract only, in force on the day, among those not employed.
     <Fact>
     Public Sub HeadcountCountsHiredAndReleasedInYearAndMonth()
-        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,etat1,dataprzyjecia,datazwolnienia,pracodawca_typ,prac_typ) VALUES ('Kowalski','Jan',0,1,1,'3/1/2024','6/10/2024',0,1)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,plec,etat,etat1,dataprzyjecia,datazwolnienia,pracodawca_typ,prac_typ) VALUES ('Kowalski','Jan',0,1,1,'3/1/2024','6/10/2024',0,1),('Wiśniewska','Ewa',1,0,1,NULL,NULL,0,2)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,datarozpoczecia,datazakonczenia) VALUES (3,1,'6/1/2024','7/31/2024'),(3,1,'1/1/2024','1/31/2024')")
         Dim z As Kadry.structZatrudnienie = New Kadry(Cs).GetZatrudnienie(#6/30/2024#, False, False)
-        Assert.Equal({1, 0, 1, 1}, {z.PrzyjeciwRoku, z.PrzyjeciwMiesiacu, z.ZwolnieniwRoku, z.ZwolnieniwMiesiacu})
+        Assert.Equal({1, 0, 1, 1, 1, 1}, {z.PrzyjeciwRoku, z.PrzyjeciwMiesiacu, z.ZwolnieniwRoku, z.ZwolnieniwMiesiacu, z.niezatrudnioneumowa, z.niezatrudnioneumowakobiety})
     End Sub
 
     ' Defined pay card: a column of the defined layout sums its component calculated in the month's periods.

@@ -137,6 +137,9 @@ Partial Public Class Kadry
         R.Name = "pracownicy.zatrudnieni.mies" : S.PrzyjeciwMiesiacu = R.DataTable.Rows.Count
         R.Name = "pracownicy.zwolnieni.rok" : S.ZwolnieniwRoku = R.DataTable.Rows.Count
         R.Name = "pracownicy.zwolnieni.mies" : S.ZwolnieniwMiesiacu = R.DataTable.Rows.Count
+        ' Those on a contract only (prac_typ 2) with a civil contract in force on the day
+        Dim DZ As DataTable = LogicSql.Query(ConnectionString, "SELECT DISTINCT pracownicy.id,pracownicy.plec FROM pracownicy INNER JOIN umowyzlecenia ON umowyzlecenia.prac_id=pracownicy.id WHERE isnull(pracownicy.prac_typ,0)=2 and umowyzlecenia.datarozpoczecia<=@dzien and (umowyzlecenia.datazakonczenia>=@dzien or umowyzlecenia.datazakonczenia IS NULL)", LogicSql.P("@dzien", Data))
+        S.niezatrudnioneumowa = DZ.Rows.Count : S.niezatrudnioneumowakobiety = DZ.Select("plec=1").Length
         Return S
     End Function
 

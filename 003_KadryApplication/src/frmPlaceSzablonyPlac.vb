@@ -136,9 +136,10 @@ Public Class frmPlaceSzablonyPlac
         For i As Integer = 0 To lstWybrane.Items.Count - 1
             ' Every item must be a DataRowView; any other item type fails this cast.
             Dim r As DataRowView = lstWybrane.Items.Item(i)
-            ' Rows from a three-column table are written with a "TJ" prefix and all others as a
-            ' bare id, one per line, which is the format ListaPlacDefLoad reads back.
-            If r.DataView.Table.Columns.Count = 3 Then
+            ' Rows whose own typ is "TJ" are written with a "TJ" prefix and all others (also rows
+            ' of a table with no typ column) as a bare id, one per line, which is the format
+            ' ListaPlacDefLoad reads back.
+            If r.DataView.Table.Columns.Contains("typ") AndAlso r.Item("typ") = "TJ" Then
                 sw.WriteLine("TJ" & r.Item(0))
             Else : sw.WriteLine(r.Item(0))
             End If

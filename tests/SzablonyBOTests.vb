@@ -18,13 +18,19 @@ Public Class SzablonyBOTests
         Zmienne.Authorization = 1 : Zmienne.Login = SqlServerFixture.Login : Zmienne.Password = SqlServerFixture.Password
     End Sub
 
-    ' A loaded template saved again keeps its components bare and its 'traktuj jako' entries with
-    ' "TJ" (every line got "TJ", and loading that file gave "error").
+    ' A loaded template or annual-analysis list saved again keeps its components bare and its
+    ' 'traktuj jako' entries with "TJ" (every line got "TJ", and loading that file gave "error").
     <Fact>
     Public Sub LoadedPayTemplateSavedAgainLoadsTheSame()
         Dim a As String = System.IO.Path.GetTempFileName(), b As String = System.IO.Path.GetTempFileName()
         System.IO.File.WriteAllLines(a, {"TJ45", "4", "71"})
         Using f As New frmPlaceSzablonyPlac
+            f.ListaPlacDefLoad(a)
+            f.ListaPlacDefSave(b)
+        End Using
+        Assert.Equal(System.IO.File.ReadAllLines(a), System.IO.File.ReadAllLines(b))
+        ' The annual analysis (place.analiza.roczna) keeps its lists of components the same way.
+        Using f As New frmPlaceAnalizaRoczna
             f.ListaPlacDefLoad(a)
             f.ListaPlacDefSave(b)
         End Using

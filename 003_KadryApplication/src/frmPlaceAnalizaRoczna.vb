@@ -225,9 +225,9 @@ Public Class frmPlaceAnalizaRoczna
         Dim i As Integer
         For i = 0 To lstWybrane.Items.Count - 1
             With CType(lstWybrane.Items(i), DataRowView)
-                ' Only rows from a 3-column table are written with the "TJ" prefix. The file holds
+                ' Only rows whose own typ is "TJ" are written with the "TJ" prefix. The file holds
                 ' one id per line, and ListaPlacDefLoad reads that prefix back.
-                If .DataView.Table.Columns.Count = 3 Then
+                If .DataView.Table.Columns.Contains("typ") AndAlso .Item("typ") = "TJ" Then
 
                     Writer.WriteLine("TJ" & .Item(0))
                 Else

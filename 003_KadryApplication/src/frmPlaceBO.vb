@@ -163,21 +163,23 @@ Public Class frmPlaceBO
 
         SkladnikiWybor1.Visible = False
         ' The group has to be set before each refresh, and ids that follow without a new group use
-        ' the last group set.
-        SkladnikiWybor1.CurrentGroupID = 4
+        ' the last group set: each id is picked in the group the seed holds it in (5 employee ZUS,
+        ' 6 tax, 8 payout).
+        SkladnikiWybor1.CurrentGroupID = 6
         SkladnikiWybor1.Execute("refresh.new", 22)
         btnAdd_Click(Nothing, Nothing)
-        SkladnikiWybor1.CurrentGroupID = 6
         SkladnikiWybor1.Execute("refresh.new", 35)
         btnAdd_Click(Nothing, Nothing)
         SkladnikiWybor1.Execute("refresh.new", 29)
         btnAdd_Click(Nothing, Nothing)
+        SkladnikiWybor1.CurrentGroupID = 5
         SkladnikiWybor1.Execute("refresh.new", 34)
         btnAdd_Click(Nothing, Nothing)
 
-        SkladnikiWybor1.CurrentGroupID = 7
+        SkladnikiWybor1.CurrentGroupID = 6
         SkladnikiWybor1.Execute("refresh.new", 71)
         btnAdd_Click(Nothing, Nothing)
+        SkladnikiWybor1.CurrentGroupID = 8
         SkladnikiWybor1.Execute("refresh.new", 155)
         btnAdd_Click(Nothing, Nothing)
 
@@ -192,12 +194,13 @@ Public Class frmPlaceBO
         btnAdd_Click(Nothing, Nothing)
         SkladnikiWybor1.Execute("refresh.new", 6)
         btnAdd_Click(Nothing, Nothing)
+        SkladnikiWybor1.CurrentGroupID = 5
         SkladnikiWybor1.Execute("refresh.new", 8)
         btnAdd_Click(Nothing, Nothing)
 
-        SkladnikiWybor1.CurrentGroupID = 4
         SkladnikiWybor1.Execute("refresh.new", 25)
         btnAdd_Click(Nothing, Nothing)
+        SkladnikiWybor1.CurrentGroupID = 6
         SkladnikiWybor1.Execute("refresh.new", 26)
         btnAdd_Click(Nothing, Nothing)
         SkladnikiWybor1.Execute("refresh.new", 27)

@@ -562,6 +562,18 @@ Public Class Part005DbTests
         Dim Kal As New CzasPracy.structKalendarz With {.DniRobocze = 22}
         Assert.Equal(5000D, p.SrednieDzienneWynagrodzenieChorobaOblicz(1, 1, Ob, New CzasPracy.structNieobecnosciObliczeniowe, Kal))
     End Sub
+    ' Full pay list and income certificates 1 and 3: a new firm computes the kinds the list's days, hours
+    ' and leave pay columns read, added to nothing, and the certificates' net is the month's "Do wypłaty razem".
+    <Fact>
+    Public Sub NewFirmFillsThePayListColumnsAndTheCertificatesNet()
+        SqlServerFixture.RunScript(Cs, "kadry_default1.sql")
+        For Each t As Integer In {2, 4, 8, 83}
+            Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and dod_brutto=0 and dod_dowyplaty=0 and traktuj_jako=" & t, True).Rows)
+        Next
+        Okres(2026, 12)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,73,4312.28)")
+        Assert.Equal(4312.28D, New Place().GetObliczonaKwotaExt(1, Place.enSkladnikiTraktujJako.WynagrodzenieNetto, 2026, 12, 12, Place.enSkladnikiWedlugTypu.Wyplata, Place.enOkresTyp.MR, False, 0, ""))
+    End Sub
     ' Pay calculation job, leave: the standard pay is cut for leave hours (dec_urlop), and a new firm
     ' pays the paid leave back from the fixed pay (the leave base and leave pay kinds the calculation reads).
     <Fact>

@@ -580,7 +580,7 @@ Partial Public Class Place
         TerminowaZaliczka = ZaliczkaNaWyplatePotr
         WymiarEtatu = Etat
         NiewykorTypEkwiwal = EkwiwalentZaUrlop
-        WynagrodzenieNetto = Netto
+        WynagrodzenieNetto = DoWyplatyRazem
         WynagrodzenieBrutto = Brutto
         Przychod = Brutto
         SrMiesPodstZUS = ZUSsredniMiesPodstSkl

@@ -107,6 +107,10 @@ INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obli
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (81,N'Wynagrodzenie za urlop',2,101,156,1,1,0.01,1,1,1,1)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (82,N'Dni urlopu',11,100,21,1,1,0.01,0,0,0,0)
 INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (83,N'Dni choroby',11,100,22,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (84,N'Dni robocze',11,100,2,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (85,N'Dni przepracowane',11,100,4,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (86,N'Godziny przepracowane',11,100,8,1,1,0.01,0,0,0,0)
+INSERT INTO placeskladniki (id,nazwa,grupa_id,poziom,traktuj_jako,systemowy,obliczany_prog,zaokr,dod_brutto,dod_podstopod,dod_zus3,dod_dowyplaty) VALUES (87,N'Wynagrodzenie urlopowe razem',11,102,83,1,1,0.01,0,0,0,0)
 SET IDENTITY_INSERT placeskladniki OFF
 GO
 UPDATE placeskladniki SET visible=1,visiblelistaskladnikow=1,staly=0,for_all=0,def_for_prac=0,typ_zaokres=0,kontrola=0,potracenie=0,srd_chor_typ=0,rozdysp_rp7=0,rozdysp_spec=0,dec_choroba=0,dec_urlop=0,dod_netto=0,dod_podstdo13=0,dod_potrwyplaty=0,dod_premia=0,dod_przychaut=0,dod_srddchoroba=0,dod_srdurlop=0,dod_stazpracy=0,dod_zus1=0,dod_zus2=0,dod_zus4=0,dod_pom1=0,dod_pom2=0,dod_pom3=0,dod_pom4=0,dod_pom5=0,dod_pom6=0,dod_pom7=0,dod_pom8=0,dod_pom9=0,dod_pom10=0,dod_pom11=0,dod_pom12=0,dod_pom13=0,dod_pom14=0,dod_pom15=0

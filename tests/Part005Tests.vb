@@ -573,4 +573,23 @@ Public Class Part005DbTests
             Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and traktuj_jako=" & CInt(t), True).Rows)
         Next
     End Sub
+    ' Pay calculation job, an owner: his components (group 7) hold no FP base, so his Labour Fund
+    ' contribution is charged on his social base, 2.45% of 5652 for a man of 56 in December 2026.
+    <Fact>
+    Public Sub OwnerPaysTheLabourFundOnHisSocialBase()
+        SqlServerFixture.RunScript(Cs, "kadry_default1.sql")
+        Okres(2026, 12)
+        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET plec=0,dataurodz='5/10/1970',pracodawca_typ=1,ubezpspol_emer=1,ubezpspol_emer_f=3,ubezpspol_fp=1 WHERE id=1")
+        ' The form's own constructor reads the firm list, so the calculation's state is set on a bare instance.
+        Dim t As Type = GetType(KadryApplication.frmPlaceObliczanie), Fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim f As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(t)
+        t.GetField("PlaceLogic", Fl).SetValue(f, New Place())
+        t.GetField("Pracownik", Fl).SetValue(f, New Kadry.cPracownik(1))
+        t.GetField("_currentOkres", Fl).SetValue(f, New Place.structOkres With {.ID = 1, .Rok = 2026, .Miesiac = 12, .ZusRok = 2026, .ZusMiesiac = 12, .WyplataRok = 2026, .WyplataMiesiac = 12, .WyplataDzien = 31})
+        t.GetField("TemporaryObliczone", Fl).SetValue(f, New Hashtable From {{"K" & CInt(Place.enSkladnikiTraktujJako.ZusPodstEmerytRent), 5652D}})
+        t.GetMethod("ZusPolicz", Fl).Invoke(f, {1})
+        Dim Zus As Place.structZUS = t.GetField("PracZUS", Fl).GetValue(f)
+        Assert.Equal(1103.27D, Zus.SklEmerytUB)
+        Assert.Equal(138.47D, Zus.SklFP)
+    End Sub
 End Class

@@ -439,6 +439,9 @@ Partial Public Class frmPlaceObliczanie
                 PracZUS.PodstawaChorobowa = ObliczonyGetWartosc(Place.enSkladnikiTraktujJako.Skl_zdrowot_chorob_temp) + ObliczonyGetWartosc(Place.enSkladnikiTraktujJako.Skl_zus_chorobowe)
                 PracZUS.PodstawaWypadkowa = ObliczonyGetWartosc(Place.enSkladnikiTraktujJako.Skl_zus_wypadkowe_temp) + ObliczonyGetWartosc(Place.enSkladnikiTraktujJako.Skl_zus_chorobowe)
                 PracZUS.PodstawaFPiFGSP = ObliczonyGetWartosc(Place.enSkladnikiTraktujJako.Skl_FP_FGSP)
+                ' An owner's components (group 7) hold no FP base, so his FP is charged on his pension
+                ' base, like his other social contributions.
+                If Pracownik.Pracodawca Then PracZUS.PodstawaFPiFGSP = PracZUS.PodstawaEmerytalnoRentowa
 
                 ' Pension, disability and sickness count when either the mandatory or the
                 ' voluntary field is set. Accident, FP and FGSP use only the mandatory field.

@@ -132,6 +132,7 @@ INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALU
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (21,2,1,0,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (22,2,0,282600,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (23,2,0,5652,'2026-01-01','2026-12-31')
+INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (24,2,0,4806,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (39,4,0,4806,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (42,5,2,12,'2026-01-01','2026-12-31')
 INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (43,5,2,3,'2026-01-01','2026-12-31')

@@ -49,4 +49,30 @@ Public Class SzablonyBOTests
             Assert.Equal("2 4 6 8 25 26 27", String.Join(" ", l.Items.Cast(Of Data.DataRowView).Select(Function(r) r("id"))))
         End Using
     End Sub
+    ' A component added to a loaded template by "<<" is refused with the message and is neither
+    ' shown nor saved (Mono's ListBox kept it in a bound list's Items without throwing).
+    <Fact>
+    Public Sub ComponentAddedToALoadedTemplateIsRefused()
+        Dim a As String = System.IO.Path.GetTempFileName(), b As String = System.IO.Path.GetTempFileName()
+        System.IO.File.WriteAllLines(a, {"TJ45", "4", "71"})
+        Dim msg As Integer = 0
+        Dim t As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each m In Windows.Forms.Application.OpenForms.OfType(Of Windows.Forms.Form)().Where(Function(x) x.Visible AndAlso TypeOf x IsNot frmPlaceSzablonyPlac).ToList()
+                                   msg += 1 : m.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Using f As New frmPlaceSzablonyPlac
+            f.ListaPlacDefLoad(a)
+            f.GetType().GetMethod("FillSkladniki", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+            Dim s As KadryApplication.Controls.SkladnikiWybor = f.Controls.Find("SkladnikiWybor1", True)(0)
+            s.CurrentGroupID = 1 : s.Execute("refresh.new", 2)
+            f.GetType().GetMethod("btnAdd_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, Nothing})
+            f.ListaPlacDefSave(b)
+        End Using
+        t.Stop()
+        Assert.Equal(1, msg)
+        Assert.Equal(System.IO.File.ReadAllLines(a), System.IO.File.ReadAllLines(b))
+    End Sub
 End Class

@@ -105,9 +105,10 @@ Public Class frmPlaceAnalizaRoczna
     End Sub
 
     Private Sub lstDblClick(ByVal Sender As Object, ByVal ID As Long) Handles SkladnikiWybor1.SklDblClick
+        ' A list bound to a data source, as after a load, is refused before the add: Mono's
+        ' Items.Add would keep the item. The message is shown instead.
+        If lstWybrane.DataSource IsNot Nothing Then showerr() : Exit Sub
         Try
-            ' Items.Add throws while the list box is bound to a data source, as after a load. The
-            ' message is shown instead.
             lstWybrane.Items.Add(SkladnikiWybor1.SelectedItem)
         Catch
             MsgBox("Nie można modyfikować wczytanej listy", MsgBoxStyle.Information, "Analiza płac")
@@ -124,6 +125,7 @@ Public Class frmPlaceAnalizaRoczna
 
     Private Sub btnAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         If SkladnikiWybor1.SelectedItem Is Nothing Then Exit Sub
+        If lstWybrane.DataSource IsNot Nothing Then showerr() : Exit Sub
         Try
             lstWybrane.Items.Add(SkladnikiWybor1.SelectedItem)
         Catch
@@ -133,6 +135,7 @@ Public Class frmPlaceAnalizaRoczna
 
     Private Sub btnAdd1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAdd1.Click
         If dsTRAKTUJ_JAKO.SelectedItem Is Nothing Then Exit Sub
+        If lstWybrane.DataSource IsNot Nothing Then showerr() : Exit Sub
         Try
             lstWybrane.Items.Add(dsTRAKTUJ_JAKO.SelectedItem)
         Catch

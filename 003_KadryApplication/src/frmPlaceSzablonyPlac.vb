@@ -59,6 +59,8 @@ Public Class frmPlaceSzablonyPlac
     ''' Neither this nor btnAdd checks for duplicates, so a component can be added twice.
     ''' </summary>
     Private Sub lstDblClick(ByVal Sender As Object, ByVal ID As Long) Handles SkladnikiWybor1.SklDblClick
+        ' A loaded (bound) list is refused before the add: Mono's Items.Add would keep the item.
+        If lstWybrane.DataSource IsNot Nothing Then showerr() : Exit Sub
         Try
             lstWybrane.Items.Add(SkladnikiWybor1.SelectedItem)
         Catch : MsgBox("Nie można modyfikować wczytanej listy", MsgBoxStyle.Information, "Analiza płac")
@@ -73,6 +75,7 @@ Public Class frmPlaceSzablonyPlac
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         If SkladnikiWybor1.SelectedItem Is Nothing Then Exit Sub
+        If lstWybrane.DataSource IsNot Nothing Then showerr() : Exit Sub
         Try : lstWybrane.Items.Add(SkladnikiWybor1.SelectedItem)
         Catch : showerr()
         End Try

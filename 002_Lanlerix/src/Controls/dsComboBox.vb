@@ -425,6 +425,11 @@ Namespace Controls
                     If Value Then
                         Me.DropDownStyle = Me.InternalDropDownStyle
                     Else
+                        ' An open list is closed first (Mono leaves it on screen, holding the pointer, when
+                        ' the style changes), keeping the selection that closing it would change.
+                        Dim i As Integer = Me.SelectedIndex
+                        Me.DroppedDown = False
+                        Me.SelectedIndex = i
                         Me.InternalDropDownStyle = Me.DropDownStyle
                         Me.DropDownStyle = ComboBoxStyle.Simple
                     End If

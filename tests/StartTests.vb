@@ -60,6 +60,10 @@ Public Class StartControlsTests
             Dim m As System.Windows.Forms.Message = System.Windows.Forms.Message.Create(Handle, 133, IntPtr.Zero, IntPtr.Zero)
             WndProc(m)
         End Sub
+        Public Sub Znak(ByVal z As Char)
+            Dim m As System.Windows.Forms.Message = System.Windows.Forms.Message.Create(Handle, &H102, New IntPtr(AscW(z)), IntPtr.Zero)
+            WndProc(m)
+        End Sub
     End Class
 
     <Fact>
@@ -78,6 +82,21 @@ Public Class StartControlsTests
             c.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
             c.EditMode = False : c.EditMode = True : c.EditMode = False : c.EditMode = False : c.EditMode = True
             Assert.Equal(System.Windows.Forms.ComboBoxStyle.DropDownList, c.DropDownStyle)
+        End Using
+    End Sub
+
+    ' Escape with a drop-down focused cancels the edit; its character comes after the switch out of edit
+    ' mode, and the next edit showed the drop-down empty and saved NULL.
+    <Fact>
+    Public Sub EscapeCharacterAfterCancelKeepsTheSelection()
+        Using f As New System.Windows.Forms.Form, c As New Combo
+            f.Controls.Add(c)
+            c.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+            c.SetData(New String() {"Pracownik", "Właściciel"}, New String() {"0", "1"})
+            c.EditMode = False : c.EditMode = True
+            c.Value = "0"
+            c.EditMode = False : c.Znak(ChrW(27)) : c.EditMode = True
+            Assert.Equal("0", c.Value)
         End Using
     End Sub
 

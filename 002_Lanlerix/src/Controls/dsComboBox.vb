@@ -353,6 +353,13 @@ Namespace Controls
                 e.Handled = True
             End If
         End Sub
+
+        ' Out of edit mode no character is taken: the Escape that ends the edit arrives after the switch to
+        ' Simple, and Mono's inner text box clears the selection on any character it gets.
+        Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+            If Not EditMode Then e.Handled = True
+            MyBase.OnKeyPress(e)
+        End Sub
         ' #############################################################################################
 
         Private _IsValidated As Boolean = False

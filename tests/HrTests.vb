@@ -107,4 +107,24 @@ Public Class HrTests
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal(5, CInt(t.Rows(0)(0)))
     End Sub
+
+    ' Firma → Eksport / Import danych pracowników: the leave rows come back with the imported person's new id.
+    <Fact>
+    Public Sub ImportedEmployeeKeepsHisLeaveRows()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO urlopy (prac_id,rok_id,nalezny,z_zeszlego,razem_nalezny,wykorzystane,pozostalo) VALUES (1,2026,20,0,20,0,20)")
+        Dim Plik As String = System.IO.Path.GetTempFileName()
+        Dim Tablice(,) As String = {{"pracownicy", "Urlopy"}, {"SELECT * FROM pracownicy WHERE id=1", "SELECT * FROM Urlopy WHERE prac_id=1"}}
+        Call New DBXML().TablesSqlSave(Cs, Tablice, Plik)
+        ' Before the schema held urlopy.id the import stopped on an error box: a thread that waits on it fails the test.
+        ' The program's own thread has dates as dd-MM-yyyy by then (Formating.GetFormatToShow sets it).
+        Dim Import As New Threading.Thread(Sub()
+                                               Formating.GetFormatToShow(GetType(String), "x")
+                                               Call New DBXML().TableLoad(Cs, Plik)
+                                           End Sub) With {.IsBackground = True}
+        Import.Start()
+        Assert.True(Import.Join(60000))
+        Dim Urlop As CzasPracy.structUrlop = New CzasPracy(Cs).UrlopyGetDni(2, 2026)
+        Assert.True(Urlop.IsObliczony)
+        Assert.Equal(20D, Urlop.Nalezny)
+    End Sub
 End Class

@@ -360,6 +360,7 @@ CREATE TABLE [dbo].[prac_sp] (
 )
 GO
 CREATE TABLE [dbo].[urlopy] (
+	[id] [int] IDENTITY (1, 1) NOT NULL ,
 	[prac_id] [int] NOT NULL ,
 	[rok_id] [int] NOT NULL ,
 	[przyslugujeod] [datetime] NULL ,

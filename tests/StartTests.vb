@@ -100,6 +100,22 @@ Public Class StartControlsTests
         End Using
     End Sub
 
+    ' A required drop-down that showed a saved value and was cleared for a new record passed the check,
+    ' and the save wrote NULL.
+    <Fact>
+    Public Sub RequiredComboClearedAfterAShownValueIsInvalid()
+        Using f As New System.Windows.Forms.Form, c As New Combo
+            f.Controls.Add(c)
+            c.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+            c.Required = True
+            c.SetData(New String() {"Biuro", "Produkcja"}, New String() {"1", "2"})
+            c.EditMode = False : c.Value = "1"
+            c.Value = "" : c.EditMode = True
+            c.Validate()
+            Assert.False(c.IsValid)
+        End Using
+    End Sub
+
     ' Form tasks: the second press of a double click on "Nowe dane" runs no second command (it hit
     ' "Zachowaj zmiany" and saved an empty accident).
     Private Class Zadania

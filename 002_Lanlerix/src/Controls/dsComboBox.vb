@@ -289,7 +289,7 @@ Namespace Controls
             Dim rBtn As Rectangle = New Rectangle(Width - 1 - MyDROPDOWNWIDTH - _CmdWidth, 2, _CmdWidth - 1, Height - 4)
             _ErrorRect = rBtn
             If Required Then
-                If Text = "" Then DrawRequired(G, rBtn)
+                If Text = "" OrElse (DropDownStyle = ComboBoxStyle.DropDownList AndAlso SelectedIndex = -1) Then DrawRequired(G, rBtn)
             End If
             If ErrorMessage <> "" Then DrawError(G, rBtn)
         End Sub
@@ -548,7 +548,9 @@ Namespace Controls
             _IsValidated = True : prot_IsValid = True : ErrorMessage = ""
 
             If _Required Then
-                If Text.Trim().Length = 0 Then ErrorMessage = "To pole jest wymagane!" : prot_IsValid = False : Exit Sub
+                ' A list-only drop-down with no item selected is empty: under Mono it keeps the text of an item
+                ' shown out of edit mode (Simple) after it is cleared, and gives that text back in DropDownList.
+                If Text.Trim().Length = 0 OrElse (DropDownStyle = ComboBoxStyle.DropDownList AndAlso SelectedIndex = -1) Then ErrorMessage = "To pole jest wymagane!" : prot_IsValid = False : Exit Sub
             End If
             If Text.Trim.Length > 0 Then
                 Try

@@ -127,4 +127,36 @@ Public Class HrTests
         Assert.True(Urlop.IsObliczony)
         Assert.Equal(20D, Urlop.Nalezny)
     End Sub
+
+    ' Czas pracy → Urlopy (frmPracUrlop): Nowe dane, typed figures, Przelicz, Zachowaj zmiany saves them as
+    ' the person's one row of the year; the other person's row stays.
+    <Fact>
+    Public Sub LeaveCardSavesTypedFiguresAsThePersonsRow()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO urlopy (prac_id,rok_id,nalezny,z_zeszlego,razem_nalezny,wykorzystane,pozostalo) VALUES (1,2026,24,0,24,5,19)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO urlopy (prac_id,rok_id,nalezny,z_zeszlego,razem_nalezny,wykorzystane,pozostalo) VALUES (2,2026,20,0,20,0,20)")
+        ' Before SqlInsert was set the save stopped on an error box: a thread that waits on it fails the test.
+        Dim Zapis As New Threading.Thread(Sub()
+                                              Formating.GetFormatToShow(GetType(String), "x")
+                                              Using f As New KadryApplication.frmPracUrlop
+                                                  Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                                                  f.GetType().GetMethod("frm_Load", flags).Invoke(f, {f, EventArgs.Empty})
+                                                  Dim m As Lanlerix.Controls.dsTextBoxManager = f.GetType().GetProperty("Manager", flags).GetValue(f)
+                                                  m.ParameterCollection("@prac_id").Value = 1 : m.ParameterCollection("@rok_id").Value = 2026
+                                                  m.CommandClick(Lanlerix.Controls.Stale.CommandType.Add, "", False)
+                                                  CType(f.Controls.Find("dsNALEZNY", True)(0), Lanlerix.Controls.dsTextBox).Value = 24
+                                                  CType(f.Controls.Find("dsPRZYSLUGUJEOD", True)(0), Lanlerix.Controls.dsTextBox).Value = #2/1/2026#
+                                                  CType(f.Controls.Find("dsZ_ZESZLEGO", True)(0), Lanlerix.Controls.dsTextBox).Value = 3
+                                                  CType(f.Controls.Find("dsWYKORZYSTANE", True)(0), Lanlerix.Controls.dsTextBox).Value = 5
+                                                  f.GetType().GetMethod("Przelicz", flags).Invoke(f, Nothing)
+                                                  m.CommandClick(Lanlerix.Controls.Stale.CommandType.OK, "", False)
+                                              End Using
+                                          End Sub) With {.IsBackground = True}
+        Zapis.Start()
+        Assert.True(Zapis.Join(60000))
+        Assert.Equal(1, CInt(ADONET.GetQuery(Cs, "SELECT count(*) FROM urlopy WHERE prac_id=1 AND rok_id=2026").Rows(0)(0)))
+        Dim Urlop As CzasPracy.structUrlop = New CzasPracy(Cs).UrlopyGetDni(1, 2026)
+        Assert.Equal({24D, 3D, 27D, 5D, 22D}, {Urlop.Nalezny, Urlop.Z_zeszlego, Urlop.RazemNalezny, Urlop.Wykorzystane, Urlop.Pozostalo})
+        Assert.Equal(#2/1/2026#, CDate(ADONET.GetQuery(Cs, "SELECT przyslugujeod FROM urlopy WHERE prac_id=1 AND rok_id=2026").Rows(0)(0)))
+        Assert.Equal(20D, New CzasPracy(Cs).UrlopyGetDni(2, 2026).Pozostalo)
+    End Sub
 End Class

@@ -108,6 +108,17 @@ Public Class HrTests
         Assert.Equal(5, CInt(t.Rows(0)(0)))
     End Sub
 
+    ' Runs a job on a thread of its own and waits for it: a job that stops on an error box never ends there.
+    ' The program's own thread has dates as dd-MM-yyyy by then (Formating.GetFormatToShow sets it).
+    Private Shared Function KonczySieBezOknaBledu(ByVal Praca As Action) As Boolean
+        Dim Watek As New Threading.Thread(Sub()
+                                              Formating.GetFormatToShow(GetType(String), "x")
+                                              Praca()
+                                          End Sub) With {.IsBackground = True}
+        Watek.Start()
+        Return Watek.Join(60000)
+    End Function
+
     ' Firma → Eksport / Import danych pracowników: the leave rows come back with the imported person's new id.
     <Fact>
     Public Sub ImportedEmployeeKeepsHisLeaveRows()
@@ -115,14 +126,8 @@ Public Class HrTests
         Dim Plik As String = System.IO.Path.GetTempFileName()
         Dim Tablice(,) As String = {{"pracownicy", "Urlopy"}, {"SELECT * FROM pracownicy WHERE id=1", "SELECT * FROM Urlopy WHERE prac_id=1"}}
         Call New DBXML().TablesSqlSave(Cs, Tablice, Plik)
-        ' Before the schema held urlopy.id the import stopped on an error box: a thread that waits on it fails the test.
-        ' The program's own thread has dates as dd-MM-yyyy by then (Formating.GetFormatToShow sets it).
-        Dim Import As New Threading.Thread(Sub()
-                                               Formating.GetFormatToShow(GetType(String), "x")
-                                               Call New DBXML().TableLoad(Cs, Plik)
-                                           End Sub) With {.IsBackground = True}
-        Import.Start()
-        Assert.True(Import.Join(60000))
+        ' Before the schema held urlopy.id the import stopped on an error box.
+        Assert.True(KonczySieBezOknaBledu(Sub() Call New DBXML().TableLoad(Cs, Plik)))
         Dim Urlop As CzasPracy.structUrlop = New CzasPracy(Cs).UrlopyGetDni(2, 2026)
         Assert.True(Urlop.IsObliczony)
         Assert.Equal(20D, Urlop.Nalezny)
@@ -134,9 +139,8 @@ Public Class HrTests
     Public Sub LeaveCardSavesTypedFiguresAsThePersonsRow()
         ADONET.ExecuteQuery(Cs, "INSERT INTO urlopy (prac_id,rok_id,nalezny,z_zeszlego,razem_nalezny,wykorzystane,pozostalo) VALUES (1,2026,24,0,24,5,19)")
         ADONET.ExecuteQuery(Cs, "INSERT INTO urlopy (prac_id,rok_id,nalezny,z_zeszlego,razem_nalezny,wykorzystane,pozostalo) VALUES (2,2026,20,0,20,0,20)")
-        ' Before SqlInsert was set the save stopped on an error box: a thread that waits on it fails the test.
-        Dim Zapis As New Threading.Thread(Sub()
-                                              Formating.GetFormatToShow(GetType(String), "x")
+        ' Before SqlInsert was set the save stopped on an error box.
+        Assert.True(KonczySieBezOknaBledu(Sub()
                                               Using f As New KadryApplication.frmPracUrlop
                                                   Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
                                                   f.GetType().GetMethod("frm_Load", flags).Invoke(f, {f, EventArgs.Empty})
@@ -150,9 +154,7 @@ Public Class HrTests
                                                   f.GetType().GetMethod("Przelicz", flags).Invoke(f, Nothing)
                                                   m.CommandClick(Lanlerix.Controls.Stale.CommandType.OK, "", False)
                                               End Using
-                                          End Sub) With {.IsBackground = True}
-        Zapis.Start()
-        Assert.True(Zapis.Join(60000))
+                                          End Sub))
         Assert.Equal(1, CInt(ADONET.GetQuery(Cs, "SELECT count(*) FROM urlopy WHERE prac_id=1 AND rok_id=2026").Rows(0)(0)))
         Dim Urlop As CzasPracy.structUrlop = New CzasPracy(Cs).UrlopyGetDni(1, 2026)
         Assert.Equal({24D, 3D, 27D, 5D, 22D}, {Urlop.Nalezny, Urlop.Z_zeszlego, Urlop.RazemNalezny, Urlop.Wykorzystane, Urlop.Pozostalo})

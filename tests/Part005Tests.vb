@@ -585,6 +585,24 @@ Public Class Part005DbTests
             Assert.NotEmpty(ADONET.GetQuery(Cs, "SELECT id FROM placeskladniki WHERE systemowy=1 and traktuj_jako=" & CInt(t), True).Rows)
         Next
     End Sub
+    ' Płace → Ustawienia płac → Składniki płacowe: a component's stored rounding (placeskladniki.zaokr)
+    ' is shown as its item of the dictionary "skladnik.zaokr", whose keys have four decimals.
+    <Fact>
+    Public Sub ComponentShowsItsStoredRounding()
+        SqlServerFixture.RunScript(Cs, "kadry_default1.sql")
+        ADONET.ExecuteQuery(Cs, "UPDATE placeskladniki SET zaokr=0.1 WHERE id=2")
+        Using f As New KadryApplication.frmPlaceDefSkladniki
+            Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            f.GetType().GetMethod("frmPracDane_Load", flags).Invoke(f, {f, EventArgs.Empty})
+            Dim m As Lanlerix.Controls.dsTextBoxManager = f.GetType().GetProperty("Manager", flags).GetValue(f)
+            Dim Zaokr As Lanlerix.Controls.dsComboBox = f.Controls.Find("dsZaokr", True)(0)
+            For Each s As KeyValuePair(Of Integer, String) In {New KeyValuePair(Of Integer, String)(1, "Do 1 grosza"), New KeyValuePair(Of Integer, String)(2, "Do 10 groszy")}
+                m.ParameterCollection("@id").Value = s.Key
+                m.CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
+                Assert.Equal(s.Value, Zaokr.Text)
+            Next
+        End Using
+    End Sub
     ' Pay calculation job, an owner: his components (group 7) hold no FP base, so his Labour Fund
     ' contribution is charged on his social base, 2.45% of 5652 for a man of 56 in December 2026.
     <Fact>

@@ -699,7 +699,7 @@ CREATE TABLE [dbo].[placeskladniki] (
 	[visible] [bit] NULL ,
 	[visiblelistaskladnikow] [bit] NULL ,
 	[wartosc] [nvarchar] (2000) NULL ,
-	[zaokr] [decimal] (18, 2) NULL ,
+	[zaokr] [decimal] (18, 4) NULL ,
 	[typ_zaokres] [int] NULL ,
 	[obliczany_prog] [bit] NULL ,
 	[kontrola] [bit] NULL ,

@@ -284,12 +284,20 @@ Namespace Controls
             sngl.Dispose()
         End Sub
 
+        ' A list-only drop-down with no item selected is empty: under Mono it keeps the text of an item
+        ' shown out of edit mode (Simple) after it is cleared, and gives that text back in DropDownList.
+        Private ReadOnly Property BrakWybranejPozycji() As Boolean
+            Get
+                Return DropDownStyle = ComboBoxStyle.DropDownList AndAlso SelectedIndex = -1
+            End Get
+        End Property
+
         Dim _CmdWidth As Integer = 16
         Private Sub PaintOther(ByVal G As Graphics)
             Dim rBtn As Rectangle = New Rectangle(Width - 1 - MyDROPDOWNWIDTH - _CmdWidth, 2, _CmdWidth - 1, Height - 4)
             _ErrorRect = rBtn
             If Required Then
-                If Text = "" OrElse (DropDownStyle = ComboBoxStyle.DropDownList AndAlso SelectedIndex = -1) Then DrawRequired(G, rBtn)
+                If Text = "" OrElse BrakWybranejPozycji Then DrawRequired(G, rBtn)
             End If
             If ErrorMessage <> "" Then DrawError(G, rBtn)
         End Sub
@@ -548,9 +556,7 @@ Namespace Controls
             _IsValidated = True : prot_IsValid = True : ErrorMessage = ""
 
             If _Required Then
-                ' A list-only drop-down with no item selected is empty: under Mono it keeps the text of an item
-                ' shown out of edit mode (Simple) after it is cleared, and gives that text back in DropDownList.
-                If Text.Trim().Length = 0 OrElse (DropDownStyle = ComboBoxStyle.DropDownList AndAlso SelectedIndex = -1) Then ErrorMessage = "To pole jest wymagane!" : prot_IsValid = False : Exit Sub
+                If Text.Trim().Length = 0 OrElse BrakWybranejPozycji Then ErrorMessage = "To pole jest wymagane!" : prot_IsValid = False : Exit Sub
             End If
             If Text.Trim.Length > 0 Then
                 Try

@@ -596,11 +596,13 @@ Public Class Part005DbTests
             f.GetType().GetMethod("frmPracDane_Load", flags).Invoke(f, {f, EventArgs.Empty})
             Dim m As Lanlerix.Controls.dsTextBoxManager = f.GetType().GetProperty("Manager", flags).GetValue(f)
             Dim Zaokr As Lanlerix.Controls.dsComboBox = f.Controls.Find("dsZaokr", True)(0)
-            For Each s As KeyValuePair(Of Integer, String) In {New KeyValuePair(Of Integer, String)(1, "Do 1 grosza"), New KeyValuePair(Of Integer, String)(2, "Do 10 groszy")}
-                m.ParameterCollection("@id").Value = s.Key
-                m.CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
-                Assert.Equal(s.Value, Zaokr.Text)
-            Next
+            Dim Pokaz = Function(Id As Integer) As String
+                            m.ParameterCollection("@id").Value = Id
+                            m.CommandClick(Lanlerix.Controls.Stale.CommandType.Show, "", False)
+                            Return Zaokr.Text
+                        End Function
+            Assert.Equal("Do 1 grosza", Pokaz(1))
+            Assert.Equal("Do 10 groszy", Pokaz(2))
         End Using
     End Sub
     ' Pay calculation job, an owner: his components (group 7) hold no FP base, so his Labour Fund

@@ -594,14 +594,14 @@ Public Class Base
         Dim Kadry As New Logic.Kadry
         FileName = Kadry.DocTemplatePath & FileName
         FileName = FillData(FileName, Parameters)
-        Process.Start(FileName)
+        If FileName IsNot Nothing Then Process.Start(FileName)
     End Sub
 
     Private Sub PrintXLSFile(ByVal FileName As String, ByVal Parameters As System.Collections.Hashtable)
         Dim Kadry As New Logic.Kadry
         FileName = Kadry.DocTemplatePath & FileName
         FileName = FillData(FileName, Parameters)
-        Process.Start(FileName)
+        If FileName IsNot Nothing Then Process.Start(FileName)
     End Sub
 
     ''' <summary>
@@ -618,6 +618,7 @@ Public Class Base
             FileText = File.ReadToEnd()
         Catch
             MsgBox("Nie można otworzyć pliku wzoru: " & FileName, MsgBoxStyle.Critical)
+            Return Nothing
         Finally
             If File IsNot Nothing Then File.Close()
         End Try

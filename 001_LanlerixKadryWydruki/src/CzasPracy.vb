@@ -370,7 +370,7 @@ Public Class prCzasPracyKartaUrlopowa
 
         SY = SY + 10
 
-        RamkiGrupujace(g, 2, "DANE INNE (dni)", SY, enRamkiIloscWierszy.Wiersze5, X(4))
+        RamkiGrupujace(g, 2, "DANE INNE (dni)", SY, enRamkiIloscWierszy.Wiersze3, X(4))
 
         RamkaPodwojna(g, "Opieka nad dzieckiem - nalezny", U.DzienDlaDziecka_nalezny, X(0), X(1), X(2), SY, HorizontalAlignment.Left)
         RamkaPodwojna(g, "pozostało", U.DzienDlaDziecka, X(2), X(3), X(4), SY, HorizontalAlignment.Left)

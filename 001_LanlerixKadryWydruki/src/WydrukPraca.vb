@@ -170,7 +170,7 @@ Public Class prKadryAdresy
   Protected Overrides Sub PrintTitle(ByVal g As System.Drawing.Graphics)
     MyBase.PrintTitle(g)
 
-    Dim rok As Integer = Me.Parameters("rok", "")
+    Dim rok As Integer = Me.Parameters("rok", 0)
     Dim textTitles() As String = New String() {"Dane adresowe pracownika"}
     g.DrawLine(Pens.DarkBlue, 0, 0, PageWidth, 0)
     Me.Title(g, textTitles)

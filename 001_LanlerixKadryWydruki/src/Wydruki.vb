@@ -215,8 +215,13 @@ Public Class prUmowaZlecenieNew
                 Do Until value.Substring(i, 1) = " " Or i <= 1
                     i -= 1
                 Loop
-                newSTR &= value.Substring(0, i) & vbCrLf
-                value = value.Substring(i + 1)
+                If value.Substring(i, 1) <> " " Then
+                    newSTR &= value.Substring(0, Length) & vbCrLf
+                    value = value.Substring(Length)
+                Else
+                    newSTR &= value.Substring(0, i) & vbCrLf
+                    value = value.Substring(i + 1)
+                End If
             End If
         Loop
         Return newSTR

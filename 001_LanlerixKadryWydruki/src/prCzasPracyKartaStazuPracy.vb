@@ -62,9 +62,9 @@ Public Class prCzasPracyKartaStazuPracy
         RamkiGrupujace(g, 1, "Zatrudnienie/wiek", ww, enRamkiIloscWierszy.Wiersze3, Cols(3))
         RamkaPodwojna(g, "Zatrudniony od", p.DataZatrudnienia, Cols(0), Cols(2), Cols(3), ww, HorizontalAlignment.Left)
         RamkaAddWysokosc(ww)
-        ' DateDiff by year counts calendar-year boundaries, not birthdays: born 31 Dec 1990, on 1
-        ' Jan 2020 it gives 30. Age is taken at today's date, not at "rok".
-        Me.RamkaPodwojna(g, "Wiek", DateDiff(DateInterval.Year, p.DataUrodzenia, Date.Now.Date), Cols(0), Cols(2), Cols(3), ww, HorizontalAlignment.Left)
+        ' Completed years: one is taken off while this year's birthday has not yet come. Age is
+        ' taken at today's date, not at "rok".
+        Me.RamkaPodwojna(g, "Wiek", WiekWDniu(p.DataUrodzenia, Date.Now.Date), Cols(0), Cols(2), Cols(3), ww, HorizontalAlignment.Left)
         RamkaAddWysokosc(ww)
 
         ww = ww + 10
@@ -107,4 +107,10 @@ Public Class prCzasPracyKartaStazuPracy
 
 
     End Sub
+
+    Private Shared Function WiekWDniu(ByVal urodzony As Date, ByVal dzien As Date) As Integer
+        Dim lat As Integer = CInt(DateDiff(DateInterval.Year, urodzony, dzien))
+        If urodzony.AddYears(lat) > dzien Then lat = lat - 1
+        Return lat
+    End Function
 End Class

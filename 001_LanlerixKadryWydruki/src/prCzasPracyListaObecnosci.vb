@@ -102,8 +102,8 @@ Public Class prCzasPracyListaObecnosci
         ' Column 0 of ReportData holds the employee ID.
         Dim PracID As Int64 = Me.ReportData.Rows(Me.CurrentDetail).Item(0)
         Dim PrKal() As String = CzasPracyLogic.ObecnoscDetalePracGet(PracID, _rok, _Mies, 1)
-        ' _Nr is never reset here, so the ordinal keeps counting across pages.
-        _Nr += 1
+        ' _Nr follows the row index, so the ordinal keeps counting across pages and starts at 1 on each run.
+        _Nr = Me.CurrentDetail + 1
         PrKal(0) = _Nr & " " & PrKal(0)
 
         Me.DrawTableRowText(g, _

@@ -56,8 +56,8 @@ Public Class prCzasPracyListaObecnosciCzystaPoj
 
         Dim VSTART As Integer = 65
         ' Width of the signature column. The fixed columns take 30 + 60 + 60, so with
-        ' PageWidth 690 this is 300 / 3 - 1 = 99 and the table is 249 wide.
-        Dim wDZIEN As Integer = ((PageWidth - 390)) / 3 - 1
+        ' PageWidth 690 this is 540 - 1 = 539 and the table is 689 wide.
+        Dim wDZIEN As Integer = (PageWidth - 150) - 1
 
         Dim colPos() As Integer = {0, _
                                     30, _

@@ -261,11 +261,13 @@ Public Class prCzasPracyListaObecnosciCzystaPojNot
         Przyczyny = {"Uw", "Uż", "Um", "S", "OS", "CH", "O", "N", ""}
         Kody = {"Urlop wyp. i  rofil", "Urlop na żądanie", "Urlop macierzyński, Karmienia", "Szkolenia", "Oddelegowania i staże", "Zwolnienia lekarskie", "Opieka art. 188 kp", "Nieusprawiedliwione", ""}
 
+        Using PionowyFormat As New StringFormat(StringFormatFlags.DirectionVertical)
         For i = 0 To 8
             DrawString(g, Przyczyny(i), NotatkiX + Width * i + Width / 2, Line(1) + 3, HorizontalAlignment.Center)
             ' Drawn vertically so long descriptions fit the narrow columns.
-            g.DrawString(Kody(i), Fonts(Print.enStandardFont.Tekst8), Brushes.Black, NotatkiX + Width * i + 10, Line(2) + 5, New StringFormat(StringFormatFlags.DirectionVertical))
+            g.DrawString(Kody(i), Fonts(Print.enStandardFont.Tekst8), Brushes.Black, NotatkiX + Width * i + 10, Line(2) + 5, PionowyFormat)
         Next
+        End Using
 
 
     End Sub

@@ -198,17 +198,22 @@ Public Class prDeklaracje
         ' must be the same top-left corner that was passed to DekKwadrat.
         G.DrawLine(myPen, x, y, x + DekKwadratSize, y + DekKwadratSize)
         G.DrawLine(myPen, x, y + DekKwadratSize, x + DekKwadratSize, y)
+        myPen.Dispose()
     End Sub
 
     Protected Sub DekRamka2(ByVal G As Graphics, ByVal y As Integer, ByVal X1 As Integer, ByVal T1 As String, ByVal T2 As String, Optional ByVal X0 As Integer = -1, Optional ByVal Precision As Integer = 2)
         ' One amount row: label area from X0 to X1 filled light, field number T2 at X1, value
         ' right-aligned at PageWidth. An X0 of -1 means DekRamkaLeft.
         If X0 = -1 Then X0 = DekRamkaLeft
-        If Not WydrukBezWypelnien Then G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), X0, y, X1 - X0, DekRamkaHeight)
+        If Not WydrukBezWypelnien Then
+            Using FillBrush As New SolidBrush(ColorWypelnieniaJasnego)
+                G.FillRectangle(FillBrush, X0, y, X1 - X0, DekRamkaHeight)
+            End Using
+        End If
         G.DrawLine(DekPen, X0, y, PageWidth, y)
         G.DrawLine(DekPen, X0, y, X0, y + DekRamkaHeight)
         G.DrawLine(DekPen, X1, y, X1, y + DekRamkaHeight)
-        DrawStringWrap(G, T1, DekFont, Brushes.Black, New Rectangle(X0, y, X1 - DekRamkaLeft, DekRamkaHeight), 1, -1)
+        DrawStringWrap(G, T1, DekFont, Brushes.Black, New Rectangle(X0, y, X1 - X0, DekRamkaHeight), 1, -1)
         DekDrawString(G, T2 & ".", X1, y, HorizontalAlignment.Left)
         ' T2 is both the printed number and the key suffix. Example: "45" prints "45." and reads
         ' "P45". No bottom line is drawn; the next row's top line closes this one.
@@ -1534,7 +1539,7 @@ Public Class prDeklaracje
                     Case 1, 2
                         DekDrawString(G, CStr(StartNumer + 2) & ". Podpis i pieczątka osoby odpowiedzialnej", bh2, Y + H0, HorizontalAlignment.Left)
                         DekDrawString(G, "za obliczenie i pobranie podatku", bh2 + 17, Y + H0 + 15, HorizontalAlignment.Left)
-                    Case 3, 4
+                    Case 3, 4, 5
                         DekDrawString(G, CStr(StartNumer + 2) & ". Podpis i pieczątka", bh2, Y + H0, HorizontalAlignment.Left)
                 End Select
 

@@ -60,8 +60,10 @@ Public Class prDeklarcjaPIT2
         ' before the lines so they do not paint over them. With WydrukBezWypelnien only the frame
         ' and the text are printed.
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 5 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
+            Using jasny As New SolidBrush(ColorWypelnieniaJasnego), bialy As New SolidBrush(Color.White)
+                G.FillRectangle(jasny, 0, Y, PageWidth, 5 * DekRamkaHeight)
+                G.FillRectangle(bialy, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
+            End Using
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 5 * DekRamkaHeight)
@@ -164,8 +166,10 @@ Public Class prDeklarcjaPIT2
         Dim poczta As Integer
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 5 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
+            Using jasny As New SolidBrush(ColorWypelnieniaJasnego), bialy As New SolidBrush(Color.White)
+                G.FillRectangle(jasny, 0, Y, PageWidth, 5 * DekRamkaHeight)
+                G.FillRectangle(bialy, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
+            End Using
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 5 * DekRamkaHeight)
@@ -247,8 +251,10 @@ Public Class prDeklarcjaPIT2
         Dim kol2 As Integer = DekRamkaHeight + Scale(105)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 2 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 1)
+            Using jasny As New SolidBrush(ColorWypelnieniaJasnego), bialy As New SolidBrush(Color.White)
+                G.FillRectangle(jasny, 0, Y, PageWidth, 2 * DekRamkaHeight)
+                G.FillRectangle(bialy, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 1)
+            End Using
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 2 * DekRamkaHeight)

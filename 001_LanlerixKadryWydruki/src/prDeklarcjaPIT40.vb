@@ -56,9 +56,13 @@ Public Class prDeklarcjaPIT40
 	Private Sub Dek_D(ByVal G As Graphics, ByRef Y As Integer, ByVal Litera As String, ByVal StartNumer As Integer)
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 2 * DekRamkaHeight)
+			Using b As New SolidBrush(ColorWypelnieniaJasnego)
+				G.FillRectangle(b, 0, Y, PageWidth, 2 * DekRamkaHeight)
+			End Using
 
-			G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)
+			Using b As New SolidBrush(Color.White)
+				G.FillRectangle(b, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)
+			End Using
 		End If
 		G.DrawRectangle(DekPen, 0, Y, PageWidth, 2 * DekRamkaHeight)
 		G.DrawRectangle(DekPen, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)
@@ -437,7 +441,7 @@ Public Class prDeklarcjaPIT40
 		' the StartNumer that DekPage2 passes for each edition, e.g. 57 and 59 for G at 57.
 		Select Case DeklaracjaWersja
 			Case 16
-				DrawStringWrap(G, "Inne odliczenia od dochodu nie wymienione w poz. 68 i 69.  4)", DekFont, DekBrush, _
+				DrawStringWrap(G, "Inne odliczenia od dochodu nie wymienione w poz. 68 i 70.  4)", DekFont, DekBrush, _
 				   New Rectangle(DekRamkaLeft, Y + DekRamkaHeight * 4, Scale(30), DekRamkaHeight * 2), 1, -1)
 			Case 17
 				DrawStringWrap(G, "Inne odliczenia od dochodu nie wymienione w poz. 66 i 68.  3)", DekFont, DekBrush, _
@@ -560,10 +564,13 @@ Public Class prDeklarcjaPIT40
 			Case 17
 				DrawStringWrap(G, "Inne odliczenia od podatku nie wymienione w poz. 75.  3)", DekFont, DekBrush, _
 				   New Rectangle(DekRamkaLeft, Y + DekRamkaHeight * 4, Scale(30), DekRamkaHeight * 2), 1, -1)
-			Case 19
-				' Edition 19 builds this position from StartNumer, while editions 16/17 use
+			Case 19, 20
+				' Editions 19–21 build this position from StartNumer, while editions 16/17 use
 				' literals that must match their own StartNumer.
 				DrawStringWrap(G, "Inne odliczenia od podatku nie wymienione w poz. " & StartNumer & "  3)", DekFont, DekBrush, _
+				   New Rectangle(DekRamkaLeft, Y + DekRamkaHeight * 4, Scale(30), DekRamkaHeight * 2), 1, -1)
+			Case 21
+				DrawStringWrap(G, "Inne odliczenia od podatku nie wymienione w poz. " & StartNumer & "  6)", DekFont, DekBrush, _
 				   New Rectangle(DekRamkaLeft, Y + DekRamkaHeight * 4, Scale(30), DekRamkaHeight * 2), 1, -1)
 		End Select
 
@@ -799,7 +806,7 @@ Public Class prDeklarcjaPIT40
 				Dek_AdnotacjeUS(G, Y, 0, "J", 77, enDeklaracja.PIT40)
 			Case 21
 				Dek_H_2_ver3(G, Y, "H", 70)
-				Dek_H_3_wer2(G, Y, "H", 75, 8)
+				Dek_H_3_wer2(G, Y, "H", 75, 7)
 				Y += 5
 
 				Dek_OswiadczeniePlatnika(G, Y, "I", 78, enDeklaracja.PIT40)
@@ -841,7 +848,7 @@ Public Class prDeklarcjaPIT40
 				DrawString(G, "2) W sytuacji gdy podatnik pomimo złożonego oświadczenia PIT-12 złoży w urzędzie skarbowym zeznanie podatkowe PIT-37 albo PIT-36, do", DekFont, 0, Y, HorizontalAlignment.Left)
 				DrawString(G, "   zeznania tego przenosi kwotę zaliczki odpowiednio pomniejszoną o kwotę z poz.82, jeśli z rocznego rozliczenia podatku PIT-40 wynika", DekFont, 0, Y, HorizontalAlignment.Left)
 				DrawString(G, "   nadpłata, albo powiększoną o kwotę z poz.81 jeśli z rocznego obliczenia podatku PIT-40 wynika kwota do zapłaty", DekFont, 0, Y, HorizontalAlignment.Left)
-				DrawString(G, "3) Poz.69 i 71 należy wypełnić w sytuacji, gdy obowiązujące przpisy przewidują pomniejszenie przez płatnika dochodu do opodatkowania o kwoty", DekFont, 0, Y, HorizontalAlignment.Left)
+				DrawString(G, "3) Poz.69 i 70 należy wypełnić w sytuacji, gdy obowiązujące przpisy przewidują pomniejszenie przez płatnika dochodu do opodatkowania o kwoty", DekFont, 0, Y, HorizontalAlignment.Left)
 				DrawString(G, "   inne niż wymienione w poz.66 i 68, odpowiednio poz. 78 i 79 - jeżeli obowiązujące przepisy przewidują pomniejszenie przez płatnika podatku", DekFont, 0, Y, HorizontalAlignment.Left)
 				DrawString(G, "   o kwotę inną niż wymieniona w poz.75", DekFont, 0, Y, HorizontalAlignment.Left)
 				DrawString(G, "4) Różnicę pomiędzy podatkiem należnym a sumą zaliczek pobranych przez płatnika pobiera się z dochodu za marzec roku następującego po roku podatkowym.", DekFont, 0, Y, HorizontalAlignment.Left)

@@ -107,22 +107,24 @@ Public Class prDeklarcjaPIT4R
             ' Fills are painted before any line so the outlines stay visible. With
             ' WydrukBezWypelnien, only outlines are drawn.
             If Not WydrukBezWypelnien Then
-                .FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), R)
-                Select Case RodzajWypelnieniaJasnego
-                    Case _enNSWypelnienieBiale.Wszystko
-                        Dim R2 As New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(7) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
-                        .FillRectangle(New SolidBrush(Color.White), R2)
-                        R2.Offset(0, _nsBasicHeight)
-                        .FillRectangle(New SolidBrush(Color.White), R2)
-                    Case _enNSWypelnienieBiale.Part1_4
-                        Dim R2 As New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(5) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
-                        .FillRectangle(New SolidBrush(Color.White), R2)
-                    Case _enNSWypelnienieBiale.Part3_12
-                        Dim R2 As New Rectangle(_nsCols(3), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(7) - _nsCols(3), _nsBasicHeight - _nsHeaderMies)
-                        .FillRectangle(New SolidBrush(Color.White), R2)
-                        R2 = New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies + _nsBasicHeight, _nsCols(7) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
-                        .FillRectangle(New SolidBrush(Color.White), R2)
-                End Select
+                Using JasnyBrush As New SolidBrush(ColorWypelnieniaJasnego), BialyBrush As New SolidBrush(Color.White)
+                    .FillRectangle(JasnyBrush, R)
+                    Select Case RodzajWypelnieniaJasnego
+                        Case _enNSWypelnienieBiale.Wszystko
+                            Dim R2 As New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(7) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
+                            .FillRectangle(BialyBrush, R2)
+                            R2.Offset(0, _nsBasicHeight)
+                            .FillRectangle(BialyBrush, R2)
+                        Case _enNSWypelnienieBiale.Part1_4
+                            Dim R2 As New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(5) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
+                            .FillRectangle(BialyBrush, R2)
+                        Case _enNSWypelnienieBiale.Part3_12
+                            Dim R2 As New Rectangle(_nsCols(3), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(7) - _nsCols(3), _nsBasicHeight - _nsHeaderMies)
+                            .FillRectangle(BialyBrush, R2)
+                            R2 = New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies + _nsBasicHeight, _nsCols(7) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
+                            .FillRectangle(BialyBrush, R2)
+                    End Select
+                End Using
             End If
             .DrawRectangle(DekPen, R)
             .DrawLine(DekPen, 0, Y + _nsHeaderHeight, _nsCols(7), Y + _nsHeaderHeight)
@@ -593,7 +595,7 @@ Public Class prDeklarcjaPIT4R
 
         Select Case DeklaracjaWersja
             Case 2, 3
-                DrawString(G, "W przypadku niewpłacenia w obowiązującym terminie kwot z poz. od 165 do 176 lub wpłacenia ich w niepełnej wysokości, niniejsza deklaracja", DekFont, 0, Y, HorizontalAlignment.Left)
+                DrawString(G, "W przypadku niewpłacenia w obowiązującym terminie kwot z poz. od 167 do 178 lub wpłacenia ich w niepełnej wysokości, niniejsza deklaracja", DekFont, 0, Y, HorizontalAlignment.Left)
                 DrawString(G, "stanowi podstawę do wystawienia tytułu wykonawczego, zgodnie z przepisami ustawy z dnia 17 czerwca 1966r. o postępowaniu egzekucyjnym", DekFont, 0, Y, HorizontalAlignment.Left)
                 DrawString(G, "w administracji (Dz.U. z 2005r. nr 299, poz 1954, z późń.zm.", DekFont, 0, Y, HorizontalAlignment.Left)
             Case 4, 5

@@ -103,7 +103,11 @@ Public Class prDeklarcjaPIT8AR
         ' Fills are drawn first so that the frame and grid lines drawn afterwards stay visible
         ' on top of them. When WydrukBezWypelnien is set, both fills are skipped but the lines
         ' are still drawn.
-        If WydrukBezWypelnien = False Then G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), r)
+        If WydrukBezWypelnien = False Then
+            Using b As New SolidBrush(ColorWypelnieniaJasnego)
+                G.FillRectangle(b, r)
+            End Using
+        End If
         If WydrukBezWypelnien = False Then
             Select Case RodzajWypelnieniaJasnego
                 Case _enNSWypelnienieBiale.Wszystko
@@ -111,17 +115,17 @@ Public Class prDeklarcjaPIT8AR
                     ' the label strip keeps the light background. Offsetting by _nsBasicHeight
                     ' repeats the same area for the lower row.
                     Dim rw As New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(7) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
-                    G.FillRectangle(New SolidBrush(Color.White), rw)
+                    G.FillRectangle(Brushes.White, rw)
                     rw.Offset(0, _nsBasicHeight)
-                    G.FillRectangle(New SolidBrush(Color.White), rw)
+                    G.FillRectangle(Brushes.White, rw)
                 Case _enNSWypelnienieBiale.Part1_4
                     Dim rw As New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(5) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
-                    G.FillRectangle(New SolidBrush(Color.White), rw)
+                    G.FillRectangle(Brushes.White, rw)
                 Case _enNSWypelnienieBiale.Part3_12
                     Dim rw As New Rectangle(_nsCols(3), Y + _nsHeaderHeight + _nsHeaderMies, _nsCols(7) - _nsCols(3), _nsBasicHeight - _nsHeaderMies)
-                    G.FillRectangle(New SolidBrush(Color.White), rw)
+                    G.FillRectangle(Brushes.White, rw)
                     rw = New Rectangle(_nsCols(1), Y + _nsHeaderHeight + _nsHeaderMies + _nsBasicHeight, _nsCols(7) - _nsCols(1), _nsBasicHeight - _nsHeaderMies)
-                    G.FillRectangle(New SolidBrush(Color.White), rw)
+                    G.FillRectangle(Brushes.White, rw)
             End Select
         End If
         G.DrawRectangle(DekPen, r)

@@ -102,17 +102,17 @@ Public Class prGUS_Z_06
                 ' with Ekw kinds totalling 7500.0 prints 92500.0.
                 kw = placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.Brutto, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
 
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.Ekw, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwOM, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwZZ, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwNZZ, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwBZ, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwCh, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwMacierz, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwOjOpNZ, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.Ekw0, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwInne, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
-                kw -= placeLogic.GetObliczonaKwotaExt(-13, Place.enSkladnikiTraktujJako.EkwPozostale, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.Ekw, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwOM, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwZZ, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwNZZ, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwBZ, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwCh, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwMacierz, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwOjOpNZ, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.Ekw0, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwInne, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
+                kw -= placeLogic.GetObliczonaKwotaExt(-21, Place.enSkladnikiTraktujJako.EkwPozostale, _rok, 1, 12, Place.enSkladnikiWedlugTypu.Okres, Place.enOkresTyp.CalyRok, False, 0, "")
 
 
                 RamkaPojedyncza(g, "Ogółem", x(0), x(1), pointer, enWypelnienie.Lekkie)

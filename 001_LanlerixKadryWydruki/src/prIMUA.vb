@@ -526,7 +526,7 @@ Public Class prIMUA
         Else
             ' Two entries share a printed page, and MaxPage feeds the fixed page-count mode set in
             ' the constructor.
-            MaxPage = CInt((PracRmuaCol.Count + 1) / 2)
+            MaxPage = (PracRmuaCol.Count + 1) \ 2
         End If
 
     End Sub

@@ -286,7 +286,7 @@ Public Class prKadryKwestionariuszOsobowyPusty
             RamkaGrupujacaGorna(g, "STAN RODZINNY", C1, SzerokoscDrugiejRamki, HorizontalAlignment.Left)
             O = 0
             L = New String() {"Pokrewieństwo", "Imię i nazwisko", "Data urodzenia", "Pesel", "NIP"}
-            ' From here R(4) is 500, not 700, and the frame below uses this value.
+            ' From here R(4) is 500, not 700.
             R = {0, 100, 300, 400, 500, SzerokoscDrugiejRamki}
             If Empty = False Then
                 Dim D As DataTable = LogicKadry.RodzinaList(PracId, 0)
@@ -309,7 +309,7 @@ Public Class prKadryKwestionariuszOsobowyPusty
             ' The blank form puts 15-dot placeholders where the number and issuer would go.
             If Empty = True Then x(0) &= StrDup(15, ".") & " wydanym przez " & StrDup(15, ".")
 
-            RamkiGrupujace(g, 9, "OŚWIADCZENIE", C1, Print.enRamkiIloscWierszy.Wiersze3, R(4))
+            RamkiGrupujace(g, 9, "OŚWIADCZENIE", C1, Print.enRamkiIloscWierszy.Wiersze3, SzerokoscDrugiejRamki)
             ' Wraps the declaration across the full 700 width (SzerokoscDrugiejRamki - R(0)).
             RamkaWrapString(g, x(0), SzerokoscDrugiejRamki - R(0), C1, 2, Print.enWypelnienie.Lekkie)
             RamkaAddWysokosc(C1)

@@ -153,7 +153,7 @@ Public Class prKadryUmowaoPraceRozwiazanie
                 TmpHeight += 15
                 ' Must use the same test as the commission block below. The 8-row frame fits the
                 ' three extra commission lines, and the 5-row frame their absence.
-                If Parameters("komisja", "") Then
+                If Parameters("komisja", False) Then
                     RamkiGrupujace(g, 4, "Inne informacje", TmpHeight, enRamkiIloscWierszy.Wiersze8, Sep(4))
                 Else
                     RamkiGrupujace(g, 4, "Inne informacje", TmpHeight, enRamkiIloscWierszy.Wiersze5, Sep(4))
@@ -170,7 +170,7 @@ Public Class prKadryUmowaoPraceRozwiazanie
                 Dim Sad As New Rectangle(23, TmpHeight, Sep(4), 38)
                 DrawStringWrap(g, LogicKadry.SadPracyPracownika(PracID), Fonts(enStandardFont.Tekst8), StandardBrush, Sad, 0, -1)
                 TmpHeight += 38
-                If Parameters("komisja", "") Then
+                If Parameters("komisja", False) Then
                     RamkaPojedyncza(g, "Przed upływem tego terminu może Pan(Pani) złożyć wniosek o wszczęcie", Sep(0), Sep(4), TmpHeight, enWypelnienie.Brak)
                     RamkaAddWysokosc(TmpHeight)
                     RamkaPojedyncza(g, "postępowania pojednawczego przed Komisją Pojednawczą w:", Sep(0), Sep(4), TmpHeight, enWypelnienie.Brak)

@@ -142,7 +142,7 @@ Public Class prKadryUmowaoPraceWypowiedzenie
                 ' The "komisja" parameter must be tested the same way here and in the commission
                 ' block further down. The 8-row frame is sized for the three extra
                 ' conciliation-commission lines, and the 5-row frame for their absence.
-                If Parameters("komisja", "") Then
+                If Parameters("komisja", False) Then
                     RamkiGrupujace(g, 5, "Inne informacje", tmpHeight, enRamkiIloscWierszy.Wiersze8, Sep(4))
                 Else
                     RamkiGrupujace(g, 5, "Inne informacje", tmpHeight, enRamkiIloscWierszy.Wiersze5, Sep(4))
@@ -156,7 +156,7 @@ Public Class prKadryUmowaoPraceWypowiedzenie
                 ' box.
                 DrawStringWrap(g, LogicKadry.SadPracyPracownika(PracID), Fonts(enStandardFont.Tekst8), StandardBrush, tmpRectangle, 0, -1)
                 tmpHeight += 38
-                If Parameters("komisja", "") Then
+                If Parameters("komisja", False) Then
                     RamkaPojedyncza(g, "Przed upływem tego terminu może pan(i) złożyć wniosek o wszczęcie", Sep(0), Sep(4), tmpHeight, enWypelnienie.Brak)
                     RamkaAddWysokosc(tmpHeight)
                     RamkaPojedyncza(g, "postępowania pojednawczego przed Komisją Pojednawczą w:", Sep(0), Sep(4), tmpHeight, enWypelnienie.Brak)

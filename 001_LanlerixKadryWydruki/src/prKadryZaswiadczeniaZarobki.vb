@@ -369,6 +369,7 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
                     RamkaPojedyncza(g, "Przychody za okres", tX2(0), tX2(4), y, enWypelnienie.Brak)
                 End If
                 RamkaAddWysokosc(y)
+                ileLinii += 1
 
                 Dim tytul() As String = New String() {"Okres", "Brutto", "Zus skł. społ.", "Koszty UP", "Dochód-Netto"}
                 Dim tY() As HorizontalAlignment = New HorizontalAlignment() {HorizontalAlignment.Center, HorizontalAlignment.Right, HorizontalAlignment.Right, HorizontalAlignment.Right, HorizontalAlignment.Right}
@@ -427,6 +428,7 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
                     RamkaPojedyncza(g, "Przychody za okres", tX2(0), tX2(4), y, enWypelnienie.Brak)
                 End If
                 RamkaAddWysokosc(y)
+                ileLinii += 1
 
                 Dim tytul() As String = New String() {"Okres", "Brutto", "Zus skł.społ.", "Podatek", "Skł. zdrow.", "Netto"}
                 Dim tY() As HorizontalAlignment = New HorizontalAlignment() {HorizontalAlignment.Center, HorizontalAlignment.Right, HorizontalAlignment.Right, HorizontalAlignment.Right, HorizontalAlignment.Right, HorizontalAlignment.Right}
@@ -476,7 +478,7 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
                 RamkaPojedyncza(g, "Składki na ubezpieczenie społeczne są odprowadzane.", tX2(0), tX2(4), y, enWypelnienie.Brak)
                 RamkaAddWysokosc(y)
 
-                ileLinii += 1
+                ileLinii += 2
 
                 'nałuza ze zwolnieniem lekarskim
                 Dim opis As String = ""
@@ -603,7 +605,7 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
                     RamkaPojedyncza(g, "W tym z tytułu wynagrodzenia za czas choroby pracownik otrzymał: " & kwota, tX2(0), tX2(4), y, enWypelnienie.Brak)
                     RamkaAddWysokosc(y)
                 End If
-                ileLinii += 1
+                ileLinii += 2
             Case 7 'o zarobkach z umów zleceń
 
                 ' CLng throws on a non-numeric umowa.id before the condition text is built.
@@ -680,6 +682,7 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
                     RamkaPojedyncza(g, "W tym z tytułu wynagrodzenia za czas choroby pracownik otrzymał: " & kwota, tX2(0), tX2(4), y, enWypelnienie.Brak)
                 End If
                 RamkaAddWysokosc(y)
+                ileLinii += 1
 
             Case 9
                 Dim TypSkl As enSkladnikiWedlugTypu

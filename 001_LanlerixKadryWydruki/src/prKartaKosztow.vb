@@ -64,7 +64,7 @@ Public Class prKartaKosztow
 
 #Region " Returns "
 	Public Overrides Function RequiredParameters() As String()
-		Return New String() {"pracid", "okresid"}
+		Return New String() {"pracid", "okresid", "groupid", "rok", "miesiac"}
 	End Function
 #End Region
 

@@ -95,7 +95,6 @@ Public Class prKartaKosztowZUS
 
         'CHOROBOWE
         sum = GetObliczonaKwota(-1, Logic.Place.enSkladnikiTraktujJako.Składka_chorobowa_ubezpieczony_ZUS)
-        sum += GetObliczonaKwota(-1, Logic.Place.enSkladnikiTraktujJako.Składki_nienależne_ubezpieczony)
         sum += LogicPlace.UzObliczoneGetWartosc(Logic.Place.enSkladnikiTraktujJako.Składka_chorobowa_ubezpieczony_ZUS, u)
         SumZus += sum
         RamkaPodwojna(g, "Składka chorobowa ubezpieczony", FormatToCurrency(sum), RamkaWidth(0), RamkaWidth(1), RamkaWidth(2), RamkaHeight)

@@ -64,7 +64,7 @@ Public Class prListaSkladnikow
     End Sub
 
     Public Overrides Function RequiredParameters() As String()
-        Return New String() {"pracid", "okresid"}
+        Return New String() {"pracid", "okresid", "groupid", "rok", "miesiac"}
     End Function
 
 

@@ -88,7 +88,7 @@ Public Class prPlaceKartaWynagrodzenDEF
             KolumnsDecode(Definicja, i)
         Next
 
-        ReportData = PlaceLogic.KartaWynagrodzenDefiniowanaGet(_PracID, _ListaTypID, _rok, _mies, Parameters("okresid", ""), _ObliczanaTakWyplacanaNie, listatypdanych, _kolumny, Parameters("systemgodzinowy", ""))
+        ReportData = PlaceLogic.KartaWynagrodzenDefiniowanaGet(_PracID, _ListaTypID, _rok, _mies, _okresID, _ObliczanaTakWyplacanaNie, listatypdanych, _kolumny, Parameters("systemgodzinowy", ""))
         If ReportData Is Nothing Then Exit Sub
         If ReportData.Rows.Count = 0 Then Exit Sub
 
@@ -214,8 +214,9 @@ Public Class prPlaceKartaWynagrodzenDEF
         Podpisy(g, "Zatwierdził", ypoz + 00, 600, 30)
     End Sub
     ''' <summary>
-    ''' Builds a detached totals row, which is drawn but never added to the table. If any cell in a
-    ''' column fails IsNumeric, that column's total is blank. With no rows, every total stays 0.
+    ''' Builds a detached totals row, which is drawn but never added to the table. Null or empty
+    ''' cells count as zero. If any other cell in a column fails IsNumeric, that column's total is
+    ''' blank. With no rows, every total stays 0.
     ''' </summary>
     Private Function GetSum(ByVal data As DataTable) As DataRow
         Dim r As DataRow = data.NewRow
@@ -223,7 +224,9 @@ Public Class prPlaceKartaWynagrodzenDEF
         For j As Integer = 1 To data.Columns.Count - 1
             r(j) = 0
             For i As Integer = 0 To data.Rows.Count - 1
-                If IsNumeric(data.Rows(i)(j)) Then
+                If IsDBNull(data.Rows(i)(j)) OrElse data.Rows(i)(j).ToString() = "" Then
+                    'pusta wartosc liczona jako zero
+                ElseIf IsNumeric(data.Rows(i)(j)) Then
                     r(j) += CDec(CorrectNull(data.Rows(i)(j), 0))
                 Else
                     r(j) = ""

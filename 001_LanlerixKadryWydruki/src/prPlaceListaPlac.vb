@@ -135,7 +135,7 @@ Public Class prPlaceListaPlac
 
         End Select
 
-        ' PrintTitle draws its closing line at Title - 5, so the title height also places that
+        ' PrintTitle draws its closing line at Title - 5 (StartPage - 5 in OdcinkiDuze), so the title height also places that
         ' line.
         Me(Print.enSections.Header) = 35
         Me(Print.enSections.Title) = 60
@@ -260,7 +260,11 @@ Public Class prPlaceListaPlac
         Me.ReportTitles = New String() {Me.Lista.Nazwa & " nr " & Me.Lista.Numer, "Za " & CStr(okr.Miesiac) & "/" & CStr(okr.Rok) & ", wypłacana w " & CStr(okr.WyplataMiesiac) & "/" & CStr(okr.WyplataRok) & ", dla: " & Me.Lista.DlaPrac}
 
         Title(g, Me.ReportTitles, rwc)
-        g.DrawLine(Pens.DarkBlue, 0, Me(Print.enSections.Title) - 5, Me.PageWidth, Me(Print.enSections.Title) - 5)
+        Dim bottom As Integer = Me(Print.enSections.Title)
+        If Rodzaj = enRodzaj.OdcinkiDuze Then
+            bottom = Me(Print.enSections.StartPage)
+        End If
+        g.DrawLine(Pens.DarkBlue, 0, bottom - 5, Me.PageWidth, bottom - 5)
     End Sub
     Protected Overrides Sub PrintStartPage(ByVal g As System.Drawing.Graphics)
         ' In OdcinkiDuze each slip draws its own column headers in PrintDetail, so the page

@@ -331,7 +331,7 @@ Public Class prPlaceListyPlacZestawienie
 
 	Private Function GetValH(ByVal _data As DataRow, ByVal Index As Integer) As String
 		' Index is 1-based. Slots outside the map or mapped to 0 print empty.
-		If Me.ColumnsZawartosc.Length <= Index Then Return ""
+		If Me.ColumnsZawartosc.Length < Index Then Return ""
 		If Me.ColumnsZawartosc(Index - 1) = 0 Then Return ""
 
 		Return CType(Lanlerix.Common.ADONET.CorrectNull(_data("val" & CType(Me.ColumnsZawartosc(Index - 1), String)), ""), String)
@@ -340,7 +340,7 @@ Public Class prPlaceListyPlacZestawienie
 	Private Function GetVal(ByVal _data As DataRow, ByVal Index As Integer) As String
 		Dim val, valN As Decimal
 		Dim cols As Integer = 0
-		If Me.ColumnsZawartosc.Length <= Index Then Return ""
+		If Me.ColumnsZawartosc.Length < Index Then Return ""
 		If Me.ColumnsZawartosc(Index - 1) = 0 Then Return ""
 
 		Select Case Me._ListaTyp

@@ -87,7 +87,7 @@ Public Class prPracownicySWZ
         Dim ostatni As Integer = -1
 
         ' pierwszy is the first working day. ostatni is the day before the first non-working
-        ' day, so only the first run of working days forms the range, while liczba counts
+        ' day after pierwszy, so only the first run of working days forms the range, while liczba counts
         ' every working day. Example: Monday–Friday set gives pierwszy 0, ostatni 4, liczba 5.
         For i As Integer = 0 To 6
             tydzien(i) = dr("czaspracy_tydzien_" & (i + 1))
@@ -97,14 +97,14 @@ Public Class prPracownicySWZ
                     pierwszy = i
                 End If
             Else
-                If ostatni = -1 Then
+                If ostatni = -1 AndAlso pierwszy <> -1 Then
                     ostatni = i - 1
                 End If
             End If
         Next
 
-        ' No day is off, so the range ends on the seventh day. A non-working Monday sets
-        ' ostatni to -1 in the loop, so it also ends up here as 6.
+        ' No day is off after the first working day, so the range ends on the seventh day.
+        ' Days off before the first working day leave ostatni at -1, so it also ends up here as 6.
         If ostatni = -1 Then
             ostatni = 6
         End If

@@ -8,6 +8,7 @@ Public Class prPrzelew
     Dim DrukForeCOlor As Color = Color.Black
     Dim Fnt1 As Font = New Font("COURIER NEW CE", 10, FontStyle.Regular)
     Dim Fnt2 As Font = New Font("COURIER NEW CE", 5, FontStyle.Regular)
+    Dim Fnt3 As Font = New Font("COURIER NEW CE", 11, FontStyle.Bold)
     Dim MLeft As Integer = 0
     Dim MTop As Integer = 0
     Dim _IloscBlankietow As Integer
@@ -333,7 +334,7 @@ Public Class prPrzelew
         y = y + sc(20)
         x = x + MLeft
         y = y + MTop
-        FntUSE = New Font("COURIER NEW CE", 11, FontStyle.Bold)
+        FntUSE = Fnt3
 
 
         DrawString(G, _przelew.OdbiorcaNazwa, FntUSE, x, y + 0, HorizontalAlignment.Left)
@@ -394,10 +395,14 @@ Public Class prPrzelew
         ' holes in them and call order matters. Any other value draws outlines only.
         If _Wstrzeliwany = 0 Then
             Dim r1 As New RectangleF(x, y, CInt(X1 - x), CInt(Y1 - y))
-            G.FillRectangle(New SolidBrush(Kolor), r1)
+            Using br As New SolidBrush(Kolor)
+                G.FillRectangle(br, r1)
+            End Using
         Else
             Dim r1 As New Rectangle(x, y, X1 - x, Y1 - y)
-            G.DrawRectangle(New Pen(Kolor), r1)
+            Using p As New Pen(Kolor)
+                G.DrawRectangle(p, r1)
+            End Using
 
         End If
     End Sub
@@ -406,7 +411,9 @@ Public Class prPrzelew
                                        , ByVal Y1 As Long _
                                        , Optional ByVal Kwadrat As Boolean = False)
         If Not Kwadrat Then
-            G.DrawLine(New Pen(DrukForeCOlor), x, y, X1, Y1)
+            Using p As New Pen(DrukForeCOlor)
+                G.DrawLine(p, x, y, X1, Y1)
+            End Using
         Else
             G.DrawRectangle(Pens.Black, x, y, X1 - x, Y1 - y)
         End If
@@ -424,6 +431,7 @@ Public Class prPrzelew
         G.DrawLine(tmpPen, X1, Y1, X2, Y2)
         G.DrawLine(tmpPen, X1, Y1 + sc(10), X2, Y2 + sc(10))
         G.DrawLine(tmpPen, X1, Y1 + sc(20), X2, Y2 + sc(20))
+        tmpPen.Dispose()
 
     End Sub
     Private Sub DrukLinia2(ByVal G As Graphics, ByVal X1 As Long, ByVal Y1 As Long _
@@ -433,6 +441,7 @@ Public Class prPrzelew
         G.DrawLine(tmpPen, X1, Y1, X2, Y2)
         G.DrawLine(tmpPen, X1 + sc(10), Y1, X2 + sc(10), Y2)
         G.DrawLine(tmpPen, X1 + sc(20), Y1, X2 + sc(20), Y2)
+        tmpPen.Dispose()
     End Sub
     ''' <summary>
     ''' Puts the label on a white patch sc(30) = 2 wider than the measured text, offset by (3, 3)

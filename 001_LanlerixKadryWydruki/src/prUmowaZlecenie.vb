@@ -166,12 +166,17 @@ Public Class prUmowaZlecenie
             Pos = Length
             ' The remaining text fits on one line, so it is appended whole.
             If Pos > value.Length - 1 Then ret = ret + value + vbCrLf : value = "" : Exit Do
-            Do While (Not value.Substring(Pos, 1) = " ") And Pos > 1
+            Do While (Not value.Substring(Pos, 1) = " ") And Pos > 0
                 Pos -= 1
             Loop
 
-            ret = ret + value.Substring(0, Pos) + vbCrLf
-            value = value.Substring(Pos + 1)
+            If Pos = 0 Then
+                ret = ret + value.Substring(0, Length) + vbCrLf
+                value = value.Substring(Length)
+            Else
+                ret = ret + value.Substring(0, Pos) + vbCrLf
+                value = value.Substring(Pos + 1)
+            End If
         Loop
 
         Return ret

@@ -82,8 +82,8 @@ Public Class testprint
 
     Protected Overrides Sub PrintDetail(ByVal g As System.Drawing.Graphics)
         DrawTableRow(g, Pens.Black, Me.cols, 0, ww, False, True)
-        ' The first cell is the one-based row number; the next three cells all show column 0.
-        DrawTableRowText(g, Brushes.Black, Me.fnt1, {CurrentDetail + 1, Data.Rows(CurrentDetail).Item(0), Data.Rows(CurrentDetail).Item(0), Data.Rows(CurrentDetail).Item(0), fmtNumber(CDec(Data.Rows(CurrentDetail).Item(0)), 2)}, Me.cols, Me.alignRow, 0, ww)
+        ' The first cell is the one-based row number; the next four cells show columns 1 to 4.
+        DrawTableRowText(g, Brushes.Black, Me.fnt1, {CurrentDetail + 1, Data.Rows(CurrentDetail).Item(1), Data.Rows(CurrentDetail).Item(2), Data.Rows(CurrentDetail).Item(3), fmtNumber(CDec(Data.Rows(CurrentDetail).Item(4)), 2)}, Me.cols, Me.alignRow, 0, ww)
 
         ' Columns hold strings, so these sums rely on implicit conversion to Decimal.
         SumPage(0) += Data.Rows(CurrentDetail).Item(1)

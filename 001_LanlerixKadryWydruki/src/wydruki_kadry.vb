@@ -199,7 +199,7 @@ Public Class prKadrySwiadectwoPracy
         RamkaPojedyncza(g, "świadectwa pracy, prawo wystąpienia z żądaniem sprostowania świadectwa pracy do Sądu Pracy w ", cols(0), cols(4), i)
         RamkaAddWysokosc(i)
 
-        Dim r As New Rectangle(23, i, cols(4), 38)
+        Dim r As New Rectangle(23, i, cols(4) - 23, 38)
         ' The court name completes the sentence ending in "w " above. It wraps inside a 38-px box,
         ' two rows.
         DrawStringWrap(g, LogicKadry.SadPracyPracownika(PracID), Fonts(enStandardFont.Tekst8), StandardBrush, r)

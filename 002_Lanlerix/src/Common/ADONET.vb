@@ -148,14 +148,17 @@ Public Class ADONET
         Dim oComm As New SqlCommand(SqlQuery, oConn)
 
         'Execute
-        Dim oDr As SqlDataReader = oComm.ExecuteReader()
-        oDr.Read()
-        ExecuteInsertQuery = oDr.GetValue(0)
-
-        oDr.Close()
-        oComm.Dispose()
-        oConn.Close()
-        oConn.Dispose()
+        Dim oDr As SqlDataReader = Nothing
+        Try
+            oDr = oComm.ExecuteReader()
+            oDr.Read()
+            ExecuteInsertQuery = oDr.GetValue(0)
+        Finally
+            If oDr IsNot Nothing Then oDr.Close()
+            oComm.Dispose()
+            oConn.Close()
+            oConn.Dispose()
+        End Try
     End Function
 
     ''' <summary>
@@ -166,7 +169,7 @@ Public Class ADONET
                                          ByVal ForFieldName As String) As String
         GetCaseString = ForFieldName & "=CASE " & ForFieldName & " "
         For Each iDR As DataRow In DictionaryDT.Rows
-            GetCaseString &= "WHEN " & iDR(0) & " THEN '" & iDR(1) & "' "
+            GetCaseString &= "WHEN " & iDR(0) & " THEN '" & iDR(1).ToString().Replace("'", "''") & "' "
         Next
         GetCaseString &= " END"
     End Function
@@ -185,6 +188,7 @@ Public Class ADONET
         Dim da As New SqlDataAdapter(oCmd)
         Dim dt As New DataTable
 
+        Try
         With oCmd
             .CommandType = CommandType.StoredProcedure
             .Connection.Open()
@@ -194,11 +198,12 @@ Public Class ADONET
             Next
         End With
         da.Fill(dt)
-
+        Finally
         da.Dispose()
         oCmd.Dispose()
         oCmd = Nothing
         oConn.Close()
+        End Try
 
         Return dt
     End Function
@@ -255,7 +260,7 @@ Public Class ADONET
         If Command = ADONET.UpdateRowType.Add Then
             Dim strQueryFindID As String = Builder.GetFindSql(strSQL, dr)
             Dim dt As DataTable = ADONET.GetQuery(ConnectionString, strQueryFindID)
-            ID = dt.Rows(0)(0)
+            If dt.Rows.Count > 0 Then ID = dt.Rows(0)(0)
             dt.Dispose()
         End If
 
@@ -296,7 +301,7 @@ Public Class ADONET
         Dim Reader As SqlDataReader
 
         Comm.Connection.Open()
-        Reader = Comm.ExecuteReader()
+        Reader = Comm.ExecuteReader(CommandBehavior.CloseConnection)
 
         Return Reader
     End Function
@@ -777,6 +782,20 @@ Public Class ADONET
                     Return "money"
                 Case "DATETIME"
                     Return "smalldatetime"
+                Case "BOOLEAN"
+                    Return "bit"
+                Case "INT64"
+                    Return "bigint"
+                Case "INT16"
+                    Return "smallint"
+                Case "BYTE"
+                    Return "tinyint"
+                Case "DOUBLE"
+                    Return "float"
+                Case "SINGLE"
+                    Return "real"
+                Case "GUID"
+                    Return "uniqueidentifier"
                 Case Else
                     Return SystemType
             End Select

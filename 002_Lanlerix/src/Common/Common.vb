@@ -264,7 +264,7 @@ Namespace Common
                         If Value.IndexOf("-") = 4 Then
                             'rok na pierwszym miejscu, czyli 2001-12-30
                             wsr = Value.Split("-")
-                            Value = wsr(1) & "-" & wsr(2) & "-" & wsr(0)
+                            Value = wsr(2) & "-" & wsr(1) & "-" & wsr(0)
                         End If
                         If Value.IndexOf("-") = -1 Then
                             'sam rok, lub nr dnia
@@ -471,7 +471,7 @@ Namespace Common
             Dim nr As Integer = 0
             Dim wsr As String = ""
             For nr = 0 To Length - 1
-                wsr &= Sourcer.Substring(rnd.Next(0, Sourcer.Length - 1), 1)
+                wsr &= Sourcer.Substring(rnd.Next(0, Sourcer.Length), 1)
             Next
             Return wsr
         End Function

@@ -44,12 +44,12 @@ Public Class KwotySlownie
             S2 = tslownie(1, Val(Mid(O1, 2, 1))) & " " & tslownie(0, (Val(Right(O1, 1))))
         End If
         ' Rows 20 and 21 stand for a group of 0 or 1: 0 gives no noun for miliard, milion and
-        ' tysiąc, and 1 gives the singular. Values 2 to 19 use their own row, so 12 to 14 take the
-        ' genitive plural; larger values pick the form by their last digit.
+        ' tysiąc, and 1 gives the singular. Groups whose last two digits are under 20 use the row of
+        ' those two digits, so 12 to 14 take the genitive plural; others pick the form by their last digit.
         If Val(O1) < 2 Then
             S3 = tslownie(7, Val(O1) + 20)
-        ElseIf Val(O1) < 20 Then
-            S3 = tslownie(7, Val(O1))
+        ElseIf Val(Right(O1, 2)) < 20 Then
+            S3 = tslownie(7, Val(Right(O1, 2)))
         Else
             S3 = tslownie(7, Val(Right(O1, 1)))
         End If
@@ -64,8 +64,8 @@ Public Class KwotySlownie
         End If
         If Val(O3) < 2 Then
             S3 = tslownie(6, Val(O3) + 20)
-        ElseIf Val(O3) < 20 Then
-            S3 = tslownie(6, Val(O3))
+        ElseIf Val(Right(O3, 2)) < 20 Then
+            S3 = tslownie(6, Val(Right(O3, 2)))
         Else
             S3 = tslownie(6, Val(Right(O3, 1)))
         End If
@@ -80,8 +80,8 @@ Public Class KwotySlownie
         End If
         If Val(O5) < 2 Then
             S3 = tslownie(5, Val(O5) + 20)
-        ElseIf Val(O5) < 20 Then
-            S3 = tslownie(5, Val(O5))
+        ElseIf Val(Right(O5, 2)) < 20 Then
+            S3 = tslownie(5, Val(Right(O5, 2)))
         Else
             S3 = tslownie(5, Val(Right(O5, 1)))
         End If
@@ -97,8 +97,8 @@ Public Class KwotySlownie
         ' A zero group still yields "złotych" here, so 1000 ends in "jeden tysiąc złotych".
         If Val(O7) < 2 Then
             S3 = tslownie(4, Val(O7) + 20)
-        ElseIf Val(O7) < 20 Then
-            S3 = tslownie(4, Val(O7))
+        ElseIf Val(Right(O7, 2)) < 20 Then
+            S3 = tslownie(4, Val(Right(O7, 2)))
         ElseIf Val(O7) < 100 Then
             S3 = tslownie(4, Val(Right(O7, 1)))
         Else

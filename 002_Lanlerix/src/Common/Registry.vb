@@ -14,17 +14,25 @@ Namespace Common
 
             'wyszukuje szukany klucz 
             Dim rkAppKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(SectionName, False)
+            Try
+                'nie ma więc twórz klucz
+                If rkAppKey Is Nothing Then
 
-            'nie ma więc twórz klucz
-            If rkAppKey Is Nothing Then
-
-                ' The missing section is created for later calls, but this read still answers
-                ' DefaultValue.
-                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(SectionName)
-                Return DefaultValue
-            Else
-                Return rkAppKey.GetValue(KeyName, DefaultValue)
-            End If
+                    ' The missing section is created for later calls when rights allow, but this read
+                    ' still answers DefaultValue.
+                    Try
+                        Using rkNewKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(SectionName)
+                        End Using
+                    Catch ex As UnauthorizedAccessException
+                    Catch ex As System.Security.SecurityException
+                    End Try
+                    Return DefaultValue
+                Else
+                    Return rkAppKey.GetValue(KeyName, DefaultValue)
+                End If
+            Finally
+                If rkAppKey IsNot Nothing Then rkAppKey.Close()
+            End Try
         End Function
 
         Public Shared Sub SetLocalMachineKeyValue(ByVal SectionName As String, _
@@ -33,20 +41,24 @@ Namespace Common
 
             'wyszukuje szukany klucz 
             Dim rkAppKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(SectionName, True)
+            Try
+                'nie ma więc twórz klucz
+                If rkAppKey Is Nothing Then
 
-            'nie ma więc twórz klucz
-            If rkAppKey Is Nothing Then
+                    ' Reopened with write access, which SetValue needs; a String is stored as REG_SZ.
+                    Using rkNewKey As RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey(SectionName)
+                    End Using
+                    'konfigurując klucze ma być ustawienie trwałe
+                    rkAppKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(SectionName, True)
+                    rkAppKey.SetValue(KeyName, Value)
 
-                ' Reopened with write access, which SetValue needs; a String is stored as REG_SZ.
-                Microsoft.Win32.Registry.LocalMachine.CreateSubKey(SectionName)
-                'konfigurując klucze ma być ustawienie trwałe
-                rkAppKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(SectionName, True)
-                rkAppKey.SetValue(KeyName, Value)
-
-            Else
-                'ustaw klucze
-                rkAppKey.SetValue(KeyName, Value)
-            End If
+                Else
+                    'ustaw klucze
+                    rkAppKey.SetValue(KeyName, Value)
+                End If
+            Finally
+                If rkAppKey IsNot Nothing Then rkAppKey.Close()
+            End Try
         End Sub
 
     End Class

@@ -65,12 +65,16 @@ Public Class DBXML
         Dim r As XmlTextReader
 
         fs = New FileStream(InputFileName, FileMode.Open)
-        r = New XmlTextReader(fs)
+        Try
+            r = New XmlTextReader(fs)
 
-        ' read in DS.xml
-        DS.ReadXml(r)
+            ' read in DS.xml
+            DS.ReadXml(r)
 
-        r.Close()
+            r.Close()
+        Finally
+            fs.Close()
+        End Try
     End Sub
     Private Sub DsToDatabase(ByVal ConnectionString As String, ByVal Ds As DataSet)
         Dim colID As New Collection

@@ -77,6 +77,9 @@ Namespace Common.Xml
 
 
             values = _xml.AllItemsInSection(DictionaryName)
+            If values Is Nothing Then
+                Return Nothing
+            End If
             ret = New Hashtable(values.Count)
             For Each name In values
                 parts = name.Split("="c)
@@ -125,7 +128,7 @@ Namespace Common.Xml
 
             values = _xml.AllItemsInSection(DictionaryName)
             For Each value In values
-                If value.IndexOf(Name) > 0 Then
+                If value.Substring(value.IndexOf("=") + 1) = Name Then
                     Return CInt(value.Substring(0, value.IndexOf("=")))
                 End If
             Next
@@ -142,7 +145,7 @@ Namespace Common.Xml
 
         Public Function AddName(ByVal DictionaryName As String, ByVal NewValue As String) As Boolean
             Dim ret As Boolean
-            ' The new ID is one more than the last item's ID, e.g. a last item "7=x" gives "8".
+            ' The new ID is one more than the highest ID in the section, e.g. a highest item "7=x" gives "8".
             ret = _xml.SetIniValue(DictionaryName, CStr(MaxID(DictionaryName) + 1), NewValue)
             _xml.Save()
             Return ret
@@ -151,11 +154,14 @@ Namespace Common.Xml
         Private Function MaxID(ByVal DictionaryName As String) As Integer
             Dim values As Specialized.StringCollection
             Dim value As String
+            Dim id As Integer
             values = _xml.AllItemsInSection(DictionaryName)
-            ' The section must be non-empty and its last item must carry the highest numeric ID,
-            ' or IDs repeat or the parse throws.
-            value = values(values.Count - 1)
-            Return CInt(value.Substring(0, value.IndexOf("=")))
+            ' An empty section gives 0; every ID must be numeric or the parse throws.
+            MaxID = 0
+            For Each value In values
+                id = CInt(value.Substring(0, value.IndexOf("=")))
+                If id > MaxID Then MaxID = id
+            Next
 
         End Function
     End Class

@@ -16,6 +16,9 @@ Public Class Validate
                     If Not IsNumeric(Value) Then
                         Message = "To nie jest wartość numeryczna."
                         ValidateString = False
+                    ElseIf CDbl(Value) <> Fix(CDbl(Value)) Then
+                        Message = "To nie jest liczba całkowita."
+                        ValidateString = False
                     End If
 
                 Case Lanlerix.Controls.Common.Validate.iValidate.enValidateMode.vmNumber, Lanlerix.Controls.Common.Validate.iValidate.enValidateMode.vmCurrency
@@ -31,9 +34,6 @@ Public Class Validate
                         Value = Lanlerix.Common.Formating.ToDate(Value)
                         If CDate(Value).Year < 1900 Then
                             Message = "Data przed 1900 rokiem"
-                            ValidateString = False
-                        ElseIf CDate(Value).Year > 2010 Then
-                            Message = "Data po 2010 roku"
                             ValidateString = False
                         End If
                     End If
@@ -52,7 +52,7 @@ Public Class Validate
                 Case Lanlerix.Controls.Common.Validate.iValidate.enValidateMode.vmNip
 
                 Case Lanlerix.Controls.Common.Validate.iValidate.enValidateMode.vmNone
-                    ValidateString = False
+                    ValidateString = True
                 Case Lanlerix.Controls.Common.Validate.iValidate.enValidateMode.vmPesel
                     ValidateString = False
             End Select

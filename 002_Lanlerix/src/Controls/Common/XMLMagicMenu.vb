@@ -180,7 +180,7 @@ Namespace Controls.Common
                 End If
             Next
 
-            Return FormName
+            Return Nothing
         End Function
         Private Function GetItems(ByVal FormName As String) As DataRow()
             Dim ds As New DataSet

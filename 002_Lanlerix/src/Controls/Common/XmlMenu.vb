@@ -66,7 +66,7 @@ Public Class XmlMenu
         Return True
     End Function
     Public Sub SetView(ByVal Index As Integer)
-        If _Checked Then _menu.MenuItems(mCurrentViewIndex).Checked = False
+        If _Checked AndAlso mCurrentViewIndex < _menu.MenuItems.Count Then _menu.MenuItems(mCurrentViewIndex).Checked = False
         mCurrentViewIndex = Index
         If _Checked Then _menu.MenuItems(mCurrentViewIndex).Checked = True
         RaiseEvent SelectedMenuChanged(Index, _menu.MenuItems(mCurrentViewIndex).Text)

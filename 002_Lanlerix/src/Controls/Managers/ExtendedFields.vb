@@ -30,7 +30,9 @@ Namespace Controls.Managers
                 _Text = Value
                 ' The underline is drawn directly, so it appears only when Value is set and not in
                 ' the control's own Paint.
-                Me.Paint(_control.CreateGraphics())
+                Using g As Graphics = _control.CreateGraphics()
+                    Me.Paint(g)
+                End Using
             End Set
         End Property
 
@@ -47,8 +49,9 @@ Namespace Controls.Managers
 
             ' The gradient runs from DarkBlue at the left edge to White at the right, along the
             ' bottom pixel row.
-            Dim p As New Pen(New LinearGradientBrush(pt, New PointF(width, 0.0F), System.Drawing.Color.DarkBlue, Color.White))
-            G.DrawLine(p, 0, height - 1, width, height - 1)
+            Using b As New LinearGradientBrush(pt, New PointF(width, 0.0F), System.Drawing.Color.DarkBlue, Color.White), p As New Pen(b)
+                G.DrawLine(p, 0, height - 1, width, height - 1)
+            End Using
         End Sub
 
     End Class
@@ -62,7 +65,7 @@ Namespace Controls.Managers
         Public Sub Show(ByVal row As DataRow)
             For i As Integer = 0 To _tb.Length - 1
                 ' Every field's Tag must name a column in the row.
-                _tb(i).Value = CStr(row.Item(_tb(i).DbFieldName))
+                _tb(i).Value = If(row.IsNull(_tb(i).DbFieldName), String.Empty, CStr(row.Item(_tb(i).DbFieldName)))
             Next
         End Sub
 

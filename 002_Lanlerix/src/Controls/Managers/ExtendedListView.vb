@@ -173,12 +173,12 @@ Namespace Controls.Managers
                                             ' Each row issues one lookup query per dictionary
                                             ' column. The ID is passed through IdLiteral so that
                                             ' numbers stay unquoted.
-                                            what2ins = CStr(ADONET.GetQuery(CommonConnectionString, "SELECT name FROM " & tmp2(1) & " WHERE id=" & IdLiteral(row.Item(i)), False, "ADO.NET").Rows(0).Item(0))
+                                            what2ins = LookupName(CommonConnectionString, tmp2(1), row.Item(i))
                                         Case "b"
-                                            what2ins = CStr(ADONET.GetQuery(CommonConnectionString2, "SELECT name FROM " & tmp2(1) & " WHERE id=" & IdLiteral(row.Item(i)), False, "ADO.NET").Rows(0).Item(0))
+                                            what2ins = LookupName(CommonConnectionString2, tmp2(1), row.Item(i))
                                     End Select
                                 Else
-                                    what2ins = CStr(ADONET.GetQuery(ConnectionString, "SELECT name FROM " & tmp2(1) & " WHERE id=" & IdLiteral(row.Item(i)), False, "ADO.NET").Rows(0).Item(0))
+                                    what2ins = LookupName(ConnectionString, tmp2(1), row.Item(i))
                                 End If
                             Case "XML"
                                 Dim dictionary As New Dictionary(_XmlDIctionaryFileName)
@@ -233,6 +233,14 @@ Namespace Controls.Managers
 
 
 #Region " Methods "
+        Private Shared Function LookupName(ByVal conn As String, ByVal table As String, ByVal value As Object) As String
+            ' A missing ID or an ID without a matching row is shown as an empty string.
+            If value Is Nothing OrElse IsDBNull(value) Then Return ""
+            Dim result As DataTable = ADONET.GetQuery(conn, "SELECT name FROM " & table & " WHERE id=" & IdLiteral(value), False, "ADO.NET")
+            If result.Rows.Count = 0 Then Return ""
+            Return CStr(result.Rows(0).Item(0))
+        End Function
+
         Private Shared Function IdLiteral(ByVal value As Object) As String
             ' Gives "id=NULL" for a missing value.
             If value Is Nothing OrElse IsDBNull(value) Then Return "NULL"
@@ -278,7 +286,10 @@ Namespace Controls.Managers
                     If value.Length < what2ins.Length Then value = what2ins
                     i += 1
                 Loop
-                Dim size As Integer = CInt(_Control.CreateGraphics().MeasureString(value, _Control.Font).Width + 10)
+                Dim size As Integer
+                Using g As Graphics = _Control.CreateGraphics()
+                    size = CInt(g.MeasureString(value, _Control.Font).Width + 10)
+                End Using
                 If size < 40 Then size = 40
                 ' Hidden columns keep their width of 0.
                 If _Control.Columns.Item(c).Width > 0 Then _Control.Columns.Item(c).Width = size
@@ -373,9 +384,9 @@ Namespace Controls.Managers
                     Case "DATETIME", "DATE"
                         itemX = CDate(itemX)
                         itemY = CDate(itemY)
-                    Case "INTEGER", "DOUBLE", "INT16", "INT32", "INT64"
-                        itemX = CDbl(itemX)
-                        itemY = CDbl(itemY)
+                    Case "INTEGER", "DOUBLE", "INT16", "INT32", "INT64", "DECIMAL", "SINGLE"
+                        itemX = If(CStr(itemX).Trim() = "", Double.NegativeInfinity, CDbl(itemX))
+                        itemY = If(CStr(itemY).Trim() = "", Double.NegativeInfinity, CDbl(itemY))
                     Case Else
                         itemX = CStr(itemX)
                         itemY = CStr(itemY)

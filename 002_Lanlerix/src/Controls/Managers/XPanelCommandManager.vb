@@ -33,6 +33,7 @@ Namespace Controls.Managers
                 ' Each item has the form "name=type". Only the text before the second "=" is used
                 ' as the type.
                 tmpstr = tmpstrc(i).Split("=")
+                If tmpstr.Length < 2 OrElse tmpstr(1) = "" Then Continue For
 
                 Select Case tmpstr(1).Substring(0, 1).ToUpper
                     Case "H"

@@ -191,7 +191,7 @@ Partial Public Class XPanel
 
     <Category("Caption")> _
     <Description("Tekst nagłówka.")> _
-    <DefaultValue("")> _
+    <DefaultValue("Xpanel")> _
     <Localizable(True)> _
     Public Property CaptionText() As String
         Get
@@ -391,6 +391,7 @@ Partial Public Class XPanel
         End Get
         Set(ByVal Value As String)
             m_TooltipText = Value
+            m_Tooltip.SetToolTip(Me, m_TooltipText)
         End Set
     End Property
 
@@ -481,6 +482,7 @@ Partial Public Class XPanel
 
             pevent.Graphics.SmoothingMode = SmoothingMode.AntiAlias
             pevent.Graphics.FillRectangle(brush, rec)
+            brush.Dispose()
 
             ' m_Expanded is still False during an expand animation and still True during a
             ' collapse. So the watermark appears only after expanding finishes, and it stays
@@ -494,7 +496,9 @@ Partial Public Class XPanel
                 ' Anchored 2 pixels from the bottom-right corner and scaled by WaterMarkSize. A
                 ' 48x48 image with size 2 in a 200x300 panel fills 96x96 at (102, 202).
                 recImg = New Rectangle(MyBase.Width - imgwidth - 2, MyBase.Height - imgheight - 2, imgwidth, imgheight)
-                pevent.Graphics.DrawImage(imgFX.Translucent(_BackgroundImage, 0.2), recImg)
+                Using waterImg As Image = imgFX.Translucent(_BackgroundImage, 0.2)
+                    pevent.Graphics.DrawImage(waterImg, recImg)
+                End Using
             End If
         End If
     End Sub
@@ -520,9 +524,11 @@ Partial Public Class XPanel
         End If
         ' Repaints on every move so the highlight and text colour follow the pointer.
         MyBase.Invalidate()
+        MyBase.OnMouseMove(e)
     End Sub
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        MyBase.OnMouseDown(e)
         ' Clicks during an animation are ignored because the state must be Standby.
         If (e.Button = MouseButtons.Left) And (e.Y <= CaptionHeight) And (m_GroupState = GroupState.Standby) And (m_bCanToggle = True) Then
             ChangeHeight()
@@ -530,12 +536,14 @@ Partial Public Class XPanel
     End Sub
 
     Protected Overrides Sub OnMouseEnter(ByVal e As System.EventArgs)
+        MyBase.OnMouseEnter(e)
         If (m_AutoExpand) And (m_bCanToggle) And (Not m_Expanded) Then
             Expand()
         End If
     End Sub
 
     Protected Overrides Sub OnMouseLeave(ByVal e As System.EventArgs)
+        MyBase.OnMouseLeave(e)
         If m_IsCaptionHighlighted = True Then
             m_IsCaptionHighlighted = False
             Cursor.Current = Cursors.Default
@@ -785,12 +793,16 @@ Partial Public Class XPanel
         Dim capBrush As New LinearGradientBrush(r, m_CaptionLeftColor, m_CaptionRightColor, LinearGradientMode.Horizontal)
 
         g.FillPath(capBrush, gPath)
+        capBrush.Dispose()
+        gPath.Dispose()
 
         ' The side and bottom outline is drawn only when the pane shows below the caption.
         If Me.Height > m_CaptionHeight Then
-            g.DrawLine(New Pen(m_PaneOutlineColor), 1, CaptionHeight, 0, Me.Height)
-            g.DrawLine(New Pen(m_PaneOutlineColor), Me.Width - 1, CaptionHeight, Me.Width - 1, Me.Height)
-            g.DrawLine(New Pen(m_PaneOutlineColor), 1, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+            Using outlinePen As New Pen(m_PaneOutlineColor)
+                g.DrawLine(outlinePen, 1, CaptionHeight, 0, Me.Height)
+                g.DrawLine(outlinePen, Me.Width - 1, CaptionHeight, Me.Width - 1, Me.Height)
+                g.DrawLine(outlinePen, 1, Me.Height - 1, Me.Width - 1, Me.Height - 1)
+            End Using
         End If
         Dim iIcon As Integer = 4
 
@@ -806,13 +818,17 @@ Partial Public Class XPanel
             Dim srcBounds As RectangleF = Me.Image.GetBounds(i)
             rIcon = New Rectangle(padding, iIcon, Me.Image.Width, Me.Image.Height)
             If Not MyBase.Enabled Then
-                g.DrawImage(Me.imgFX.GreyScale(Me.Image, 0.33333), padding, iIcon)
+                Using greyImg As Image = Me.imgFX.GreyScale(Me.Image, 0.33333)
+                    g.DrawImage(greyImg, padding, iIcon)
+                End Using
             Else
                 ' The icon is drawn unaltered only while the caption is highlighted.
                 If m_IsCaptionHighlighted Then
                     g.DrawImage(Me.Image, padding, iIcon)
                 Else
-                    g.DrawImage(Me.imgFX.Translucent(Me.Image, 0.8), padding, iIcon)
+                    Using fadedImg As Image = Me.imgFX.Translucent(Me.Image, 0.8)
+                        g.DrawImage(fadedImg, padding, iIcon)
+                    End Using
                 End If
             End If
         End If
@@ -844,10 +860,15 @@ Partial Public Class XPanel
         sf.Trimming = StringTrimming.EllipsisCharacter
 
         If MyBase.Enabled Then
-            g.DrawString(Me.CaptionText, Me.m_CaptionFont, New SolidBrush(capcolor), rec, sf)
+            Using textBrush As New SolidBrush(capcolor)
+                g.DrawString(Me.CaptionText, Me.m_CaptionFont, textBrush, rec, sf)
+            End Using
         Else
-            g.DrawString(Me.CaptionText, Me.m_CaptionFont, New SolidBrush(System.Drawing.Color.Gray), rec, sf)
+            Using textBrush As New SolidBrush(System.Drawing.Color.Gray)
+                g.DrawString(Me.CaptionText, Me.m_CaptionFont, textBrush, rec, sf)
+            End Using
         End If
+        sf.Dispose()
     End Sub
 
     Private Sub DrawChevronsAIC(ByVal g As Graphics, ByVal x As Integer, ByVal y As Integer, ByVal offset As Integer)

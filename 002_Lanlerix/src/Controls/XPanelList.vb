@@ -104,7 +104,7 @@ Public Class XPanelList
     Private Sub xpanelList_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         BackColor = m_BgColorDark
         ' Key numbering continues after the panels already stored.
-        m_NextControlKey = m_ControlList.Count
+        m_NextControlKey = Math.Max(m_NextControlKey, m_ControlList.Count)
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
@@ -129,8 +129,9 @@ Public Class XPanelList
     Protected Overrides Sub OnPaintBackground(ByVal pevent As System.Windows.Forms.PaintEventArgs)
         Dim r As New Rectangle(0, Me.AutoScrollPosition.Y, Me.Width, Me.Height)
         ' The gradient fills DisplayRectangle, so it covers the whole scrollable area.
-        Dim lgb As New LinearGradientBrush(DisplayRectangle, m_BgColorLight, m_BgColorDark, LinearGradientMode.ForwardDiagonal)
-        pevent.Graphics.FillRectangle(lgb, DisplayRectangle)
+        Using lgb As New LinearGradientBrush(DisplayRectangle, m_BgColorLight, m_BgColorDark, LinearGradientMode.ForwardDiagonal)
+            pevent.Graphics.FillRectangle(lgb, DisplayRectangle)
+        End Using
         Dim img As ImageUtility
         Dim pt As Point
 
@@ -192,6 +193,8 @@ Public Class XPanelList
     End Sub
 
     Protected Overrides Sub OnControlRemoved(ByVal e As ControlEventArgs)
+        MyBase.OnControlRemoved(e)
+
         Dim nextControl As Control
         Dim lastBottom As Integer = e.Control.Top
         Dim nextTop As Integer = 0

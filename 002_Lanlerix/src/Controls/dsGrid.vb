@@ -175,7 +175,7 @@ Public Class dsGrid
     Public ReadOnly Property SelectedItem() As dsGridItem
         Get
             ' Negative indices, including the insert line (-2), and an empty list give Nothing.
-            If SelectedItemIndex < 0 Or SelectedItemIndex > Items.Count Or Items.Count = 0 Then Return Nothing
+            If SelectedItemIndex < 0 Or SelectedItemIndex >= Items.Count Or Items.Count = 0 Then Return Nothing
             Return Items.Item(SelectedItemIndex)
         End Get
     End Property
@@ -218,7 +218,7 @@ Public Class dsGrid
             Dim startpos As Integer
             Dim endpos As Integer = ColumnsPos(ColumnIndex).Right
             startpos = ColumnsPos(ColumnIndex).Left
-            If startpos >= HScrollBar1.Value AndAlso endpos < MeWidth - HScrollBar1.Value Then Return True
+            If startpos >= HScrollBar1.Value AndAlso endpos < MeWidth + HScrollBar1.Value Then Return True
             Return False
         End If
     End Function
@@ -329,6 +329,7 @@ Public Class dsGrid
                 If Columns(i - 1).GroupText <> "" Then HeaderRows = 2
             End With
         Next
+        If Columns(Columns.Count - 1).GroupText <> "" Then HeaderRows = 2
 
         PrzeliczScrolle()
     End Sub
@@ -617,7 +618,7 @@ Public Class dsGrid
         Dim wdh As Integer
         Dim hgt As Integer
         For i = 0 To Items.Count - 1 - WindowStartItemIndex
-            If WindowStartItemIndex + i > 0 Then
+            If WindowStartItemIndex + i >= 0 Then
                 If Items.Item(WindowStartItemIndex + i).Marked Then
                     hgt = i * ItemHeight
                     wdh = picDetail.Width
@@ -815,7 +816,7 @@ Public Class dsGrid
                 ' column again toggles the direction, and clicking another column starts
                 ' Ascending. With None, the click only ends the pressed look and raises
                 ' ColumnClick.
-                If _SortOrder <> SortOrder.None Then
+                If _SortOrder <> SortOrder.None AndAlso _CurrentHeaderMouseMove <> -1 Then
                     If _CurrentHeaderMouseMove = _SortedColumnIndex Then
                         Select Case _SortOrder
                             Case SortOrder.None
@@ -830,7 +831,7 @@ Public Class dsGrid
                     ' same Key after sorting. An empty Key means the selection index is left as it
                     ' was.
                     Dim tmpk As String = ""
-                    If SelectedItemIndex <> -1 Then
+                    If SelectedItem IsNot Nothing Then
                         tmpk = SelectedItem.Key
                     End If
                     Items.Sort(_SortedColumnIndex, _SortOrder, Columns(_SortedColumnIndex).DataType)
@@ -1016,7 +1017,7 @@ Public Class dsGrid
             Case Keys.NumPad7 : buffor &= "7"
             Case Keys.NumPad8 : buffor &= "8"
             Case Keys.NumPad9 : buffor &= "9"
-            Case Else : buffor &= Chr(e.KeyValue)
+            Case Else : If Not Char.IsControl(Chr(e.KeyValue)) AndAlso (e.KeyCode < Keys.F1 Or e.KeyCode > Keys.F24) Then buffor &= Chr(e.KeyValue)
         End Select
         ' The text keeps growing until it is reset, so typing A then B searches for "AB". It is
         ' upper-cased to match the upper-cased cell text in Find.
@@ -1081,19 +1082,21 @@ Public Class dsGrid
         Dim longestitem As Integer = 0
         Dim longestitemtextlen As Integer = 0
         Dim newsize As Integer
-        For i = 1 To Items.Count - 1
+        For i = 0 To Items.Count - 1
             Dim Value As String = Items.Item(i).Column(ColumnIndex)
             If Value.Length > longestitemtextlen Then longestitem = i : longestitemtextlen = Value.Length
         Next
         ' Width is the measured longest text plus 10 px, and the header text plus 20 px when it is
         ' longer. The result is at least 40 px. It becomes 0 when both the cells and the header
         ' text are empty. A measured 73.4 gives 83.
-        newsize = (CreateGraphics.MeasureString(Items.Item(longestitem).Column(ColumnIndex), Me.Font).Width) + 10
-        If IncludingColumns Then
-            Dim tx As String = Columns(ColumnIndex).Text
-            If tx.Length > longestitemtextlen Then _
-                newsize = CreateGraphics.MeasureString(tx, Me.Font).Width + 20
-        End If
+        Using g As Graphics = CreateGraphics()
+            newsize = (g.MeasureString(Items.Item(longestitem).Column(ColumnIndex), Me.Font).Width) + 10
+            If IncludingColumns Then
+                Dim tx As String = Columns(ColumnIndex).Text
+                If tx.Length > longestitemtextlen Then _
+                    newsize = g.MeasureString(tx, Me.Font).Width + 20
+            End If
+        End Using
         If newsize < 40 Then newsize = 40
         If longestitemtextlen = 0 And Columns(ColumnIndex).Text = "" Then newsize = 0
         ' Zero-width columns stay hidden, because only columns wider than 0 take the new size.
@@ -1107,11 +1110,13 @@ Public Class dsGrid
         Next
     End Sub
     Private Sub MarkCurrent()
-        ' Needs a selected row. Without one, SelectedItem is Nothing and this throws.
+        ' Needs a selected row. Without one, nothing is done.
+        If SelectedItem Is Nothing Then Exit Sub
         SelectedItem.Marked = True
         MeRefresh(False, True)
     End Sub
     Private Sub MarkSame()
+        If SelectedItem Is Nothing Then Exit Sub
         Dim key As String = SelectedItem.Column(SelectedItemColumnIndex)
         Dim cnt As Integer = 0
         For i = 0 To Items.Count - 1
@@ -1128,6 +1133,7 @@ Public Class dsGrid
         End If
     End Sub
     Private Sub MarkOther()
+        If SelectedItem Is Nothing Then Exit Sub
         Dim key As String = SelectedItem.Column(SelectedItemColumnIndex)
         Dim cnt As Integer = 0
         For i = 0 To Items.Count - 1
@@ -1278,7 +1284,7 @@ Public Class dsGrid
         ' The tags set when the menus are built must match these case strings exactly.
         Dim ction As String = sender.tag.ToString
         Select Case ction
-            Case "autosize.column" : subAutosize(SelectedItemColumnIndex)
+            Case "autosize.column" : If SelectedItemColumnIndex >= 0 Then subAutosize(SelectedItemColumnIndex)
             Case "autosize.all" : subAutosize()
             Case "mark.current" : MarkCurrent()
             Case "mark.same" : MarkSame()
@@ -1318,7 +1324,7 @@ Public Class dsGrid
             Return Value
         End Function
         Public Function Add(ByVal Text As String) As dsGridItem
-            Return Add(New dsGridItem(Text, -1, -1))
+            Return Add(New dsGridItem(Text, Text, -1))
         End Function
         ''' <summary>
         ''' Clear replaces the list rather than emptying it, then raises Change.

@@ -324,6 +324,7 @@ Namespace Controls
                 Else
                     Me.Modified = True
                 End If
+                MyBase.OnKeyPress(e)
             End If
         End Sub
 
@@ -401,7 +402,9 @@ Namespace Controls
             End If
 
             If EditMode Then
-                G.DrawRectangle(New Pen(BorderColor), 0, 0, r.Width - 1, r.Height - 1)
+                Using borderPen As New Pen(BorderColor)
+                    G.DrawRectangle(borderPen, 0, 0, r.Width - 1, r.Height - 1)
+                End Using
                 ' Slots run right to left. With Width 100 and _CmdWidth 16, the button is at x 83
                 ' and the required or error mark one slot left at x 67. Without a button, the mark
                 ' takes the button's slot. The height is fixed at 16 whatever the control height.
@@ -423,7 +426,9 @@ Namespace Controls
                 ' The white rectangle paints over the native FixedSingle border, leaving only a
                 ' bottom line in view mode.
                 G.DrawRectangle(System.Drawing.Pens.White, 0, 0, r.Width - 1, r.Height - 1)
-                G.DrawLine(New Pen(BorderColor), 0, r.Height - 1, r.Right, r.Height - 1)
+                Using borderPen As New Pen(BorderColor)
+                    G.DrawLine(borderPen, 0, r.Height - 1, r.Right, r.Height - 1)
+                End Using
             End If
 
         End Sub
@@ -446,7 +451,9 @@ Namespace Controls
                 BackColor = Color.FromArgb(179, 138, 196, 242)
             End If
             RoundColor = Color.FromArgb(80, 0, 0, 80)
-            G.FillRectangle(New SolidBrush(BackColor), r)
+            Using backBrush As New SolidBrush(BackColor)
+                G.FillRectangle(backBrush, r)
+            End Using
             m = New Pen(BorderColor)
             ' Corner pixels are drawn separately and the edge lines stop short of the corners,
             ' which gives rounded corners.
@@ -454,12 +461,14 @@ Namespace Controls
             G.DrawRectangle(m, r.Left, r.Bottom - 2, 1, 1)
             G.DrawRectangle(m, r.Right - 2, r.Top, 1, 1)
             G.DrawRectangle(m, r.Right - 2, r.Bottom - 2, 1, 1)
+            m.Dispose()
             m = New Pen(RoundColor)
 
             G.DrawLine(m, r.Left, r.Top + 1, r.Left, r.Bottom - 2)
             G.DrawLine(m, r.Right - 1, r.Top + 1, r.Right - 1, r.Bottom - 2)
             G.DrawLine(m, r.Left + 1, r.Top, r.Right - 2, r.Top)
             G.DrawLine(m, r.Left + 1, r.Bottom - 1, r.Right - 2, r.Bottom - 1)
+            m.Dispose()
 
             Select Case CommandMode
                 Case dsTextBox.enCommandMode.Down
@@ -486,7 +495,11 @@ Namespace Controls
                 c = New SolidBrush(Color.Black)
             End If
             G.FillEllipse(b, r)
-            G.DrawString("!", New Font(Me.Font, FontStyle.Bold), c, r.Left + 4, 4)
+            Using boldFont As New Font(Me.Font, FontStyle.Bold)
+                G.DrawString("!", boldFont, c, r.Left + 4, 4)
+            End Using
+            b.Dispose()
+            c.Dispose()
         End Sub
 
 
@@ -508,6 +521,7 @@ Namespace Controls
             Y -= 1
             G.DrawLine(p, X - delta, Y - delta, X, Y)
             G.DrawLine(p, X, Y, X + delta, Y - delta)
+            p.Dispose()
         End Sub
         ''' <summary>
         ''' Three 2x2 dots at X-3, X and X+3.
@@ -528,6 +542,7 @@ Namespace Controls
             G.FillRectangle(b, X, Y, PointSize, PointSize)
             X += 6
             G.FillRectangle(b, X, Y, PointSize, PointSize)
+            b.Dispose()
 
         End Sub
 
@@ -587,6 +602,10 @@ Namespace Controls
             ElseIf Me.Text.Trim.Length > 0 Then
                 Try
                     Dim dummy As Object = Value
+                    If dummy Is Nothing Then
+                        ErrorMessage = ControlHelp.GetErrorMessageForType(Type.Name)
+                        prot_IsValid = False
+                    End If
                 Catch
                     ErrorMessage = ControlHelp.GetErrorMessageForType(Type.Name)
                     prot_IsValid = False
@@ -611,6 +630,7 @@ Namespace Controls
                     Kwota = 0
                     Minuty = 0
                     i = s.IndexOf(",")
+                    Try
                     If i = -1 Then
                         Kwota = CDec(s)
                     Else
@@ -624,6 +644,9 @@ Namespace Controls
                             End If
                         End If
                     End If
+                    Catch
+                        ErrorMessage = "To nie jest prawidłowy format!"
+                    End Try
                 End If
 
             End If

@@ -211,6 +211,8 @@ Namespace Controls
             For Each obj As Control In Ctrl.Controls
                 If TypeOf obj Is idsControl Then
                     lst.Add(obj)
+                Else
+                    AddControls(obj, lst)
                 End If
             Next
         End Sub
@@ -366,8 +368,9 @@ Namespace Controls
         End Function
 
         Private Function SetParameters(ByVal SqlString As String) As String
+            SqlString = SqlString.ToUpper
             For Each p As SqlParameter In cmd.Parameters
-                SqlString = SqlString.ToUpper.Replace(p.ParameterName.ToUpper & " ", Me.ValueToSql(p.SqlDbType, p.Value) & " ")
+                SqlString = SqlString.Replace(p.ParameterName.ToUpper & " ", Me.ValueToSql(p.SqlDbType, p.Value) & " ")
             Next
             Return SqlString
         End Function
@@ -381,7 +384,6 @@ Namespace Controls
 
         Private Function SetFieldValue(ByVal SqlString As String) As String
             Dim strTemp As String
-            SqlString = SqlString.ToUpper
             For Each TxtBox As idsControl In _controls
                 If CType(TxtBox, Control).Text.Trim = "" Then
                     strTemp = "Null "

@@ -76,17 +76,20 @@ Public Class dsPanel
         If FillBackground Then
             ' Clearing to white first means the corners outside the rounded fill show white.
             e.Graphics.Clear(Color.White)
-            Dim b As New SolidBrush(Me.BackColor)
-            FillRoundedRectangle(e.Graphics, b, R, 8)
+            Using b As New SolidBrush(Me.BackColor)
+                FillRoundedRectangle(e.Graphics, b, R, 8)
+            End Using
         End If
 
         If DrawBorder Then
-            DrawRoundedRectangle(e.Graphics, New System.Drawing.Pen(BorderColor), R, 8)
+            Using bp As New System.Drawing.Pen(BorderColor)
+                DrawRoundedRectangle(e.Graphics, bp, R, 8)
+            End Using
         End If
 
-        e.Graphics.DrawString(Caption, _
-            New Font(Me.Font, FontStyle.Bold), _
-            New SolidBrush(fc), LeftSpace, 4)
+        Using captionFont As New Font(Me.Font, FontStyle.Bold), captionBrush As New SolidBrush(fc)
+            e.Graphics.DrawString(Caption, captionFont, captionBrush, LeftSpace, 4)
+        End Using
 
         ' The underline is 1.5 times the caption width, measured in the regular font even though
         ' the caption is drawn bold.
@@ -109,13 +112,17 @@ Public Class dsPanel
         Dim ZakladkaBase As Rectangle = _
             New Rectangle(10, CaptionHeight, AdditionalSpace, 1)
 
-        Dim p = New Pen( _
-            New Drawing2D.LinearGradientBrush(ZakladkaBase, _
+        brush = New Drawing2D.LinearGradientBrush(ZakladkaBase, _
                                               BorderColor, _
                                               Me.BackColor, _
-                                              Drawing2D.LinearGradientMode.Horizontal))
+                                              Drawing2D.LinearGradientMode.Horizontal)
+        Dim p = New Pen(brush)
 
         e.Graphics.DrawLine(p, ZakladkaBase.X, ZakladkaBase.Y, ZakladkaBase.Right, ZakladkaBase.Top)
+        p.Dispose()
+        brush.Dispose()
+
+        MyBase.OnPaint(e)
     End Sub
 
     Private Sub DrawRoundedRectangle(ByVal G As Graphics, ByVal P As Pen, ByVal R As Rectangle, ByVal RoundWidth As Integer)
@@ -185,6 +192,7 @@ Public Class dsPanel
     ''' Every shape is sized from Width and Height, so any resize needs a full redraw.
     ''' </summary>
     Protected Overrides Sub OnResize(ByVal eventargs As System.EventArgs)
+        MyBase.OnResize(eventargs)
         Invalidate()
     End Sub
 

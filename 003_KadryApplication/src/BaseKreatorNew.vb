@@ -104,8 +104,9 @@ Public Class BaseKreatorNew
         If StepAdd = 0 Then
             UpdateView()
         ElseIf CurrentStep + StepAdd > Me.TabControl1.TabCount Then
-            ' The last tab is never deselected here, so ValidateTab does not run for it on this
-            ' path. All buttons are disabled before the job starts.
+            ' The last tab is never deselected here, so ValidateTab is called for it directly on
+            ' this path. All buttons are disabled before the job starts.
+            If Not ValidateTab(Me.TabControl1.SelectedIndex) Then Exit Sub
             ShowWait()
             ExecuteCommands()
             fMain.SelectedTabClosed()
@@ -164,6 +165,7 @@ Public Class BaseKreatorNew
             Text = Xml.GetIniValue(FormName & "." & CurrentStep, Key.ToLower)
             If Text = "" And Key <> "standard" Then
                 DefaultText = Xml.GetIniValue(FormName & "." & CurrentStep, "standard")
+                Text = DefaultText
             End If
             lblInfoMsg.Text = Text
         End If

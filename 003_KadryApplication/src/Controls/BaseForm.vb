@@ -121,6 +121,7 @@ Public Class BaseForm
         GradientPattern.Positions = GradientPositions
         Gradient2.Blend = GradientPattern
         e.Graphics.FillRectangle(Gradient2, ColorRect)
+        Gradient2.Dispose()
 
         e.Graphics.DrawLine(Pens.Blue, ColorRect.Left, ColorRect.Top, Me.ClientSize.Width - 6, ColorRect.Top)
         e.Graphics.DrawLine(Pens.Blue, ColorRect.Left, ColorRect.Bottom, Me.ClientSize.Width - 6, ColorRect.Bottom)

@@ -146,6 +146,7 @@ Public Class BaseKreator
         Me.SuspendLayout()
         cmdNext.Enabled = True
         Me.Controls.Remove(ucChooseItem)
+        ucChooseItem.Dispose()
         Me.ResumeLayout()
     End Sub
 
@@ -192,6 +193,7 @@ Public Class BaseKreator
     Protected Sub DisposeList()
         lstManager.Dispose()
         Me.Controls.Remove(lst)
+        If lst IsNot Nothing Then lst.Dispose()
     End Sub
 
 
@@ -231,6 +233,8 @@ Public Class BaseKreator
         lstManager.Dispose()
         Me.Controls.Remove(cmb(Index))
         Me.Controls.Remove(txtLabel(Index))
+        If cmb(Index) IsNot Nothing Then cmb(Index).Dispose()
+        If txtLabel(Index) IsNot Nothing Then txtLabel(Index).Dispose()
     End Sub
 
     Protected Sub ShowTextBox(ByVal Index As Integer, ByVal Type As Type, ByVal Caption As String, Optional ByVal Y As Long = 0)
@@ -260,6 +264,8 @@ Public Class BaseKreator
     Protected Sub DisposeTextBox(ByVal Index As Integer)
         Me.Controls.Remove(txt(Index))
         Me.Controls.Remove(txtLabel(Index))
+        If txt(Index) IsNot Nothing Then txt(Index).Dispose()
+        If txtLabel(Index) IsNot Nothing Then txtLabel(Index).Dispose()
     End Sub
 
 #End Region
@@ -280,6 +286,7 @@ Public Class BaseKreator
 
     Protected Sub DisposeButton()
         Me.Controls.Remove(Cmd)
+        If Cmd IsNot Nothing Then Cmd.Dispose()
 
     End Sub
 
@@ -297,6 +304,7 @@ Public Class BaseKreator
 
     Protected Sub DisposeButton1()
         Me.Controls.Remove(Cmd1)
+        If Cmd1 IsNot Nothing Then Cmd1.Dispose()
 
     End Sub
 
@@ -491,9 +499,9 @@ Public Class BaseKreator
         End If
 
         Dim rect As New Rectangle(99, 0, ClientWidth - 90, 21)
-        e.Graphics.FillRectangle( _
-            New Drawing2D.LinearGradientBrush(rect, System.Drawing.Color.CornflowerBlue, Color.White, System.Drawing.Drawing2D.LinearGradientMode.Horizontal), _
-            rect)
+        Using gradientBrush As New Drawing2D.LinearGradientBrush(rect, System.Drawing.Color.CornflowerBlue, Color.White, System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+            e.Graphics.FillRectangle(gradientBrush, rect)
+        End Using
 
         e.Graphics.FillRectangle(Brushes.CornflowerBlue, New Rectangle(0, 0, 100, Me.Height))
 
@@ -548,6 +556,7 @@ Public Class BaseKreator
 
     Protected Sub DisposeInfo()
         Me.Controls.Remove(UniversalControl)
+        If UniversalControl IsNot Nothing Then UniversalControl.Dispose()
     End Sub
 
 #End Region

@@ -57,6 +57,7 @@ Implements Lanlerix.Controls.Common.iExecute.Execute
                 Dim Old As String = Me.CmbDzialy.Text
                 DzialyFillList()
                 Me.CmbDzialy.Text = Old
+                PracownicyFillList()
         End Select
     End Sub
 #End Region
@@ -102,9 +103,9 @@ Implements Lanlerix.Controls.Common.iExecute.Execute
             Try
 
                 CmbDzialy.SelectedIndex = Value
-                ' Only a positive index refills the person list. Index 0 leaves the list as it is,
+                ' A zero or positive index refills the person list,
                 ' and an out-of-range index is ignored.
-                If Value > 0 Then PracownicyFillList()
+                If Value >= 0 Then PracownicyFillList()
             Catch
             End Try
         End Set
@@ -168,6 +169,7 @@ Implements Lanlerix.Controls.Common.iExecute.Execute
         Dim DzialyID As Long
         With New ExtendedList(Me.CmbDzialy)
             DzialyID = CLng(.CurrentID)
+            .Dispose()
         End With
         PracownicyFillList(DzialyID)
     End Sub
@@ -367,6 +369,7 @@ Implements Lanlerix.Controls.Common.iExecute.Execute
             BrushTree = Brushes.Black
             e.Graphics.FillRectangle(Brush, e.Bounds)
         End If
+        Brush.Dispose()
 
         ' Index -1 draws only the background.
         If e.Index = -1 Then

@@ -110,6 +110,7 @@ Public Class SkladnikiWybor
         ' cmbGrupy.
         GrupyFillList()
         SkladnikiFillList()
+        If SkladnikID <> -1 Then Me.CurrentID = SkladnikID
     End Sub
     Private Sub RefreshList(Optional ByVal ID As Long = -1)
         GrupyFillList()

@@ -424,6 +424,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
         Select Case DeklaracjaWersja
             Case 1
                 For t = 19 To 162
+                    If t >= 67 AndAlso t <= 78 Then Continue For
                     Param.Add("P" & t, 0)
                 Next
             Case 2, 3, 4

@@ -350,6 +350,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
             FillZera(Param, 66, 72)
             FillZera(Param, 75, 77)
       End Select
+      Generate40 = True
 
    End Function
    Private Function Generate2(ByRef Param As Hashtable, ByVal PracID As Long) As Boolean

@@ -293,7 +293,7 @@ Partial Public Class FrmPlaceDeklaracjePIT
             ' Progress step per employee, using whole numbers. For example, 3 employees give
             ' Int(33.3) = 33, so progress shows 33, 66 and 99 before the final 100. With more than
             ' 100 employees the step is 0, so the bar stays at 0 until the end.
-            Dim ileRobic As Integer = Int(100 / dtP.Rows.Count)
+            Dim ileRobic As Integer = If(dtP.Rows.Count = 0, 0, Int(100 / dtP.Rows.Count))
 
             Dim drPrac As DataRow
             For Each drPrac In dtP.Rows

@@ -202,11 +202,20 @@ Partial Public Class FrmPlaceDeklaracjePIT
                     itemsIndex = {21}
                 End If
             Case enDeklaracjaTyp.PIT11
-                If _Param("KrajKOD") = "PL" Then
-                    itemsIndex = {15, 16, 17, 19, 21, 22, 23}
-                Else
-                    itemsIndex = {21}
-                End If
+                Select Case DeklaracjaWersja
+                    Case 22
+                        If _Param("KrajKOD") = "PL" Then
+                            itemsIndex = {19, 20, 21, 23, 25, 26, 27}
+                        Else
+                            itemsIndex = {25}
+                        End If
+                    Case Else
+                        If _Param("KrajKOD") = "PL" Then
+                            itemsIndex = {15, 16, 17, 19, 21, 22, 23}
+                        Else
+                            itemsIndex = {21}
+                        End If
+                End Select
             Case enDeklaracjaTyp.PIT40
                 Select Case DeklaracjaWersja
                     Case 21

@@ -9,6 +9,7 @@ Public Class KodyGmin
             _kod = _f.lblKod.Text
         End If
         _f.Close()
+        _f.Dispose()
         Return _kod
     End Function
 

@@ -74,7 +74,7 @@ Public Class MyCalc
                 Return pl.ObliczonyGetWartosc(PracID, OkresID, SklID)
             ElseIf MiesiacPoprzedni >= Okres.Miesiac Then
                 Dim x As Decimal
-                x = pl.GetObliczonaKwotaExt(PracID, CInt(pl.Skladnik(SklID)("TRAKTUJ_JAKO")), Okres.Rok - 1, 13 - (MiesiacPoprzedni - Okres.Miesiac), 12)
+                x = pl.GetObliczonaKwotaExt(PracID, CInt(pl.Skladnik(SklID)("TRAKTUJ_JAKO")), Okres.Rok - 1, 12 - (MiesiacPoprzedni - Okres.Miesiac), 12)
                 x += pl.GetObliczonaKwotaExt(PracID, CInt(pl.Skladnik(SklID)("TRAKTUJ_JAKO")), Okres.Rok, 1, Okres.Miesiac)
                 Return x
             Else

@@ -23,14 +23,14 @@ Public Class WydrukiHashTable
     End Sub
 
     Public Sub New(ByVal ht As Hashtable)
-        ' Init runs first, so any key in ht that Init already added makes Add throw
-        ' ArgumentException.
+        ' Init runs first, so any key in ht that Init already added replaces the
+        ' default value.
         Me.New(ht.Count + 13)
         Dim e As IDictionaryEnumerator = ht.GetEnumerator
 
         e.Reset()
         While e.MoveNext
-            MyBase.Add(e.Key, e.Value)
+            MyBase.Item(e.Key) = e.Value
         End While
     End Sub
 

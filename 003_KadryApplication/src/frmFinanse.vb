@@ -96,16 +96,18 @@ Public Class frmFinanse
         s.ReadLine()  'pierwsza linia
         Dim Status As Boolean = True
 
-        While s.Peek() > -1
-            linia = s.ReadLine().Trim
-            ' Blank lines are skipped and leave Status as the previous line set it.
-            If linia.Length > 0 Then Status = Me.PlaceLogic.AktualizacjaZmiennychZLini(linia)
-            ' The first line that returns False stops the import; lines applied before it stay
-            ' applied, the list is still refreshed and no success message is shown.
-            If Status = False Then Exit While
-        End While
-
-        s.Close()
+        Try
+            While s.Peek() > -1
+                linia = s.ReadLine().Trim
+                ' Blank lines are skipped and leave Status as the previous line set it.
+                If linia.Length > 0 Then Status = Me.PlaceLogic.AktualizacjaZmiennychZLini(linia)
+                ' The first line that returns False stops the import; lines applied before it stay
+                ' applied, the list is still refreshed and no success message is shown.
+                If Status = False Then Exit While
+            End While
+        Finally
+            s.Close()
+        End Try
         'Odświeżenie listy
         Me.Execute("refresh")
 

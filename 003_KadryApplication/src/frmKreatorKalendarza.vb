@@ -102,8 +102,8 @@ Partial Public Class frmKreatorKalendarza
                 ShowChooseItem(Section)
             Case 3
                 Select Case KeyCommand
-                    ' "add.copy.1" skips the list just like AddStand, but at step 6 neither create
-                    ' call matches it, so pom stays False.
+                    ' "add.copy.1" skips the list just like AddStand, and at step 6 it is created
+                    ' the same way.
                     Case AddStand, "add.copy.1"
                         PominKrok(OldStep, NewStep)
                     Case AddCopy
@@ -141,7 +141,7 @@ Partial Public Class frmKreatorKalendarza
                 Dim pom As Boolean = False
 
                 Select Case KeyCommand
-                    Case AddStand
+                    Case AddStand, "add.copy.1"
                         pom = k.KalendarzCreate(KalendarzNazwa, KalendarzRok, SchematTygodnia, False)
                     Case AddCopy
                         pom = k.KalendarzCreateCopy(KalendarzID, KalendarzNazwa)

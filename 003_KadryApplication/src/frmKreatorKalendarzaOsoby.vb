@@ -143,9 +143,10 @@ Partial Public Class frmKreatorKalendarzaOsoby
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd.Click
 
-        Dim kfk As New frmKreatorKalendarza("kalendarz.definiowanie")
-        kfk.IsCallingFromKreator = True
-        kfk.ShowDialog()
+        Using kfk As New frmKreatorKalendarza("kalendarz.definiowanie")
+            kfk.IsCallingFromKreator = True
+            kfk.ShowDialog()
+        End Using
 
         Dim k As New Lanlerix.Kadry.Logic.CzasPracy
         lstManager.FillFromDT(k.KalendarzList)

@@ -171,6 +171,7 @@ Partial Public Class frmKreatorPlacPrac
         Dim frmS As New frmKreatorPlacSkladniki("place.skladniki")
         frmS.IsCallingFromKreator = True
         frmS.ShowDialog()
+        frmS.Dispose()
 
         ' This reloads the picker after the modal dialog closes, so components created there
         ' become selectable.

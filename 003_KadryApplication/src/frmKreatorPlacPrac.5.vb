@@ -83,9 +83,9 @@ Partial Public Class frmKreatorPlacPrac
             .Filter = "Pliki szablonów definicji płac|*.SPL"
             .FilterIndex = 0
             .Title = "Podaj nazwę i lokalizację pliku"
-            ' The dialog result is not checked. After a cancel with no earlier choice, FileName
-            ' stays empty and the empty-name test below stops the import.
-            .ShowDialog() ' okno dialogowe
+            ' A cancelled dialog stops the import. An empty FileName is also stopped by the
+            ' empty-name test below.
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub ' okno dialogowe
             FileName = .FileName
         End With
         If FileName = "" Then Exit Sub

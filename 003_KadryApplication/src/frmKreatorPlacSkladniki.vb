@@ -100,8 +100,11 @@ Partial Public Class frmKreatorPlacSkladniki
                                 ' For a percent, 10 means 10%.
                                 ShowTextBox(0, GetType(Decimal), "Procent (10=10%)", 30)
                                 txt(0).Value = 10
-                            Case Else
+                            Case AddCopy
                                 ShowTextBox(0, GetType(String), "Wartość", 30)
+                                txt(0).Value = 100
+                            Case Else
+                                ShowTextBox(0, GetType(Decimal), "Wartość", 30)
                                 txt(0).Value = 100
                         End Select
                         ShowTextBox(1, GetType(String), "Nazwa", 60)

@@ -401,6 +401,9 @@ Public Class frmMain
 
         While Not prot_filler.SelectedTab Is Nothing
 
+            DirectCast(prot_filler.SelectedTab.Tag, Form).Close()
+            prot_filler.SelectedTab.Tag = Nothing
+
             ' Remove the actual tab page
 
             prot_filler.TabPages.Remove(prot_filler.SelectedTab)
@@ -417,7 +420,7 @@ Public Class frmMain
                 "wyposazenie.dane", "wypadki.dane", "badania.dane", "skladniki.grupy", "firma.dane", "place.przelewy", "todo.help", _
                 "komornicy.dane", "urzedyskarbowe.dane", "banki.dane", "wzory.dokumentow.1", "wzory.dokumentow.2", _
                 "settings", "serwis", "program.settings", "place.analiza.roczna", "place.szablony", "md.zestawy", _
-                "me.dokumenty", ".md.zestawy.dokumenty", "pierwszy.start", _
+                "md.dokumenty", "md.zestawy.dokumenty", "pierwszy.start", _
                 "pracownicy.operacjegrupowe", "pracownicy.grupy" 'Formularze w których nie ma pracownika
             Case Else
                 ' A CurrentID of -1 means no employee is selected, which is also the value the
@@ -788,9 +791,9 @@ Public Class frmMain
             Zmienne.DBServerName = SelSettings.ServerName
             Zmienne.CalritixCommonDatabaseName = SelSettings.CommonDbName
             'Dane logowania do serwera SQL
-            Zmienne.Authorization = Settings.Authorization
-            Zmienne.Login = Settings.Login
-            Zmienne.Password = Settings.Password
+            Zmienne.Authorization = SelSettings.Authorization
+            Zmienne.Login = SelSettings.Login
+            Zmienne.Password = SelSettings.Password
 
             'Import
             If StartCount = 2 Then Import()
@@ -819,9 +822,9 @@ Public Class frmMain
         Zmienne.DBServerName = CurSettings.ServerName
         Zmienne.CalritixCommonDatabaseName = CurSettings.CommonDbName
         'Dane logowania do serwera SQL
-        Zmienne.Authorization = Settings.Authorization
-        Zmienne.Login = Settings.Login
-        Zmienne.Password = Settings.Password
+        Zmienne.Authorization = CurSettings.Authorization
+        Zmienne.Login = CurSettings.Login
+        Zmienne.Password = CurSettings.Password
 
 
         fSplashStatus("Sprawdzam aktualizację baz kadr")
@@ -851,10 +854,10 @@ Public Class frmMain
             FillOkresy()
 
             ' Czytam informacje o tym, na czym skonczono lataj XML-a i wracam na to
-            Dim gr As Integer = v.GetVariable("frmMain", "grupy.lastindex", "")
-            Dim os As Integer = v.GetVariable("frmMain", "osoby.lastindex", "")
-            Me.PracownicyWybor1.GroupIndex = gr
-            Me.PracownicyWybor1.PersonIndex = os
+            Dim gr As String = CStr(v.GetVariable("frmMain", "grupy.lastindex", ""))
+            Dim os As String = CStr(v.GetVariable("frmMain", "osoby.lastindex", ""))
+            If gr <> "" Then Me.PracownicyWybor1.GroupIndex = CInt(gr)
+            If os <> "" Then Me.PracownicyWybor1.PersonIndex = CInt(os)
 
             fSplashStatus("Sprawdzam pierwszy start")
 
@@ -1032,16 +1035,18 @@ Public Class frmMain
                             .Filter = "Pliki XML|*.xml"
                             .FilterIndex = 0
                             .Title = "Nazwa pliku do exportu"
-                            .ShowDialog()
-                            KadryProExport(.FileName)
+                            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                                KadryProExport(.FileName)
+                            End If
                         End With
                     Case "kadrypro.import"
                         With Me.OpenFileDialog1
                             .Filter = "Pliki XML|*.xml"
                             .FilterIndex = 0
                             .Title = "Nazwa pliku do importu"
-                            .ShowDialog()
-                            KadryProImport(.FileName)
+                            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                                KadryProImport(.FileName)
+                            End If
                         End With
                     Case "gus.z12"
                         Dim z12 As GUS_Z12

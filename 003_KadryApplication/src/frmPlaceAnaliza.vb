@@ -357,7 +357,7 @@ Public Class frmPlaceAnaliza
                     .Commands.Add("Potrącenia", "10")
 
 
-                    .CurrentIndex = 1
+                    .CurrentIndex = 0
                 End With
 
             Case enTrybPlaceUmowy.UmowZlecenia

@@ -181,6 +181,7 @@ Public Class frmPlaceDefListy
         dsColumn.Text = Cols
 
 
+        ListInit()
         For RowsCount = 0 To Cols - 1
             ' Field valN holds column N, so index 0 reads val1.
             ColType = DT("val" & RowsCount + 1)
@@ -438,7 +439,7 @@ Public Class frmPlaceDefListy
         Dim CollCount As Integer
         Dim Coll As Collection
 
-        Str = _kolumnyNazwy(Index) & Sep1
+        Str = _kolumnyNazwy(Index).Replace(Sep1, "") & Sep1
         Coll = _kolumny(Index)
         For CollCount = 1 To Coll.Count
             Str &= CType(Coll(CollCount), listboxItm).Type & Sep2 & CType(Coll(CollCount), listboxItm).ID

@@ -340,6 +340,7 @@ Partial Public Class frmPlaceDefSkladniki
         Me.SaveFileDialog1.AddExtension = True
         Me.SaveFileDialog1.Filter = "Pliki xml|*.xml"
         Me.SaveFileDialog1.FilterIndex = 0
+        Me.SaveFileDialog1.FileName = pathfile
 
         ' Closing the dialog without OK ends the export before any file is written.
         If Me.SaveFileDialog1.ShowDialog() = DialogResult.OK Then

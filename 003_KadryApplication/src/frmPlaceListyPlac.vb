@@ -204,62 +204,65 @@ Public Class frmPlaceListyPlac
         ListDefiniowanaCols = 0
         Dim dt As DataTable
         Dim mess As New Lanlerix.frmMessage
-        mess.ShowMessage("Inicjalizacja danych", 0)
+        Try
+            mess.ShowMessage("Inicjalizacja danych", 0)
 
-        Dim dr As DataRow
-        Dim index As Integer
-        Dim proc As Integer = 0
+            Dim dr As DataRow
+            Dim index As Integer
+            Dim proc As Integer = 0
 
-        Dim KadryLogic As New Kadry
-        Dim OkresID As Long = fMain.CurrentOkresID
-        Dim ListaTyp As Integer = CInt(Me.dsDEFLISTA_ID.Value)
+            Dim KadryLogic As New Kadry
+            Dim OkresID As Long = fMain.CurrentOkresID
+            Dim ListaTyp As Integer = CInt(Me.dsDEFLISTA_ID.Value)
 
-        ' Every branch excludes employees with pracodawca_typ 1. Standard layouts (below 100) use
-        ' filter mode 4 and contract lists use 5. Defined lists use 4 in placowy or
-        ' PlacViaUmowaZlecenie periods and 5 otherwise.
-        If ListaTyp < 100 Then
-            dt = KadryLogic.PracownicyIDFromGroupFIltr(fMain.PracownicyWybor1.CurrentGroupID, 4, Now, OkresID, "pracownicy.pracodawca_typ<>1")
-        Else
-            If ListaTyp >= 1000 And (fMain.CurrentOkres.Typ = Place.enOkresTyp.placowy Or fMain.CurrentOkres.Typ = Place.enOkresTyp.PlacViaUmowaZlecenie) Then
+            ' Every branch excludes employees with pracodawca_typ 1. Standard layouts (below 100) use
+            ' filter mode 4 and contract lists use 5. Defined lists use 4 in placowy or
+            ' PlacViaUmowaZlecenie periods and 5 otherwise.
+            If ListaTyp < 100 Then
                 dt = KadryLogic.PracownicyIDFromGroupFIltr(fMain.PracownicyWybor1.CurrentGroupID, 4, Now, OkresID, "pracownicy.pracodawca_typ<>1")
-            ElseIf ListaTyp >= 1000 And (fMain.CurrentOkres.Typ = Place.enOkresTyp.zlecenie) Then
-                dt = KadryLogic.PracownicyIDFromGroupFIltr(fMain.PracownicyWybor1.CurrentGroupID, 5, Now, OkresID, "pracownicy.pracodawca_typ<>1")
             Else
-                dt = KadryLogic.PracownicyIDFromGroupFIltr(fMain.PracownicyWybor1.CurrentGroupID, 5, Now, OkresID, "pracownicy.pracodawca_typ<>1")
-            End If
-        End If
-
-        index = 1
-        ' The step per employee is in whole percent, with one share left for the header row. With
-        ' 3 employees, CInt(100 / 4) = 25, so the progress ends at 75.
-        Dim v As Integer = CInt(100 / (dt.Rows.Count + 1))
-        ' The header row is written first, with index 0 and PracID 0. For a defined list this call
-        ' also loads the column definition used by every employee row.
-        Dim Zmienne As ArrayList = ListaPlacGetValuesForPrac(0, 0, ListaTyp)
-        ' Only defined lists pass their definition number, and only with the header row. Standard
-        ' layouts and every employee row pass 0.
-        If ListaTyp >= 1000 Then
-            Me.PlaceLogic.ListaPlacGenerateForPrac(ID, 0, 0, Zmienne, ListaTyp)
-        Else
-            Me.PlaceLogic.ListaPlacGenerateForPrac(ID, 0, 0, Zmienne, 0)
-        End If
-        Dim PracID As Long
-        For Each dr In dt.Rows
-            PracID = CLng(dr(0))
-            Zmienne = ListaPlacGetValuesForPrac(PracID, OkresID, ListaTyp)
-            ' Nothing means the employee is left out. index advances only for rows actually
-            ' written, so LP has no gaps.
-            If Not Zmienne Is Nothing Then
-                Zmienne.Item(0) = index
-                Me.PlaceLogic.ListaPlacGenerateForPrac(ID, index, PracID, Zmienne, 0)
-                index += 1
+                If ListaTyp >= 1000 And (fMain.CurrentOkres.Typ = Place.enOkresTyp.placowy Or fMain.CurrentOkres.Typ = Place.enOkresTyp.PlacViaUmowaZlecenie) Then
+                    dt = KadryLogic.PracownicyIDFromGroupFIltr(fMain.PracownicyWybor1.CurrentGroupID, 4, Now, OkresID, "pracownicy.pracodawca_typ<>1")
+                ElseIf ListaTyp >= 1000 And (fMain.CurrentOkres.Typ = Place.enOkresTyp.zlecenie) Then
+                    dt = KadryLogic.PracownicyIDFromGroupFIltr(fMain.PracownicyWybor1.CurrentGroupID, 5, Now, OkresID, "pracownicy.pracodawca_typ<>1")
+                Else
+                    dt = KadryLogic.PracownicyIDFromGroupFIltr(fMain.PracownicyWybor1.CurrentGroupID, 5, Now, OkresID, "pracownicy.pracodawca_typ<>1")
+                End If
             End If
 
-            proc += v
-            mess.ShowMessage("Zaawansowanie procesu", proc)
-        Next
-        mess.Close()
-        Me.Cursor = Cursors.Default
+            index = 1
+            ' The step per employee is in whole percent, with one share left for the header row. With
+            ' 3 employees, CInt(100 / 4) = 25, so the progress ends at 75.
+            Dim v As Integer = CInt(100 / (dt.Rows.Count + 1))
+            ' The header row is written first, with index 0 and PracID 0. For a defined list this call
+            ' also loads the column definition used by every employee row.
+            Dim Zmienne As ArrayList = ListaPlacGetValuesForPrac(0, 0, ListaTyp)
+            ' Only defined lists pass their definition number, and only with the header row. Standard
+            ' layouts and every employee row pass 0.
+            If ListaTyp >= 1000 Then
+                Me.PlaceLogic.ListaPlacGenerateForPrac(ID, 0, 0, Zmienne, ListaTyp)
+            Else
+                Me.PlaceLogic.ListaPlacGenerateForPrac(ID, 0, 0, Zmienne, 0)
+            End If
+            Dim PracID As Long
+            For Each dr In dt.Rows
+                PracID = CLng(dr(0))
+                Zmienne = ListaPlacGetValuesForPrac(PracID, OkresID, ListaTyp)
+                ' Nothing means the employee is left out. index advances only for rows actually
+                ' written, so LP has no gaps.
+                If Not Zmienne Is Nothing Then
+                    Zmienne.Item(0) = index
+                    Me.PlaceLogic.ListaPlacGenerateForPrac(ID, index, PracID, Zmienne, 0)
+                    index += 1
+                End If
+
+                proc += v
+                mess.ShowMessage("Zaawansowanie procesu", proc)
+            Next
+        Finally
+            mess.Close()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
 
@@ -857,12 +860,14 @@ Public Class frmPlaceListyPlac
 
                     Dim kolumna As Collection
                     Dim suma As Decimal
+                    Dim tekst As String
                     ' Entries 0-4 are always the fixed block above, so a definition's first five
                     ' columns only supply header names and their tokens are never evaluated. Each
                     ' column from index 5 to ListDefiniowanaCols-1 adds one sum.
                     For index = 5 To Me.ListDefiniowanaCols - 1
                         kolumna = Me._kolumny(index)
                         suma = 0
+                        tekst = Nothing
                         For Each Str As String In kolumna
                             ' Skips empty tokens, such as those left by "##" or a trailing "#".
                             If Str.Trim.Length > 0 Then
@@ -882,14 +887,12 @@ Public Class frmPlaceListyPlac
                                     Case "Z" 'zlecenie
                                         Select Case tab(1)
                                             Case "-1" 'numer 1
-                                                ' The contract number and the bank are appended at
-                                                ' once as text, before this column's own sum is
-                                                ' added at 1076. Each such token adds one more entry
-                                                ' to the row and shifts every later column right by
-                                                ' one.
-                                                ret.Add(num)
+                                                ' The contract number and the bank become this
+                                                ' column's value as text, in place of its sum, so
+                                                ' the row keeps one entry per column.
+                                                tekst = num
                                             Case "-2" 'bank
-                                                ret.Add(bank)
+                                                tekst = bank
                                             Case Else
                                                 suma += PlaceLogic.UzObliczoneGetWartosc(CInt(tab(1)), pozycjazlecenie)
                                         End Select
@@ -903,7 +906,7 @@ Public Class frmPlaceListyPlac
                             End If
                         Next Str
 
-                        ret.Add(suma)
+                        If tekst Is Nothing Then ret.Add(suma) Else ret.Add(tekst)
 
                     Next index
 
@@ -1019,6 +1022,7 @@ Public Class frmPlaceListyPlac
 
         Dim I, Y As Integer
         Dim ListPl As Place.structListaPlac = PlaceLogic.ListaPlacGet(ListID)
+        ListDefiniowanaCols = 0
         Dim ColCnt As Integer = ListaPlacColumnCount(ListPl.DefListaTyp, ListPl.DefListaID)
 
         Dim Aln As HorizontalAlignment
@@ -1111,6 +1115,7 @@ Public Class frmPlaceListyPlac
 
     Protected Overrides Sub OnClosed(ByVal e As System.EventArgs)
         SaveSettings()
+        MyBase.OnClosed(e)
     End Sub
 #End Region
 

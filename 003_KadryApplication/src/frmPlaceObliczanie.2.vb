@@ -584,7 +584,7 @@ Partial Public Class frmPlaceObliczanie
                 If Wart < 0 Then Wart = 0
             Case enSkladnikiTraktujJako.ZaliczkaEnadeTerminie
                 If Pracownik.Pracodawca = False Then
-                    Wart = ObliczonyGetWartosc(enSkladnikiTraktujJako.ZaliczkaEnadeTerminie)
+                    Wart = ObliczonyGetWartosc(enSkladnikiTraktujJako.ZaliczkaEnadeZaplaty)
                 End If
             Case enSkladnikiTraktujJako.ZaliczkaDoZaplaty
                 Wart = SklDef("pptyp")
@@ -696,7 +696,8 @@ Partial Public Class frmPlaceObliczanie
 
                 ' The operator can override the remaining leave hours, which are prefilled as the
                 ' default.
-                ekwiwW_godz = InputBox("Liczba godzin niewykorzystanego urlopu:", "Ekwiwalent za urlop", ekwiwW_godz)
+                Dim ekwiwW_wpis As String = InputBox("Liczba godzin niewykorzystanego urlopu:", "Ekwiwalent za urlop", ekwiwW_godz)
+                If ekwiwW_wpis <> "" Then ekwiwW_godz = ekwiwW_wpis
                 ' Each constant switches its option on only when it equals exactly 1.
                 Dim pomniejszPodstawuZUSzaWyplate As Boolean = IIf(StalaGetWartoscEx(enStaleFinansowe.EkwiwalentPomniejszenieZUS) = 1, True, False)
                 Dim pomniejszPodstawuPodatkowazaZUS As Boolean = IIf(StalaGetWartoscEx(enStaleFinansowe.EkwiwalentPomniejszenieUS) = 1, True, False)

@@ -175,10 +175,9 @@ Partial Public Class frmPlaceObliczanie
             sMsg += "wartość średniego godzinnego wyn. - część stała (na potrzeby urlopu)"
             sMsg += vbNewLine & "(dokładność 6 miejsc po przecinku)"
 
-            TmpDec = InputBox(sMsg, sTitle, TmpDec)
+            If Not Decimal.TryParse(InputBox(sMsg, sTitle, TmpDec), TmpDec) Then TmpDec = 0
             ' The user types the hourly rate itself, so it is scaled by 100 to match the computed
-            ' value. Non-numeric input, or Cancel, which returns an empty string, cannot convert
-            ' to Decimal and throws.
+            ' value. Non-numeric input, or Cancel, which returns an empty string, is taken as 0.
             TmpDec *= 100
         End If
 
@@ -304,7 +303,7 @@ Partial Public Class frmPlaceObliczanie
             End If
             sMsg += "wartość średniego godzinnego wyn. - część zmienna (na potrzeby urlopu)" & If(zJednegoMiesiaca, "(okol.)", "")
             sMsg += vbNewLine & "(dokładność 6 miejsc po przecinku)"
-            SumaSkl = InputBox(sMsg, sTitle, SumaSkl)
+            If Not Decimal.TryParse(InputBox(sMsg, sTitle, SumaSkl), SumaSkl) Then SumaSkl = 0
             SumaSkl *= 100
         End If
 

@@ -279,6 +279,7 @@ Partial Public Class frmPlaceObliczanie
             If GetSrednieDzienneWynagrodzenieRehab = 0 Then
                 'Poproszenie o ręczne podanie kwoty podstawy 
                 Utility.MyInputBox("Podaj średnie miesięczne wynagrodzenie (na potrzeby rehabilitacyjnego)", GetSrednieDzienneWynagrodzenieRehab, "0", "Nie znaleziono dziennej podstawy rehabilitacyjnej i chorobowej.")
+                GetSrednieDzienneWynagrodzenieRehab = GetSrednieDzienneWynagrodzenieRehab / 30
             End If
 
             ' Passing False here means rehabilitation never gets the 80% first-year question.

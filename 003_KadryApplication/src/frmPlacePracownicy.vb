@@ -118,9 +118,10 @@ Public Class frmPlacePracownicy
     End Sub
 
     Private Sub Delete()
-        ' Any exception in this block, not only a missing selection, shows the same message.
+        ' A missing selection shows its own message; any other exception shows its own text.
+        Dim Item As Lanlerix.Controls.dsGrid.dsGridItem = Nothing
         Try
-            Dim Item As Lanlerix.Controls.dsGrid.dsGridItem = DsGridList.SelectedItem
+            Item = DsGridList.SelectedItem
             Dim KeyID As Long = Item.Key
 
             Dim c As String
@@ -134,8 +135,10 @@ Public Class frmPlacePracownicy
                 ' shows the current selection.
                 Call Execute("refresh")
             End If
-        Catch
+        Catch When Item Is Nothing
             MsgBox("Nie wybrano elementu", vbInformation)
+        Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation)
         End Try
 
     End Sub

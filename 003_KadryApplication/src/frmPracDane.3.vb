@@ -220,6 +220,7 @@ L_Parent:
                                 k = New frmKreatorPlacPrac("place.prac", True)
                                 k.ShowForPrac(iCurrentID)
                                 k.ShowDialog()
+                                k.Dispose()
                                 If MsgBox("Czy teraz chcesz obliczyć płace pracownika?" & vbNewLine & " W przyszłości możesz obliczyć płace w Menu: Płace / Obliczanie płac.", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Płace") = MsgBoxResult.Yes Then
                                     modMain.fMain.PracownicyWybor1.Execute("REFRESH.LIST")
                                     modMain.fMain.ShowForm("place.oblicz", "", False)

@@ -91,7 +91,9 @@ Public Class frmPracHistoriaZatrudnienia
           d2 = DateSerial(d1.Year + 1, d1.Month, d1.Day - 1)
         End If
       Else
-        d2 = DateSerial(d1.Year + 1, d1.Month, d1.Day)
+        ' The day after d1 is the anniversary; a year on from it, less a day, ends the next year,
+        ' so 2020-02-29 gives 2021-02-28 and 2023-02-28 gives 2024-02-29.
+        d2 = d1.AddDays(1).AddYears(1).AddDays(-1)
       End If
       If d2 = dataDO Then
         ReturnValue(0) += 1
@@ -109,7 +111,8 @@ Public Class frmPracHistoriaZatrudnienia
       If PlusDay Then
         If d1.Day > 1 Then
           ' DateSerial rolls month 13 into January of the next year.
-          d2 = DateSerial(d1.Year, d1.Month + 1, d1.Day - 1)
+          Dim nastepny As Date = DateSerial(d1.Year, d1.Month + 1, 1)
+          d2 = DateSerial(nastepny.Year, nastepny.Month, Math.Min(d1.Day - 1, Date.DaysInMonth(nastepny.Year, nastepny.Month)))
         Else
           d2 = DateSerial(d1.Year, d1.Month, Date.DaysInMonth(d1.Year, d1.Month))
         End If
@@ -158,7 +161,7 @@ Public Class frmPracHistoriaZatrudnienia
     If Data.Day = Date.DaysInMonth(Data.Year, Data.Month) Then
       Return DateSerial(newYear, newMonth, Date.DaysInMonth(newYear, newMonth))
     Else
-      Return DateSerial(newYear, newMonth, Data.Day)
+      Return DateSerial(newYear, newMonth, Math.Min(Data.Day, Date.DaysInMonth(newYear, newMonth)))
     End If
 
 

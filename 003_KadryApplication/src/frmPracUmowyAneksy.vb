@@ -28,10 +28,13 @@ Public Class frmPracUmowyAneksy
         Select Case ProcedureName
             Case "show", "refresh"
                 _PracID = fMain.PracownicyWybor1.CurrentID
+                Dim Pracownik As New Lanlerix.Kadry.Logic.Kadry.cPracownik(_PracID)
+                _Pracownik = Pracownik.Name
+                _PracownikAdres = Pracownik.Adres
                 CriterionListFill()
 
-                ' The employer and employee fields are read in frm_Load, so the form must be
-                ' loaded before "show" or "refresh".
+                ' The employer fields are read in frm_Load, so the form must be
+                ' loaded before "show" or "refresh". The employee fields are read above.
                 Manager.ParameterCollection("@kopia_firma").Value = _Firma
                 Manager.ParameterCollection("@kopia_firmaadres").Value = _FirmaAdres
                 Manager.ParameterCollection("@kopia_pracownik").Value = _Pracownik

@@ -27,6 +27,9 @@ Public Class frmPracUmowyWypowiedzenia
             Case "show", "refresh"
                 ' Refreshed before CriterionListFill, which loads the contracts for this ID.
                 _PracID = fMain.PracownicyWybor1.CurrentID
+                Dim Pracownik As New Kadry.cPracownik(_PracID)
+                _Pracownik = Pracownik.Name
+                _PracownikAdres = Pracownik.Adres
                 CriterionListFill()
                 Manager.ParameterCollection("@kopia_firma").Value = _Firma
                 Manager.ParameterCollection("@kopia_firmaadres").Value = _FirmaAdres

@@ -13,10 +13,10 @@ Public Class frmPrint
         Dim v As New Lanlerix.Common.Xml.VariableInFile("KadrySettings.xml")
         ' The file stores negative flags ("bez" means without), so the checkbox is the inverse of
         ' the stored value. btnOK_Click writes it back inverted the same way.
-        chkRamki.Checked = Not (CBool(v.GetVariable("wydruki", "wydruki.bez.ramek", "")))
-        chkCieniowanie.Checked = Not (CBool(v.GetVariable("wydruki", "wydruki.bez.wypelnien", "")))
+        chkRamki.Checked = Not (CBool(v.GetVariable("wydruki", "wydruki.bez.ramek", False)))
+        chkCieniowanie.Checked = Not (CBool(v.GetVariable("wydruki", "wydruki.bez.wypelnien", False)))
         chkStopBeforeEven.Checked = CBool(v.GetVariable("wydruki", "wydruki.stop.parzysta", False))
-        Dim pionowo As Boolean = CBool(v.GetVariable("wydruki", "wydruki.pionowo", ""))
+        Dim pionowo As Boolean = CBool(v.GetVariable("wydruki", "wydruki.pionowo", True))
         If pionowo = True Then rbPionowa.Checked = True Else RadioButton2.Checked = True
 
         With cmbPracownicy

@@ -61,11 +61,13 @@ Me.btnDir2.Visible = EditMode
         End If
     End Sub
     Private Sub btnDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDir.Click
-        Me.dsexportdir.Value = Me.GetDir("plikiexportu")
+        Dim dir As String = Me.GetDir("plikiexportu")
+        If dir.Length > 0 Then Me.dsexportdir.Value = dir
     End Sub
 
     Private Sub btnDir2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDir2.Click
-        Me.dspathdoctemplate.Value = Me.GetDir("plikiszablonow")
+        Dim dir As String = Me.GetDir("plikiszablonow")
+        If dir.Length > 0 Then Me.dspathdoctemplate.Value = dir
     End Sub
 
     ''' <summary>
@@ -73,7 +75,8 @@ Me.btnDir2.Visible = EditMode
     ''' Button1_Click_1.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndir3.Click
-        Me.dspathlog.Value = Me.GetDir("pliki log")
+        Dim dir As String = Me.GetDir("pliki log")
+        If dir.Length > 0 Then Me.dspathlog.Value = dir
     End Sub
     ''' <summary>
     ''' Uses a save dialog to pick a folder. The typed file name is dropped and the text up to the
@@ -87,12 +90,12 @@ Me.btnDir2.Visible = EditMode
             .OverwritePrompt = False
                 .InitialDirectory = MyApplication.CurrentDirectory()
             .FileName = Name
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Return ""
             Dim result As String = .FileName
             If result.Trim.Length = 0 Then Return ""
             result = result.Substring(0, result.LastIndexOf("\") + 1)
-            ' With no backslash, LastIndexOf gives -1 and the cut is empty. This is also the
-            ' result on cancel, since FileName keeps the preset name.
+            ' With no backslash, LastIndexOf gives -1 and the cut is empty. On cancel an empty
+            ' string is returned and the callers keep the current path.
             If result.Length = 0 Then Return ""
             If (result.Substring(result.Length - 1) <> "\") Then result &= "\"
             Return result
@@ -119,8 +122,9 @@ Me.btnDir2.Visible = EditMode
             .Filter = "Pliki tekstowe (*.txt, *.doc)|*.txt;*.doc"
             .FilterIndex = 0
             .FileName = "Notatnik_firmy"
-            .ShowDialog()
-            Me.dsPlikNotatnika.Value = .FileName
+            If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                Me.dsPlikNotatnika.Value = .FileName
+            End If
         End With
 
     End Sub

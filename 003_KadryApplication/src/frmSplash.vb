@@ -47,8 +47,8 @@ Public Class frmSplash
         lblVersion.Text = "Wersja: " & Application.ProductVersion
         Dim cLic As New GardaLin.cLicencjonowanie(GardaLin.DbManager.enProgram.Kadry)
         lblUser.Text = cLic.LegalUser()
-        ' ThExecute changes Opacity from its own thread, and with this check on that access throws
-        ' under a debugger. The setting is shared, so it switches the check off for every control
+        ' ThExecute passes its Opacity changes to the UI thread, so the fade does not depend on this
+        ' check. The setting is shared, so it switches the check off for every control
         ' in the application.
         CheckForIllegalCrossThreadCalls = False
     End Sub
@@ -79,11 +79,20 @@ Public Class frmSplash
 
         If _IsSplashScreen = True Then : MaximumOpacity = 2 : End If
         For i As Integer = 0 To 100 Step MaximumOpacity
-            Me.Opacity = i / 100
-            Me.Invalidate()
+            Try
+                Me.Invoke(New Action(Of Double)(AddressOf SetFadeOpacity), i / 100)
+            Catch ex As InvalidOperationException
+                Exit Sub
+            End Try
             Thread.Sleep(20)
         Next
         Th.Abort()
+    End Sub
+
+    Private Sub SetFadeOpacity(ByVal value As Double)
+        If Me.IsDisposed Then Return
+        Me.Opacity = value
+        Me.Invalidate()
     End Sub
 
     ''' <summary>

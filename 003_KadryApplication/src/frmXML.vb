@@ -268,8 +268,8 @@ Public Class frmXML
                     .BeginUpdate()
                     .Items.Clear()
                     For Each Element In oStrColl
-                        ' Only the text between the first and second "=" is shown as the value.
-                        Row = Element.Split("=")
+                        ' The text after the first "=" is shown as the value.
+                        Row = Element.Split(New Char() {"="c}, 2)
                         ThisItem = .Items.Add(Row(0), 0)        'klasa o nazwie row(0)
 
                         'pobranie typu
@@ -287,7 +287,7 @@ Public Class frmXML
                         End Select
 
                         'typ
-                        If AttType <> "" And Not AttType Is Nothing Then ThisItem.SubItems.Add(AttType)
+                        If AttType <> "" And Not AttType Is Nothing Then ThisItem.SubItems.Add(AttType) Else ThisItem.SubItems.Add("")
 
                         'opis,...
                         ThisItem.SubItems.Add(oIniFileReader.GetCustomIniAttribute(Section, Row(0), "c"))

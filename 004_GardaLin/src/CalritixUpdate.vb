@@ -34,10 +34,9 @@ Public Class CalritixUpdate
         ' the version.
         If Not IsCalritixCommonCreated() Then Return False
 
-        ' The stored version is always written with a dot, and the dot is turned into a comma
-        ' before CDec, so this parse depends on the current culture using a comma as the decimal
-        ' separator. Under such a culture, "1.91" becomes "1,91" and then 1.91D.
-        version = CDec(GetDatabaseVersion.Replace(".", ","))
+        ' The stored version is always written with a dot, so it is parsed with the invariant
+        ' culture, whatever the current culture's decimal separator is. "1.91" becomes 1.91D.
+        version = Decimal.Parse(GetDatabaseVersion, System.Globalization.CultureInfo.InvariantCulture)
         ' A stored version equal to or above CurrentVersion skips the update and goes straight to
         ' the compatibility check.
         If version < CurrentVersion Then
@@ -64,6 +63,7 @@ Public Class CalritixUpdate
         ' This check runs on every path that gets past IsCalritixCommonCreated, whether or not
         ' the update ran.
         CheckDbCompability(ProgramType, ProgramVersion)
+        If version < CurrentVersion AndAlso Not result Then Return False
         Return True
     End Function
 
@@ -135,6 +135,10 @@ Public Class CalritixUpdate
                 End If
             End If
         End While
+
+        If TestServer = Common.TestServerResult.ConnectionFailure Then
+            Return False
+        End If
 
         Return True
     End Function

@@ -246,65 +246,68 @@ Public Class Common
 
         Status = New Lanlerix.frmMessage
         Status.ShowMessage("Trwa tworzenie systemowych baz danych (CalritixCommon) ...", 1)
+        Try
 
-        Dim settings As structSettings
-        settings = GetSettings()
-
-        Dim dbmgr As New DatabaseManager(settings.ServerName, settings.Auth, settings.Login, settings.Password)
-
-        Dim ScriptFileName As String
-        ScriptFileName = MyApplication.CurrentDirectory() & "calritixcommon.sql"
-
-        Dim path As String
-        Dim CommonDBFileName As String
-        Dim exist As Boolean
-
-        ' For example, "C:\Program Files" + "\CalritixPro\CommonData\" gives the file
-        ' "C:\Program Files\CalritixPro\CommonData\CalritixCommon_dat.mdf".
-        path = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & settings.CommonDataPath
-        CommonDBFileName = path & settings.CommonDbName & "_dat.mdf"
-
-        exist = System.IO.File.Exists(CommonDBFileName)
-        If Not exist Then
-            Try
-                ' Detach errors are ignored, since the database may not be attached at all.
-                dbmgr.DetachDB(settings.CommonDbName, False)
-            Catch
-            End Try
-
-            dbmgr.CreateDB(settings.CommonDbName, path, ScriptFileName)
-            ' The name saved after creation is CalritixCommon, whatever name was configured.
+            Dim settings As structSettings
+            settings = GetSettings()
+            ' The database is created and saved as CalritixCommon, whatever name was configured,
+            ' since TestServer looks for that name.
             settings.CommonDbName = "CalritixCommon"
-            SaveSettings(settings)
-        Else
-            If UsunBaze Then
-                If MsgBox("Baza znajduje się na dysku." & vbCrLf & "Usunąć bazę ?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "CalritixCommon") = MsgBoxResult.Yes Then
-                    'USUWANIE BAZY
-                    Try
-                        dbmgr.DetachDB(settings.CommonDbName, False)
-                    Catch
-                    End Try
 
-                    Try
+            Dim dbmgr As New DatabaseManager(settings.ServerName, settings.Auth, settings.Login, settings.Password)
 
-                        ' Delete errors are ignored, and CreateDB runs regardless.
-                        File.Delete(path & settings.CommonDbName & "_dat.mdf")
-                        File.Delete(path & settings.CommonDbName & "_log.ldf")
+            Dim ScriptFileName As String
+            ScriptFileName = MyApplication.CurrentDirectory() & "calritixcommon.sql"
 
-                    Catch
-                    End Try
+            Dim path As String
+            Dim CommonDBFileName As String
+            Dim exist As Boolean
 
-                    dbmgr.CreateDB(settings.CommonDbName, path, ScriptFileName)
-                    settings.CommonDbName = "CalritixCommon"
-                    SaveSettings(settings)
-                End If
+            ' For example, "C:\Program Files" + "\CalritixPro\CommonData\" gives the file
+            ' "C:\Program Files\CalritixPro\CommonData\CalritixCommon_dat.mdf".
+            path = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & settings.CommonDataPath
+            CommonDBFileName = path & settings.CommonDbName & "_dat.mdf"
+
+            exist = System.IO.File.Exists(CommonDBFileName)
+            If Not exist Then
+                Try
+                    ' Detach errors are ignored, since the database may not be attached at all.
+                    dbmgr.DetachDB(settings.CommonDbName, False)
+                Catch
+                End Try
+
+                dbmgr.CreateDB(settings.CommonDbName, path, ScriptFileName)
+                SaveSettings(settings)
             Else
-                MsgBox("Plik z bazą znajduje się już na dysku. (" & path & settings.CommonDbName & ")", MsgBoxStyle.Critical, "BŁĄD")
-            End If
-        End If
+                If UsunBaze Then
+                    If MsgBox("Baza znajduje się na dysku." & vbCrLf & "Usunąć bazę ?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "CalritixCommon") = MsgBoxResult.Yes Then
+                        'USUWANIE BAZY
+                        Try
+                            dbmgr.DetachDB(settings.CommonDbName, False)
+                        Catch
+                        End Try
 
-        Status.ShowMessage("Zakończono ...", 100)
-        Status.Dispose()
+                        Try
+
+                            ' Delete errors are ignored, and CreateDB runs regardless.
+                            File.Delete(path & settings.CommonDbName & "_dat.mdf")
+                            File.Delete(path & settings.CommonDbName & "_log.ldf")
+
+                        Catch
+                        End Try
+
+                        dbmgr.CreateDB(settings.CommonDbName, path, ScriptFileName)
+                        SaveSettings(settings)
+                    End If
+                Else
+                    MsgBox("Plik z bazą znajduje się już na dysku. (" & path & settings.CommonDbName & ")", MsgBoxStyle.Critical, "BŁĄD")
+                End If
+            End If
+
+            Status.ShowMessage("Zakończono ...", 100)
+        Finally
+            Status.Dispose()
+        End Try
 
     End Sub
 
@@ -381,7 +384,7 @@ Public Class Common
 
             ' SQL-DMO collections are 1-based, so counting starts at 1.
             For DBIndex As Integer = 1 To sq.Databases.Count
-                If sq.Databases.Item(DBIndex).Name = DatabaseName Then
+                If String.Compare(sq.Databases.Item(DBIndex).Name, DatabaseName, True) = 0 Then
                     For tbIndex As Integer = 1 To sq.Databases.Item(DBIndex).Tables.Count
                         tbName = sq.Databases.Item(DBIndex).Tables(tbIndex).Name
                         If sq.Databases.Item(DBIndex).Tables(tbIndex).SystemObject = False Then

@@ -158,7 +158,7 @@ Public Class DatabaseManager
         Catch ex As Exception
             Console.WriteLine(ex.Message)
             Console.WriteLine(ex.StackTrace)
-            Return ""
+            Throw
         End Try
     End Function
 

@@ -31,9 +31,9 @@ Public Class FirmaUpdate
     Public Sub TestAndExecute(ByVal ProgramType As DbManager.enProgram, ByVal ProgramVersion As String)
         TRACES.TraceProcStart("TestAndExecute: Firma")
 
-        ' The stored version uses a period, e.g. '1.88'. It is rewritten to '1,88' before CDec,
-        ' which parses with the current culture's decimal separator.
-        Dim version As Decimal = CDec(GetDatabaseVersion().Replace(".", ","))
+        ' The stored version uses a period, e.g. '1.88'. Any comma is rewritten to a period and
+        ' the value is parsed with the invariant culture, independent of the current culture.
+        Dim version As Decimal = Decimal.Parse(GetDatabaseVersion().Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
 
         'Brak bazy
         If version = 0 Then

@@ -59,7 +59,8 @@ Public Class Security
                 If Not bDefined Then
                     MsgBox("Wystąpił błąd w Security.IsAllowed" & vbCrLf _
                            & "Brak zdefiniowanych praw dla " & FunctionName & ":" & AccessType.ToString, MsgBoxStyle.Critical, "Ochrona")
-                    Return True
+                    ' Only the administrator passes a function the table lacks.
+                    Return Admin
                 End If
 
 

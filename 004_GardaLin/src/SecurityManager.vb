@@ -24,8 +24,6 @@ Public Class SecurityManager
         Dim user As Security.User
         Dim usr As New Security.User
         If Common.TestServer() <> Common.TestServerResult.ConnectionOKBazaOk Then
-            Dim sec As New Security
-            usr = sec.GetUser("Administrator", Program)
             user = usr
         Else
             Dim frm As New frmLogon

@@ -72,7 +72,7 @@ Public Class frmArchiwum
             .CheckPathExists = True
             .Title = "Wskaż katalog"
             .FileName = "Baza.bak"
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim PlikZapisu As String = .FileName
             ' The save dialog only picks a folder: "C:\Kopie\Baza.bak" becomes "C:\Kopie\". With
             ' no backslash in the name the index is -1 and the result is an empty string.
@@ -142,6 +142,11 @@ Public Class frmArchiwum
         ' REPLACE lets the restore overwrite an existing database even if the backup came from
         ' another one.
         q &= " WITH REPLACE"
+        Try
+            q &= getWithMoveForRestore(Baza, Plik)
+        Catch
+            ' A server that cannot list the files restores without MOVE, as before.
+        End Try
         Dim OK As Boolean = dm.ExecuteSQL("master", q, True)
         Me.Cursor = Cursors.Default
         ' Set even when the restore failed; callers must test the returned flag.
@@ -173,8 +178,8 @@ Public Class frmArchiwum
                 LogPath = CorrectNull(dr.Item("physical_name"), "").Trim
             End If
         Next
-        Dim DataNameBak As String = ""
-        Dim LogNameBak As String = ""
+        Dim DataNameBak As String = "", DataLogicalBak As String = ""
+        Dim LogNameBak As String = "", LogLogicalBak As String = ""
         q = "RESTORE FILELISTONLY from disk='" & sPlik.Replace("'", "''") & "'"
         dt = dm.executeQuery(q, "master")
         If DatabaseManager.DTRowCount(dt) < 1 Then Return ""
@@ -184,17 +189,20 @@ Public Class frmArchiwum
             sType = sType.Trim.ToLower
             If sType = "d" Then
                 DataNameBak = CorrectNull(dr.Item("PhysicalName"), "").Trim
+                DataLogicalBak = sLogicalName
             ElseIf sType = "l" Then
                 LogNameBak = CorrectNull(dr.Item("PhysicalName"), "").Trim
+                LogLogicalBak = sLogicalName
             End If
         Next
 
         Dim ret As String = ""
-        If DataName <> "" AndAlso DataPath <> "" AndAlso DataNameBak.ToLower <> DataPath.ToLower Then
-            ret &= ", MOVE '" & DataName & "' TO '" & DataPath & "'"
+        ' MOVE names the backup's logical file and puts it over the selected database's file.
+        If DataLogicalBak <> "" AndAlso DataPath <> "" AndAlso DataNameBak.ToLower <> DataPath.ToLower Then
+            ret &= ", MOVE '" & DataLogicalBak.Replace("'", "''") & "' TO '" & DataPath.Replace("'", "''") & "'"
         End If
-        If LogName <> "" AndAlso LogPath <> "" AndAlso LogNameBak.ToLower <> LogPath.ToLower Then
-            ret &= ", MOVE '" & LogName & "' TO '" & LogPath & "'"
+        If LogLogicalBak <> "" AndAlso LogPath <> "" AndAlso LogNameBak.ToLower <> LogPath.ToLower Then
+            ret &= ", MOVE '" & LogLogicalBak.Replace("'", "''") & "' TO '" & LogPath.Replace("'", "''") & "'"
         End If
         Return ret
     End Function

@@ -92,6 +92,7 @@ Public Class frmLogon
             Dim frm As New frmChangePswd
             frm.txtUser.Text = txtUser.Text
             frm.ShowDialog()
+            frm.Dispose()
             txtPswd.Text = ""
             txtPswd.Focus()
         Else

@@ -26,7 +26,7 @@ Public Class frmNew
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
-        Me.RemoteNew = False
+        Me.RemoteNew = remote
 
         'Add any initialization after the InitializeComponent() call
     End Sub
@@ -46,13 +46,13 @@ Public Class frmNew
             .Filter = "Bazy MSDE|*.mdf"
             .FilterIndex = 0
             .FileName = txtNazwa.Text & "_data.mdf"
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
             Sciezka = .FileName.Trim
             If Sciezka.Length > 0 Then
                 If Sciezka.IndexOf("\") <> -1 Then
-                    ' Keeps only the folder with its trailing backslash. Cancelling leaves the
-                    ' preset name, which has no backslash, so the field is cleared.
+                    ' Keeps only the folder with its trailing backslash. A name with no
+                    ' backslash clears the field.
                     Sciezka = Sciezka.Substring(0, Sciezka.LastIndexOf("\") + 1)
                 Else
                     Sciezka = ""
@@ -104,11 +104,12 @@ Public Class frmNew
         Try
             sr = New StreamReader(s1)
             s1 = sr.ReadToEnd
+            sr.Close()
         Catch
             s1 = ""
         End Try
         ' The fallback guarantees at least one item when the list file is missing or empty.
-        If s1 = "" Then
+        If s1.Trim = "" Then
             s1 = "Firma standardowa"
         End If
 

@@ -261,7 +261,9 @@ Public Class frmOpenDb
         Dim frmSqlServer1 As New frmSqlServer
 
         frmSqlServer1.ShowDialog()
-        Select Case frmSqlServer1.DialogResult
+        Dim dlgResult As System.Windows.Forms.DialogResult = frmSqlServer1.DialogResult
+        frmSqlServer1.Dispose()
+        Select Case dlgResult
             Case DialogResult.OK
                 LoadRegister()
                 '******
@@ -340,6 +342,7 @@ Public Class frmOpenDb
         Dim nazwaSerwera As String
 
         Dim tab As DataTable = executeQuery("SELECT @@SERVERNAME", dbMngr.getConnection)
+        If tab.Rows.Count = 0 Then Return True
         nazwaSerwera = Convert.ToString(tab.Rows.Item(0).Item(0))
 
         ' For a named instance, @@SERVERNAME is HOST\INSTANCE and only the host part is compared.
@@ -681,7 +684,12 @@ Public Class frmOpenDb
 
             If Conn.State = ConnectionState.Closed Then Conn.Open()
 
-            Conn.ChangeDatabase(_Database)
+            Try
+                Conn.ChangeDatabase(_Database)
+            Catch
+                Conn.Close()
+                Throw
+            End Try
             Console.WriteLine(Conn.ConnectionString)
             Dim Tab As DataTable
 
@@ -786,7 +794,7 @@ Public Class frmOpenDb
         With OpenFileDialog1
 
             .Title = "Wskaż plik danych firmy ..."
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
             FirmaPath = .FileName
 
             ' The same dialog is reused for the second file; only the title changes with the
@@ -803,7 +811,7 @@ Public Class frmOpenDb
 
             End Select
 
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
             ProgramPath = .FileName
 
             ProgramPath = ProgramPath.Trim()
@@ -997,11 +1005,11 @@ Public Class frmOpenDb
                 Result = dbMngr.DetachDB(CurrentDbKadry, True)
                 If Not Result Then errorMessage = "Kadr,"
                 If Result Then Result = dbMngr.DetachDB(CurrentDbKPiR, True)
-                If Not Result Then errorMessage = "KPIR,"
+                If Not Result AndAlso errorMessage = "" Then errorMessage = "KPIR,"
                 If Result Then Result = dbMngr.DetachDB(CurrentDbMagazyn, True)
-                If Not Result Then errorMessage = "Magazyn,"
+                If Not Result AndAlso errorMessage = "" Then errorMessage = "Magazyn,"
                 If Result Then Result = dbMngr.DetachDB(CurrentDbFirma, True)
-                If Not Result Then errorMessage = "Firma,"
+                If Not Result AndAlso errorMessage = "" Then errorMessage = "Firma,"
 
                 If Result Then
                     Unregister(CurrentFirmaName, False)
@@ -1056,7 +1064,7 @@ Public Class frmOpenDb
             .Commands(6).Enabled = b
             .Commands(8).Enabled = Not b
             .Commands(9).Enabled = b
-            .Commands(11).Enabled = True
+            .Commands(11).Enabled = Not Me.isRemoteMachine
             .Commands(12).Enabled = IIf(DsGrid1.SelectedItemIndex = -1, False, True)
             .Invalidate()
         End With
@@ -1227,6 +1235,7 @@ Public Class frmOpenDb
             Me.Programy_PostAttachDB()
 
         End If
+        frmArch.Dispose()
 
     End Sub
 #End Region

@@ -18,9 +18,9 @@ Public Class frmUsers
             .TableName = "users"
             .SqlSelect = "SELECT * FROM users WHERE id=@id "
             .SqlUpdate = "UPDATE users SET login=@login ,nazwisko=@nazwisko , imie1=@imie1  WHERE id=@id "
-            ' New rows get a fixed initial password. The "ok" branch opens the password dialog
-            ' right after a new user is saved.
-            .SqlInsert = "INSERT INTO users (login,nazwisko,imie1,pswd) VALUES (@login ,@nazwisko ,@imie1 ,'calritix')"
+            ' New rows get a random initial password that is never shown. The "ok" branch opens the
+            ' password dialog right after a new user is saved.
+            .SqlInsert = "INSERT INTO users (login,nazwisko,imie1,pswd) VALUES (@login ,@nazwisko ,@imie1 ,LEFT(CONVERT(varchar(36), NEWID()), 8))"
             .SqlDelete = "DELETE FROM users WHERE id=@id "
             ' Both statements run with the same @id, so deleting a user also removes that user's
             ' USERS_DETAIL rows.

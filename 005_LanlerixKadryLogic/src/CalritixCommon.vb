@@ -271,7 +271,7 @@ Public Class CalritixCommon
     Public Sub KomornicyInitGrid(ByVal Grid As dsGrid)
         With Grid
             .NoRefresh = True
-            .Columns.Add(New dsGrid.ColumnHeader("Nazwa", 200, HorizontalAlignment.Left, "Urząd skarbowy"))
+            .Columns.Add(New dsGrid.ColumnHeader("Nazwa", 200, HorizontalAlignment.Left, "Komornik"))
             .Columns.Add(New dsGrid.ColumnHeader("Miasto", 140, HorizontalAlignment.Left, "Adres"))
             .Columns.Add(New dsGrid.ColumnHeader("Ulica", 200, HorizontalAlignment.Left, ""))
             .NoRefresh = False

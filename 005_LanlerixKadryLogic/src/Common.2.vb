@@ -196,7 +196,7 @@ Public Class Log
     ''' until then.
     ''' </summary>
     Private Sub CloseFile()
-        file.Close()
+        If file IsNot Nothing Then file.Close()
     End Sub
 
     Private Const sSource As String = "Kadry5"
@@ -314,6 +314,7 @@ Public Class NFZ
         ' so month 3 becomes "03".
         Dim NazwaPliku As String = Path & "1_" & Firma.Nip & "_" & Rok & "_" & DodajZera(Mies, 2) & "_" & NrExportu & ".sko"
         File = New StreamWriter(NazwaPliku, False)
+        Try
         Dim line As String = "#1;1"
         File.WriteLine(line)
         line = "#2;" & Obetnij(NFZ, 2) & ";" & Firma.Nip & ";"
@@ -415,7 +416,9 @@ Public Class NFZ
                 File.WriteLine(line)
             End If
         Next
-        File.Close()
+        Finally
+            File.Close()
+        End Try
 
         If BezIdentyfikatorow Then
             MsgBox("Operacja zakończona z błędami." & vbCrLf & vbCrLf & _

@@ -188,8 +188,8 @@ Partial Public Class CzasPracy
             Dim W As Integer
             For Each Dr In Tabela.Rows
                 For i = 0 To 7
-                    ' A NULL in any of these columns makes CDec throw.
-                    SumaG(i) = DodajGodziny(SumaG(i), CDec(Dr(i)))
+                    ' A NULL in any of these columns counts as 0.
+                    SumaG(i) = DodajGodziny(SumaG(i), CDec(ADONET.CorrectNull(Dr(i), 0)))
 
                 Next
 

@@ -154,6 +154,10 @@ Partial Public Class CzasPracy
             M1 += 60
             H1 -= 1
         End While
+        If H1 < 0 AndAlso M1 > 0 Then
+            H1 += 1
+            M1 -= 60
+        End If
 
         Dim ret As Decimal
         TimeToDecimal(ret, H1, M1)
@@ -194,7 +198,7 @@ Partial Public Class CzasPracy
             If Minutes > 59 Then Minutes = 0
             ' For a negative hour the minutes take the same sign, so -1,30 becomes H = -1, M =
             ' -30, and sums stay consistent.
-            If Hour < 0 Then Minutes = -Minutes
+            If Hour < 0 OrElse s.StartsWith("-") Then Minutes = -Minutes
         End If
     End Sub
 
@@ -238,6 +242,7 @@ Partial Public Class CzasPracy
                 Minuty = CDec(Val.Substring(Result + 1, 2))
             End If
             If Minuty > 59 Then Minuty = 0
+            If Val.StartsWith("-") Then Minuty = -Minuty
         End If
         Minuty = Minuty / 60
         If Minuty < 1 Then

@@ -254,7 +254,7 @@ Public Class Firma
     Public ReadOnly Property Przedstawiciel() As String
         Get
             If _row Is Nothing Then
-                Return Date.Now
+                Return ""
             Else
                 Return ADONET.CorrectNull(_row("REPREZENTANT"), "")
             End If
@@ -264,7 +264,7 @@ Public Class Firma
     Public ReadOnly Property PitImie() As String
         Get
             If _row Is Nothing Then
-                Return Date.Now
+                Return ""
             Else
                 Return ADONET.CorrectNull(_row("pit_imie"), "")
             End If
@@ -274,7 +274,7 @@ Public Class Firma
     Public ReadOnly Property PitNazwisko() As String
         Get
             If _row Is Nothing Then
-                Return Date.Now
+                Return ""
             Else
                 Return ADONET.CorrectNull(_row("pit_nazwisko"), "")
             End If
@@ -913,7 +913,7 @@ Public Class Firma
         Dim SQL As String
 
         SQL = "DELETE FROM deklaracje WHERE "
-        SQL &= "typ='" & Replace(Typ.Replace("PIT", ""), "'", "''") & "' and "
+        SQL &= "typ='" & Replace(Typ, "'", "''") & "' and "
         SQL &= "rok=" & Rok & " and "
         SQL &= "miesiac=" & Mies & " and "
         SQL &= "forpracid=" & ForPracID

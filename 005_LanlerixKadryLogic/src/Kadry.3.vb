@@ -573,7 +573,7 @@ Partial Public Class Kadry
             conString = Me.GetConnectionString
             Query = "SELECT * FROM pracownicy WHERE id=" & PracID
             dt = Common.ADONET.GetQuery(conString, Query, False, "ADO.NET")
-            Ret = dt.Rows(0)
+            If dt.Rows.Count > 0 Then Ret = dt.Rows(0)
             Return (Ret)
         End Function
         Private ReadOnly Property GetConnectionString() As String

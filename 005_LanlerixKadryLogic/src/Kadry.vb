@@ -31,7 +31,7 @@ Partial Public Class Kadry
         Dim SQL As String
         ' Only terminations (rodzaj=2) of the given contract are listed, oldest first.
         SQL = "SELECT id,DATAUMOWY FROM PracownicyUmowy WHERE rodzaj=2 and prac_id=" & PracID & " and umowa_id=" & UmowaID
-        SQL &= "ORDER BY dataumowy"
+        SQL &= " ORDER BY dataumowy"
 
         Return GetQuery(ConnectionString, SQL, False, "ADO.NET")
     End Function
@@ -112,7 +112,7 @@ Partial Public Class Kadry
         Dim SQL As String
         ' Annexes of the given contract are listed newest first.
         SQL = "SELECT id,DATAUMOWY FROM PracownicyUmowy WHERE rodzaj=3 and prac_id=" & PracID & " and umowa_id=" & UmowaID
-        SQL &= "ORDER BY dataumowy DESC"
+        SQL &= " ORDER BY dataumowy DESC"
 
         Return GetQuery(ConnectionString, SQL, False, "ADO.NET")
     End Function

@@ -51,7 +51,7 @@ Partial Public Class Place
                 Sql &= " WHERE rok=" & Rok & " and mies=" & Mies
             Case 1
                 'Wszystkie nie UMOWY
-                Sql &= " WHERE deflista_id<100 or deflista_id>=1000"
+                Sql &= " WHERE (deflista_id<100 or deflista_id>=1000)"
                 Sql &= " and rok=" & Rok & " and mies=" & Mies
             Case 2
                 Sql &= " WHERE deflista_id>=100 and deflista_id<1000"

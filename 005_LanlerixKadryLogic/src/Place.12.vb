@@ -30,6 +30,7 @@ Partial Public Class Place
         ' entries than the filled range, and column 0 of the row is never written here.
         For c = 1 To kolumny.Length - 2
             Dim v As Decimal
+            Dim tekst As Boolean = False
             Dim col As Collection = kolumny(c + 1)
             v = 0
             If Not col Is Nothing Then
@@ -143,8 +144,10 @@ danaPrzetwarzanaT:
                                     ' a field of the period's contract data.
                                     Case -1
                                         newrow(c) = UZid
+                                        tekst = True
                                     Case -2
                                         newrow(c) = UZNazwa
+                                        tekst = True
                                     Case Else
                                         v = v + UzObliczoneGetWartosc(CInt(ss2(1)), UZdata)
                                 End Select
@@ -161,10 +164,10 @@ danaPrzetwarzanaT:
                         End Select
                     End If
                 Next
-                ' Adds to whatever the column already holds instead of overwriting it, so calling
+                ' An amount column adds to whatever it already holds instead of overwriting it, so calling
                 ' this again with the same row for another period accumulates the amounts. A
                 ' column whose definition collection is Nothing keeps its previous value.
-                newrow(c) = v + Common.ADONET.CorrectNull(newrow(c), 0)
+                If Not tekst Then newrow(c) = v + Common.ADONET.CorrectNull(newrow(c), 0)
             End If
         Next
 
@@ -410,6 +413,7 @@ danaPrzetwarzanaT:
             tabrow(2) = Rowval
 
             Rowval = GetObliczonaKwotaExt(PracID, enSkladnikiTraktujJako.KosztyUzyskania, ROk, 1, 12, enSkladnikiWedlugTypu.Standard, enOkresTyp.PlaceIUmowy, False, 0, "")
+            Rowval = Rowval + GetObliczonaKwotaExt(PracID, enSkladnikiTraktujJako.KosztyAutorskie, ROk, 1, 12, enSkladnikiWedlugTypu.Standard, enOkresTyp.PlaceIUmowy, False, 0, "")
             Rowval = Rowval + UzObliczoneGetWartosc(enSkladnikiTraktujJako.KosztyUzyskania, UZdata)
             If Rowval > 0 Then w_tablicy = True
             tabrow(3) = Rowval

@@ -329,11 +329,11 @@ Partial Public Class Place
                             Case CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny, CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny100, CzasPracy.enNieobecnosciTypy.Okresrehabilitacyjny90
                                 aSumaDniChorobowe(1) += DniZasilkowe.Rehabilitacyjne
                             Case CzasPracy.enNieobecnosciTypy.Urlopmacierzynski
-                                aSumaDniChorobowe(1) += DniZasilkowe.Macierzynskie
+                                aSumaDniChorobowe(2) += DniZasilkowe.Macierzynskie
                             Case CzasPracy.enNieobecnosciTypy.UrlopMacierzynskiDodatkowy
-                                aSumaDniChorobowe(1) += DniZasilkowe.MacierzynskieDod
+                                aSumaDniChorobowe(6) += DniZasilkowe.MacierzynskieDod
                             Case CzasPracy.enNieobecnosciTypy.UrlopOjcowski
-                                aSumaDniChorobowe(1) += DniZasilkowe.MacierzynskieOjcowskie
+                                aSumaDniChorobowe(3) += DniZasilkowe.MacierzynskieOjcowskie
                         End Select
                     End If
                 End If

@@ -110,9 +110,11 @@ Partial Public Class Place
         stopMies = (startMies + PrzezMiesiecy) - 1
         If stopMies > 12 Then
             stopMies = stopMies - 12
+        Else
+            rto = rfrom
         End If
 
-        ' Expects a four-digit year and shows its last two digits. The end year is always Rok.
+        ' Expects a four-digit year and shows its last two digits. The end year is the year of the stop month.
         Dim yrfrom As String = "/" & rfrom.ToString().Substring(2)
         Dim yrto As String = "/" & rto.ToString().Substring(2)
         Dim temp As String

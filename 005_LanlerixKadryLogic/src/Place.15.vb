@@ -194,11 +194,12 @@ Partial Public Class Place
         Dim LP As DataRow
         Dim i As Integer
         LP = ListyPlacDef(ID)
-        Dim Fw As New System.IO.StreamWriter(FilePath, False)
+        Using Fw As New System.IO.StreamWriter(FilePath, False)
         For i = 1 To LP.ItemArray.Length - 1
             Fw.WriteLine(LP(i))
         Next
         Fw.Close()
+        End Using
     End Sub
 
 
@@ -211,7 +212,7 @@ Partial Public Class Place
         Dim LPColsVal As Collection
         Dim ID As Long
 
-        Dim Fw As New System.IO.StreamReader(FilePath)
+        Using Fw As New System.IO.StreamReader(FilePath)
         LPName = Fw.ReadLine & " (IMP)" : LPTyp = CInt(Fw.ReadLine) : LPFormat = CInt(Fw.ReadLine) : LPOrient = CInt(Fw.ReadLine) : LPRows = CInt(Fw.ReadLine)
         Dim i As Integer
         i = CInt(Fw.ReadLine)
@@ -223,6 +224,7 @@ Partial Public Class Place
 
         ID = ListyPlacDefMaxID() + 1
         ListyPlacSave(ID, LPName, LPOrient, i, LPRows, LPColsVal)
+        End Using
     End Sub
 
     Public Function ZaokraglaniePodatku() As Double
@@ -360,6 +362,7 @@ Partial Public Class Place
                 End If
             End If
         Next
+        Return Suma
     End Function
     Public Function ObliczonyWRoku_Rp7(ByVal PracID As Long, ByVal Rok As Integer, ByVal Typ As Integer) As Decimal
         Dim suma As Decimal

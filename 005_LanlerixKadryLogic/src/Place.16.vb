@@ -961,7 +961,7 @@ Partial Public Class Place
                 Return _ZleceniodawcaRachunek
             End Get
             Set(ByVal value As String)
-                _ZleceniodawcaRachunek = value.Replace(" ", "").Trim
+                _ZleceniodawcaRachunek = If(value, "").Replace(" ", "").Trim
             End Set
         End Property
 

@@ -7,7 +7,7 @@ Partial Public Class Place
 
 
     ''' <summary>
-    ''' The source row is copied whole, and only nazwa and wartosc are replaced afterwards.
+    ''' The source row is copied whole, except that nazwa and wartosc take the given values.
     ''' </summary>
     Public Sub SkladnikAddCopy(ByVal TypID As Long, ByVal Nazwa As String, ByVal Wartosc As String)
         'dodaje skladnik na podstawie wskazanego id
@@ -23,7 +23,9 @@ Partial Public Class Place
         SQL = SQL & "DOD_Stazpracy,DOD_PREMIA,DOD_POTRWYPLATY,DOD_POM1,DOD_POM2,DOD_POM3,DOD_POM4,"
         SQL = SQL & "DOD_POM5,DOD_POM6,DOD_POM7,DOD_POM8,DOD_POM9,DOD_POM10,DOD_POM11,DOD_POM12,"
         SQL = SQL & "DOD_POM13,DOD_POM14,DOD_POM15,GRUPA_ID,kontokosztow,visiblelistaskladnikow,rozdysp_rp7,rozdysp_spec)"
-        SQL = SQL & " SELECT WARTOSC,NAZWA,SYSTEMOWY,OBLICZANY_PROG,FOR_ALL,VISIBLE,STALY,POZIOM,"
+        ' Quotes are doubled so names and values may contain apostrophes. wartosc is stored as
+        ' text.
+        SQL = SQL & " SELECT '" & Replace(Wartosc, "'", "''") & "','" & Replace(Nazwa, "'", "''") & "',SYSTEMOWY,OBLICZANY_PROG,FOR_ALL,VISIBLE,STALY,POZIOM,"
         SQL = SQL & "TRAKTUJ_JAKO,DEC_URLOP,DEC_CHOROBA,POTRACENIE,KONTROLA,ZUS_KOD,ZAOKR,"
         SQL = SQL & "srd_chor_typ,Typ_zaokres,DOD_NETTO,DOD_BRUTTO,DOD_PODSTOPOD,DOD_DOWYPLATY,"
         SQL = SQL & "DOD_ZUS1,DOD_ZUS2,DOD_ZUS3,DOD_ZUS4,DOD_SRDURLOP,DOD_SRDDCHOROBA,"
@@ -31,16 +33,6 @@ Partial Public Class Place
         SQL = SQL & "DOD_POM5,DOD_POM6,DOD_POM7,DOD_POM8,DOD_POM9,DOD_POM10,DOD_POM11,DOD_POM12,"
         SQL = SQL & "DOD_POM13,DOD_POM14,DOD_POM15,GRUPA_ID,kontokosztow,visiblelistaskladnikow,rozdysp_rp7,rozdysp_spec"
         SQL = SQL & " FROM placeskladniki WHERE id=" & TypID
-        ADONET.ExecuteQuery(ConnectionString, SQL, False)
-        'pobieram MAX id
-        SQL = "SELECT MAX(id) FROM placeskladniki"
-        ' The new row is taken to be the one with the highest id, so this only holds while ids
-        ' grow with each insert.
-        lID = ADONET.GetQuery(ConnectionString, SQL, False, "ADO.NET").Rows(0).Item(0)
-
-        ' Quotes are doubled so names and values may contain apostrophes. wartosc is stored as
-        ' text.
-        SQL = "UPDATE placeskladniki SET nazwa='" & Replace(Nazwa, "'", "''") & "',wartosc='" & Replace(Wartosc, "'", "''") & "' WHERE id=" & lID
         ADONET.ExecuteQuery(ConnectionString, SQL, False)
 
     End Sub

@@ -287,10 +287,10 @@ Partial Public Class Place
                     For TempIleMies = 1 + MinusMies To IleMiesWstecz + MinusMies
                         TempRocznik = TempMies - TempIleMies
                         Temprok1 = TempRok
-                        If TempRocznik < 1 Then
+                        Do While TempRocznik < 1
                             TempRocznik = 12 + TempRocznik
                             Temprok1 = Temprok1 - 1
-                        End If
+                        Loop
                         Dim SQLOkresy As String
                         If Typ = enSkladnikOkresySum.PoprzednieMiesOnlyPdstawowy Then
                             SQLOkresy = "(SELECT ID FROM placeokresy WHERE " & MiesName & "=" & Temprok1 & " and " & RokName & "=" & TempRocznik & " and podstawowy=1)"

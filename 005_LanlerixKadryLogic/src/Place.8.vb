@@ -35,9 +35,8 @@ Partial Public Class Place
         & "END AS rodzaj," _
         & "umowyzlecenia.DATARozpoczecia,umowyzlecenia.DATAZakonczenia,datediff(day,umowyzlecenia.DATARozpoczecia,umowyzlecenia.DATAZakonczenia)+1 as dni " _
         & "FROM UmowyZlecenia INNER JOIN pracownicy ON umowyzlecenia.prac_id=pracownicy.id "
-        ' Matches contracts that start or end in Rok. A contract that starts before Rok and ends
-        ' after it matches neither condition.
-        sql &= "WHERE (year(DATARozpoczecia)=" & Rok & " or year(DATAZakonczenia)=" & Rok & ") "
+        ' Matches contracts that start or end in Rok, or that start before Rok and end after it.
+        sql &= "WHERE (year(DATARozpoczecia)=" & Rok & " or year(DATAZakonczenia)=" & Rok & " or (year(DATARozpoczecia)<" & Rok & " and year(DATAZakonczenia)>" & Rok & ")) "
 
         ' PracDzialID holds an employee id when IsPrac is True, otherwise a group id expanded to
         ' that group's employee ids.

@@ -222,14 +222,14 @@ Partial Public Class Place
     ''' Limits the totals to bills with a positive health contribution.
     ''' </summary>
     Function UZObliczoneGet_tylkopodlegzdrow(ByVal PracID As Long, Rok As Integer, OdMies As Integer, Optional DoMIes As Integer = 0, Optional Typ As Place.enUmowaZleceiaTyp = enUmowaZleceiaTyp.Wszystkie, Optional Wedlug As Place.enSkladnikiWedlugTypu = enSkladnikiWedlugTypu.Standard, Optional ANDWHERE As String = "") As structUmowaZlecenieWynagrodzenie
-        Return UZObliczoneGet(PracID, Rok, OdMies, DoMIes, Typ, Wedlug, " and KWOTA_zuszdrowotne>0")
+        Return UZObliczoneGet(PracID, Rok, OdMies, DoMIes, Typ, Wedlug, " and KWOTA_zuszdrowotne>0" & ANDWHERE)
     End Function
 
     ''' <summary>
     ''' Limits the totals to bills with a positive social insurance contribution.
     ''' </summary>
     Function UZObliczoneGet_tylkopodlegzus(ByVal PracID As Long, Rok As Integer, OdMies As Integer, Optional DoMIes As Integer = 0, Optional Typ As Place.enUmowaZleceiaTyp = enUmowaZleceiaTyp.Wszystkie, Optional Wedlug As Place.enSkladnikiWedlugTypu = enSkladnikiWedlugTypu.Standard, Optional ANDWHERE As String = "") As structUmowaZlecenieWynagrodzenie
-        Return UZObliczoneGet(PracID, Rok, OdMies, DoMIes, Typ, Wedlug, " and KWOTA_zussklubezp>0")
+        Return UZObliczoneGet(PracID, Rok, OdMies, DoMIes, Typ, Wedlug, " and KWOTA_zussklubezp>0" & ANDWHERE)
     End Function
 
 

@@ -99,12 +99,14 @@ Partial Public Class Place
             Case -1
 
             Case 0
-                ' Only periods starting or ending in ROk are kept. A period spanning the whole
-                ' year is not listed here, unlike in ZmienneFinansoweListShort.
-                sql &= " WHERE (year(WAZNOSC_OD)=" & ROk & " or year(WAZNOSC_DO)=" & ROk & ")"
+                ' Keeps periods that touch ROk at all: those starting in it, ending in it, or
+                ' spanning it entirely, as in ZmienneFinansoweListShort.
+                sql &= " WHERE (year(WAZNOSC_OD)=" & ROk & " or year(WAZNOSC_DO)=" & ROk
+                sql &= " or (year(WAZNOSC_OD)<" & ROk & " and year(WAZNOSC_DO)>" & ROk & "))"
             Case Else
                 sql = sql & " WHERE grupa_id=" & Typ
-                sql &= " and (year(WAZNOSC_OD)=" & ROk & " or year(WAZNOSC_DO)=" & ROk & ")"
+                sql &= " and (year(WAZNOSC_OD)=" & ROk & " or year(WAZNOSC_DO)=" & ROk
+                sql &= " or (year(WAZNOSC_OD)<" & ROk & " and year(WAZNOSC_DO)>" & ROk & "))"
         End Select
 
         sql &= " ORDER BY name" & ",WAZNOSC_OD"

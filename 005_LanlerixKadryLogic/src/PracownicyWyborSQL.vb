@@ -73,7 +73,7 @@ Public Class PracownicyWyborSQL
     ''' one.
     ''' </summary>
     Function GetSQL(Optional ByVal SelectPart As String = "id") As String
-        Sql = "SELECT DISTINCT id FROM pracownicy WHERE " & Sql
+        Sql = "SELECT DISTINCT id FROM pracownicy" & If(Sql <> "", " WHERE " & Sql, "")
 
         ' Criteria only pick ids in the inner query, and the outer query returns whatever columns
         ' SelectPart names.

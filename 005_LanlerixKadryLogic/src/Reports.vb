@@ -56,20 +56,21 @@ Public Class Reports
             Dim Wynik As Data.DataTable
             Dim SQL As String = ""
             Dim Kod As Integer
+            Dim Nazwa As String = _Name
 
             ' Both prefixes are 13 characters long, and Substring(14) skips one separator after
-            ' them. The rest is converted to an Integer type code and Name is cut back to the bare
-            ' prefix, so "nieobecnoscir.5" reads absences of type 5. Name has to carry the code
-            ' again before every read. A name with nothing after the separator cannot be converted
-            ' and throws.
-            If _Name.Length > 13 AndAlso _Name.Substring(0, 13) = "nieobecnoscim" Then Kod = _Name.Substring(14) : _Name = "nieobecnoscim"
-            ' This test runs after the line above may have shortened Name to exactly 13
+            ' them. The rest is converted to an Integer type code and a local copy of Name is cut
+            ' back to the bare prefix, so "nieobecnoscir.5" reads absences of type 5. Name itself
+            ' keeps the code for later reads. A name with nothing after the separator cannot be
+            ' converted and throws.
+            If Nazwa.Length > 13 AndAlso Nazwa.Substring(0, 13) = "nieobecnoscim" Then Kod = Nazwa.Substring(14) : Nazwa = "nieobecnoscim"
+            ' This test runs after the line above may have shortened the copy to exactly 13
             ' characters, so at most one of the two rewrites applies.
-            If _Name.Length > 13 AndAlso _Name.Substring(0, 13) = "nieobecnoscir" Then Kod = _Name.Substring(14) : _Name = "nieobecnoscir"
+            If Nazwa.Length > 13 AndAlso Nazwa.Substring(0, 13) = "nieobecnoscir" Then Kod = Nazwa.Substring(14) : Nazwa = "nieobecnoscir"
 
             ' Names are matched exactly. A name that matches no case reaches the query with SQL
             ' still unassigned.
-            Select Case _Name
+            Select Case Nazwa
                 Case "pracownicy.lista"
                     ' Each part of the fraction is converted to varchar(2), so parts of up to two
                     ' digits display as "1/2".

@@ -376,7 +376,7 @@ Partial Public Class ZUS
         FillB_DaneIdentPlatnika(2)
 
         For Each DR As DataRow In _Firma.AdresyDzialalnosci.Rows
-            _Firma.AdresSet(Firma.enAdresTyp.DzialalnosciGospodarczej, _Firma.AdresID)
+            _Firma.AdresSet(Firma.enAdresTyp.DzialalnosciGospodarczej, DR("ID"))
             ' Addresses whose AdresStatus is 0 write no block.
             If _Firma.AdresStatus <> 0 Then
                 FillB_AdresPlatnika(Firma.enAdresTyp.DzialalnosciGospodarczej)

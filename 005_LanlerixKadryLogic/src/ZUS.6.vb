@@ -268,9 +268,9 @@ Partial Public Class ZUS
         ' ZAA never calls AdresSet, so it writes whichever address _Firma currently points to and
         ' never falls back to the blank branch.
         If TypDokumentu <> ZAA Then
-            ' This selects the address numbered nr_typ before the fields are read. If nothing is
-            ' filled in, istrue becomes -1 and the whole block is written as spaces.
-            _Firma.AdresSet(Firma.enAdresTyp.DzialalnosciGospodarczej, nr_typ)
+            ' This selects the first address of the requested kind before the fields are read. If
+            ' nothing is filled in, istrue becomes -1 and the whole block is written as spaces.
+            _Firma.AdresSet(Typ)
             If _Firma.AdresIsEmpty(Firma.enAdresTyp.Wszystkie) = True Then
                 istrue = -1
             End If

@@ -83,7 +83,7 @@ Partial Public Class ZUS
         PID(Fmt(GetKodUmowZlecen(_Osoba.ID), enfTyp.fstr, 6))    'Pole 5zus na umowie
         PID(Fmt(_Osoba("PODST_ROCZNA_PRZEKROCZ", ""), enfTyp.fnumbezzera, 1)) 'Pole 6
         ' This follows the same six-character rule as FillB_DekDaneUB but has no employer check.
-        If _Osoba("Etat", "") = 0 AndAlso _Osoba("etat1", "") = 0 Then   'Pole 9,10
+        If _Osoba("Etat", 0) = 0 AndAlso _Osoba("etat1", 0) = 0 Then   'Pole 9,10
             PID(Space(6))
         Else
             PID(Fmt(_Osoba("Etat", ""), enfTyp.fstr, 3))

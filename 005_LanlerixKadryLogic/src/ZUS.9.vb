@@ -73,28 +73,31 @@ Partial Public Class ZUS
     End Function
 
     Public Sub GetPodstSkl_WychowawczyiMacierynskiAll(ByRef PodstawaEmerytalnoRentowa As Decimal, ByRef Sklemerytalna As Decimal, ByRef SklRentowa As Decimal, ByRef PodstawaZdrowotna As Decimal, ByRef SklZdrowotna As Decimal)
-        ' The health outputs are not reset here, so with no matching employee they keep the
-        ' caller's values.
+        ' All outputs are reset here, so with no matching employee they are zero.
         PodstawaEmerytalnoRentowa = 0
         Sklemerytalna = 0
         SklRentowa = 0
+        PodstawaZdrowotna = 0
+        SklZdrowotna = 0
         Dim K As New Kadry
         Dim dt As DataTable = K.PracownicyNameFromGrup(-1)
         Dim PodEmerytzemp As Decimal
         Dim SklEmerztmp As Decimal
         Dim SklRentztmp As Decimal
+        Dim PodZdrtmp As Decimal
+        Dim SklZdrtmp As Decimal
 
         For Each r As DataRow In dt.Rows
             ' Only employees whose insurance code starts with 12100, 12110 or 12400 are
             ' included.
             If ZusCzyKod5Jest(CLng(r("id")), "12100", "12110", "12400") Then
-                GetPodstSkl_WychowawczyiMacierzynski(CLng(r("id")), PodEmerytzemp, SklEmerztmp, SklRentztmp, PodstawaZdrowotna, SklZdrowotna)
-                ' Only the pension base and contributions are summed across employees. The
-                ' health base and contribution are passed straight through, so after the loop
-                ' they hold the last matching employee's values.
+                GetPodstSkl_WychowawczyiMacierzynski(CLng(r("id")), PodEmerytzemp, SklEmerztmp, SklRentztmp, PodZdrtmp, SklZdrtmp)
+                ' The pension and health bases and contributions are summed across employees.
                 PodstawaEmerytalnoRentowa += PodEmerytzemp
                 Sklemerytalna += SklEmerztmp
                 SklRentowa += SklRentztmp
+                PodstawaZdrowotna += PodZdrtmp
+                SklZdrowotna += SklZdrtmp
             End If
         Next
 
@@ -105,6 +108,7 @@ Partial Public Class ZUS
         PodstawaEmerytalnoRentowa = 0
         Sklemerytalna = 0
         SklRentowa = 0
+        PodstawaZdrowotna = 0
         _Osoba = New Kadry.cPracownik(PracID)
         If ZusCzyKod5Jest2(_Osoba.KodUbezpieczenia, "12100", "12110") Then
             'Czy jest  12100 12110

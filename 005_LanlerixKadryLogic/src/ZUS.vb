@@ -165,7 +165,7 @@ Partial Public Class ZUS
     End Function
 
 
-    Function GenerateDeclariationForGroup(ByVal TypDeklaracji As String, ByVal Identyfikator As String, ByVal GroupID As Long, ByVal Data As DateTime, ByVal RetMsg As String) As Boolean
+    Function GenerateDeclariationForGroup(ByVal TypDeklaracji As String, ByVal Identyfikator As String, ByVal GroupID As Long, ByVal Data As DateTime, ByRef RetMsg As String) As Boolean
         Dim Kadry As New Kadry
 
         PracIdSql = Kadry.GetSqlPracownicyIDFromGroup(GroupID, "id", False, False)
@@ -314,6 +314,7 @@ Partial Public Class ZUS
                 Fill_StartDOK(Typ)
                 Fill_EndDOK(Typ)
             Case ZUA, ZZA, ZIUA, ZCNA, ZCZA, ZWUA
+                MessageStep = 100 / _Osoby.Rows.Count
                 For Each Row As DataRow In _Osoby.Rows
                     _Osoba = New Kadry.cPracownik(Row("id"))
 
@@ -344,12 +345,12 @@ Partial Public Class ZUS
                 Next
                 Select Case Typ
                     Case ZCNA
-                        ' These updates are not limited to the processed employees. They reset
+                        ' This update is not limited to the processed employees. It resets
                         ' UPR_rodzaj for every family row with the given innyadres, which
                         ' takes them out of the UPR_rodzaj 1 or 2 filter in Fill_ZCNA.
                         ADONET.ExecuteQuery(ConnectionString, "UPDATE pracownicyrodzina SET UPR_rodzaj=0 WHERE innyadres=1", False)
                     Case ZCZA
-                        ADONET.ExecuteQuery(ConnectionString, "UPDATE pracownicyrodzina SET UPR_rodzaj=0 WHERE innyadres=0", False)
+                        ADONET.ExecuteQuery(ConnectionString, "UPDATE pracownicyrodzina SET UPR_rodzaj=0 WHERE innyadres=0 AND prac_id IN (" & PracIdSql & ")", False)
                 End Select
 
 

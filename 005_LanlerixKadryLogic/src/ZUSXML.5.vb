@@ -98,6 +98,8 @@ Partial Public Class ZUSXML
 
     Private Function Fill_ZSWA_Prac(ByVal PracID As Long, ByVal Status As Integer, ByVal StartRow As Integer, ByVal Rok As Integer) As Boolean
         Dim Prac As New Kadry.cPracownik(PracID)
+        Dim dt As DataTable = KadryLogic.ZusSzczegolneWarunkiListaDeklaracjaZUSDetale(PracID, Status, Rok)
+        If StartRow >= dt.Rows.Count Then Return False
         WriteBlok("III")
 
         Writer.WriteStartElement("A")
@@ -115,8 +117,7 @@ Partial Public Class ZUSXML
         FIllB_TytulUbezpieczenia(Prac, "")
         Writer.WriteEndElement()
 
-        Dim dt As DataTable = KadryLogic.ZusSzczegolneWarunkiListaDeklaracjaZUSDetale(PracID, Status, Rok)
-        Dim MoreData As Boolean = True
+        Dim MoreData As Boolean = StartRow + 4 < dt.Rows.Count
         For i As Integer = 0 To 3
             ' Running past the end of the rows stops this block and also ends the caller's loop.
             If StartRow + i >= dt.Rows.Count Then

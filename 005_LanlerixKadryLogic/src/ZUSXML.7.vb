@@ -17,7 +17,7 @@ Partial Public Class ZUSXML
         Writer.WriteStartElement(Sekcja)
         Writer.WriteElementString("p1", Prac("KOD_ZAWODU", ""))
         Writer.WriteElementString("p2", Prac("PracaSpec_KOD", ""))
-        If Not (Prac("PracaSpec_OD", "") Is Nothing And Prac("PracaSpec_DO", "") Is Nothing) Then
+        If Not (Fstr(Prac("PracaSpec_OD", "")) = "" And Fstr(Prac("PracaSpec_DO", "")) = "") Then
             ' The two dates sit inside p3; each is left out by itself when it is empty or not a
             ' date.
             Writer.WriteStartElement("p3")
@@ -360,6 +360,7 @@ Partial Public Class ZUSXML
         Next
         ' Returns the number of filled entries, 0 when nothing matched. Each matching period
         ' resizes the array and restarts at 1.
+        If i = 0 Then Return 0
         Return i - 1
 
     End Function

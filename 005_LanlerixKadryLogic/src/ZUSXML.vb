@@ -94,6 +94,7 @@ Partial Public Class ZUSXML
         Message = New frmMessage
         MessageZaawansowanie = 0
         Message.ShowMessage("Obliczanie deklaracji ZUS [" & DocType & "]", 0)
+        Try
         Me.StaleInit()
         Me._FirmaDane = New Firma(False)
 
@@ -120,7 +121,7 @@ Partial Public Class ZUSXML
                 'uwzględnić trzeba wszystkich aktywnych oraz wszystkich zwolnionych w obecnym miesiącu
                 If DocType = ZCNA OrElse DocType = ZWUA Then TakZmiany = True
                 dtPracownicy = ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE " & _
-                 "ID IN (" & Me._PracIDSql & ")", False, "ADO.NET")
+                 "ID IN " & Me._PracIDSql, False, "ADO.NET")
                 ' With no rows the step is infinite, but the loop body never runs, so progress is
                 ' never advanced.
                 MessageStep = 100 / dtPracownicy.Rows.Count
@@ -184,8 +185,10 @@ Partial Public Class ZUSXML
         ' The root closing tag is written after every branch so the file always ends the same way,
         ' even when a branch wrote nothing.
         Writer.WriteRaw("</KEDU>")
-        Me.CloseFile()
-        Me.Message.Close()
+        Finally
+            Me.CloseFile()
+            Me.Message.Close()
+        End Try
         ' The file is closed first, since Windows cannot delete a file that is still open.
         If TakZmiany Then DeleteFile()
         ' Returns False when the file was not created or held no changes; the other document types

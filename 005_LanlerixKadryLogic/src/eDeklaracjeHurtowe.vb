@@ -46,6 +46,7 @@ Public Class eDeklaracjeHurtowe
         Filename += ".dek"
         ' An empty string tells the caller the file could not be opened.
         If Not CreateFile(Filename, Append) Then Return ""
+        Try
         ' The company header is written only to a new file, so appended sets share one [FIRMA]
         ' section.
         If Not Append Then FillNaglowek()
@@ -57,7 +58,9 @@ Public Class eDeklaracjeHurtowe
             Case "pit11" : FillPit11(pit11, Version, ROk, Mies)
             Case "pit8ar" : FillPit8ar(pit8ar, Version, ROk, Mies)
         End Select
-        CloseFile()
+        Finally
+            CloseFile()
+        End Try
         Return Path + Filename
     End Function
 
@@ -122,7 +125,7 @@ Public Class eDeklaracjeHurtowe
                 ' 34 are all zero.
                 CorrectFieldKoszty(28)
                 CorrectZerowaSuma(29, 34)
-                Fill_PozycjeSzczegolowe(DocType, 1, 77, przeliczajamiee & "28,", ",32,40,43,47,50,56,60,65,66,75,76,79,84,85,86,", ",5,8,", ",16,")
+                Fill_PozycjeSzczegolowe(DocType, 1, 86, przeliczajamiee & "28,", ",32,40,43,47,50,56,60,65,66,75,76,79,84,85,86,", ",5,8,", ",16,")
             Case Else
                 For j = 1 To 24 : przeliczajamiee += j & "," : Next
                 CorrectNIP(10)
@@ -142,7 +145,7 @@ Public Class eDeklaracjeHurtowe
 
         Select Case Version
             Case CType(22, String)
-                For j = 1 To 24 : przeliczajamiee += j & "," : Next
+                For j = 1 To 28 : przeliczajamiee += j & "," : Next
                 CorrectNIP(11)
                 CorrectZagranicznyNIP(13)
                 CorrectKraj(18)

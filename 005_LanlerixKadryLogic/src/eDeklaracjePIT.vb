@@ -76,9 +76,11 @@ Public Class eDeklaracjePIT
         If CreateFile(FN) = False Then Exit Sub
 
 
+        Try
         ' Must be the first thing written, before the root element.
         Writer.WriteRaw("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
 
+        ns = "http://crd.gov.pl/wzor/"
         Select Case DocType
             Case pit4r
                 Select Case Version
@@ -139,7 +141,9 @@ Public Class eDeklaracjePIT
         End Select
         Writer.WriteEndElement()
 
-        CloseFile()
+        Finally
+            CloseFile()
+        End Try
     End Sub
     Private Sub FillPIT8ar(ByVal Version As String, ByVal ROk As Integer)
         Fill_Naglowek(pit8ar, Version, ROk)
@@ -370,9 +374,9 @@ Wyjscie:
 
     Private Sub CorrectFieldKoszty(ByVal NumerPola As Integer)
         Dim NazwaPola As String = "P" & NumerPola
-        ' Or evaluates both sides, so the key must exist or ToString fails on Nothing. A value of
+        ' The blank test runs first, so the key must exist or ToString fails on Nothing. A value of
         ' 5 or blank becomes "1".
-        If _params(NazwaPola) = 5 Or _params(NazwaPola).ToString.Trim = "" Then
+        If _params(NazwaPola).ToString.Trim = "" OrElse _params(NazwaPola) = 5 Then
             _params.Remove(NazwaPola)
             _params.Add(NazwaPola, "1")
         End If

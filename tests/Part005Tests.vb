@@ -426,6 +426,20 @@ Public Class Part005DbTests
         Assert.Equal(500D, p.SrednieMiesieczneWynagrodzenie(Place.enSkladnikiTraktujJako.WynagrodzenieBrutto, 1, 2024, 1, 2, True))
     End Sub
 
+    ' A pay formula's "@n" sums the month and the n months before it, also across the new year: in
+    ' March "Brutto@4" takes November to March.
+    <Fact>
+    Public Sub FormulaSumOverEarlierMonthsReachesIntoThePreviousYear()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Brutto',45)")
+        For Each m As Integer() In New Integer()() {New Integer() {2025, 10}, New Integer() {2025, 11}, New Integer() {2025, 12}, New Integer() {2026, 1}, New Integer() {2026, 2}, New Integer() {2026, 3}}
+            Okres(m(0), m(1))
+            ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) SELECT 1,MAX(id),1,100 FROM placeokresy")
+        Next
+        Dim c As New KadryApplication.MyCalc(#3/1/2026#) With {.PracID = 1}
+        c.Okres.Rok = 2026 : c.Okres.Miesiac = 3
+        Assert.Equal(500D, c.LookIdentifier("Brutto@4"))
+    End Sub
+
     ' GUS Z-06 job: releases counted by how the contract ended, women apart; part-timers left out.
     <Fact>
     Public Sub ReleasesByTheWayTheContractEnded()

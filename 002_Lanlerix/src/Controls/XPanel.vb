@@ -910,7 +910,9 @@ Partial Public Class XPanel
         End If
 
         g.FillEllipse(Brushes.White, region)
-        g.DrawEllipse(New Pen(ellipseColor), region)
+        Using ellipsePen As New Pen(ellipseColor)
+            g.DrawEllipse(ellipsePen, region)
+        End Using
 
         ' Chevron spacing is a quarter of the circle, 4 pixels.
         Me.DrawChevronsAIC(g, region.X, region.Y, region.Width / 4)
@@ -920,7 +922,9 @@ Partial Public Class XPanel
         region.Y -= 1
         region.Width += 2
         region.Height += 2
-        g.DrawEllipse(New Pen(chevronColor), region)
+        Using chevronPen As New Pen(chevronColor)
+            g.DrawEllipse(chevronPen, region)
+        End Using
 
         ' Width taken by the circle, used to shorten the caption text.
         Return dim32

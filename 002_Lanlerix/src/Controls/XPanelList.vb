@@ -142,7 +142,9 @@ Public Class XPanelList
                            Height - BackgroundImage.Height - 2)
 
             img = New ImageUtility(System.Reflection.Assembly.GetExecutingAssembly())
-            pevent.Graphics.DrawImage(img.MakeTransparent(BackgroundImage), pt)
+            Using bgImg As Image = img.MakeTransparent(BackgroundImage)
+                pevent.Graphics.DrawImage(bgImg, pt)
+            End Using
         End If
     End Sub
 

@@ -1166,6 +1166,7 @@ Public Class dsGrid
         Return False
     End Function
     Private Sub MarkClear()
+        If SelectedItem Is Nothing Then Exit Sub
         SelectedItem.Marked = False
         MeRefresh(False, True)
     End Sub

@@ -126,13 +126,15 @@ Public Class dsPanel
     End Sub
 
     Private Sub DrawRoundedRectangle(ByVal G As Graphics, ByVal P As Pen, ByVal R As Rectangle, ByVal RoundWidth As Integer)
-        Dim p1 As Drawing2D.GraphicsPath = GetPathRoundedRectangle(R, RoundWidth)
-        G.DrawPath(P, p1)
+        Using p1 As Drawing2D.GraphicsPath = GetPathRoundedRectangle(R, RoundWidth)
+            G.DrawPath(P, p1)
+        End Using
     End Sub
 
     Private Sub FillRoundedRectangle(ByVal G As Graphics, ByVal B As Brush, ByVal R As Rectangle, ByVal RoundWidth As Integer)
-        Dim p1 As Drawing2D.GraphicsPath = GetPathRoundedRectangle(R, RoundWidth)
-        G.FillPath(B, p1)
+        Using p1 As Drawing2D.GraphicsPath = GetPathRoundedRectangle(R, RoundWidth)
+            G.FillPath(B, p1)
+        End Using
     End Sub
 
     Private Sub DrawZakladka(ByVal G As Graphics, ByVal P As Pen, ByVal R As Rectangle, ByVal R1 As Rectangle, ByVal RoundWidth As Integer)

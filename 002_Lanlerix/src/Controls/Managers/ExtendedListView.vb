@@ -382,8 +382,8 @@ Namespace Controls.Managers
                 Dim itemY As Object = CType(y, ListViewItem).SubItems(Column).Text
                 Select Case ColumnType.Name.ToUpper
                     Case "DATETIME", "DATE"
-                        itemX = CDate(itemX)
-                        itemY = CDate(itemY)
+                        itemX = If(CStr(itemX).Trim() = "", Date.MinValue, CDate(itemX))
+                        itemY = If(CStr(itemY).Trim() = "", Date.MinValue, CDate(itemY))
                     Case "INTEGER", "DOUBLE", "INT16", "INT32", "INT64", "DECIMAL", "SINGLE"
                         itemX = If(CStr(itemX).Trim() = "", Double.NegativeInfinity, CDbl(itemX))
                         itemY = If(CStr(itemY).Trim() = "", Double.NegativeInfinity, CDbl(itemY))

@@ -6,6 +6,8 @@ Public Class KwotySlownieTests
     Public Sub AmountInWords()
         Dim k As New Lanlerix.Common.KwotySlownie()
         Assert.Equal("jeden milion dwieście trzydzieści cztery tysiące pięćset sześćdziesiąt siedem złotych 89/100", k.Slownie(1234567.89D).Trim())
+        ' Groups ending in 12 to 14 take the genitive plural, whatever their hundreds.
+        Assert.Equal("trzysta dwanaście milionów dwieście trzynaście tysięcy sto czternaście złotych", k.Slownie(312213114D).Trim())
     End Sub
 End Class
 
@@ -66,6 +68,13 @@ Public Class Part002Tests
         Dim again As New Lanlerix.Common.Xml.Dictionary(file)
         Assert.Equal("wdowiec", again.GetName("stan", "3"))
         Assert.Equal("CASE s WHEN 1 THEN 'wolny' WHEN 2 THEN 'żonaty' WHEN 3 THEN 'wdowiec'  END", again.GetCaseString("stan", "s"))
+
+        ' The next ID follows the highest one, also when the items are not in ID order.
+        file = TempXml("<?xml version=""1.0"" encoding=""utf-8""?><sections><section name=""plec""><item key=""2"" value=""kobieta"" /><item key=""1"" value=""mężczyzna"" /></section></sections>")
+        Call New Lanlerix.Common.Xml.Dictionary(file).AddName("plec", "inna")
+        again = New Lanlerix.Common.Xml.Dictionary(file)
+        Assert.Equal("kobieta", again.GetName("plec", "2"))
+        Assert.Equal("inna", again.GetName("plec", "3"))
     End Sub
 
     ' Rows are saved as SQL text: decimals with a dot, dates month first, booleans as 1/0, under the
@@ -85,6 +94,29 @@ Public Class Part002Tests
         Dim b As New Lanlerix.Common.ADONET.SqlBuilder
         Assert.Equal("INSERT INTO t (nazwa,kwota,data,aktywny) VALUES ('Jan',1234.5,'3/5/2024',1)", b.GetInsertSql("t", r))
         Assert.Equal("UPDATE t SET nazwa='Jan',kwota=1234.5,data='3/5/2024',aktywny=1 WHERE id=7", b.GetUpdateSql("t", r, 7))
+        ' A date read year first, as the database gives it, keeps its day and month.
+        Assert.Equal("'12/30/2001'", Lanlerix.Common.Formating.ToDBDateFromDBString("2001-12-30"))
+    End Sub
+
+    ' Edit fields: a number that can't be read, or hours with no minutes after the comma, is
+    ' marked wrong when the field is left, not taken as valid or thrown.
+    <Fact>
+    Public Sub NumberFieldMarksUnreadableTextWrong()
+        Dim Kultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+        Try
+            Using tb As New Lanlerix.Controls.dsTextBox With {.Type = GetType(Decimal)}
+                tb.Text = "12.50"
+                tb.Validate()
+                Assert.False(tb.IsValid)
+                tb.SystemGodzinowy = True
+                tb.Text = "7,"
+                tb.Validate()
+                Assert.False(tb.IsValid)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Kultura
+        End Try
     End Sub
 
     ' Pay amounts round half away from zero.

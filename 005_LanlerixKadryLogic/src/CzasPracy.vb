@@ -120,7 +120,7 @@ Partial Public Class CzasPracy
         M1 += M2
 
         ' A negative total of minutes, possible with negative inputs, borrows an hour so that M
-        ' ends up in 0..59.
+        ' ends up in 0..59; a negative result then takes the minutes' sign, as in OdejmijGodziny.
         While M1 < 0
             M1 += 60
             H1 -= 1
@@ -129,6 +129,10 @@ Partial Public Class CzasPracy
             M1 -= 60
             H1 += 1
         End While
+        If H1 < 0 AndAlso M1 > 0 Then
+            H1 += 1
+            M1 -= 60
+        End If
 
         Dim ret As Decimal
         TimeToDecimal(ret, H1, M1)

@@ -114,11 +114,11 @@ Partial Public Class Place
         Dim SQL As String = "DELETE FROM placepracownicyskladniki WHERE wyplata_nr=" & DefNumer
         Select Case OsobaTyp
             Case enTypWyboruOsoby.Jeden
-                SQL &= "and prac_id=" & GroupPracID
+                SQL &= " and prac_id=" & GroupPracID
 
             Case enTypWyboruOsoby.Grupa
                 Dim DbAliasPliki As New Kadry
-                SQL &= "and prac_id IN " & DbAliasPliki.GetSqlPracownicyIDFromGroup(GroupPracID, "id", False, False)
+                SQL &= " and prac_id IN " & DbAliasPliki.GetSqlPracownicyIDFromGroup(GroupPracID, "id", False, False)
 
             ' No employee filter is added here, so the delete covers every employee for this
             ' definition number.

@@ -365,10 +365,10 @@ Partial Public Class Place
             Sql &= " and okres_id IN (" & TmpSQL & ")"
         End If
         If TypListy < 100 Or TypListy >= 1000 Then
-            Sql &= "GROUP BY LP.numer,LP.nazwa,LP.dla_prac,LP.data,LP.OKRES_ID,LP.rok,LP.mies "
+            Sql &= " GROUP BY LP.numer,LP.nazwa,LP.dla_prac,LP.data,LP.OKRES_ID,LP.rok,LP.mies "
             Sql &= "ORDER BY LP.rok,LP.mies,LP.numer"
         Else
-            Sql &= "GROUP BY LP.numer,LP.data "
+            Sql &= " GROUP BY LP.numer,LP.data "
             Sql &= "ORDER BY LP.data"
         End If
         tabela = ADONET.GetQuery(ConnectionString, Sql, False, "ADO.NET")

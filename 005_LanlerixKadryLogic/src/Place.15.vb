@@ -348,10 +348,10 @@ Partial Public Class Place
         For IleMies = 1 + MinusMies To IleMiesWstecz + MinusMies
             Dim TmpMies As Long = Miesiac - IleMies
             Dim TmpRok As Long = Rok
-            If TmpMies < 1 Then
+            Do While TmpMies < 1
                 TmpMies = 12 + TmpMies
                 TmpRok = TmpRok - 1
-            End If
+            Loop
             SqlOkres = "(SELECT ID FROM placeokresy WHERE " & FieldNameRok & "=" & TmpRok & " and " & FieldNameMies & "=" & TmpMies & ")"
             Dtb = Lanlerix.Common.ADONET.GetQuery(ConnectionString, Sql1 & SqlOkres, False, "ADO.NET")
             If Lanlerix.Common.ADONET.IsRecord(Dtb) Then

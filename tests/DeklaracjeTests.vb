@@ -91,6 +91,17 @@ Public Class DeklaracjeTests
         Assert.Contains("<p4>6000.00</p4>", rca.DocumentElement.InnerXml)
     End Sub
 
+    ' PIT declarations job: a PIT-4 saved again for the same month replaces the one saved before,
+    ' and reading it gives the new fields.
+    <Fact>
+    Public Sub PitDeclarationSavedAgainReplacesTheFirst()
+        Dim f As New Firma(False)
+        f.DeklaracjaPITSave("PIT4", 16, New Hashtable From {{"P1", "100"}}, 2026, 11)
+        f.DeklaracjaPITSave("PIT4", 16, New Hashtable From {{"P1", "200"}}, 2026, 11)
+        Assert.Equal("200", f.DeklaracjaPITGet("PIT4", 2026, 11).PolaFieldValue(1))
+        Assert.Equal(1, ADONET.GetQuery(f.ConnectionString, "SELECT id FROM deklaracje").Rows.Count)
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>

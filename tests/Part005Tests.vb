@@ -30,6 +30,17 @@ Public Class Part005Tests
         Assert.Equal(160.5D, k.ConvertFromSystemGodzinowy().GodzinyRobocze)
     End Sub
 
+    ' A negative balance in hour.minute keeps its minutes on the same side of zero: 1:15 - 2:30 is
+    ' -1:15, minus half an hour stays negative, and -1:30 is -1,5 decimal hours.
+    <Fact>
+    Public Sub NegativeHoursAndMinutesKeepTheirSign()
+        Dim cp As New CzasPracy("Data Source=localhost")
+        Assert.Equal(-1.15D, cp.OdejmijGodziny(1.15D, 2.3D))
+        Assert.Equal(-0.45D, cp.OdejmijGodziny(-0.3D, 0.15D))
+        Assert.Equal(-1.3D, cp.DodajGodziny(0D, -1.3D))
+        Assert.Equal(-1.5D, CzasPracy.NaDziesietne(-1.3D))
+    End Sub
+
     ' Financial constants are keyed by their dictionary names: the annual tax scale PIT-40 reads
     ' (74-83) has names of its own, so these constants neither go missing nor collide.
     <Fact>
@@ -314,6 +325,24 @@ Public Class Part005DbTests
         Dim dt As DataTable = New Place().KartaWynagrodzenDefiniowanaGet(1, 1001, 2024, 12, 0, True, 0, kolumny, False)
         Assert.Equal("12", dt.Rows(0)("val1"))
         Assert.Equal(1379.23D, CDec(dt.Rows(0)("val2")))
+    End Sub
+
+    ' Hour-system attendance import: a day whose night hours are left empty still counts, and
+    ' the month's row is written.
+    <Fact>
+    Public Sub HourSystemImportCountsAnEmptyColumnAsZero()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO obecnoscidetail (prac_id,data,godzinynormalne,godzinynocne,godzinyrazem,nadgodziny0,nadgodziny1,nadgodziny2,nadgodziny3,odpracowane) VALUES (1,'5/6/2024',7.3,NULL,7.3,0,0,0,0,7.3),(1,'5/7/2024',8,1,8,0,0,0,0,8)")
+        Call New CzasPracy(Cs).ObecnoscSetImport(1, 2024, 5, True)
+        Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT godzinynormalne,godzinynocne,dniprzepracowane FROM obecnosci WHERE prac_id=1 and rok=2024 and miesiac=5")
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal({15.3D, 1D, 2D}, {CDec(dt.Rows(0)(0)), CDec(dt.Rows(0)(1)), CDec(dt.Rows(0)(2))})
+    End Sub
+
+    ' Payroll lists screen: the lists other than contract lists are those of the chosen month only.
+    <Fact>
+    Public Sub PayrollListsOfOneKindAreThoseOfTheMonth()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_listaplac (deflista_id,nr,numer,nazwa,rok,mies) VALUES (1,1,'1/2024','Płace','2024','5'),(1,2,'2/2024','Płace','2024','4')")
+        Assert.Equal(1, New Place().ListyPlacDataForGrid(1, 2024, 5).Rows.Count)
     End Sub
 
     ' Missing-examinations list: an employee with no examination of a kind is listed without dates.

@@ -870,7 +870,7 @@ Public Class frmMain
             If pr.PracownicySa = False Then
                 Me.ShowForm("pierwszy.start")
             Else
-                If pr.SystemGodzinowy() And v.GetVariable("program", "test.waznosci", "") Then
+                If pr.SystemGodzinowy() And v.GetVariable("program", "test.waznosci", CStr(False)) Then
                     ' Wykonanie testu ważności - w kreatorze z tym jest spory problem.
                     fSplashStatus("Wykonuję dodatkowe testy ważności")
                     If pr.TestyWaznosci(d, v.GetVariable("program", "test.waznosci2", CStr(False))) Then

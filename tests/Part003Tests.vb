@@ -147,6 +147,39 @@ Public Class Part003Tests
         End Using
     End Sub
 
+    ' pracownicy.historia: the length of a period of employment in years, months and days, both
+    ' ends counted. A year step over 29 February, a start on the 31st and a month step into February
+    ' rolled into March, so a whole year came out as one year and twelve months.
+    <Fact>
+    Public Sub EmploymentPeriodLengthOverFebruary()
+        Using f As New frmPracHistoriaZatrudnienia
+            Dim m = f.GetType().GetMethod("RoznicaDat", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim staz = Function(od As Date, doDnia As Date) CType(m.Invoke(f, New Object() {od, doDnia}), Integer())
+            Assert.Equal({2, 0, 0}, staz(#3/1/2019#, #2/28/2021#))
+            Assert.Equal({5, 0, 0}, staz(#3/1/2019#, #2/29/2024#))
+            Assert.Equal({0, 1, 1}, staz(#1/31/2021#, #3/1/2021#))
+            Assert.Equal({0, 2, 0}, staz(#12/30/2020#, #2/28/2021#))
+        End Using
+    End Sub
+
+    ' listy.plac.definiowanie: a column name holding the separator "#" is saved and read back as
+    ' one name; it split into a bogus item, and reading the template failed.
+    <Fact>
+    Public Sub PayListColumnNameWithSeparatorReadsBack()
+        Using f As New frmPlaceDefListy
+            Dim t = f.GetType()
+            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim nazwy = CType(t.GetField("_kolumnyNazwy", flags).GetValue(f), String())
+            Dim kolumny = CType(t.GetField("_kolumny", flags).GetValue(f), Microsoft.VisualBasic.Collection())
+            t.GetMethod("ListInit", flags).Invoke(f, Nothing)
+            nazwy(5) = "Premia #2"
+            Dim zapis = CStr(t.GetMethod("KolumnsCode", flags).Invoke(f, {5}))
+            t.GetMethod("KolumnsDecode", flags).Invoke(f, {zapis, 5})
+            Assert.Equal("Premia 2", nazwy(5))
+            Assert.Equal(0, kolumny(5).Count)
+        End Using
+    End Sub
+
     ' zus.deklaracje (RMUA, IMUA) and the other wizards that hide themselves to print: the last step
     ' hides the modal wizard and shows the modal print dialog, after which the window manager makes
     ' the main window, itself modal, the active one (as openbox does). Mono then ignored the wizard's

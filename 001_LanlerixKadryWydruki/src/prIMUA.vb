@@ -658,7 +658,7 @@ Public Class prIMUA
         czesc &= c.GetName("kodtytulubezp2", Pracownik.KodUbezpieczenia6th)
 
         ' The wrap box is 57 high, and Y moves by 57 however long the text is.
-        DrawStringWrap(g, czesc, Fonts(enStandardFont.Tekst8), Brushes.Black, New Rectangle(23, Y, cols(6), 57), 1, -1)
+        DrawStringWrap(g, czesc, Fonts(enStandardFont.Tekst8), Brushes.Black, New Rectangle(23, Y, cols(6) - 23, 57), 1, -1)
         Y += 57
         Y += 5
 

@@ -101,7 +101,7 @@ Public Class prKadryUmowaoPraceRozwiazanie
                 If Umowa.RozwiazanieData <> "#12:00:00 AM#" Then
                     Tmp = Tmp & Umowa.RozwiazanieData
                 End If
-                Dim RozwiazanieData As New Rectangle(23, TmpHeight, Sep(4), 57)
+                Dim RozwiazanieData As New Rectangle(23, TmpHeight, Sep(4) - 23, 57)
                 DrawStringWrap(g, Tmp, Fonts(enStandardFont.Tekst8B), StandardBrush, RozwiazanieData, 0, -1)
 
                 TmpHeight += 57
@@ -117,7 +117,7 @@ Public Class prKadryUmowaoPraceRozwiazanie
                 If Umowa.RozwiazanieData <> "#12:00:00 AM#" Then
                     Tmp = Tmp & Umowa.RozwiazanieData
                 End If
-                Dim RozwiazanieData As New Rectangle(23, TmpHeight, Sep(4), 57)
+                Dim RozwiazanieData As New Rectangle(23, TmpHeight, Sep(4) - 23, 57)
                 DrawStringWrap(g, Tmp, Fonts(enStandardFont.Tekst8B), StandardBrush, RozwiazanieData, 0, -1)
                 TmpHeight += 57
         End Select
@@ -137,7 +137,7 @@ Public Class prKadryUmowaoPraceRozwiazanie
         End Select
         ' The reasons text gets a fixed 209-unit box, and the height advances by the same amount
         ' whatever the text length.
-        Dim Przyczyny As New Rectangle(23, TmpHeight, Sep(4), 209)
+        Dim Przyczyny As New Rectangle(23, TmpHeight, Sep(4) - 23, 209)
         DrawStringWrap(g, Umowa.ROzwiazaniePrzyczyny, Fonts(enStandardFont.Tekst8B), StandardBrush, Przyczyny, 0, -1)
         TmpHeight += 209
 
@@ -167,7 +167,7 @@ Public Class prKadryUmowaoPraceRozwiazanie
                 RamkaAddWysokosc(TmpHeight)
                 RamkaPojedyncza(g, "przysługuje Panu(Pani) prawo wniesienia odwołania do Sądu Rejonowego - Sądu Pracy w", Sep(0), Sep(4), TmpHeight, enWypelnienie.Brak)
                 RamkaAddWysokosc(TmpHeight)
-                Dim Sad As New Rectangle(23, TmpHeight, Sep(4), 38)
+                Dim Sad As New Rectangle(23, TmpHeight, Sep(4) - 23, 38)
                 DrawStringWrap(g, LogicKadry.SadPracyPracownika(PracID), Fonts(enStandardFont.Tekst8), StandardBrush, Sad, 0, -1)
                 TmpHeight += 38
                 If Parameters("komisja", False) Then

@@ -92,14 +92,14 @@ Public Class prKadryUmowaoPraceWypowiedzenie
                 RamkaAddWysokosc(tmpHeight)
                 ' The reasons text gets a fixed 95-unit box, and the height advances by the same
                 ' 95, so the next group's position never depends on the text length.
-                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4), 95)
+                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4) - 23, 95)
                 DrawStringWrap(g, Aneks.ROzwiaznaniePrzyczyny, Fonts(enStandardFont.Tekst8B), StandardBrush, tmpRectangle, 0, -1)
                 tmpHeight += 95
                 tmpHeight += 5
                 RamkiGrupujace(g, 3, "Po upływie okresu wypowiedzenia proponuję następujące, nowe warunki umowy o pracę", tmpHeight, enRamkiIloscWierszy.Wiersze18, Sep(4))
                 RamkaPojedyncza(g, "Rodzaj umówionej pracy:", Sep(0), Sep(1), tmpHeight, enWypelnienie.Lekkie)
                 RamkaAddWysokosc(tmpHeight)
-                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4), 38)
+                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4) - 23, 38)
                 ' Empty terms print as "Bez zmian" instead of a blank field, so every proposed
                 ' term is stated explicitly.
                 DrawStringWrap(g, CorrectBezZmian(Aneks.RodzajPracy), Fonts(enStandardFont.Tekst8B), StandardBrush, tmpRectangle, 0, -1)
@@ -110,12 +110,12 @@ Public Class prKadryUmowaoPraceWypowiedzenie
                 RamkaAddWysokosc(tmpHeight)
                 RamkaPojedyncza(g, "Wynagrodzenie:", Sep(0), Sep(1), tmpHeight, enWypelnienie.Lekkie)
                 RamkaAddWysokosc(tmpHeight)
-                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4), 76)
+                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4) - 23, 76)
                 DrawStringWrap(g, CorrectBezZmian(Aneks.Wynagrodzenie), Fonts(enStandardFont.Tekst8B), StandardBrush, tmpRectangle, 0, -1)
                 tmpHeight += 76
                 RamkaPojedyncza(g, "Inne warunki zatrudnienia:", Sep(0), Sep(1), tmpHeight, enWypelnienie.Lekkie)
                 RamkaAddWysokosc(tmpHeight)
-                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4), 76)
+                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4) - 23, 76)
                 DrawStringWrap(g, CorrectBezZmian(Aneks.InneWarunki), Fonts(enStandardFont.Tekst8B), StandardBrush, tmpRectangle, 0, -1)
                 tmpHeight += 95
                 RamkaPodwojna(g, "Godzin dodatku:", CorrectBezZmian(Aneks.GodzinDodatku), Sep(0), Sep(1), Sep(4), tmpHeight, HorizontalAlignment.Left)
@@ -151,7 +151,7 @@ Public Class prKadryUmowaoPraceWypowiedzenie
                 RamkaAddWysokosc(tmpHeight)
                 RamkaPojedyncza(g, "przysługuje panu(i) prawo wniesienia odwołania do Sądu rejonowego - Sądu Pracy w", Sep(0), Sep(4), tmpHeight, enWypelnienie.Brak)
                 RamkaAddWysokosc(tmpHeight)
-                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4), 38)
+                tmpRectangle = New Rectangle(23, tmpHeight, Sep(4) - 23, 38)
                 ' The labour court is looked up per employee, and its name wraps within a 38-unit
                 ' box.
                 DrawStringWrap(g, LogicKadry.SadPracyPracownika(PracID), Fonts(enStandardFont.Tekst8), StandardBrush, tmpRectangle, 0, -1)

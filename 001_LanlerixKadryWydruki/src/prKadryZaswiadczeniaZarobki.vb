@@ -883,9 +883,9 @@ Public Class prKadryZaswiadczeniaZarobki : Inherits prHFBase
         End Select
         RamkaAddWysokosc(y)
         If uwagi <> "" Then
-            ' The note box starts at x 23 and is 680 wide and 38 high. y moves past it by the
+            ' The note box starts at x 23, ends at the frame edge (680) and is 38 high. y moves past it by the
             ' same 38 whatever the length of the text.
-            Dim rect As New Rectangle(23, y, tX2(4), 38)
+            Dim rect As New Rectangle(23, y, tX2(4) - 23, 38)
             DrawStringWrap(g, uwagi, Fonts(enStandardFont.Tekst8), Brushes.Black, rect, 1, -1)
             y += 38
         End If

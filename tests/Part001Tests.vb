@@ -362,6 +362,39 @@ Public Class Part001DbTests
         AssertFirstPageBlank(r, 0, 15, 0, 1168)
     End Sub
 
+    ' Two IMUA entries (two employees in 12/2026, printed for everyone) share one page, and
+    ' no blank second page follows.
+    <Fact>
+    Public Sub ImuaTwoEntriesShareOnePage()
+        Dim cs As String = UseFirm("P001J")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,kod_ubezpieczenia) VALUES ('Kowalski','Jan','011000'),('Nowak','Anna','011000')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,12,0,1,1,2026,12)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Podstawa chorobowo-wypadkowa',55)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,1500),(2,1,1,1600)")
+        Dim r As New prIMUA
+        r.ParametersSet(New Hashtable From {{"prac.typ", 0}, {"pracid", 1L}, {"groupid", -1}, {"rok", 2026}, {"miesiac", 12}})
+        r.Init()
+        Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+    End Sub
+
+    ' A notice of termination (umowa.o.prace.rozwiazanie) and a notice changing the terms
+    ' (umowa.o.prace.wypowiedzenie) print without the answer about the conciliation commission.
+    <Fact>
+    Public Sub NoticesPrintWithoutTheCommissionAnswer()
+        Dim cs As String = UseFirm("P001W")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Kowalski','Jan')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,dataumowy,okres_od,rozwiazana,rozw_typ,rozw_data,rozw_okres) VALUES (1,1,'2026-01-02','2026-01-02',1,1,'2026-12-31','1 miesiąc')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,umowa_id,dataumowy,datazatrudnienia,rozw_data,rozw_okres) VALUES (1,2,1,'2026-11-30','2027-01-01','2026-12-31','1 miesiąc')")
+        Dim r As New prKadryUmowaoPraceRozwiazanie
+        r.ParametersSet(New Hashtable From {{"currentid", 1L}, {"data", #12/14/2026#}})
+        r.Init()
+        Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+        Dim w As New prKadryUmowaoPraceWypowiedzenie
+        w.ParametersSet(New Hashtable From {{"currentid", 2L}, {"data", #12/14/2026#}})
+        w.Init()
+        Assert.Equal(2, Part001Tests.Pages(Dokument(w)))
+    End Sub
+
     ''' <summary>The printout's document (Print.priv_Print).</summary>
     Private Shared Function Dokument(ByVal r As Print) As PrintDocument
         Return CType(GetType(Print).GetProperty("priv_Print", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r), PrintDocument)

@@ -230,7 +230,7 @@ Public Class frmArchiwum
             .FilterIndex = 0
             .Multiselect = False
             .Title = "Wskaż plik archiwum"
-            .ShowDialog()
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim Plik As String = .FileName
             txtZpliku.Text = Plik
         End With

@@ -577,72 +577,75 @@ Public Class frmOpenDb
         If (Not OnlyModul) AndAlso FirmaName = "" Then Exit Function
 
         Common.Status = New Lanlerix.frmMessage
+        Try
 
-        Dim tsql As String
-        Dim dbMngr As New DatabaseManager(_Server, _Auth, _Login, _passwd)
+            Dim tsql As String
+            Dim dbMngr As New DatabaseManager(_Server, _Auth, _Login, _passwd)
 
-        If Not OnlyModul Then
-            'firma 
+            If Not OnlyModul Then
+                'firma 
 
-            Common.Status.ShowMessage("Trwa tworzenie bazy danych firmy...")
-            ' CurrentDirectory() is concatenated directly with the file name, so it must end with
-            ' a path separator.
-            tsql = MyApplication.CurrentDirectory() & "firma.sql"
+                Common.Status.ShowMessage("Trwa tworzenie bazy danych firmy...")
+                ' CurrentDirectory() is concatenated directly with the file name, so it must end with
+                ' a path separator.
+                tsql = MyApplication.CurrentDirectory() & "firma.sql"
+                If Lokalizacja = "" Then
+                    dbMngr.CreateDB(FirmaDB, tsql)
+                Else
+                    dbMngr.CreateDB(FirmaDB, Lokalizacja, tsql)
+                End If
+
+                Common.Status.ShowMessage("Trwa wypełnianie bazy danych firmy...")
+                ' archiwum=0 marks the current row. SymbolFirmy reads the symbol only from the row
+                ' with archiwum=0.
+                tsql = "INSERT INTO firma (archiwum,nazwa,RODZAJ,JednBudzet,JednPozaBudzet) VALUES (0,'" & Replace(FirmaName, "'", "''") & "',1,0,0)"
+
+                dbMngr.ExecuteSQL(FirmaDB, tsql, True)
+
+                'ustawienie domyślnej lokalizacji bazy
+                If LokalizacjaDomyslna Then
+                    Try
+                        Console.WriteLine("Nowa Lokalizacja:" & Lokalizacja)
+                        ' Writes the SQL Server DefaultData registry value through
+                        ' xp_instance_regwrite in master, so later databases created without a
+                        ' location go to this folder. Failures are logged to the console and ignored.
+                        dbMngr.ExecuteSQL("master", "xp_instance_regwrite N'HKEY_LOCAL_MACHINE',N'Software\Microsoft\MSSQLServer\MSSQLServer',N'DefaultData',REG_SZ,N'" & Replace(Lokalizacja, "'", "''") & "'", True)
+                    Catch ex As Exception
+                        Console.WriteLine(ex.Message)
+                        Console.WriteLine(ex.StackTrace)
+                    End Try
+                End If
+            End If
+
+            'modul
+            Common.Status.ShowMessage("Trwa tworzenie bazy danych modułu " & ProgramModulName & "...")
+
+            tsql = MyApplication.CurrentDirectory() & DbManager.GetDBProgramToStringToLower(_Program) & ".sql"
             If Lokalizacja = "" Then
-                dbMngr.CreateDB(FirmaDB, tsql)
+                dbMngr.CreateDB(ProgramDB, tsql)
             Else
-                dbMngr.CreateDB(FirmaDB, Lokalizacja, tsql)
+                dbMngr.CreateDB(ProgramDB, Lokalizacja, tsql)
             End If
 
-            Common.Status.ShowMessage("Trwa wypełnianie bazy danych firmy...")
-            ' archiwum=0 marks the current row. SymbolFirmy reads the symbol only from the row
-            ' with archiwum=0.
-            tsql = "INSERT INTO firma (archiwum,nazwa,RODZAJ,JednBudzet,JednPozaBudzet) VALUES (0,'" & Replace(FirmaName, "'", "''") & "',1,0,0)"
+            ' trza podłączyć programową do firmowej
+            Programy_PostAttachDB(dbMngr, FirmaDB, ProgramDB)
 
-            dbMngr.ExecuteSQL(FirmaDB, tsql, True)
+            Common.Status.ShowMessage("Trwa wypełnianie bazy danych modułu " & ProgramModulName & "...")
+            ' The fill script name is built from the program string and the FillTyp set by frmNew. For
+            ' example, a program string of kpir with FillTyp 2 gives kpir_default2.sql.
+            tsql = MyApplication.CurrentDirectory() & DbManager.GetDBProgramToStringToLower(_Program) & "_default" & Me.FillTyp & ".sql"
+            dbMngr.FillDB(ProgramDB, tsql)
 
-            'ustawienie domyślnej lokalizacji bazy
-            If LokalizacjaDomyslna Then
-                Try
-                    Console.WriteLine("Nowa Lokalizacja:" & Lokalizacja)
-                    ' Writes the SQL Server DefaultData registry value through
-                    ' xp_instance_regwrite in master, so later databases created without a
-                    ' location go to this folder. Failures are logged to the console and ignored.
-                    dbMngr.ExecuteSQL("master", "xp_instance_regwrite N'HKEY_LOCAL_MACHINE',N'Software\Microsoft\MSSQLServer\MSSQLServer',N'DefaultData',REG_SZ,N'" & Replace(Lokalizacja, "'", "''") & "'", True)
-                Catch ex As Exception
-                    Console.WriteLine(ex.Message)
-                    Console.WriteLine(ex.StackTrace)
-                End Try
-            End If
-        End If
+            Common.Status.ShowMessage("Rejestracja bazy...")
 
-        'modul
-        Common.Status.ShowMessage("Trwa tworzenie bazy danych modułu " & ProgramModulName & "...")
+            ' Registration in the common database happens last. If any earlier step throws, the
+            ' created databases exist on the server but are not listed.
+            Register(FirmaName, FirmaDB, ProgramDB, OnlyModul)
 
-        tsql = MyApplication.CurrentDirectory() & DbManager.GetDBProgramToStringToLower(_Program) & ".sql"
-        If Lokalizacja = "" Then
-            dbMngr.CreateDB(ProgramDB, tsql)
-        Else
-            dbMngr.CreateDB(ProgramDB, Lokalizacja, tsql)
-        End If
-
-        ' trza podłączyć programową do firmowej
-        Programy_PostAttachDB(dbMngr, FirmaDB, ProgramDB)
-
-        Common.Status.ShowMessage("Trwa wypełnianie bazy danych modułu " & ProgramModulName & "...")
-        ' The fill script name is built from the program string and the FillTyp set by frmNew. For
-        ' example, a program string of kpir with FillTyp 2 gives kpir_default2.sql.
-        tsql = MyApplication.CurrentDirectory() & DbManager.GetDBProgramToStringToLower(_Program) & "_default" & Me.FillTyp & ".sql"
-        dbMngr.FillDB(ProgramDB, tsql)
-
-        Common.Status.ShowMessage("Rejestracja bazy...")
-
-        ' Registration in the common database happens last. If any earlier step throws, the
-        ' created databases exist on the server but are not listed.
-        Register(FirmaName, FirmaDB, ProgramDB, OnlyModul)
-
-        Common.Status.ShowMessage("Zakończono...", 100)
-        Common.Status.Dispose()
+            Common.Status.ShowMessage("Zakończono...", 100)
+        Finally
+            Common.Status.Dispose()
+        End Try
 
         ' Always returns False, including on success, so callers cannot use the result to tell the
         ' outcome.

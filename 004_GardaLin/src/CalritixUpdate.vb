@@ -103,6 +103,7 @@ Public Class CalritixUpdate
                     RefreshConnectionString()
                     TestServer = Common.TestServer
             End Select
+            frmServer.Dispose()
             If TestServer = Common.TestServerResult.ConnectionFailure Then
                 If MsgBox("Brak dostępu do serwera" & vbCrLf & "Kontynuować ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.No Then
                     Return False

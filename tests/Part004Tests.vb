@@ -172,4 +172,30 @@ Public Class Part004DbTests
         Assert.Equal("Przed", New Data("Arch_firma").GetQuery("SELECT nazwa FROM firma").Rows(0)(0))
         IO.Directory.Delete(dir, True)
     End Sub
+
+    ' Update of the common database (CalritixUpdate): a stored version below the program's is
+    ' brought up to it also where the culture's decimal separator is a dot.
+    <Fact>
+    Public Sub CommonDatabaseUpdatesUnderADotCulture()
+        Dim dm As New DatabaseManager()
+        Dim kultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Try
+            Assert.True(dm.ExecuteSQL("CalritixCommon", "UPDATE DESCRIPTION SET version='1.9'", False))
+            Dim cu As New CalritixUpdate
+            Assert.True(cu.TestDatabase(DbManager.enProgram.Kadry, "99.0.0.0"))
+            Assert.Equal("1.91", cu.GetDatabaseVersion())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = kultura
+            dm.ExecuteSQL("CalritixCommon", "UPDATE DESCRIPTION SET version='1.91'", False)
+        End Try
+    End Sub
+
+    ' A database script that cannot be read is reported to the caller, not run as an empty one.
+    <Fact>
+    Public Sub MissingScriptIsReported()
+        Dim dm As New DatabaseManager()
+        Assert.ThrowsAny(Of Exception)(Sub() dm.CreateDB("Brak_skryptu", "brak_skryptu.sql"))
+        dm.DeleteDB("Brak_skryptu")
+    End Sub
 End Class

@@ -280,7 +280,7 @@ Public Class eDeklaracjeHurtowe
 
     Private Sub CorrectFieldKoszty(ByVal NumerPola As Integer)
         Dim Name As String = "P" & NumerPola
-        If _params(Name) = 5 Or _params(Name).ToString.Trim = "" Then
+        If _params(Name).ToString.Trim = "" OrElse _params(Name) = 5 Then
             _params.Remove(Name)
             _params.Add(Name, "1")
         End If

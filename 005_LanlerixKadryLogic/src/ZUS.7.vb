@@ -183,7 +183,7 @@ Partial Public Class ZUS
         PID(Fmt(_Osoba("nazwiskopan", ""), enfTyp.fstr, 31))    'Pole 2
         PID(Fmt(_Osoba("obywatelstwo", ""), enfTyp.fstr, 22))    'Pole 3
         ' A plec value of 0 gives "M", and any other value gives "K".
-        PID(Fmt(IIf(_Osoba("plec", "") = 0, "M", "K"), enfTyp.fstr, 1))    'Pole 4
+        PID(Fmt(IIf(_Osoba("plec", 0) = 0, "M", "K"), enfTyp.fstr, 1))    'Pole 4
         PID(Fmt(_Osoba("CUDZ_KARTASTALA", ""), enfTyp.fbool, 0))    'Pole 5
         PID(Fmt(_Osoba("CUDZ_KARTACZAS", ""), enfTyp.fbool, 0))    'Pole 6
         PID("</DEOZ>")

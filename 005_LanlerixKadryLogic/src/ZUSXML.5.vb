@@ -161,7 +161,7 @@ Partial Public Class ZUSXML
 
         FillB_DaneIdentPlatnika("II")
 
-        Dim dt As DataTable = Common.ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE ID IN (" & _PracIDSql & ")", False, "ADO.NET")
+        Dim dt As DataTable = Common.ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE ID IN " & _PracIDSql, False, "ADO.NET")
         ' Returning here also keeps the division below from running with a zero count.
         If dt.Rows.Count = 0 Then
             Return False

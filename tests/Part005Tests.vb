@@ -444,6 +444,17 @@ Public Class Part005DbTests
         Assert.Equal(0, New Place().UmowyZleceniaReport(2026, True, 1, Place.enUmowaZleceiaTyp.Wykonywana).Rows.Count)
     End Sub
 
+    ' A contract, and a financial variable, running from the year before to the year after are listed
+    ' for the year between: the yearly contract report and the variables' grid of that year.
+    <Fact>
+    Public Sub RowsSpanningTheWholeYearAreListedForIt()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,datarozpoczecia,datazakonczenia) VALUES (1,1,'12/1/2025','1/31/2027')")
+        Assert.Equal(1, New Place().UmowyZleceniaReport(2026, True, 1, Place.enUmowaZleceiaTyp.Wszystkie).Rows.Count)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (25,1,1,0.018,'4/1/2025','3/31/2027')")
+        Assert.Equal(1, New Place().ZmienneFinansoweDataForGrid(0, 2026).Rows.Count)
+        Assert.Equal(1, New Place().ZmienneFinansoweDataForGrid(1, 2026).Rows.Count)
+    End Sub
+
     ' Months before January are read from December of the year before (earnings certificate).
     <Fact>
     Public Sub AmountsBeforeJanuaryComeFromThePreviousYear()

@@ -102,6 +102,19 @@ Public Class DeklaracjeTests
         Assert.Equal(1, ADONET.GetQuery(f.ConnectionString, "SELECT id FROM deklaracje").Rows.Count)
     End Sub
 
+    ' PIT declarations job, bulk e-declaration file: a PIT-11 (22) whose costs were left empty is written
+    ' with cost code 1, and its address fields 25 to 27 as typed, like the fields before them.
+    <Fact>
+    Public Sub BulkPit11KeepsAddressFieldsAndFillsEmptyCosts()
+        Dim p As New Hashtable From {{"nip", "1234563218"}, {"wyroznik.zestawu", "01"}, {"uskod", "1471"}, {"P8", ""}, {"P9", "x"},
+                                     {"P10", ""}, {"P11", "85031512344"}, {"P12", ""}, {"P25", "Długa"}, {"P26", "12"}, {"P27", "3"}, {"P28", ""}, {"P29", "1000"}}
+        Dim plik As String = New eDeklaracjeHurtowe(Eksport).CreateFile(False, "pit11", "22", 2026, 0, p)
+        Dim linie As String() = System.IO.File.ReadAllLines(plik, System.Text.Encoding.GetEncoding("windows-1250"))
+        Assert.Contains("P026=12", linie)
+        Assert.Contains("P027=3", linie)
+        Assert.Contains("P028=1", linie)
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>

@@ -115,6 +115,21 @@ Public Class DeklaracjeTests
         Assert.Contains("P028=1", linie)
     End Sub
 
+    ' PIT declarations job, e-declaration: two PIT-11 (22) in a row each carry the form's own namespace,
+    ' and costs left empty are written as code 1.
+    <Fact>
+    Public Sub EPit11TwiceKeepsItsNamespaceAndFillsEmptyCosts()
+        Dim p As New Hashtable From {{"nip", "1234563218"}, {"celzlozenia", "1"}, {"uskod", "1471"}, {"osobafizyczna", 0}, {"pelnanazwa", "Firma Testowa"},
+                                     {"regon", "123456785"}, {"pracownik.identyfikatorpit", 0}, {"podatnik.pesel", "85031512344"}, {"podatnik.imiepierwsze", "Anna"},
+                                     {"podatnik.nazwisko", "Nowak"}, {"podatnik.dataurodzenia", #3/15/1985#}, {"KrajKOD", "PL"}, {"P28", ""}, {"P29", "1000"}}
+        Dim e As New eDeklaracjePIT(Eksport)
+        e.CreateXML("pit11", "22", 2026, 0, Now, p)
+        e.CreateXML("pit11", "22", 2026, 0, Now, p)
+        Dim d As System.Xml.XmlDocument = Dokument("Dpit11_V22_R2026_N1234563218_P85031512344.xml")
+        Assert.Equal("http://crd.gov.pl/wzor/2015/02/23/2094/", d.DocumentElement.NamespaceURI)
+        Assert.Equal("1", d.GetElementsByTagName("P_28")(0).InnerText)
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>

@@ -130,6 +130,19 @@ Public Class DeklaracjeTests
         Assert.Equal("1", d.GetElementsByTagName("P_28")(0).InnerText)
     End Sub
 
+    ' ZUS KEDU job, ZSWA: an employee with four periods of work in special conditions gets one block III
+    ' holding all four, and no empty block after it.
+    <Fact>
+    Public Sub ZswaWithFourPeriodsHasOneBlock()
+        For m As Integer = 1 To 4
+            ADONET.ExecuteQuery(Cs, "INSERT INTO zusszczegolnewarunki (prac_id,kod,data_od,data_do,etat,etat1,status) VALUES (1,'01','" & m & "/1/2026','" & m & "/20/2026',1,1,0)")
+        Next
+        Assert.True(New ZUS().GenerateDeclariationForPrac("ZSWA", "01", 1, #11/1/2026#, ""))
+        Dim d As System.Xml.XmlDocument = Dokument("2026_11_ZSWA.xml")
+        Assert.Equal(1, d.GetElementsByTagName("III").Count)
+        Assert.Contains("2026-04-01", d.GetElementsByTagName("III")(0).InnerXml)
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>

@@ -143,6 +143,18 @@ Public Class DeklaracjeTests
         Assert.Contains("2026-04-01", d.GetElementsByTagName("III")(0).InnerXml)
     End Sub
 
+    ' ZUS KEDU job, ZUA of an employee with her ZUS data filled in and no special working time: block X
+    ' has no empty working-time element.
+    <Fact>
+    Public Sub ZuaWithoutSpecialWorkingTimeHasNoEmptyPeriod()
+        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET zglos_spol=1,zglos_zdrow=1,ubezpspol_dataobow='1/5/2015',ubezpspol_emer=1,ubezpspol_rent=1,ubezpspol_chor=1,ubezpspol_wypad=1," &
+            "ubezpspoldobr_emer=0,ubezpspoldobr_rent=0,ubezpspoldobr_chor=0,ubezpzdrow_dataobow='1/5/2015'")
+        Assert.True(New ZUS().GenerateDeclariationForPrac("ZUA", "01", 1, #11/1/2026#, ""))
+        Dim x As System.Xml.XmlNode = Dokument("2026_11_ZUA.xml").GetElementsByTagName("X")(0)
+        Assert.NotNull(x.Item("p1", x.NamespaceURI))
+        Assert.Null(x.Item("p3", x.NamespaceURI))
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>

@@ -318,6 +318,7 @@ ByRef Cancel As Boolean)
             Me.dsGMINADZIELNICA.Value = slownik.Gmina
         End If
         slownik.Close()
+        slownik.Dispose()
     End Sub
 
     Private Sub dsUprawnienieKod_CommandUp( _

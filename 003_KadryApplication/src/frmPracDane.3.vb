@@ -452,6 +452,7 @@ L_Parent:
             dsGMINADZIELNICA.Value = f.Gmina
         End If
         f.Close()
+        f.Dispose()
     End Sub
 
     Private Sub DsPrac_typ_leave(ByVal sender As Object, ByVal keyData As System.Windows.Forms.Keys) Handles DsPracodawca_typ.OnProcessCmdKeyMy

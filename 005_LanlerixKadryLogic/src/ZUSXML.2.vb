@@ -347,9 +347,9 @@ Partial Public Class ZUSXML
 
         FillB_DaneIdentPlatnika("II")
 
-        ' _PracIDSql is placed inside IN (...) as text, so it must hold a comma-separated ID
-        ' list or a subquery.
-        Dim tmpDT As DataTable = ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE ID IN (" & _PracIDSql & ")", False, "ADO.NET")
+        ' _PracIDSql is placed after IN as text; the constructor keeps it wrapped in parentheses,
+        ' so it holds a comma-separated ID list or a subquery.
+        Dim tmpDT As DataTable = ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE ID IN " & _PracIDSql, False, "ADO.NET")
 
         ' With no rows this yields Infinity rather than an error. The loop below then never
         ' runs, so no status is shown.

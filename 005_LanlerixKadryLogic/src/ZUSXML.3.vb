@@ -672,9 +672,9 @@ Partial Public Class ZUSXML
 
         FillB_DaneIdentPlatnika("II")
 
-        ' _PracIDSql is pasted into the IN list as it stands, so it must hold a non-empty
-        ' comma-separated list of IDs. An empty value leaves "IN ()", which is not valid SQL.
-        Dim Pracownicy As DataTable = GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE ID IN (" & _PracIDSql & ")", False, "ADO.NET")
+        ' _PracIDSql is pasted after IN as it stands, already wrapped in parentheses, so it must hold
+        ' a non-empty comma-separated list of IDs. An empty value leaves "IN ()", which is not valid SQL.
+        Dim Pracownicy As DataTable = GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE ID IN " & _PracIDSql, False, "ADO.NET")
 
         ' Double division: 8 employees give 12.5 per employee. With zero rows the result is
         ' infinity, no exception is raised, and the loop below never runs.

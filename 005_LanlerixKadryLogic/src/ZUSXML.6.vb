@@ -489,9 +489,8 @@ Partial Public Class ZUSXML
     End Sub
 
     Private Sub FIllB_DaneOObowUbezpZdrow(ByVal Prac As Kadry.cPracownik, ByVal Sekcja As String)
-        ' The section is skipped only when the date read returns Nothing. p2 reuses the
-        ' KasaCH_KOD code.
-        If Prac("UbezpZdrow_DATAOBOW", "") Is Nothing Then Exit Sub
+        ' The section is skipped when the date is empty. p2 reuses the KasaCH_KOD code.
+        If Fstr(Prac("UbezpZdrow_DATAOBOW", "")) = "" Then Exit Sub
 
         Writer.WriteStartElement(Sekcja)
 
@@ -501,7 +500,7 @@ Partial Public Class ZUSXML
     End Sub
 
     Private Sub FIllB_DaneODobrowUbezpZdrow(ByVal Prac As Kadry.cPracownik, ByVal Sekcja As String)
-        If Prac("UbezpZdrowDobr_DATAOBOW", "") Is Nothing Then Exit Sub
+        If Fstr(Prac("UbezpZdrowDobr_DATAOBOW", "")) = "" Then Exit Sub
         Writer.WriteStartElement(Sekcja)
         WriteData_yyyMMdd("p1", Prac("UbezpZdrowDobr_DATAOBOW", ""))
         Writer.WriteEndElement()

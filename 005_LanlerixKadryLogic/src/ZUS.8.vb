@@ -258,6 +258,7 @@ Partial Public Class ZUS
         Next
         ' Returns 0 when nothing was found. In that case TbNB keeps whatever it held before the
         ' call.
+        If IT = 0 Then Return 0
         Return IT - 1
     End Function
 

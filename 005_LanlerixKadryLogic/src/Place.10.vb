@@ -133,7 +133,7 @@ Partial Public Class Place
 
         Sql = "SELECT id FROM UmowyZleceniaRachunki WHERE prac_id=" & PracID
 
-        Sql &= "and ("
+        Sql &= " and ("
 
         Sql &= "(year(DATARozpoczecia)=" & ROk & " and month(DATARozpoczecia)=" & Mies & ")"
         Sql &= " or "

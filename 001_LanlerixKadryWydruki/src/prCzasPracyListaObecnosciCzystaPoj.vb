@@ -30,7 +30,6 @@ Public Class prCzasPracyListaObecnosciCzystaPoj
         prt_rok = Parameters("rok", "")
         ' One page per employee.
         MaxPage = prt_dt.Rows.Count
-        ' The running number is reset only here, so it continues across pages.
         _Nr = 0
     End Sub
 
@@ -109,7 +108,7 @@ Public Class prCzasPracyListaObecnosciCzystaPoj
             x1 = colPos(1 + 3 * i)
             x2 = colPos(2 + 3 * i)
             x3 = colPos(3 + 3 * i)
-            _Nr += 1
+            _Nr = CurrentDetail + 1
             DrawString(g, _Nr & " " & prac.Nazwisko, x, VSTART + 5, HorizontalAlignment.Center)
             DrawString(g, prac.Imie, x, VSTART + 24, HorizontalAlignment.Center)
 

@@ -100,7 +100,7 @@ Public Class prCzasPracyListaObecnosciCzystaPojNot
                 GodzRob = TableWidth(4 + 3 * i)
                 GodzDyz = TableWidth(5 + 3 * i)
 
-                _Nr = _Nr + 1
+                _Nr = CurrentDetail + 1
                 DrawString(g, _Nr & " " & Prac.Nazwisko, SzerokoscDni, TableTop + 5, HorizontalAlignment.Center)
                 DrawString(g, Prac.Imie, SzerokoscDni, TableTop + 24, HorizontalAlignment.Center)
                 DrawString(g, "Zatr.:" & Prac.DataZatrudnienia & ", etat:" & Prac.WymiarEtatuString, Fonts(Print.enStandardFont.Tekst8), SzerokoscDni, TableTop + 48, HorizontalAlignment.Center)

@@ -201,6 +201,16 @@ Public Class prDeklaracje
         myPen.Dispose()
     End Sub
 
+    ''' <summary>Fills a rectangle in one colour with a brush that is disposed at once.</summary>
+    Protected Sub DekWypelnij(ByVal G As Graphics, ByVal Kolor As Color, ByVal x As Single, ByVal y As Single, ByVal Width As Single, ByVal Height As Single)
+        Using B As New SolidBrush(Kolor)
+            G.FillRectangle(B, x, y, Width, Height)
+        End Using
+    End Sub
+    Protected Sub DekWypelnij(ByVal G As Graphics, ByVal Kolor As Color, ByVal R As Rectangle)
+        DekWypelnij(G, Kolor, R.X, R.Y, R.Width, R.Height)
+    End Sub
+
     Protected Sub DekRamka2(ByVal G As Graphics, ByVal y As Integer, ByVal X1 As Integer, ByVal T1 As String, ByVal T2 As String, Optional ByVal X0 As Integer = -1, Optional ByVal Precision As Integer = 2)
         ' One amount row: label area from X0 to X1 filled light, field number T2 at X1, value
         ' right-aligned at PageWidth. An X0 of -1 means DekRamkaLeft.
@@ -224,7 +234,7 @@ Public Class prDeklaracje
     Protected Sub DekTabLine(ByVal G As Graphics, ByVal Y As Integer, ByVal RowHeight As Integer, ByVal cols() As Integer, Optional ByVal FillFirstCol As Boolean = False)
         ' This draws the row's top line and all column dividers but no bottom line, so the
         ' following row or a closing line ends it. Only the first column can be filled.
-        If FillFirstCol And Not WydrukBezWypelnien Then G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), cols(0), Y, cols(1) - cols(0), RowHeight)
+        If FillFirstCol And Not WydrukBezWypelnien Then DekWypelnij(G, ColorWypelnieniaJasnego, cols(0), Y, cols(1) - cols(0), RowHeight)
         G.DrawLine(DekPen, cols(0), Y, cols(cols.Length - 1), Y)
         For X As Integer = 0 To cols.Length - 1
             G.DrawLine(DekPen, cols(X), Y, cols(X), Y + RowHeight)
@@ -282,7 +292,7 @@ Public Class prDeklaracje
         Else
             ' The dark fill covers only the document number and status cells, from cols(1) to
             ' cols(3). Field 1 stays unfilled.
-            If Not WydrukBezWypelnien Then G.FillRectangle(New SolidBrush(Me.ColorWypelnieniaCiemnego), cols(1), 0, cols(3) - cols(1), DekRamkaHeight)
+            If Not WydrukBezWypelnien Then DekWypelnij(G, Me.ColorWypelnieniaCiemnego, cols(1), 0, cols(3) - cols(1), DekRamkaHeight)
             G.DrawRectangle(DekPen, cols(0), 0, cols(3), DekRamkaHeight)
             G.DrawLine(DekPen, cols(1), 0, cols(1), DekRamkaHeight)
             G.DrawLine(DekPen, cols(2), 0, cols(2), DekRamkaHeight)
@@ -380,7 +390,7 @@ Public Class prDeklaracje
         Next
         Height = Height + (Counts.Length * 1)
 
-        If Not WydrukBezWypelnien Then G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, Height)
+        If Not WydrukBezWypelnien Then DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, Height)
         G.DrawRectangle(DekPen, 0, Y, PageWidth, Height)
 
         ' Y ends TOY below the frame's bottom edge, because the start offset is added once and
@@ -401,8 +411,8 @@ Public Class prDeklaracje
     ''' </summary>
     Protected Sub Dek_MiejsceSkladania(ByVal G As Graphics, ByRef Y As Integer, ByVal Numer As Integer, ByVal T1 As String, ByVal T2 As String)
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 2 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 2 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight)
         End If
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 2 * DekRamkaHeight)
         G.DrawRectangle(DekPen, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight)
@@ -424,8 +434,8 @@ Public Class prDeklaracje
     ''' </summary>
     Protected Sub Dek_MiejsceCelSkladania(ByVal G As Graphics, ByRef Y As Integer, ByVal Numer As Integer, ByVal T1 As String, ByVal T2 As String, Optional ByVal T3 As String = "informacji", Optional ByVal Odnosnik As String = "2)")
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 3 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 3 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
         End If
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 3 * DekRamkaHeight)
         G.DrawRectangle(DekPen, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight)
@@ -471,8 +481,8 @@ Public Class prDeklaracje
     ''' </summary>
     Protected Sub Dek_Daneplatnika(ByVal G As Graphics, ByRef Y As Integer, ByVal StartNumer As Integer, ByVal Deklaracja As enDeklaracja, Optional ByVal NaglowekWiersza As String = "")
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 5 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 3)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 5 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 3)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 5 * DekRamkaHeight)
@@ -524,8 +534,8 @@ Public Class prDeklaracje
     ''' </summary>
     Protected Sub Dek_Daneplatnika2(ByVal G As Graphics, ByRef Y As Integer, ByVal StartNumer As Integer, ByVal Deklaracja As enDeklaracja)
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 6 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 6 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 6 * DekRamkaHeight)
@@ -571,8 +581,8 @@ Public Class prDeklaracje
     ''' </summary>
     Protected Sub Dek_Daneplatnika3(ByVal G As Graphics, ByRef Y As Integer, ByVal StartNumer As Integer, ByVal Deklaracja As enDeklaracja, Optional ByVal NaglowekWiersza As String = "")
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 3 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 1), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 3 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 1), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 3 * DekRamkaHeight)
@@ -618,8 +628,8 @@ Public Class prDeklaracje
     ''' </summary>
     Protected Sub Dek_Daneplatnika4(ByVal G As Graphics, ByRef Y As Integer, ByVal StartNumer As Integer, ByVal Deklaracja As enDeklaracja)
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, DekRamkaHeight * 4)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 3)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, DekRamkaHeight * 4)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 3)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, DekRamkaHeight * 4)
@@ -671,8 +681,8 @@ Public Class prDeklaracje
         Dim AdresCol6 As Integer = DekRamkaHeight + Scale(150)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 4 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 3)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 4 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 3)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 4 * DekRamkaHeight)
@@ -791,8 +801,8 @@ Public Class prDeklaracje
         Dim DanepodatnikaCol4 As Integer = DekRamkaHeight + Scale(85)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 4 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 4 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 4 * DekRamkaHeight)
@@ -830,8 +840,8 @@ Public Class prDeklaracje
         Dim DanepodatnikaCol4 As Integer = DekRamkaLeft + Scale(140)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 4 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 4 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 4 * DekRamkaHeight)
@@ -878,8 +888,8 @@ Public Class prDeklaracje
         Dim DanepodatnikaCol3 As Integer = DekRamkaLeft + Scale(100)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 4 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 4 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 4 * DekRamkaHeight)
@@ -926,8 +936,8 @@ Public Class prDeklaracje
         Dim DanepodatnikaCol5 As Integer = DekRamkaHeight + Scale(100)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 4 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 4 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 4 * DekRamkaHeight)
@@ -969,8 +979,8 @@ Public Class prDeklaracje
         Dim DanepodatnikaCol5 As Integer = DekRamkaHeight + Scale(120)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 4 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 4 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 2), PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 4 * DekRamkaHeight)
@@ -1011,8 +1021,8 @@ Public Class prDeklaracje
         Dim DanepodatnikaCol4 As Integer = DekRamkaLeft + Scale(140)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 6 * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 6)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 6 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 6)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, DekRamkaHeight * 6)
@@ -1063,8 +1073,8 @@ Public Class prDeklaracje
         Dim DanepodatnikaCol5 As Integer = DekRamkaLeft + Scale(140)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, DekRamkaHeight * 9)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (DekRamkaHeight * 1), PageWidth - DekRamkaLeft, DekRamkaHeight * 9)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, DekRamkaHeight * 9)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (DekRamkaHeight * 1), PageWidth - DekRamkaLeft, DekRamkaHeight * 9)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, DekRamkaHeight * 9)
@@ -1152,8 +1162,8 @@ Public Class prDeklaracje
             ' The frame is one heading row plus iluwariantow option rows. iluwariantow is a
             ' Decimal so that a half row is possible. With a row height of 30 the frame is 105
             ' high for PIT11 and 120 for PIT40.
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, (1 + iluwariantow) * DekRamkaHeight)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (1 * DekRamkaHeight), PageWidth - DekRamkaLeft, DekRamkaHeight * iluwariantow)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, (1 + iluwariantow) * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (1 * DekRamkaHeight), PageWidth - DekRamkaLeft, DekRamkaHeight * iluwariantow)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, (1 + iluwariantow) * DekRamkaHeight)
@@ -1290,8 +1300,8 @@ Public Class prDeklaracje
         Dim B1 As Integer = DekRamkaHeight + Scale(80)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, Wysokosc)
-            G.FillRectangle(New SolidBrush(Me.ColorWypelnieniaCiemnego), DekRamkaLeft, Y + Bbot, PageWidth - DekRamkaLeft, Wysokosc - Bbot)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, Wysokosc)
+            DekWypelnij(G, Me.ColorWypelnieniaCiemnego, DekRamkaLeft, Y + Bbot, PageWidth - DekRamkaLeft, Wysokosc - Bbot)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, Wysokosc)
@@ -1318,8 +1328,8 @@ Public Class prDeklaracje
         Dim B1 As Integer = DekRamkaHeight + Scale(80)
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, Wysokosc)
-            G.FillRectangle(New SolidBrush(Me.ColorWypelnieniaCiemnego), DekRamkaLeft, Y + Bbot, PageWidth - DekRamkaLeft, Wysokosc - Bbot)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, Wysokosc)
+            DekWypelnij(G, Me.ColorWypelnieniaCiemnego, DekRamkaLeft, Y + Bbot, PageWidth - DekRamkaLeft, Wysokosc - Bbot)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, Wysokosc)
@@ -1358,8 +1368,8 @@ Public Class prDeklaracje
         End Select
 
         If Not WydrukBezWypelnien Then
-            G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, H0 + H1)
-            G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + (H0), PageWidth - DekRamkaLeft, H1)
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, H0 + H1)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + (H0), PageWidth - DekRamkaLeft, H1)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, H0 + H1)

@@ -96,9 +96,9 @@ Public Class prDeklarcjaPIT40
 	Private Sub Dek_D2(ByVal G As Graphics, ByRef Y As Integer, ByVal Litera As String, ByVal StartNumer As Integer)
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, 2 * DekRamkaHeight)
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 2 * DekRamkaHeight)
 
-			G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)
+			DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)
 		End If
 		G.DrawRectangle(DekPen, 0, Y, PageWidth, 2 * DekRamkaHeight)
 		G.DrawRectangle(DekPen, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)
@@ -121,7 +121,7 @@ Public Class prDeklarcjaPIT40
 		Dim dy As Integer = 25
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, MaxY, PageWidth, dy + 35 + 10)
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, MaxY, PageWidth, dy + 35 + 10)
 		End If
 
 		DekDrawString(G, Litera & ". DOCHODY PODATNIKA I ZALICZKA POBRANA PRZEZ PŁATNIKA", DekFontNaglowekB, 2, Y + 0, HorizontalAlignment.Left)
@@ -349,9 +349,9 @@ Public Class prDeklarcjaPIT40
 		Dim WysokoscRekordow As Integer = Teksty.Length + CInt(IIf(bTytul, 1, 0))
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
 
-			G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + IIf(bTytul, DekRamkaHeight, 0), PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - IIf(bTytul, 1, 0)))
+			DekWypelnij(G, Color.White, DekRamkaLeft, Y + IIf(bTytul, DekRamkaHeight, 0), PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - IIf(bTytul, 1, 0)))
 		End If
 
 		If bTytul Then DekDrawString(G, Title, DekFontNaglowekB, 2, Y, HorizontalAlignment.Left)
@@ -370,10 +370,10 @@ Public Class prDeklarcjaPIT40
 
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
 
-			G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - 3))
-			G.FillRectangle(New SolidBrush(Color.White), X1podpunkt, Y + DekRamkaHeight * 3, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+			DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - 3))
+			DekWypelnij(G, Color.White, X1podpunkt, Y + DekRamkaHeight * 3, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
 		End If
 
 		DekDrawString(G, Litera & ". ODLICZENIA OD DOCHODU", DekFontNaglowekB, 2, Y, HorizontalAlignment.Left)
@@ -411,10 +411,10 @@ Public Class prDeklarcjaPIT40
 
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
 
-			G.FillRectangle(New SolidBrush(Color.White), X1podpunkt, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - 3))
-			G.FillRectangle(New SolidBrush(Color.White), X1podpunkt, Y + DekRamkaHeight * 4, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+			DekWypelnij(G, Color.White, X1podpunkt, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - 3))
+			DekWypelnij(G, Color.White, X1podpunkt, Y + DekRamkaHeight * 4, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
 		End If
 
 		DekDrawString(G, Litera & ". ODLICZENIA OD DOCHODU - ZGODNIE Z ART.37 UST.1a USTAWY", DekFontNaglowekB, 2, Y, HorizontalAlignment.Left)
@@ -472,7 +472,7 @@ Public Class prDeklarcjaPIT40
 	Private Sub Dek_H_ver3(ByVal G As Graphics, ByRef Y As Integer, ByVal Litera As String, ByVal StartNumer As Integer)
 		'Kolor paska
 		If Not WydrukBezWypelnien Then
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, DekRamkaHeight)
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, DekRamkaHeight)
 		End If
 		G.DrawRectangle(DekPen, 0, Y, PageWidth, DekRamkaHeight)
 		DekDrawString(G, Litera & ". OBLICZENIE NALEŻNEGO PODATKU", DekFontNaglowekB, 2, Y, HorizontalAlignment.Left)
@@ -491,10 +491,10 @@ Public Class prDeklarcjaPIT40
 
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
 
-			G.FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - 3))
-			G.FillRectangle(New SolidBrush(Color.White), X1podpunkt, Y + DekRamkaHeight * 4, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+			DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - 3))
+			DekWypelnij(G, Color.White, X1podpunkt, Y + DekRamkaHeight * 4, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
 		End If
 
 		DekDrawString(G, Litera & ".2. ODLICZENIA OD PODATKU", DekFontNaglowekB, 2, Y, HorizontalAlignment.Left)
@@ -532,10 +532,10 @@ Public Class prDeklarcjaPIT40
 
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, WysokoscRekordow * DekRamkaHeight)
 
-			G.FillRectangle(New SolidBrush(Color.White), X1podpunkt, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - 3))
-			G.FillRectangle(New SolidBrush(Color.White), X1podpunkt, Y + DekRamkaHeight * 4, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
+			DekWypelnij(G, Color.White, X1podpunkt, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * (WysokoscRekordow - 3))
+			DekWypelnij(G, Color.White, X1podpunkt, Y + DekRamkaHeight * 4, PageWidth - DekRamkaLeft, DekRamkaHeight * 2)
 		End If
 
 		DekDrawString(G, Litera & ".2. ODLICZENIA OD PODATKU - ZGODNIE Z ART.37 UST.1a USTAWY", DekFontNaglowekB, 2, Y, HorizontalAlignment.Left)

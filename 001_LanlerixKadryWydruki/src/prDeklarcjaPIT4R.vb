@@ -65,7 +65,7 @@ Public Class prDeklarcjaPIT4R
         Dim RectHeight As Integer = 40
         With G
             Dim R As New Rectangle(0, Y, PageWidth, RectHeight)
-            If Not WydrukBezWypelnien Then .FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), R)
+            If Not WydrukBezWypelnien Then DekWypelnij(G, ColorWypelnieniaJasnego, R)
             .DrawRectangle(DekPen, R)
             DekDrawString(G, "C. WYKAZ NALEŻNYCH ZALICZEK NA PODATEK DOCHODOWY ZA POSZCZEGÓLNE", _
             DekFontNaglowekB, 2, Y + 0, HorizontalAlignment.Left)
@@ -83,8 +83,8 @@ Public Class prDeklarcjaPIT4R
             If Not WydrukBezWypelnien Then
                 ' The block is shaded first, then the answer area is painted white over it;
                 ' outlines follow so they are not covered.
-                .FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), 0, Y, PageWidth, (1 + Lines) * DekRamkaHeight)
-                .FillRectangle(New SolidBrush(Color.White), DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, Lines * DekRamkaHeight)
+                DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, (1 + Lines) * DekRamkaHeight)
+                DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, Lines * DekRamkaHeight)
             End If
             .DrawRectangle(DekPen, 0, Y, PageWidth, (1 + Lines) * DekRamkaHeight)
             .DrawRectangle(DekPen, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, Lines * DekRamkaHeight)

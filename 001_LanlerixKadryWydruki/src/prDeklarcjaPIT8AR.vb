@@ -78,7 +78,7 @@ Public Class prDeklarcjaPIT8AR
         Dim ramka_h As Integer = 40
 
         Dim r As New Rectangle(0, Y, PageWidth, ramka_h)
-        If WydrukBezWypelnien = False Then G.FillRectangle(New SolidBrush(ColorWypelnieniaJasnego), r)
+        If WydrukBezWypelnien = False Then DekWypelnij(G, ColorWypelnieniaJasnego, r)
         G.DrawRectangle(DekPen, r)
 
         Dim s As String

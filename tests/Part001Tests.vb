@@ -270,6 +270,14 @@ Public Class Part001Tests
         End Try
     End Sub
 
+    ' A civil contract's subject (*temat*) wraps at 78 characters: a longer run with no space is cut
+    ' at 78 and keeps every character.
+    <Fact>
+    Public Sub ContractSubjectWrapsALongWord()
+        Dim m As Reflection.MethodInfo = GetType(prUmowaZlecenieNew).GetMethod("StringDivide", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim word As New String("x"c, 100)
+        Assert.Equal(word.Substring(0, 78) & vbCrLf & word.Substring(78) & vbCrLf, m.Invoke(New prUmowaZlecenieNew, {word, 78}))
+    End Sub
 End Class
 
 ' A printout that reads the database: a user-defined report (prDefReport) on a firm's Kadry
@@ -459,5 +467,32 @@ Public Class Part001DbTests
         r.ParametersSet(New Hashtable From {{"currentid", 1L}, {"orientacja.pionowa", False}})
         r.Init()
         Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+    End Sub
+    ' The address card (pracownicy.adresy) is asked for without a year: its page still draws.
+    <Fact>
+    Public Sub AddressCardPrintsWithoutAYear()
+        Dim cs As String = UseFirm("P001A")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Nowak','Anna')")
+        Dim r As New prKadryAdresy
+        r.ParametersSet(New Hashtable From {{"pracid", 1L}, {"data", #12/14/2026#}})
+        r.Init()
+        Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+    End Sub
+
+    ' Attendance lists previewed and then printed (the same printout drawn twice): each run numbers
+    ' its employees from 1, so the second run ends at 2 again, not at 4.
+    <Fact>
+    Public Sub AttendanceListsNumberEachRunFromOne()
+        Dim cs As String = UseFirm("P001O")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Nowak','Anna'),('Zieliński','Jan')")
+        For Each r As Print In New Print() {New prCzasPracyListaObecnosci, New prCzasPracyListaObecnosciCzystaPoj}
+            r.ParametersSet(New Hashtable From {{"groupid", -1L}, {"groupidname", "Wszyscy"}, {"rok", 2026}, {"miesiac", 12}, {"data", #12/14/2026#}})
+            r.Init()
+            Dim nr As Reflection.FieldInfo = r.GetType().GetField("_Nr", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            For run As Integer = 1 To 2
+                Part001Tests.Pages(Dokument(r))
+                Assert.Equal(2, nr.GetValue(r))
+            Next
+        Next
     End Sub
 End Class

@@ -150,9 +150,7 @@ Public Class prCzasPracyListaObecnosciCzystaPoj2
             Dim PrKalID As Long 'Kalendarz pracownika ID
             PrKalID = CzasPracyLogic.GetPracKalId(PracID)
 
-            ' The running number continues across pages and is reset only in Init, so it
-            ' relies on pages being printed in order.
-            _Nr = _Nr + 1
+            _Nr = CurrentDetail + f1 + 1
 
             Me.DrawString(g, _Nr & " " & Prac.Nazwisko, Kolumny(3), TitleEnd + 5, HorizontalAlignment.Center)
             Me.DrawString(g, Prac.Imie, Kolumny(3), TitleEnd + 24 * 1, HorizontalAlignment.Center)

@@ -694,7 +694,9 @@ Partial Public Class Print
     ''' <summary>A table of a DataTable: caption row and one row per data row, as many as end above the footer; y moves below it.</summary>
     Public Sub RamkaTabela(ByVal g As Graphics, ByVal Captions() As String, ByVal Cols() As Integer, ByVal Align() As ContentAlignment, ByVal Data As DataTable, ByVal RowHeight As Integer, ByRef y As Integer, Optional ByVal Font As Font = Nothing)
         If Font Is Nothing Then Font = Fonts(enStandardFont.Tekst8)
-        FillTableRow(g, New SolidBrush(ColorWypelnieniaJasnego), Pens.Black, Cols, y, RowHeight, False, True)
+        Using brush As New SolidBrush(ColorWypelnieniaJasnego)
+            FillTableRow(g, brush, Pens.Black, Cols, y, RowHeight, False, True)
+        End Using
         DrawTableRowText(g, Brushes.Black, Fonts(enStandardFont.Tekst8B), Captions, Cols, Nothing, y, RowHeight)
         y += RowHeight
         If Data Is Nothing Then Return

@@ -188,9 +188,7 @@ Public Class prKadryBadaniaPracownikowBase
 
         Dim YPos As Integer = 50
         Dim prac As New cPracownik(_PracID)
-        ' DateDiff by year counts calendar-year boundaries crossed, not completed years, so
-        ' someone born on 31 December is shown a year older from 1 January.
-        Dim Wiek As Integer = DateDiff(DateInterval.Year, CDate(prac.DataUrodzenia), Date.Now.Date)
+        Dim Wiek As Integer = prCzasPracyKartaStazuPracy.WiekWDniu(CDate(prac.DataUrodzenia), Date.Now.Date)
 
         DrawString(g, "Nazwisko i imię: " & prac.Name, 0, YPos, HorizontalAlignment.Left)
         DrawString(g, "Data i miejsce urodzenia: " & prac.DataUrodzenia & ", " & prac.Field("MIEJSCEURODZ", "") & ", wiek: " & Wiek, 0, YPos, HorizontalAlignment.Left)

@@ -108,7 +108,7 @@ Public Class prCzasPracyKartaStazuPracy
 
     End Sub
 
-    Private Shared Function WiekWDniu(ByVal urodzony As Date, ByVal dzien As Date) As Integer
+    Friend Shared Function WiekWDniu(ByVal urodzony As Date, ByVal dzien As Date) As Integer
         Dim lat As Integer = CInt(DateDiff(DateInterval.Year, urodzony, dzien))
         If urodzony.AddYears(lat) > dzien Then lat = lat - 1
         Return lat

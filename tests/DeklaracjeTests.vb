@@ -91,6 +91,70 @@ Public Class DeklaracjeTests
         Assert.Contains("<p4>6000.00</p4>", rca.DocumentElement.InnerXml)
     End Sub
 
+    ' PIT declarations job: a PIT-4 saved again for the same month replaces the one saved before,
+    ' and reading it gives the new fields.
+    <Fact>
+    Public Sub PitDeclarationSavedAgainReplacesTheFirst()
+        Dim f As New Firma(False)
+        f.DeklaracjaPITSave("PIT4", 16, New Hashtable From {{"P1", "100"}}, 2026, 11)
+        f.DeklaracjaPITSave("PIT4", 16, New Hashtable From {{"P1", "200"}}, 2026, 11)
+        Assert.Equal("200", f.DeklaracjaPITGet("PIT4", 2026, 11).PolaFieldValue(1))
+        Assert.Equal(1, ADONET.GetQuery(f.ConnectionString, "SELECT id FROM deklaracje").Rows.Count)
+    End Sub
+
+    ' PIT declarations job, bulk e-declaration file: a PIT-11 (22) whose costs were left empty is written
+    ' with cost code 1, and its address fields 25 to 27 as typed, like the fields before them.
+    <Fact>
+    Public Sub BulkPit11KeepsAddressFieldsAndFillsEmptyCosts()
+        Dim p As New Hashtable From {{"nip", "1234563218"}, {"wyroznik.zestawu", "01"}, {"uskod", "1471"}, {"P8", ""}, {"P9", "x"},
+                                     {"P10", ""}, {"P11", "85031512344"}, {"P12", ""}, {"P25", "Długa"}, {"P26", "12"}, {"P27", "3"}, {"P28", ""}, {"P29", "1000"}}
+        Dim plik As String = New eDeklaracjeHurtowe(Eksport).CreateFile(False, "pit11", "22", 2026, 0, p)
+        Dim linie As String() = System.IO.File.ReadAllLines(plik, System.Text.Encoding.GetEncoding("windows-1250"))
+        Assert.Contains("P026=12", linie)
+        Assert.Contains("P027=3", linie)
+        Assert.Contains("P028=1", linie)
+    End Sub
+
+    ' PIT declarations job, e-declaration: two PIT-11 (22) in a row each carry the form's own namespace,
+    ' and costs left empty are written as code 1.
+    <Fact>
+    Public Sub EPit11TwiceKeepsItsNamespaceAndFillsEmptyCosts()
+        Dim p As New Hashtable From {{"nip", "1234563218"}, {"celzlozenia", "1"}, {"uskod", "1471"}, {"osobafizyczna", 0}, {"pelnanazwa", "Firma Testowa"},
+                                     {"regon", "123456785"}, {"pracownik.identyfikatorpit", 0}, {"podatnik.pesel", "85031512344"}, {"podatnik.imiepierwsze", "Anna"},
+                                     {"podatnik.nazwisko", "Nowak"}, {"podatnik.dataurodzenia", #3/15/1985#}, {"KrajKOD", "PL"}, {"P28", ""}, {"P29", "1000"}}
+        Dim e As New eDeklaracjePIT(Eksport)
+        e.CreateXML("pit11", "22", 2026, 0, Now, p)
+        e.CreateXML("pit11", "22", 2026, 0, Now, p)
+        Dim d As System.Xml.XmlDocument = Dokument("Dpit11_V22_R2026_N1234563218_P85031512344.xml")
+        Assert.Equal("http://crd.gov.pl/wzor/2015/02/23/2094/", d.DocumentElement.NamespaceURI)
+        Assert.Equal("1", d.GetElementsByTagName("P_28")(0).InnerText)
+    End Sub
+
+    ' ZUS KEDU job, ZSWA: an employee with four periods of work in special conditions gets one block III
+    ' holding all four, and no empty block after it.
+    <Fact>
+    Public Sub ZswaWithFourPeriodsHasOneBlock()
+        For m As Integer = 1 To 4
+            ADONET.ExecuteQuery(Cs, "INSERT INTO zusszczegolnewarunki (prac_id,kod,data_od,data_do,etat,etat1,status) VALUES (1,'01','" & m & "/1/2026','" & m & "/20/2026',1,1,0)")
+        Next
+        Assert.True(New ZUS().GenerateDeclariationForPrac("ZSWA", "01", 1, #11/1/2026#, ""))
+        Dim d As System.Xml.XmlDocument = Dokument("2026_11_ZSWA.xml")
+        Assert.Equal(1, d.GetElementsByTagName("III").Count)
+        Assert.Contains("2026-04-01", d.GetElementsByTagName("III")(0).InnerXml)
+    End Sub
+
+    ' ZUS KEDU job, ZUA of an employee with her ZUS data filled in and no special working time: block X
+    ' has no empty working-time element.
+    <Fact>
+    Public Sub ZuaWithoutSpecialWorkingTimeHasNoEmptyPeriod()
+        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET zglos_spol=1,zglos_zdrow=1,ubezpspol_dataobow='1/5/2015',ubezpspol_emer=1,ubezpspol_rent=1,ubezpspol_chor=1,ubezpspol_wypad=1," &
+            "ubezpspoldobr_emer=0,ubezpspoldobr_rent=0,ubezpspoldobr_chor=0,ubezpzdrow_dataobow='1/5/2015'")
+        Assert.True(New ZUS().GenerateDeclariationForPrac("ZUA", "01", 1, #11/1/2026#, ""))
+        Dim x As System.Xml.XmlNode = Dokument("2026_11_ZUA.xml").GetElementsByTagName("X")(0)
+        Assert.NotNull(x.Item("p1", x.NamespaceURI))
+        Assert.Null(x.Item("p3", x.NamespaceURI))
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>

@@ -270,6 +270,14 @@ Public Class Part001Tests
         End Try
     End Sub
 
+    ' A civil contract's subject (*temat*) wraps at 78 characters: a longer run with no space is cut
+    ' at 78 and keeps every character.
+    <Fact>
+    Public Sub ContractSubjectWrapsALongWord()
+        Dim m As Reflection.MethodInfo = GetType(prUmowaZlecenieNew).GetMethod("StringDivide", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim word As New String("x"c, 100)
+        Assert.Equal(word.Substring(0, 78) & vbCrLf & word.Substring(78) & vbCrLf, m.Invoke(New prUmowaZlecenieNew, {word, 78}))
+    End Sub
 End Class
 
 ' A printout that reads the database: a user-defined report (prDefReport) on a firm's Kadry
@@ -362,6 +370,39 @@ Public Class Part001DbTests
         AssertFirstPageBlank(r, 0, 15, 0, 1168)
     End Sub
 
+    ' Two IMUA entries (two employees in 12/2026, printed for everyone) share one page, and
+    ' no blank second page follows.
+    <Fact>
+    Public Sub ImuaTwoEntriesShareOnePage()
+        Dim cs As String = UseFirm("P001J")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,kod_ubezpieczenia) VALUES ('Kowalski','Jan','011000'),('Nowak','Anna','011000')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,12,0,1,1,2026,12)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Podstawa chorobowo-wypadkowa',55)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,1500),(2,1,1,1600)")
+        Dim r As New prIMUA
+        r.ParametersSet(New Hashtable From {{"prac.typ", 0}, {"pracid", 1L}, {"groupid", -1}, {"rok", 2026}, {"miesiac", 12}})
+        r.Init()
+        Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+    End Sub
+
+    ' A notice of termination (umowa.o.prace.rozwiazanie) and a notice changing the terms
+    ' (umowa.o.prace.wypowiedzenie) print without the answer about the conciliation commission.
+    <Fact>
+    Public Sub NoticesPrintWithoutTheCommissionAnswer()
+        Dim cs As String = UseFirm("P001W")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Kowalski','Jan')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,dataumowy,okres_od,rozwiazana,rozw_typ,rozw_data,rozw_okres) VALUES (1,1,'2026-01-02','2026-01-02',1,1,'2026-12-31','1 miesiąc')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicyumowy (prac_id,rodzaj,umowa_id,dataumowy,datazatrudnienia,rozw_data,rozw_okres) VALUES (1,2,1,'2026-11-30','2027-01-01','2026-12-31','1 miesiąc')")
+        Dim r As New prKadryUmowaoPraceRozwiazanie
+        r.ParametersSet(New Hashtable From {{"currentid", 1L}, {"data", #12/14/2026#}})
+        r.Init()
+        Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+        Dim w As New prKadryUmowaoPraceWypowiedzenie
+        w.ParametersSet(New Hashtable From {{"currentid", 2L}, {"data", #12/14/2026#}})
+        w.Init()
+        Assert.Equal(2, Part001Tests.Pages(Dokument(w)))
+    End Sub
+
     ''' <summary>The printout's document (Print.priv_Print).</summary>
     Private Shared Function Dokument(ByVal r As Print) As PrintDocument
         Return CType(GetType(Print).GetProperty("priv_Print", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r), PrintDocument)
@@ -426,5 +467,32 @@ Public Class Part001DbTests
         r.ParametersSet(New Hashtable From {{"currentid", 1L}, {"orientacja.pionowa", False}})
         r.Init()
         Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+    End Sub
+    ' The address card (pracownicy.adresy) is asked for without a year: its page still draws.
+    <Fact>
+    Public Sub AddressCardPrintsWithoutAYear()
+        Dim cs As String = UseFirm("P001A")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Nowak','Anna')")
+        Dim r As New prKadryAdresy
+        r.ParametersSet(New Hashtable From {{"pracid", 1L}, {"data", #12/14/2026#}})
+        r.Init()
+        Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+    End Sub
+
+    ' Attendance lists previewed and then printed (the same printout drawn twice): each run numbers
+    ' its employees from 1, so the second run ends at 2 again, not at 4.
+    <Fact>
+    Public Sub AttendanceListsNumberEachRunFromOne()
+        Dim cs As String = UseFirm("P001O")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1) VALUES ('Nowak','Anna'),('Zieliński','Jan')")
+        For Each r As Print In New Print() {New prCzasPracyListaObecnosci, New prCzasPracyListaObecnosciCzystaPoj}
+            r.ParametersSet(New Hashtable From {{"groupid", -1L}, {"groupidname", "Wszyscy"}, {"rok", 2026}, {"miesiac", 12}, {"data", #12/14/2026#}})
+            r.Init()
+            Dim nr As Reflection.FieldInfo = r.GetType().GetField("_Nr", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            For run As Integer = 1 To 2
+                Part001Tests.Pages(Dokument(r))
+                Assert.Equal(2, nr.GetValue(r))
+            Next
+        Next
     End Sub
 End Class

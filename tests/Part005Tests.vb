@@ -30,6 +30,17 @@ Public Class Part005Tests
         Assert.Equal(160.5D, k.ConvertFromSystemGodzinowy().GodzinyRobocze)
     End Sub
 
+    ' A negative balance in hour.minute keeps its minutes on the same side of zero: 1:15 - 2:30 is
+    ' -1:15, minus half an hour stays negative, and -1:30 is -1,5 decimal hours.
+    <Fact>
+    Public Sub NegativeHoursAndMinutesKeepTheirSign()
+        Dim cp As New CzasPracy("Data Source=localhost")
+        Assert.Equal(-1.15D, cp.OdejmijGodziny(1.15D, 2.3D))
+        Assert.Equal(-0.45D, cp.OdejmijGodziny(-0.3D, 0.15D))
+        Assert.Equal(-1.3D, cp.DodajGodziny(0D, -1.3D))
+        Assert.Equal(-1.5D, CzasPracy.NaDziesietne(-1.3D))
+    End Sub
+
     ' Financial constants are keyed by their dictionary names: the annual tax scale PIT-40 reads
     ' (74-83) has names of its own, so these constants neither go missing nor collide.
     <Fact>
@@ -316,6 +327,24 @@ Public Class Part005DbTests
         Assert.Equal(1379.23D, CDec(dt.Rows(0)("val2")))
     End Sub
 
+    ' Hour-system attendance import: a day whose night hours are left empty still counts, and
+    ' the month's row is written.
+    <Fact>
+    Public Sub HourSystemImportCountsAnEmptyColumnAsZero()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO obecnoscidetail (prac_id,data,godzinynormalne,godzinynocne,godzinyrazem,nadgodziny0,nadgodziny1,nadgodziny2,nadgodziny3,odpracowane) VALUES (1,'5/6/2024',7.3,NULL,7.3,0,0,0,0,7.3),(1,'5/7/2024',8,1,8,0,0,0,0,8)")
+        Call New CzasPracy(Cs).ObecnoscSetImport(1, 2024, 5, True)
+        Dim dt As DataTable = ADONET.GetQuery(Cs, "SELECT godzinynormalne,godzinynocne,dniprzepracowane FROM obecnosci WHERE prac_id=1 and rok=2024 and miesiac=5")
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal({15.3D, 1D, 2D}, {CDec(dt.Rows(0)(0)), CDec(dt.Rows(0)(1)), CDec(dt.Rows(0)(2))})
+    End Sub
+
+    ' Payroll lists screen: the lists other than contract lists are those of the chosen month only.
+    <Fact>
+    Public Sub PayrollListsOfOneKindAreThoseOfTheMonth()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_listaplac (deflista_id,nr,numer,nazwa,rok,mies) VALUES (1,1,'1/2024','Płace','2024','5'),(1,2,'2/2024','Płace','2024','4')")
+        Assert.Equal(1, New Place().ListyPlacDataForGrid(1, 2024, 5).Rows.Count)
+    End Sub
+
     ' Missing-examinations list: an employee with no examination of a kind is listed without dates.
     <Fact>
     Public Sub MissingExaminationListsEmployeeWithoutEntry()
@@ -415,6 +444,17 @@ Public Class Part005DbTests
         Assert.Equal(0, New Place().UmowyZleceniaReport(2026, True, 1, Place.enUmowaZleceiaTyp.Wykonywana).Rows.Count)
     End Sub
 
+    ' A contract, and a financial variable, running from the year before to the year after are listed
+    ' for the year between: the yearly contract report and the variables' grid of that year.
+    <Fact>
+    Public Sub RowsSpanningTheWholeYearAreListedForIt()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO umowyzlecenia (prac_id,rodzaj,datarozpoczecia,datazakonczenia) VALUES (1,1,'12/1/2025','1/31/2027')")
+        Assert.Equal(1, New Place().UmowyZleceniaReport(2026, True, 1, Place.enUmowaZleceiaTyp.Wszystkie).Rows.Count)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_zmienne (zmn_id,grupa_id,type,wartosc,waznosc_od,waznosc_do) VALUES (25,1,1,0.018,'4/1/2025','3/31/2027')")
+        Assert.Equal(1, New Place().ZmienneFinansoweDataForGrid(0, 2026).Rows.Count)
+        Assert.Equal(1, New Place().ZmienneFinansoweDataForGrid(1, 2026).Rows.Count)
+    End Sub
+
     ' Months before January are read from December of the year before (earnings certificate).
     <Fact>
     Public Sub AmountsBeforeJanuaryComeFromThePreviousYear()
@@ -424,6 +464,20 @@ Public Class Part005DbTests
         Dim p As New Place()
         Assert.Equal(1000D, p.GetObliczonaKwotaExt(1, Place.enSkladnikiTraktujJako.Brutto, 2024, 0, 0, Place.enSkladnikiWedlugTypu.Wyplaty))
         Assert.Equal(500D, p.SrednieMiesieczneWynagrodzenie(Place.enSkladnikiTraktujJako.WynagrodzenieBrutto, 1, 2024, 1, 2, True))
+    End Sub
+
+    ' A pay formula's "@n" sums the month and the n months before it, also across the new year: in
+    ' March "Brutto@4" takes November to March.
+    <Fact>
+    Public Sub FormulaSumOverEarlierMonthsReachesIntoThePreviousYear()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Brutto',45)")
+        For Each m As Integer() In New Integer()() {New Integer() {2025, 10}, New Integer() {2025, 11}, New Integer() {2025, 12}, New Integer() {2026, 1}, New Integer() {2026, 2}, New Integer() {2026, 3}}
+            Okres(m(0), m(1))
+            ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) SELECT 1,MAX(id),1,100 FROM placeokresy")
+        Next
+        Dim c As New KadryApplication.MyCalc(#3/1/2026#) With {.PracID = 1}
+        c.Okres.Rok = 2026 : c.Okres.Miesiac = 3
+        Assert.Equal(500D, c.LookIdentifier("Brutto@4"))
     End Sub
 
     ' GUS Z-06 job: releases counted by how the contract ended, women apart; part-timers left out.

@@ -30,7 +30,6 @@ Public Class prCzasPracyListaObecnosciCzystaPoj
         prt_rok = Parameters("rok", "")
         ' One page per employee.
         MaxPage = prt_dt.Rows.Count
-        ' The running number is reset only here, so it continues across pages.
         _Nr = 0
     End Sub
 
@@ -56,8 +55,8 @@ Public Class prCzasPracyListaObecnosciCzystaPoj
 
         Dim VSTART As Integer = 65
         ' Width of the signature column. The fixed columns take 30 + 60 + 60, so with
-        ' PageWidth 690 this is 300 / 3 - 1 = 99 and the table is 249 wide.
-        Dim wDZIEN As Integer = ((PageWidth - 390)) / 3 - 1
+        ' PageWidth 690 this is 540 - 1 = 539 and the table is 689 wide.
+        Dim wDZIEN As Integer = (PageWidth - 150) - 1
 
         Dim colPos() As Integer = {0, _
                                     30, _
@@ -109,7 +108,7 @@ Public Class prCzasPracyListaObecnosciCzystaPoj
             x1 = colPos(1 + 3 * i)
             x2 = colPos(2 + 3 * i)
             x3 = colPos(3 + 3 * i)
-            _Nr += 1
+            _Nr = CurrentDetail + 1
             DrawString(g, _Nr & " " & prac.Nazwisko, x, VSTART + 5, HorizontalAlignment.Center)
             DrawString(g, prac.Imie, x, VSTART + 24, HorizontalAlignment.Center)
 

@@ -100,7 +100,7 @@ Public Class prCzasPracyListaObecnosciCzystaPojNot
                 GodzRob = TableWidth(4 + 3 * i)
                 GodzDyz = TableWidth(5 + 3 * i)
 
-                _Nr = _Nr + 1
+                _Nr = CurrentDetail + 1
                 DrawString(g, _Nr & " " & Prac.Nazwisko, SzerokoscDni, TableTop + 5, HorizontalAlignment.Center)
                 DrawString(g, Prac.Imie, SzerokoscDni, TableTop + 24, HorizontalAlignment.Center)
                 DrawString(g, "Zatr.:" & Prac.DataZatrudnienia & ", etat:" & Prac.WymiarEtatuString, Fonts(Print.enStandardFont.Tekst8), SzerokoscDni, TableTop + 48, HorizontalAlignment.Center)
@@ -261,11 +261,13 @@ Public Class prCzasPracyListaObecnosciCzystaPojNot
         Przyczyny = {"Uw", "Uż", "Um", "S", "OS", "CH", "O", "N", ""}
         Kody = {"Urlop wyp. i  rofil", "Urlop na żądanie", "Urlop macierzyński, Karmienia", "Szkolenia", "Oddelegowania i staże", "Zwolnienia lekarskie", "Opieka art. 188 kp", "Nieusprawiedliwione", ""}
 
+        Using PionowyFormat As New StringFormat(StringFormatFlags.DirectionVertical)
         For i = 0 To 8
             DrawString(g, Przyczyny(i), NotatkiX + Width * i + Width / 2, Line(1) + 3, HorizontalAlignment.Center)
             ' Drawn vertically so long descriptions fit the narrow columns.
-            g.DrawString(Kody(i), Fonts(Print.enStandardFont.Tekst8), Brushes.Black, NotatkiX + Width * i + 10, Line(2) + 5, New StringFormat(StringFormatFlags.DirectionVertical))
+            g.DrawString(Kody(i), Fonts(Print.enStandardFont.Tekst8), Brushes.Black, NotatkiX + Width * i + 10, Line(2) + 5, PionowyFormat)
         Next
+        End Using
 
 
     End Sub

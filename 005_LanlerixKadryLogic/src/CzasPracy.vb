@@ -120,7 +120,7 @@ Partial Public Class CzasPracy
         M1 += M2
 
         ' A negative total of minutes, possible with negative inputs, borrows an hour so that M
-        ' ends up in 0..59.
+        ' ends up in 0..59; a negative result then takes the minutes' sign, as in OdejmijGodziny.
         While M1 < 0
             M1 += 60
             H1 -= 1
@@ -129,6 +129,10 @@ Partial Public Class CzasPracy
             M1 -= 60
             H1 += 1
         End While
+        If H1 < 0 AndAlso M1 > 0 Then
+            H1 += 1
+            M1 -= 60
+        End If
 
         Dim ret As Decimal
         TimeToDecimal(ret, H1, M1)
@@ -154,6 +158,10 @@ Partial Public Class CzasPracy
             M1 += 60
             H1 -= 1
         End While
+        If H1 < 0 AndAlso M1 > 0 Then
+            H1 += 1
+            M1 -= 60
+        End If
 
         Dim ret As Decimal
         TimeToDecimal(ret, H1, M1)
@@ -194,7 +202,7 @@ Partial Public Class CzasPracy
             If Minutes > 59 Then Minutes = 0
             ' For a negative hour the minutes take the same sign, so -1,30 becomes H = -1, M =
             ' -30, and sums stay consistent.
-            If Hour < 0 Then Minutes = -Minutes
+            If Hour < 0 OrElse s.StartsWith("-") Then Minutes = -Minutes
         End If
     End Sub
 
@@ -238,6 +246,7 @@ Partial Public Class CzasPracy
                 Minuty = CDec(Val.Substring(Result + 1, 2))
             End If
             If Minuty > 59 Then Minuty = 0
+            If Val.StartsWith("-") Then Minuty = -Minuty
         End If
         Minuty = Minuty / 60
         If Minuty < 1 Then

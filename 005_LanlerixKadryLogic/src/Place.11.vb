@@ -51,7 +51,7 @@ Partial Public Class Place
                 Sql &= " WHERE rok=" & Rok & " and mies=" & Mies
             Case 1
                 'Wszystkie nie UMOWY
-                Sql &= " WHERE deflista_id<100 or deflista_id>=1000"
+                Sql &= " WHERE (deflista_id<100 or deflista_id>=1000)"
                 Sql &= " and rok=" & Rok & " and mies=" & Mies
             Case 2
                 Sql &= " WHERE deflista_id>=100 and deflista_id<1000"
@@ -365,10 +365,10 @@ Partial Public Class Place
             Sql &= " and okres_id IN (" & TmpSQL & ")"
         End If
         If TypListy < 100 Or TypListy >= 1000 Then
-            Sql &= "GROUP BY LP.numer,LP.nazwa,LP.dla_prac,LP.data,LP.OKRES_ID,LP.rok,LP.mies "
+            Sql &= " GROUP BY LP.numer,LP.nazwa,LP.dla_prac,LP.data,LP.OKRES_ID,LP.rok,LP.mies "
             Sql &= "ORDER BY LP.rok,LP.mies,LP.numer"
         Else
-            Sql &= "GROUP BY LP.numer,LP.data "
+            Sql &= " GROUP BY LP.numer,LP.data "
             Sql &= "ORDER BY LP.data"
         End If
         tabela = ADONET.GetQuery(ConnectionString, Sql, False, "ADO.NET")

@@ -98,6 +98,8 @@ Partial Public Class ZUSXML
 
     Private Function Fill_ZSWA_Prac(ByVal PracID As Long, ByVal Status As Integer, ByVal StartRow As Integer, ByVal Rok As Integer) As Boolean
         Dim Prac As New Kadry.cPracownik(PracID)
+        Dim dt As DataTable = KadryLogic.ZusSzczegolneWarunkiListaDeklaracjaZUSDetale(PracID, Status, Rok)
+        If StartRow >= dt.Rows.Count Then Return False
         WriteBlok("III")
 
         Writer.WriteStartElement("A")
@@ -115,8 +117,7 @@ Partial Public Class ZUSXML
         FIllB_TytulUbezpieczenia(Prac, "")
         Writer.WriteEndElement()
 
-        Dim dt As DataTable = KadryLogic.ZusSzczegolneWarunkiListaDeklaracjaZUSDetale(PracID, Status, Rok)
-        Dim MoreData As Boolean = True
+        Dim MoreData As Boolean = StartRow + 4 < dt.Rows.Count
         For i As Integer = 0 To 3
             ' Running past the end of the rows stops this block and also ends the caller's loop.
             If StartRow + i >= dt.Rows.Count Then
@@ -160,7 +161,7 @@ Partial Public Class ZUSXML
 
         FillB_DaneIdentPlatnika("II")
 
-        Dim dt As DataTable = Common.ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE ID IN (" & _PracIDSql & ")", False, "ADO.NET")
+        Dim dt As DataTable = Common.ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE ID IN " & _PracIDSql, False, "ADO.NET")
         ' Returning here also keeps the division below from running with a zero count.
         If dt.Rows.Count = 0 Then
             Return False

@@ -100,7 +100,7 @@ Public Class frmNieobecnosci
 
     ''' <summary>
     ''' The ZUS code an absence of this type is paid and declared under when none is typed: the
-    ''' pay calculation and the ZUS declarations take each type with its codes (ZUS.4.vb), the
+    ''' pay calculation and the ZUS declarations take each type with its codes (ZUS.DeklaracjaRSA.vb), the
     ''' first of them being the plain case. Other types have no code.
     ''' </summary>
     Private Shared Function KodZusDomyslny(ByVal Typ As Integer) As String

@@ -75,10 +75,7 @@ Public Class prDeklarcjaPIT11
         ' The light band covers the 25-high title, the 25-high column header and the 10-high
         ' letter row, 60 in all. It is painted before any text so the text lands on top.
         If WydrukBezWypelnien = False Then
-            Using brush As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(brush, 0, Y, PageWidth, _
-                tempNaglowek + 25 + 10)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, tempNaglowek + 25 + 10)
         End If
 
         Me.DekDrawString(G, Litera & ". DOCHODY PODATNIKA, POBRANE ZALICZKI ORAZ POBRANE SKŁADKI", _
@@ -407,9 +404,7 @@ Public Class prDeklarcjaPIT11
         ' Painted after the rows, so it is kept to the margin left of cols(0). It starts below
         ' the title band, which was already shaded at the top.
         If WydrukBezWypelnien = False Then
-            Using brush As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(brush, 0, YPocz + tempNaglowek, Me.cols(0) - 1, Y - YPocz - tempNaglowek)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, YPocz + tempNaglowek, Me.cols(0) - 1, Y - YPocz - tempNaglowek)
         End If
 
         ' One outer frame around the whole section, from YPocz down to the final Y.
@@ -431,10 +426,7 @@ Public Class prDeklarcjaPIT11
 
         ' Same 60-high band as in Dek_E2: title, column header and letter row.
         If WydrukBezWypelnien = False Then
-            Using brush As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(brush, 0, Y, PageWidth, _
-                tempNaglowek + 25 + 10)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, tempNaglowek + 25 + 10)
         End If
 
         Me.DekDrawString(G, Litera & ". DOCHODY PODATNIKA, POBRANE ZALICZKI ORAZ POBRANE SKŁADKI", _
@@ -595,9 +587,7 @@ Public Class prDeklarcjaPIT11
         If WydrukBezWypelnien = False Then
             ' The strip starts below the title band, which has its own fill, and stays left of
             ' cols(0) so it does not cover the table drawn before it.
-            Using brush As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(brush, 0, YPocz + tempNaglowek, Me.cols(0) - 1, Y - YPocz - tempNaglowek)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, YPocz + tempNaglowek, Me.cols(0) - 1, Y - YPocz - tempNaglowek)
         End If
 
         G.DrawRectangle(Me.DekPen, 0, YPocz, PageWidth, Y - YPocz)
@@ -818,9 +808,7 @@ Public Class prDeklarcjaPIT11
         If WydrukBezWypelnien = False Then
             ' tempNaglowek is 0 here, so the strip runs from YPocz. No title band sits above
             ' it in this method.
-            Using brush As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(brush, 0, YPocz + tempNaglowek, Me.cols(0) - 1, Y - YPocz - tempNaglowek)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, YPocz + tempNaglowek, Me.cols(0) - 1, Y - YPocz - tempNaglowek)
         End If
 
         G.DrawRectangle(Me.DekPen, 0, YPocz, PageWidth, Y - YPocz)
@@ -842,12 +830,8 @@ Public Class prDeklarcjaPIT11
         ' The whole band is shaded first. The three body rows right of DekRamkaLeft are then
         ' painted white, which leaves the title row and the left margin shaded.
         If WydrukBezWypelnien = False Then
-            Using brush As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(brush, 0, Y, PageWidth, 4 * DekRamkaHeight)
-            End Using
-            Using brush As New SolidBrush(Color.White)
-                G.FillRectangle(brush, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 3)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 4 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 3)
         End If
 
         G.DrawRectangle(Me.DekPen, 0, Y, PageWidth, 4 * DekRamkaHeight)

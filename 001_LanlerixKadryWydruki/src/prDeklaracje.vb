@@ -216,9 +216,7 @@ Public Class prDeklaracje
         ' right-aligned at PageWidth. An X0 of -1 means DekRamkaLeft.
         If X0 = -1 Then X0 = DekRamkaLeft
         If Not WydrukBezWypelnien Then
-            Using FillBrush As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(FillBrush, X0, y, X1 - X0, DekRamkaHeight)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, X0, y, X1 - X0, DekRamkaHeight)
         End If
         G.DrawLine(DekPen, X0, y, PageWidth, y)
         G.DrawLine(DekPen, X0, y, X0, y + DekRamkaHeight)

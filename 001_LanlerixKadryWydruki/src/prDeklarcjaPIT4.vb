@@ -44,9 +44,7 @@ Public Class prDeklarcjaPIT4
             ' The shaded band is c + 25 + 10 = 70 high. It covers the title (35), the column
             ' headers (25) and the a–d letter row (10), so changing any of those heights needs
             ' this value changed too.
-            Using B As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(B, 0, firstY, PageWidth, (c + 25 + 10))
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, firstY, PageWidth, (c + 25 + 10))
         End If
         DekDrawString(G, Litera + ". OBLICZENIE POBRANEGO PODATKU", DekFontNaglowekB, 2, Y + 0)
         ' The printed range StartNumer+3 to StartNumer+30 is computed from StartNumer. It does not
@@ -148,9 +146,7 @@ Public Class prDeklarcjaPIT4
         DekRamka2(G, Y, cols(3), "Razem - suma kwot z wierszy od 1 do 8", CType(Numer, String), 0, n) : Y += DekRamkaHeight
 
         If Not Me.WydrukBezWypelnien Then
-            Using B As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(B, 0, firstY + c, cols(0) - 1, Y - firstY - c)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, firstY + c, cols(0) - 1, Y - firstY - c)
         End If
         G.DrawRectangle(DekPen, 0, firstY, PageWidth, Y - firstY)
     End Sub
@@ -164,12 +160,8 @@ Public Class prDeklarcjaPIT4
             ' The fills must come before any text, or they would paint over it. The whole 11-row
             ' block is shaded, then rows 1 to 10 right of DekRamkaLeft are repainted white. Row 0
             ' stays shaded.
-            Using B As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(B, 0, Y, PageWidth, 11 * DekRamkaHeight)
-            End Using
-            Using W As New SolidBrush(Color.White)
-                G.FillRectangle(W, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 10 * DekRamkaHeight)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 11 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 10 * DekRamkaHeight)
         End If
 
         Dim x As Integer
@@ -204,12 +196,8 @@ Public Class prDeklarcjaPIT4
     Private Sub Dek_D(ByVal G As Graphics, ByRef Y As Integer, ByVal Litera As String, ByVal StartNumer As Integer)
 
         If Not Me.WydrukBezWypelnien Then
-            Using B As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(B, 0, Y, PageWidth, 3 * DekRamkaHeight)
-            End Using
-            Using W As New SolidBrush(Color.White)
-                G.FillRectangle(W, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 2 * DekRamkaHeight)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 3 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 2 * DekRamkaHeight)
         End If
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 3 * DekRamkaHeight)
         G.DrawRectangle(DekPen, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 2 * DekRamkaHeight)

@@ -56,13 +56,9 @@ Public Class prDeklarcjaPIT40
 	Private Sub Dek_D(ByVal G As Graphics, ByRef Y As Integer, ByVal Litera As String, ByVal StartNumer As Integer)
 		If Not WydrukBezWypelnien Then
 			'Poleczka
-			Using b As New SolidBrush(ColorWypelnieniaJasnego)
-				G.FillRectangle(b, 0, Y, PageWidth, 2 * DekRamkaHeight)
-			End Using
+			DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 2 * DekRamkaHeight)
 
-			Using b As New SolidBrush(Color.White)
-				G.FillRectangle(b, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)
-			End Using
+			DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)
 		End If
 		G.DrawRectangle(DekPen, 0, Y, PageWidth, 2 * DekRamkaHeight)
 		G.DrawRectangle(DekPen, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, 1 * DekRamkaHeight)

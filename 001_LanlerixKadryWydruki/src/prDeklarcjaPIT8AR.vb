@@ -104,9 +104,7 @@ Public Class prDeklarcjaPIT8AR
         ' on top of them. When WydrukBezWypelnien is set, both fills are skipped but the lines
         ' are still drawn.
         If WydrukBezWypelnien = False Then
-            Using b As New SolidBrush(ColorWypelnieniaJasnego)
-                G.FillRectangle(b, r)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, r)
         End If
         If WydrukBezWypelnien = False Then
             Select Case RodzajWypelnieniaJasnego

@@ -95,96 +95,96 @@ Partial Public Class ZUSXML
         MessageZaawansowanie = 0
         Message.ShowMessage("Obliczanie deklaracji ZUS [" & DocType & "]", 0)
         Try
-        Me.StaleInit()
-        Me._FirmaDane = New Firma(False)
+            Me.StaleInit()
+            Me._FirmaDane = New Firma(False)
 
-        ' Reset on each call so a reused instance numbers documents and blocks from 1 again.
-        IdDokumentu = 1
-        IdBloku = 1
+            ' Reset on each call so a reused instance numbers documents and blocks from 1 again.
+            IdDokumentu = 1
+            IdBloku = 1
 
-        Fill_NaglowekKedu()
-        TakZmiany = False
+            Fill_NaglowekKedu()
+            TakZmiany = False
 
-        Select Case DocType
-            Case DRA
-                Me.Fill_DRA()
-            Case ZSWA
-                Fill_ZSWA()
-            Case RZA
-                TakZmiany = Fill_RZA()
-            Case RSA
-                TakZmiany = Fill_RSA()
-            Case RCA
-                TakZmiany = Fill_RCA()
-            Case ZZA, ZUA, ZCNA, ZIUA, ZWUA
-                'pętla po wszystkich pracownikach,
-                'uwzględnić trzeba wszystkich aktywnych oraz wszystkich zwolnionych w obecnym miesiącu
-                If DocType = ZCNA OrElse DocType = ZWUA Then TakZmiany = True
-                dtPracownicy = ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE " & _
-                 "ID IN " & Me._PracIDSql, False, "ADO.NET")
-                ' With no rows the step is infinite, but the loop body never runs, so progress is
-                ' never advanced.
-                MessageStep = 100 / dtPracownicy.Rows.Count
-                For Each drPracownicy In dtPracownicy.Rows
-                    idPracownika = CLng(drPracownicy.Item("id"))
-                    Select Case DocType
-                        Case ZZA 'zgłoszenie zmiany
-                            Fill_ZZA(idPracownika)
-                        Case ZUA 'zgłoszenie nabycia uprawnień
-                            Fill_ZUA(idPracownika)
-                        Case ZCNA 'imienne raporty miesięczne (zmniana)
-                            ' For ZCNA and ZWUA the flag starts True and is cleared as soon as any
-                            ' employee's fill reports data; if none does, the file is deleted.
-                            If Fill_ZCNA(idPracownika) Then TakZmiany = False
-                        Case ZIUA 'zgłoszenie deklaracji 
-                            Fill_ZIUA(idPracownika)
-                        Case ZWUA 'Wyrejestrowanie z ubezpieczeń
-                            If Fill_ZWUA(idPracownika) Then TakZmiany = False
-                    End Select
-                    Me.MessageZaawansowanie += MessageStep
-                    Me.Message.ShowStatus(CInt(Me.MessageZaawansowanie))
-                Next
-                ' These resets run after every ZCNA export, even when no employee produced data.
-                If DocType = ZCNA Then
-                    ADONET.ExecuteQuery(Me.ConnectionString, "UPDATE pracownicyrodzina SET " & _
-                     "UPR_rodzaj=0 WHERE uprawniona_ubezp = 1 and UPR_rodzaj = 1", False)
-                    ADONET.ExecuteQuery(Me.ConnectionString, "UPDATE pracownicyrodzina SET " & _
-                     "UPR_rodzaj=3 WHERE uprawniona_ubezp = 1 and UPR_rodzaj = 2", False)
-                End If
+            Select Case DocType
+                Case DRA
+                    Me.Fill_DRA()
+                Case ZSWA
+                    Fill_ZSWA()
+                Case RZA
+                    TakZmiany = Fill_RZA()
+                Case RSA
+                    TakZmiany = Fill_RSA()
+                Case RCA
+                    TakZmiany = Fill_RCA()
+                Case ZZA, ZUA, ZCNA, ZIUA, ZWUA
+                    'pętla po wszystkich pracownikach,
+                    'uwzględnić trzeba wszystkich aktywnych oraz wszystkich zwolnionych w obecnym miesiącu
+                    If DocType = ZCNA OrElse DocType = ZWUA Then TakZmiany = True
+                    dtPracownicy = ADONET.GetQuery(ConnectionString, "SELECT ID FROM pracownicy WHERE " & _
+                     "ID IN " & Me._PracIDSql, False, "ADO.NET")
+                    ' With no rows the step is infinite, but the loop body never runs, so progress is
+                    ' never advanced.
+                    MessageStep = 100 / dtPracownicy.Rows.Count
+                    For Each drPracownicy In dtPracownicy.Rows
+                        idPracownika = CLng(drPracownicy.Item("id"))
+                        Select Case DocType
+                            Case ZZA 'zgłoszenie zmiany
+                                Fill_ZZA(idPracownika)
+                            Case ZUA 'zgłoszenie nabycia uprawnień
+                                Fill_ZUA(idPracownika)
+                            Case ZCNA 'imienne raporty miesięczne (zmniana)
+                                ' For ZCNA and ZWUA the flag starts True and is cleared as soon as any
+                                ' employee's fill reports data; if none does, the file is deleted.
+                                If Fill_ZCNA(idPracownika) Then TakZmiany = False
+                            Case ZIUA 'zgłoszenie deklaracji 
+                                Fill_ZIUA(idPracownika)
+                            Case ZWUA 'Wyrejestrowanie z ubezpieczeń
+                                If Fill_ZWUA(idPracownika) Then TakZmiany = False
+                        End Select
+                        Me.MessageZaawansowanie += MessageStep
+                        Me.Message.ShowStatus(CInt(Me.MessageZaawansowanie))
+                    Next
+                    ' These resets run after every ZCNA export, even when no employee produced data.
+                    If DocType = ZCNA Then
+                        ADONET.ExecuteQuery(Me.ConnectionString, "UPDATE pracownicyrodzina SET " & _
+                         "UPR_rodzaj=0 WHERE uprawniona_ubezp = 1 and UPR_rodzaj = 1", False)
+                        ADONET.ExecuteQuery(Me.ConnectionString, "UPDATE pracownicyrodzina SET " & _
+                         "UPR_rodzaj=3 WHERE uprawniona_ubezp = 1 and UPR_rodzaj = 2", False)
+                    End If
 
-            Case ZAA
-                Me.Fill_ZAA()
+                Case ZAA
+                    Me.Fill_ZAA()
 
-            Case ZPA, ZFA, ZIPA, ZWPA, ZAA, ZBA, ZWPA
-                Dim dt As DataTable
-                Dim dr As DataRow
-                Dim query As String
-                query = "SELECT * FROM zus_DOK WHERE typ='" & DocType & "'"
-                dt = ADONET.GetQuery(ConnectionString, query, False, "ADO.NET")
-                ' Only the first zus_DOK row of this type is used; with none, only the header is
-                ' written.
-                If dt.Rows.Count > 0 Then
-                    dr = dt.Rows(0)
-                    Select Case DocType
-                        Case ZPA
-                            Me.Fill_ZPA(dr)
-                        Case ZFA
-                            Me.Fill_ZFA(dr)
-                        Case ZIPA
-                            Me.Fill_ZIPA(dr)
-                        Case ZWPA
-                            Me.fill_ZWPA(dr)
-                        Case ZBA
-                            Me.Fill_ZBA(dr)
-                            MsgBox("Po przyjęciu dokumentu przez ZUS, wykonaj operację usunięcia danych o zmianach", MsgBoxStyle.Information)
-                    End Select
-                End If
+                Case ZPA, ZFA, ZIPA, ZWPA, ZAA, ZBA, ZWPA
+                    Dim dt As DataTable
+                    Dim dr As DataRow
+                    Dim query As String
+                    query = "SELECT * FROM zus_DOK WHERE typ='" & DocType & "'"
+                    dt = ADONET.GetQuery(ConnectionString, query, False, "ADO.NET")
+                    ' Only the first zus_DOK row of this type is used; with none, only the header is
+                    ' written.
+                    If dt.Rows.Count > 0 Then
+                        dr = dt.Rows(0)
+                        Select Case DocType
+                            Case ZPA
+                                Me.Fill_ZPA(dr)
+                            Case ZFA
+                                Me.Fill_ZFA(dr)
+                            Case ZIPA
+                                Me.Fill_ZIPA(dr)
+                            Case ZWPA
+                                Me.fill_ZWPA(dr)
+                            Case ZBA
+                                Me.Fill_ZBA(dr)
+                                MsgBox("Po przyjęciu dokumentu przez ZUS, wykonaj operację usunięcia danych o zmianach", MsgBoxStyle.Information)
+                        End Select
+                    End If
 
-        End Select
+            End Select
 
-        ' The root closing tag is written after every branch so the file always ends the same way,
-        ' even when a branch wrote nothing.
-        Writer.WriteRaw("</KEDU>")
+            ' The root closing tag is written after every branch so the file always ends the same way,
+            ' even when a branch wrote nothing.
+            Writer.WriteRaw("</KEDU>")
         Finally
             Me.CloseFile()
             Me.Message.Close()

@@ -315,107 +315,107 @@ Public Class NFZ
         Dim NazwaPliku As String = Path & "1_" & Firma.Nip & "_" & Rok & "_" & DodajZera(Mies, 2) & "_" & NrExportu & ".sko"
         File = New StreamWriter(NazwaPliku, False)
         Try
-        Dim line As String = "#1;1"
-        File.WriteLine(line)
-        line = "#2;" & Obetnij(NFZ, 2) & ";" & Firma.Nip & ";"
-        ' REGON is left-padded with zeros to nine digits.
-        line &= DodajZera(Firma.Regon, 9) & ";"
-        line &= Obetnij(Firma.Nazwa, 72) & ";"
-        ' When the street is empty, the town is written in the street field. The town still
-        ' appears again in its own field further on.
-        If Firma.Ulica.Length = 0 Then
-            line &= Obetnij(Firma.Miasto, 30) & ";"
-        Else
-            line &= Obetnij(Firma.Ulica, 30) & ";"
-        End If
-        line &= Obetnij(Firma.NrDomu, 7) & ";"
-        line &= Obetnij(Firma.NrLokalu, 7) & ";"
-        ' Dashes are removed from the postal code before it is written.
-        line &= WytnijZnak(Firma.Kod, "-") & ";"
-        line &= Obetnij(Firma.Miasto, 30) & ";"
-        line &= Obetnij(Firma.GminaKOD, 7) & ";"
-        line &= Rok & ";" & Mies & ";"
-        line &= NrExportu & ";"
-        line &= FmtData(DataExportu) & ";"
-        Kwota = 0
-        Wartosc = 0
-        SumaSklZdrowNalezna = 0
-        Razem = 0
-        Ile1 = 0
-        BezIdentyfikatorow = False
-        BezIdentyfikatorowMSG = ""
-        For Each RowWyniku In Wyniki.Rows
-            IdPrac = CLng(RowWyniku(0))
-            Pracownik = New Kadry.cPracownik(IdPrac)
-            Kwota = CDec(Lanlerix.Common.ADONET.CorrectNull(RowWyniku(1), 0))
-            Wartosc = CDec(Lanlerix.Common.ADONET.CorrectNull(RowWyniku(2), 0))
-            Ile1 = 0
-            If Pracownik.NIP <> "" Then Ile1 += 1
-            If Pracownik.PESEL <> "" Then Ile1 += 1
-            If Pracownik.DokNumer <> "" Then Ile1 += 1
-            ' An employee needs at least one of NIP, PESEL or document number. Employees with
-            ' none are left out of the totals and the file, and are listed in the closing
-            ' message.
-            If Ile1 > 0 Then
-                SumaSklZdrowNalezna += Kwota
-                Razem += Wartosc
-                ile += 1
+            Dim line As String = "#1;1"
+            File.WriteLine(line)
+            line = "#2;" & Obetnij(NFZ, 2) & ";" & Firma.Nip & ";"
+            ' REGON is left-padded with zeros to nine digits.
+            line &= DodajZera(Firma.Regon, 9) & ";"
+            line &= Obetnij(Firma.Nazwa, 72) & ";"
+            ' When the street is empty, the town is written in the street field. The town still
+            ' appears again in its own field further on.
+            If Firma.Ulica.Length = 0 Then
+                line &= Obetnij(Firma.Miasto, 30) & ";"
             Else
-                BezIdentyfikatorow = True
-                BezIdentyfikatorowMSG &= " - " & Pracownik.Nazwisko & " " & Pracownik.Imie & vbCrLf
+                line &= Obetnij(Firma.Ulica, 30) & ";"
             End If
-        Next
-        ' The header ends with the employee count, the paid total, and the difference between
-        ' due and paid. Example: due 100.00 and paid 80.00 give "...;80,00;20,00;".
-        line &= ile & ";"
-        line &= FmtKwota(Razem) & ";"
-        line &= FmtKwota(SumaSklZdrowNalezna - Razem) & ";"
-        File.WriteLine(line)
-
-
-        ' This pass must apply the same identifier test as the first pass. Otherwise the count
-        ' and totals in the #2 header would not match the #3 lines.
-        For Each RowWyniku In Wyniki.Rows
-            Id = CLng(RowWyniku(0))
-            PracownikData = New Kadry.cPracownik(Id)
-            Kwota = CDec(Lanlerix.Common.ADONET.CorrectNull(RowWyniku(1), 0))
-            Wartosc = CDec(Lanlerix.Common.ADONET.CorrectNull(RowWyniku(2), 0))
+            line &= Obetnij(Firma.NrDomu, 7) & ";"
+            line &= Obetnij(Firma.NrLokalu, 7) & ";"
+            ' Dashes are removed from the postal code before it is written.
+            line &= WytnijZnak(Firma.Kod, "-") & ";"
+            line &= Obetnij(Firma.Miasto, 30) & ";"
+            line &= Obetnij(Firma.GminaKOD, 7) & ";"
+            line &= Rok & ";" & Mies & ";"
+            line &= NrExportu & ";"
+            line &= FmtData(DataExportu) & ";"
+            Kwota = 0
+            Wartosc = 0
+            SumaSklZdrowNalezna = 0
+            Razem = 0
             Ile1 = 0
-            If PracownikData.NIP <> "" Then Ile1 += 1
-            If PracownikData.PESEL <> "" Then Ile1 += 1
-            If PracownikData.DokNumer <> "" Then Ile1 += 1
-            If Ile1 > 0 Then
-                line = "#3;"
-                line &= PracownikData.PESEL & ";"
-                line &= PracownikData.NIP & ";"
-                Dim DokRodzaj As Integer = PracownikData.DokRodzaj
-                ' Document type 3 is written as 0, and every other type is written unchanged.
-                If DokRodzaj = 3 Then
-                    DokRodzaj = 0
-                End If
-                line &= DokRodzaj & ";"
-                line &= Obetnij(PracownikData.DokNumer, 22) & ";"
-                line &= Obetnij(PracownikData.Nazwisko, 40) & ";"
-                line &= Obetnij(PracownikData.Imie, 20) & ";"
-                line &= FmtData(CDate(PracownikData.DataUrodzenia)) & ";"
-                line &= PracownikData.PlecSymbol & ";"
-                If PracownikData.Ulica.Length = 0 Then
-                    line &= Obetnij(PracownikData.Miasto, 30) & ";"
+            BezIdentyfikatorow = False
+            BezIdentyfikatorowMSG = ""
+            For Each RowWyniku In Wyniki.Rows
+                IdPrac = CLng(RowWyniku(0))
+                Pracownik = New Kadry.cPracownik(IdPrac)
+                Kwota = CDec(Lanlerix.Common.ADONET.CorrectNull(RowWyniku(1), 0))
+                Wartosc = CDec(Lanlerix.Common.ADONET.CorrectNull(RowWyniku(2), 0))
+                Ile1 = 0
+                If Pracownik.NIP <> "" Then Ile1 += 1
+                If Pracownik.PESEL <> "" Then Ile1 += 1
+                If Pracownik.DokNumer <> "" Then Ile1 += 1
+                ' An employee needs at least one of NIP, PESEL or document number. Employees with
+                ' none are left out of the totals and the file, and are listed in the closing
+                ' message.
+                If Ile1 > 0 Then
+                    SumaSklZdrowNalezna += Kwota
+                    Razem += Wartosc
+                    ile += 1
                 Else
-                    line &= Obetnij(PracownikData.Ulica, 30) & ";"
+                    BezIdentyfikatorow = True
+                    BezIdentyfikatorowMSG &= " - " & Pracownik.Nazwisko & " " & Pracownik.Imie & vbCrLf
                 End If
-                line &= Obetnij(PracownikData.NumerDomu, 7) & ";"
-                line &= Obetnij(PracownikData.NumerLokalu, 7) & ";"
-                line &= WytnijZnak(PracownikData.Kod, "-") & ";"
-                line &= Obetnij(PracownikData.Miasto, 30) & ";"
-                line &= Obetnij(PracownikData.GminaKod, 7) & ";"
-                line &= FmtKwota(Wartosc) & ";"
-                ' The per-employee difference is due minus paid, so a negative value means
-                ' more was paid than was due.
-                line &= FmtKwota(Kwota - Wartosc) & ";"
-                File.WriteLine(line)
-            End If
-        Next
+            Next
+            ' The header ends with the employee count, the paid total, and the difference between
+            ' due and paid. Example: due 100.00 and paid 80.00 give "...;80,00;20,00;".
+            line &= ile & ";"
+            line &= FmtKwota(Razem) & ";"
+            line &= FmtKwota(SumaSklZdrowNalezna - Razem) & ";"
+            File.WriteLine(line)
+
+
+            ' This pass must apply the same identifier test as the first pass. Otherwise the count
+            ' and totals in the #2 header would not match the #3 lines.
+            For Each RowWyniku In Wyniki.Rows
+                Id = CLng(RowWyniku(0))
+                PracownikData = New Kadry.cPracownik(Id)
+                Kwota = CDec(Lanlerix.Common.ADONET.CorrectNull(RowWyniku(1), 0))
+                Wartosc = CDec(Lanlerix.Common.ADONET.CorrectNull(RowWyniku(2), 0))
+                Ile1 = 0
+                If PracownikData.NIP <> "" Then Ile1 += 1
+                If PracownikData.PESEL <> "" Then Ile1 += 1
+                If PracownikData.DokNumer <> "" Then Ile1 += 1
+                If Ile1 > 0 Then
+                    line = "#3;"
+                    line &= PracownikData.PESEL & ";"
+                    line &= PracownikData.NIP & ";"
+                    Dim DokRodzaj As Integer = PracownikData.DokRodzaj
+                    ' Document type 3 is written as 0, and every other type is written unchanged.
+                    If DokRodzaj = 3 Then
+                        DokRodzaj = 0
+                    End If
+                    line &= DokRodzaj & ";"
+                    line &= Obetnij(PracownikData.DokNumer, 22) & ";"
+                    line &= Obetnij(PracownikData.Nazwisko, 40) & ";"
+                    line &= Obetnij(PracownikData.Imie, 20) & ";"
+                    line &= FmtData(CDate(PracownikData.DataUrodzenia)) & ";"
+                    line &= PracownikData.PlecSymbol & ";"
+                    If PracownikData.Ulica.Length = 0 Then
+                        line &= Obetnij(PracownikData.Miasto, 30) & ";"
+                    Else
+                        line &= Obetnij(PracownikData.Ulica, 30) & ";"
+                    End If
+                    line &= Obetnij(PracownikData.NumerDomu, 7) & ";"
+                    line &= Obetnij(PracownikData.NumerLokalu, 7) & ";"
+                    line &= WytnijZnak(PracownikData.Kod, "-") & ";"
+                    line &= Obetnij(PracownikData.Miasto, 30) & ";"
+                    line &= Obetnij(PracownikData.GminaKod, 7) & ";"
+                    line &= FmtKwota(Wartosc) & ";"
+                    ' The per-employee difference is due minus paid, so a negative value means
+                    ' more was paid than was due.
+                    line &= FmtKwota(Kwota - Wartosc) & ";"
+                    File.WriteLine(line)
+                End If
+            Next
         Finally
             File.Close()
         End Try

@@ -47,17 +47,17 @@ Public Class eDeklaracjeHurtowe
         ' An empty string tells the caller the file could not be opened.
         If Not CreateFile(Filename, Append) Then Return ""
         Try
-        ' The company header is written only to a new file, so appended sets share one [FIRMA]
-        ' section.
-        If Not Append Then FillNaglowek()
-        ' DocType arrives in lower case and is mapped to the upper-case form names. Any other
-        ' value writes no set but still returns the path.
-        Select Case DocType
-            Case "pit4r" : FillPit4(pit4r, Version, ROk, Mies)
-            Case "pit40" : FillPit40(pit40, Version, ROk, Mies)
-            Case "pit11" : FillPit11(pit11, Version, ROk, Mies)
-            Case "pit8ar" : FillPit8ar(pit8ar, Version, ROk, Mies)
-        End Select
+            ' The company header is written only to a new file, so appended sets share one [FIRMA]
+            ' section.
+            If Not Append Then FillNaglowek()
+            ' DocType arrives in lower case and is mapped to the upper-case form names. Any other
+            ' value writes no set but still returns the path.
+            Select Case DocType
+                Case "pit4r" : FillPit4(pit4r, Version, ROk, Mies)
+                Case "pit40" : FillPit40(pit40, Version, ROk, Mies)
+                Case "pit11" : FillPit11(pit11, Version, ROk, Mies)
+                Case "pit8ar" : FillPit8ar(pit8ar, Version, ROk, Mies)
+            End Select
         Finally
             CloseFile()
         End Try

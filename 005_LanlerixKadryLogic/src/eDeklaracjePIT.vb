@@ -77,69 +77,69 @@ Public Class eDeklaracjePIT
 
 
         Try
-        ' Must be the first thing written, before the root element.
-        Writer.WriteRaw("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
+            ' Must be the first thing written, before the root element.
+            Writer.WriteRaw("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
 
-        ns = "http://crd.gov.pl/wzor/"
-        Select Case DocType
-            Case pit4r
-                Select Case Version
-                    Case "5"
-                        ns &= "2014/12/08/1883/"
-                    Case "4"
-                        ns &= "2013/11/21/1378/"
-                End Select
-            Case pit40
-                Select Case Version
-                    Case "20", "21"
-                        ns &= "2014/12/12/1921/"
-                    Case "19"
-                        ns &= "2013/11/25/1389/"
-                End Select
-            Case pit11
-                Select Case Version
-                    Case "22"
-                        ns &= "2015/02/23/2094/"
-                    Case "21"
-                        ns &= "2014/12/08/1887/"
-                    Case "20"
-                        ns &= "2013/10/11/1327/"
-                End Select
-            Case pit8ar
-                Select Case Version
-                    Case "5"
-                        ns &= "2015/01/20/2009/"
-                    Case "4"
-                        ns &= "2014/12/08/1882/"
-                    Case "3"
-                        ns &= "2013/10/10/1320/"
-                End Select
-            Case pit8c
-                ns &= "2014/12/05/1880/"
-            Case ift1r
-                ns &= "2014/12/22/1953/"
-        End Select
+            ns = "http://crd.gov.pl/wzor/"
+            Select Case DocType
+                Case pit4r
+                    Select Case Version
+                        Case "5"
+                            ns &= "2014/12/08/1883/"
+                        Case "4"
+                            ns &= "2013/11/21/1378/"
+                    End Select
+                Case pit40
+                    Select Case Version
+                        Case "20", "21"
+                            ns &= "2014/12/12/1921/"
+                        Case "19"
+                            ns &= "2013/11/25/1389/"
+                    End Select
+                Case pit11
+                    Select Case Version
+                        Case "22"
+                            ns &= "2015/02/23/2094/"
+                        Case "21"
+                            ns &= "2014/12/08/1887/"
+                        Case "20"
+                            ns &= "2013/10/11/1327/"
+                    End Select
+                Case pit8ar
+                    Select Case Version
+                        Case "5"
+                            ns &= "2015/01/20/2009/"
+                        Case "4"
+                            ns &= "2014/12/08/1882/"
+                        Case "3"
+                            ns &= "2013/10/10/1320/"
+                    End Select
+                Case pit8c
+                    ns &= "2014/12/05/1880/"
+                Case ift1r
+                    ns &= "2014/12/22/1953/"
+            End Select
 
-        ' ns is the base namespace plus the form path chosen above. A version not listed keeps the
-        ' bare base.
-        Writer.WriteStartElement("Deklaracja", ns)
-        Writer.WriteAttributeString("xmlns", "etd", Nothing, ns1)
+            ' ns is the base namespace plus the form path chosen above. A version not listed keeps the
+            ' bare base.
+            Writer.WriteStartElement("Deklaracja", ns)
+            Writer.WriteAttributeString("xmlns", "etd", Nothing, ns1)
 
-        Select Case DocType
-            Case pit4r
-                FillPIT4(Version, ROk)
-            Case pit40
-                FillPIT40(Version, ROk)
-            Case pit11
-                FillPIT11(Version, ROk)
-            Case pit8c
-                FillPIT8C(Version, ROk)
-            Case pit8ar
-                FillPIT8ar(Version, ROk)
-            Case ift1r
-                FillIFT1R(Version, ROk)
-        End Select
-        Writer.WriteEndElement()
+            Select Case DocType
+                Case pit4r
+                    FillPIT4(Version, ROk)
+                Case pit40
+                    FillPIT40(Version, ROk)
+                Case pit11
+                    FillPIT11(Version, ROk)
+                Case pit8c
+                    FillPIT8C(Version, ROk)
+                Case pit8ar
+                    FillPIT8ar(Version, ROk)
+                Case ift1r
+                    FillIFT1R(Version, ROk)
+            End Select
+            Writer.WriteEndElement()
 
         Finally
             CloseFile()

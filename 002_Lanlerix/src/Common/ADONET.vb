@@ -189,15 +189,15 @@ Public Class ADONET
         Dim dt As New DataTable
 
         Try
-        With oCmd
-            .CommandType = CommandType.StoredProcedure
-            .Connection.Open()
-            SqlCommandBuilder.DeriveParameters(oCmd)
-            For i As Integer = 0 To Parameters.Length - 1
-                .Parameters(Parameters(i).ParameterName).Value = Parameters(i).Value
-            Next
-        End With
-        da.Fill(dt)
+            With oCmd
+                .CommandType = CommandType.StoredProcedure
+                .Connection.Open()
+                SqlCommandBuilder.DeriveParameters(oCmd)
+                For i As Integer = 0 To Parameters.Length - 1
+                    .Parameters(Parameters(i).ParameterName).Value = Parameters(i).Value
+                Next
+            End With
+            da.Fill(dt)
         Finally
         da.Dispose()
         oCmd.Dispose()

@@ -631,19 +631,19 @@ Namespace Controls
                     Minuty = 0
                     i = s.IndexOf(",")
                     Try
-                    If i = -1 Then
-                        Kwota = CDec(s)
-                    Else
-                        Kwota = CDec(s.Substring(0, i))
-                        Minuty = CDec(s.Substring(i + 1))
-                        If s.Substring(i + 1).Length < 2 Then
-                            ErrorMessage = "Nieprawidłowa ilość minut!"
+                        If i = -1 Then
+                            Kwota = CDec(s)
                         Else
-                            If Minuty > 59 Then
+                            Kwota = CDec(s.Substring(0, i))
+                            Minuty = CDec(s.Substring(i + 1))
+                            If s.Substring(i + 1).Length < 2 Then
                                 ErrorMessage = "Nieprawidłowa ilość minut!"
+                            Else
+                                If Minuty > 59 Then
+                                    ErrorMessage = "Nieprawidłowa ilość minut!"
+                                End If
                             End If
                         End If
-                    End If
                     Catch
                         ErrorMessage = "To nie jest prawidłowy format!"
                     End Try

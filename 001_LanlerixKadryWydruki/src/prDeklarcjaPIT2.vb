@@ -60,10 +60,8 @@ Public Class prDeklarcjaPIT2
         ' before the lines so they do not paint over them. With WydrukBezWypelnien only the frame
         ' and the text are printed.
         If Not WydrukBezWypelnien Then
-            Using jasny As New SolidBrush(ColorWypelnieniaJasnego), bialy As New SolidBrush(Color.White)
-                G.FillRectangle(jasny, 0, Y, PageWidth, 5 * DekRamkaHeight)
-                G.FillRectangle(bialy, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 5 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 5 * DekRamkaHeight)
@@ -166,10 +164,8 @@ Public Class prDeklarcjaPIT2
         Dim poczta As Integer
 
         If Not WydrukBezWypelnien Then
-            Using jasny As New SolidBrush(ColorWypelnieniaJasnego), bialy As New SolidBrush(Color.White)
-                G.FillRectangle(jasny, 0, Y, PageWidth, 5 * DekRamkaHeight)
-                G.FillRectangle(bialy, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 5 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 4)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 5 * DekRamkaHeight)
@@ -251,10 +247,8 @@ Public Class prDeklarcjaPIT2
         Dim kol2 As Integer = DekRamkaHeight + Scale(105)
 
         If Not WydrukBezWypelnien Then
-            Using jasny As New SolidBrush(ColorWypelnieniaJasnego), bialy As New SolidBrush(Color.White)
-                G.FillRectangle(jasny, 0, Y, PageWidth, 2 * DekRamkaHeight)
-                G.FillRectangle(bialy, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 1)
-            End Using
+            DekWypelnij(G, ColorWypelnieniaJasnego, 0, Y, PageWidth, 2 * DekRamkaHeight)
+            DekWypelnij(G, Color.White, DekRamkaLeft, Y + DekRamkaHeight, PageWidth - DekRamkaLeft, DekRamkaHeight * 1)
         End If
 
         G.DrawRectangle(DekPen, 0, Y, PageWidth, 2 * DekRamkaHeight)

@@ -129,15 +129,23 @@ Partial Public Class CzasPracy
             M1 -= 60
             H1 += 1
         End While
-        If H1 < 0 AndAlso M1 > 0 Then
-            H1 += 1
-            M1 -= 60
-        End If
+        ZnakGodzinNaMinuty(H1, M1)
 
         Dim ret As Decimal
         TimeToDecimal(ret, H1, M1)
         Return ret
     End Function
+
+    ''' <summary>
+    ''' A negative hour count gives its sign to the minutes too: H -2, M 30 (-1,30 in all) becomes
+    ''' H -1, M -30, which TimeToDecimal writes as -1,30.
+    ''' </summary>
+    Private Shared Sub ZnakGodzinNaMinuty(ByRef H As Decimal, ByRef M As Decimal)
+        If H < 0 AndAlso M > 0 Then
+            H += 1
+            M -= 60
+        End If
+    End Sub
 
     ''' <summary>
     ''' Subtracts hour.minute values. For example, 8,15 - 1,30 gives H 7, M -15, which borrows to
@@ -158,10 +166,7 @@ Partial Public Class CzasPracy
             M1 += 60
             H1 -= 1
         End While
-        If H1 < 0 AndAlso M1 > 0 Then
-            H1 += 1
-            M1 -= 60
-        End If
+        ZnakGodzinNaMinuty(H1, M1)
 
         Dim ret As Decimal
         TimeToDecimal(ret, H1, M1)

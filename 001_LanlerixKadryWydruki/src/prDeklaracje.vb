@@ -215,9 +215,7 @@ Public Class prDeklaracje
         ' One amount row: label area from X0 to X1 filled light, field number T2 at X1, value
         ' right-aligned at PageWidth. An X0 of -1 means DekRamkaLeft.
         If X0 = -1 Then X0 = DekRamkaLeft
-        If Not WydrukBezWypelnien Then
-            DekWypelnij(G, ColorWypelnieniaJasnego, X0, y, X1 - X0, DekRamkaHeight)
-        End If
+        If Not WydrukBezWypelnien Then DekWypelnij(G, ColorWypelnieniaJasnego, X0, y, X1 - X0, DekRamkaHeight)
         G.DrawLine(DekPen, X0, y, PageWidth, y)
         G.DrawLine(DekPen, X0, y, X0, y + DekRamkaHeight)
         G.DrawLine(DekPen, X1, y, X1, y + DekRamkaHeight)

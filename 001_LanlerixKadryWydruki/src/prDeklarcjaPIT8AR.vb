@@ -103,9 +103,7 @@ Public Class prDeklarcjaPIT8AR
         ' Fills are drawn first so that the frame and grid lines drawn afterwards stay visible
         ' on top of them. When WydrukBezWypelnien is set, both fills are skipped but the lines
         ' are still drawn.
-        If WydrukBezWypelnien = False Then
-            DekWypelnij(G, ColorWypelnieniaJasnego, r)
-        End If
+        If WydrukBezWypelnien = False Then DekWypelnij(G, ColorWypelnieniaJasnego, r)
         If WydrukBezWypelnien = False Then
             Select Case RodzajWypelnieniaJasnego
                 Case _enNSWypelnienieBiale.Wszystko

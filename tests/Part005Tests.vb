@@ -616,6 +616,18 @@ Public Class Part005DbTests
         Dim Kal As New CzasPracy.structKalendarz With {.DniRobocze = 22}
         Assert.Equal(5000D, p.SrednieDzienneWynagrodzenieChorobaOblicz(1, 1, Ob, New CzasPracy.structNieobecnosciObliczeniowe, Kal))
     End Sub
+    ' Sickness base, supplemented pay: a component cut for absence is scaled from the days worked
+    ' (kind 4) to the working days (kind 2); a month with no days worked keeps the amount as it is.
+    <Fact>
+    Public Sub SupplementedPayScalesToTheWorkingDaysAndKeepsAMonthWithNoDaysWorked()
+        Okres(2026, 10) : Okres(2026, 11)
+        ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako,dec_urlop,dec_choroba) VALUES ('Dni robocze',2,0,0),('Dni przepracowane',4,0,0),('Zasadnicza',0,0,1)")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,20),(1,1,2,10),(1,1,3,2500),(1,2,1,20),(1,2,3,300)")
+        Dim Uzupelniana As Reflection.MethodInfo = GetType(Place).GetMethod("GetObliczonaKwotaUzupelniana", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim p As New Place()
+        Assert.Equal(5000D, CDec(Uzupelniana.Invoke(p, {1L, 2026, 10, "skl.id=3"})))
+        Assert.Equal(300D, CDec(Uzupelniana.Invoke(p, {1L, 2026, 11, "skl.id=3"})))
+    End Sub
     ' Full pay list and income certificates 1 and 3: a new firm computes the kinds the list's days, hours
     ' and leave pay columns read, added to nothing, and the certificates' net is the month's "Do wypłaty razem".
     <Fact>

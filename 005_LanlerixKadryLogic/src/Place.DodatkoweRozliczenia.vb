@@ -90,9 +90,9 @@ Partial Public Class Place
         For Each DR In DT.Rows
             ' Rows flagged dec_urlop or dec_choroba are rescaled from the type-4 base to the
             ' type-2 base. For example, 300 with BazaUrlop 3000 and BazaChoroba 2400 gives 300 /
-            ' 3000 * 2400 = 240. Equal bases leave the value as it is, so rows are then added
-            ' unscaled.
-            If (DR.Item("dec_urlop") = True Or DR.Item("dec_choroba") = True) And Not BazaChoroba = BazaUrlop Then
+            ' 3000 * 2400 = 240. Equal bases, or a type-4 base of zero (nothing to scale from),
+            ' leave the value as it is, so rows are then added unscaled.
+            If (DR.Item("dec_urlop") = True Or DR.Item("dec_choroba") = True) And Not BazaChoroba = BazaUrlop And Not BazaUrlop = 0 Then
                 TotalCalc += DR.Item("Wartosc") / BazaUrlop * BazaChoroba
             Else
                 TotalCalc += DR.Item("Wartosc")

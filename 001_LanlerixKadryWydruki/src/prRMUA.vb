@@ -99,7 +99,7 @@ Public Class prRMUA
             If WynChorobowe > 0 Then Return False
             ' Any absence row keeps the page, even when all amounts are zero, so a month with
             ' only contribution breaks still prints.
-            If NieobecDT Is Nothing Then Return False
+            If NieobecDT Is Nothing Then Return True
             If NieobecDT.Rows.Count > 0 Then Return False
             Return True
         End Function
@@ -137,15 +137,17 @@ Public Class prRMUA
         grID = CInt(Parameters("group.id", Parameters("groupid")))
         Dim PracID As Long = CLng(Parameters("prac.id", Parameters("pracid")))
         Dim logicK As New Logic.Kadry
+        ' Monthly mode lists those employed in the reported month. Yearly mode takes no date, so
+        ' those hired or released during rok are listed too; months with nothing add no page.
+        Dim okres As Date = Nothing
+        If Me.Typ = enTyp.rmuaMiesieczne Then okres = DateSerial(rok, CInt(Parameters("dek.mies", Parameters("miesiac"))), 1)
         Select Case pracTyp
             Case 0, 1
-                ' mies is still 0 here, and DateSerial rolls month 0 back to 1 December of the
-                ' year before rok.
-                data = logicK.PracownicyIDFromGroupFIltr(-1, 0, DateSerial(rok, mies, 1), 0)
+                data = logicK.PracownicyIDFromGroupFIltr(-1, 0, okres, 0)
             Case 2
-                data = logicK.PracownicyIDFromGroupFIltr(grID, 0, DateSerial(rok, mies, 1), 0)
+                data = logicK.PracownicyIDFromGroupFIltr(grID, 0, okres, 0)
             Case 3
-                data = logicK.PracownicyIDFromGroupFIltr(PracID, -1, DateSerial(rok, mies, 1), 0)
+                data = logicK.PracownicyIDFromGroupFIltr(PracID, -1, okres, 0)
         End Select
         If data.Rows.Count = 0 Then
             StopPrinting = True

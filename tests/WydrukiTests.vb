@@ -89,6 +89,30 @@ Public Class WydrukiDbTests
         Assert.True(CBool(kwoty.GetType().GetMethod("IsEmpty").Invoke(kwoty, Nothing)))
     End Sub
 
+    Private Class Zbiorowka
+        Inherits Lanlerix.Kadry.Wydruki.prPrzelewZbiorowka
+        Public ReadOnly Property Dane As DataTable
+            Get
+                Return ReportData
+            End Get
+        End Property
+    End Class
+
+    ' The bulk transfer list (przelew.zbiorowka) given its required parameters and the periods
+    ' but no bank.id lists the transfers to every bank.
+    <Fact>
+    Public Sub BulkTransferWithoutABankListsEveryBank()
+        UseFirm()
+        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,bank_id,bank_konto) VALUES ('Kowalski','Jan',1,'11'),('Nowak','Anna',2,'22')")
+        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,12,0,1,1,2026,12)")
+        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Przelew na rachunek (ROR)',53)")
+        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,3000),(2,1,1,2000)")
+        Dim r As New Zbiorowka
+        r.ParametersSet(New Hashtable From {{"przelew.typ", 0}, {"rok", 2026}, {"miesiac", 12}, {"okresyid", "(1)"}})
+        r.Init()
+        Assert.Equal({3000D, 2000D}, r.Dane.Rows.Cast(Of DataRow).OrderBy(Function(x) CStr(x("name"))).Select(Function(x) CDec(x("kwota"))).ToArray)
+    End Sub
+
     ' badania.pracownika.karta / szkolenia.pracownika.karta get the form's current row (currentid):
     ' the card shows that entry, not the entry whose kind has that id; 0 (the history) lists all.
     <Fact>

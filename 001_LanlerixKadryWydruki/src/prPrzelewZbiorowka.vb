@@ -37,7 +37,7 @@ Public Class prPrzelewZbiorowka
         _rok = CType(Me.Parameters("rok", ""), Integer)
         _mies = CType(Me.Parameters("miesiac", ""), Integer)
         _OkresyID = CType(Me.Parameters("okresyid", ""), String)
-        _BankID = CType(Me.Parameters("bank.id", ""), Long)
+        _BankID = CType(Me.Parameters("bank.id", 0), Long)
 
         Me.ReportHeaders1 = New String() {"Pracownik", "Przelew"}
         Me.ReportHeaders2 = New String() {"Nazwisko i imię", "Adres", "Konto", "Kwota"}

@@ -370,19 +370,23 @@ Public Class Part001DbTests
         AssertFirstPageBlank(r, 0, 15, 0, 1168)
     End Sub
 
-    ' Two IMUA entries (two employees in 12/2026, printed for everyone) share one page, and
-    ' no blank second page follows.
+    ' Two IMUA entries (two employees in 12/2026, printed for everyone; one hired in March of
+    ' that year) share one page, and no blank second page follows. An entry with all amounts
+    ' zero and no absence table is empty.
     <Fact>
     Public Sub ImuaTwoEntriesShareOnePage()
         Dim cs As String = UseFirm("P001J")
-        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,kod_ubezpieczenia) VALUES ('Kowalski','Jan','011000'),('Nowak','Anna','011000')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,kod_ubezpieczenia,dataprzyjecia) VALUES ('Kowalski','Jan','011000',NULL),('Nowak','Anna','011000','2026-03-01')")
         Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,12,0,1,1,2026,12)")
         Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Podstawa chorobowo-wypadkowa',55)")
         Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,1500),(2,1,1,1600)")
         Dim r As New prIMUA
         r.ParametersSet(New Hashtable From {{"prac.typ", 0}, {"pracid", 1L}, {"groupid", -1}, {"rok", 2026}, {"miesiac", 12}})
         r.Init()
+        Assert.Equal(2, CType(GetType(prIMUA).GetField("PracRmuaCol", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r), Collection).Count)
         Assert.Equal(1, Part001Tests.Pages(Dokument(r)))
+        Dim kwoty As Object = Activator.CreateInstance(GetType(prIMUA).GetNestedType("sRMUAkwoty", Reflection.BindingFlags.NonPublic))
+        Assert.True(CBool(kwoty.GetType().GetMethod("IsEmpty").Invoke(kwoty, Nothing)))
     End Sub
 
     ' A notice of termination (umowa.o.prace.rozwiazanie) and a notice changing the terms

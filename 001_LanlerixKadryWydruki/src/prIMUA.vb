@@ -166,8 +166,7 @@ Public Class prIMUA
 
             If WynChorobowe > 0.0 Then Return False
 
-            If NieobecDT Is Nothing Then Return False
-            If NieobecDT.Rows.Count > 0 Then Return False
+            If NieobecDT IsNot Nothing AndAlso NieobecDT.Rows.Count > 0 Then Return False
 
             If SklEmerytBP > 0.0 Then Return False
             If SklChorobBP > 0.0 Then Return False
@@ -435,15 +434,17 @@ Public Class prIMUA
 
         ' prac.typ must be 0 to 3. Any other value leaves data unset, and the Rows check below
         ' then fails.
+        ' Monthly mode lists those employed in the reported month. Yearly mode takes no date, so
+        ' those hired or released during rok are listed too; months with nothing add no entry.
+        Dim okres As Date = Nothing
+        If Me.Typ = enTyp.rmuaMiesieczne Then okres = DateSerial(rok, CInt(Parameters("dek.mies", Parameters("miesiac"))), 1)
         Select Case PracTyp
             Case 0, 1 'Wszyscy, Wszyscy w Grupie
-                ' mies is still 0 here, and DateSerial turns month 0 into 1 December of the year
-                ' before rok. That date is what the employee filter receives in all three cases.
-                data = Kad.PracownicyIDFromGroupFIltr(-1, 0, DateSerial(rok, mies, 1), 0, "")
+                data = Kad.PracownicyIDFromGroupFIltr(-1, 0, okres, 0, "")
             Case 2 'Grupa
-                data = Kad.PracownicyIDFromGroupFIltr(KrID, 0, DateSerial(rok, mies, 1), 0, "")
+                data = Kad.PracownicyIDFromGroupFIltr(KrID, 0, okres, 0, "")
             Case 3 'Pracownika
-                data = Kad.PracownicyIDFromGroupFIltr(PracID, -1, DateSerial(rok, mies, 1), 0, "")
+                data = Kad.PracownicyIDFromGroupFIltr(PracID, -1, okres, 0, "")
         End Select
 
         ' With no employees there is nothing to print.

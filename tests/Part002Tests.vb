@@ -126,4 +126,32 @@ Public Class Part002Tests
         Assert.Equal(-2.35D, Lanlerix.Common.Formating.Zaokr(-2.345D))
         Assert.Equal(3D, Lanlerix.Common.Formating.Zaokr(2.5D, 1D))
     End Sub
+
+    ' Form task panels: a click in the strip below the last task, or in a panel with no tasks, runs
+    ' nothing (it ran the first task, a hidden Nowe dane on most forms, or failed on an empty panel);
+    ' an index past the end gives the first task, as the list's fallback means.
+    Private Class Zadania
+        Inherits Lanlerix.Controls.XPanelCommand
+        Public Sub Klik(ByVal Y As Integer)
+            OnMouseMove(New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.None, 0, 30, CaptionHeight + Y, 0))
+            OnMouseUp(New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 30, CaptionHeight + Y, 0))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub TaskPanelClickBelowTheTasksRunsNothing()
+        Dim Wykonane As New List(Of String)
+        Using p As New Zadania, Pusty As New Zadania
+            p.Commands.Add("Nowe dane", "new", 1, False, True)
+            p.Commands.Add("Pomoc dla okna", "help", 1, True, True)
+            p.Commands.Add("Zamknij okno", "close", 1, True, True)
+            AddHandler p.CommandClick, Sub(n As String, ByRef c As Boolean) Wykonane.Add(n)
+            AddHandler Pusty.CommandClick, Sub(n As String, ByRef c As Boolean) Wykonane.Add(n)
+            ' Tasks start 4 px below the caption and are 22 px high; the hidden one takes no room.
+            p.Klik(4 + 30) : p.Klik(4 + 44 + 2)
+            Pusty.Klik(6)
+            Assert.Equal(New String() {"close"}, Wykonane.ToArray())
+            Assert.Equal("new", p.Commands(7).ExecuteText)
+        End Using
+    End Sub
 End Class

@@ -312,7 +312,7 @@ Public Class XPanelCommand
                     index += 1
                     Return CType(_commands.Item(index), Command)
                 Catch
-                    Return CType(_commands.Item(0), Command)
+                    Return CType(_commands.Item(1), Command)
                 End Try
             End Get
         End Property
@@ -329,7 +329,7 @@ Public Class XPanelCommand
 
         ''' <summary>
         ''' Returns the zero-based index of the entry whose visible band contains Y; separators can
-        ''' be returned.
+        ''' be returned. Below the last entry, or with no entries, it returns -1.
         ''' </summary>
         Friend Function GetHitIndex(ByVal Y As Integer) As Integer
             Dim H As Integer = 0
@@ -341,6 +341,7 @@ Public Class XPanelCommand
                 If cmd.Visible = True Then H += cmd.Height
                 If H > Y Then Return ind - 1
             Next
+            Return -1
         End Function
 
 

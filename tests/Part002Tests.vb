@@ -154,4 +154,23 @@ Public Class Part002Tests
             Assert.Equal("new", p.Commands(7).ExecuteText)
         End Using
     End Sub
+
+    ' A combo box never taken out of edit mode (a dialog with no data manager) gives the text typed in
+    ' it and takes a value set in code, as one that was.
+    <Fact>
+    Public Sub ComboNeverOutOfEditModeKeepsItsValue()
+        Using f As New System.Windows.Forms.Form, Wpis As New Lanlerix.Controls.dsComboBox, Lista As New Lanlerix.Controls.dsComboBox
+            f.Controls.Add(Wpis) : f.Controls.Add(Lista)
+            Wpis.Text = "Kierownik"
+            Assert.Equal("Kierownik", Wpis.Value)
+            Assert.Equal("'Kierownik'", Wpis.DbStringValue)
+            Wpis.Value = "Księgowa"
+            Assert.Equal("Księgowa", Wpis.Text)
+            Lista.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+            Lista.SetData(New String() {"Biuro", "Produkcja"}, New String() {"1", "2"})
+            Lista.Value = "2"
+            Assert.Equal("Produkcja", Lista.Text)
+            Assert.Equal("2", Lista.Value)
+        End Using
+    End Sub
 End Class

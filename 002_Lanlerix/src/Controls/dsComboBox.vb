@@ -497,7 +497,9 @@ Namespace Controls
         <System.ComponentModel.Browsable(False), System.ComponentModel.DefaultValue("")> _
         Public Overridable Property Value() As Object Implements idsControl.Value
             Get
-                Select Case Me.InternalDropDownStyle
+                ' Out of edit mode the combo shows as Simple and its own style waits in InternalDropDownStyle;
+                ' a combo never taken out of edit mode still has its own style.
+                Select Case If(Me.DropDownStyle = ComboBoxStyle.Simple, Me.InternalDropDownStyle, Me.DropDownStyle)
                     Case ComboBoxStyle.DropDownList, ComboBoxStyle.Simple
                         Dim wb As WindowListBoxItem
                         Try
@@ -514,7 +516,7 @@ Namespace Controls
             End Get
             Set(ByVal Value As Object)
                 If Value Is Nothing Then Value = ""
-                Select Case Me.InternalDropDownStyle
+                Select Case If(Me.DropDownStyle = ComboBoxStyle.Simple, Me.InternalDropDownStyle, Me.DropDownStyle)
                     Case ComboBoxStyle.DropDownList
                         If Value.ToString = "" Then
                             Me.SelectedIndex = -1

@@ -108,6 +108,30 @@ Public Class HrTests
         Assert.Equal(5, CInt(t.Rows(0)(0)))
     End Sub
 
+    ' Płace → Obliczanie wypłat: a system component treated as months of service in the firm (StazMies) takes
+    ' the months of this firm's service, 2 years 11 months here, not those of the whole service with the
+    ' earlier job, 5 years 2 months (it gave 2, the same as the total's months).
+    <Fact>
+    Public Sub SeniorityMonthsComponentCountsServiceInThisFirm()
+        ADONET.ExecuteQuery(Cs, "INSERT INTO HistoriaZatrudnienia (prac_id,data_od,data_do,staz_tafirma) VALUES (1,'1/1/2010','3/31/2012',0)")
+        Assert.True(New Kadry(Cs).StazOblicz(1, #12/17/2026#))
+        Dim t As Type = GetType(KadryApplication.frmPlaceObliczanie), Fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim f As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(t)
+        t.GetField("Pracownik", Fl).SetValue(f, New Kadry.cPracownik(1))
+        t.GetField("TemporaryObliczone", Fl).SetValue(f, New Hashtable)
+        Dim Def As New DataTable
+        Def.Columns.Add("traktuj_jako", GetType(Integer)) : Def.Columns.Add("zaokr", GetType(Decimal))
+        Def.Columns.Add("potracenie", GetType(Boolean)) : Def.Columns.Add("kontrola", GetType(Boolean))
+        Def.Rows.Add(CInt(Place.enSkladnikiTraktujJako.StazMies), 0.01D, False, False)
+        Def.Rows.Add(CInt(Place.enSkladnikiTraktujJako.StazOgolemMies), 0.01D, False, False)
+        For Each R As DataRow In Def.Rows
+            t.GetMethod("ObliczSystemowy", Fl).Invoke(f, {R, Activator.CreateInstance(t.GetNestedType("structSkladnik", Reflection.BindingFlags.NonPublic))})
+        Next
+        Dim Obliczone As Hashtable = t.GetField("TemporaryObliczone", Fl).GetValue(f)
+        Assert.Equal(11D, CDec(Obliczone("K" & CInt(Place.enSkladnikiTraktujJako.StazMies))))
+        Assert.Equal(2D, CDec(Obliczone("K" & CInt(Place.enSkladnikiTraktujJako.StazOgolemMies))))
+    End Sub
+
     ' Runs a job on a thread of its own and waits for it: a job that stops on an error box never ends there.
     ' The program's own thread has dates as dd-MM-yyyy by then (Formating.GetFormatToShow sets it).
     Private Shared Function KonczySieBezOknaBledu(ByVal Praca As Action) As Boolean

@@ -97,7 +97,7 @@ Partial Public Class frmPlaceObliczanie
             Case enSkladnikiTraktujJako.StazLat
                 Wart = Pracownik.Staz.FirmaLat
             Case enSkladnikiTraktujJako.StazMies
-                Wart = Pracownik.Staz.Miesiecy
+                Wart = Pracownik.Staz.FirmaMiesiecy
             Case enSkladnikiTraktujJako.StazDni
                 Wart = Pracownik.Staz.FirmaDni
             Case enSkladnikiTraktujJako.StazOgolem

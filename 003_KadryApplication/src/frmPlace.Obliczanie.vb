@@ -115,7 +115,7 @@ Partial Public Class frmPlaceObliczanie
                 'Sprawdza czy dany pracownik nie przekroczył podstawy roicznej
                 If Pracownik.Field("PODST_ROCZNA_PRZEKROCZ", 0) = 2 Then
                     ObliczonaDecimal = ObliczonyPopGetSumaWgZUS(Pracownik.ID, "traktuj_jako=" & enSkladnikiTraktujJako.PodstawaEmerPlndoPrzeniesienia)
-                    ObliczonaDecimal = ObliczonaDecimal - ObliczonyGetWartosc(enSkladnikiTraktujJako.PodstawaEmerPlndoPrzeniesienia)
+                    ObliczonaDecimal = ObliczonaDecimal - PlaceLogic.ObliczonyGetWartosc(Pracownik.ID, _currentOkres.ID, enSkladnikiTraktujJako.PodstawaEmerPlndoPrzeniesienia)
 
                     If ObliczonaDecimal <> PracPodstawaMax Then
                         tmp_str = "Pracownik ma włączone przekroczenie maksymalnej rocznej podstawy ZUS (emerytalno-rentowej)." & vbNewLine
@@ -285,9 +285,8 @@ Partial Public Class frmPlaceObliczanie
                         ' sickness cut, so both reductions stack. Example: 4000 / 160 h = 25 per
                         ' hour, and 8 unpaid hours take off 200.
                         If row("dec_urlop") = True And (PracNieobecnosci.DniUrlopu > 0 Or PracNieobecnosci.GodzinyWyjscPrywatnych > 0) Then
-                            szSkladnik.Wartosc = szSkladnik.Wartosc - ((szSkladnik.WartoscNieZmniejszona / Kalendarz(Pracownik.ID).GodzinyRobocze) * PracNieobecnosci.GodzinyUrlopuZWynagrodzeniem)
-
                             If Kalendarz(Pracownik.ID).GodzinyRobocze <> 0 Then
+                                szSkladnik.Wartosc = szSkladnik.Wartosc - ((szSkladnik.WartoscNieZmniejszona / Kalendarz(Pracownik.ID).GodzinyRobocze) * PracNieobecnosci.GodzinyUrlopuZWynagrodzeniem)
                                 szSkladnik.Wartosc -= ((szSkladnik.WartoscNieZmniejszona / Kalendarz(Pracownik.ID).GodzinyRobocze) * PracNieobecnosci.GodzinyUrlopuBezWynagrodzenia)
                             End If
                             If szSkladnik.Wartosc < 0 Then

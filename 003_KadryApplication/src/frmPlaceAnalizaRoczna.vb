@@ -251,7 +251,9 @@ Public Class frmPlaceAnalizaRoczna
 
         Dim klasa As New Lanlerix.Kadry.Logic.Place
 
-        lstWybrane.Items.Clear()
+        ' The list is unbound and emptied the way "Wyczyść listę" does it, since a list loaded
+        ' before is still bound to its table.
+        Clear()
         ' Peek returns -1 at the end of the stream, so every line is read, including a blank last
         ' line.
         While Reader.Peek() > -1

@@ -157,8 +157,9 @@ Public Class frmPlaceSzablonyPlac
         dt.Columns.Add("typ", GetType(String))
         Dim ls As Lanlerix.Controls.Managers.ExtendedList
         Dim p As New Place()
-        ' The list is emptied before reading, so a load that fails part way leaves it empty.
-        lstWybrane.Items.Clear()
+        ' The list is unbound and emptied before reading (a list loaded before is still bound),
+        ' so a load that fails part way leaves it empty.
+        Clear()
         Do While sr.Peek > -1
             Dim r As DataRow = dt.NewRow
             Dim line As String = sr.ReadLine

@@ -125,6 +125,17 @@ Public Class Part003Tests
         End Using
     End Sub
 
+    ' firma.dane, bank accounts, "Otwórz nowe": the typed number is written as 2 digits and groups
+    ' of 4; a number of one character is kept as it is, where Substring threw and nothing was added.
+    <Fact>
+    Public Sub CompanyBankAccountNumberIsGrouped()
+        ' The form's constructor reads the company from the database; the formatting needs none of it.
+        Dim f = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(frmDaneFirmy)), frmDaneFirmy)
+        Assert.Equal("12 3456 7890 1234 5678 9012 3456", f.RachunekFormat("12345678901234567890123456"))
+        Assert.Equal("12 345", f.RachunekFormat("12 345"))
+        Assert.Equal("5", f.RachunekFormat(" 5"))
+    End Sub
+
     ' place.analiza.roczna and the components picker: the group list draws each row with LineLimit,
     ' which leaves out a line taller than the row, so rows of 13 pixels opened blank.
     <Fact>

@@ -167,8 +167,9 @@ ByRef Cancel As Boolean)
     Public Function RachunekFormat(ByVal Numer As String) As String
         Numer = Numer.Replace(" ", "")
         If Numer.Length > 36 Then Numer = Numer.Substring(0, 36)
+        ' A number of fewer than 2 characters has no groups and is returned as it is.
+        If Numer.Length < 2 Then Return Numer
 
-        ' Needs at least 2 characters after removing spaces; shorter input makes Substring throw.
         Dim Nowy As String = Numer.Substring(0, 2) & " "
         Numer = Numer.Substring(2)
         While Numer.Length > 0
@@ -251,10 +252,11 @@ ByRef Cancel As Boolean)
         If ID > 0 Then
             Dim Cancel As Boolean = False
             Me._AdresyManager.CommandClick(Lanlerix.Controls.Stale.CommandType.Delete, "", Cancel)
-            ' The list is refilled and reshown only when the delete went through.
+            ' The list is refilled and the address row just deleted is reshown, only when the
+            ' delete went through.
             If Not Cancel Then
                 Me.FillAdresy()
-                Me.AdresShow(Me.dsgAdresy.SelectedItemIndex)
+                Me.AdresShow(Me._AdresLastIndex)
             End If
         End If
     End Sub

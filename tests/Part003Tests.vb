@@ -136,6 +136,28 @@ Public Class Part003Tests
         Assert.Equal("5", f.RachunekFormat(" 5"))
     End Sub
 
+    ' place.przelewy: with no transfer settings in KadrySettings.xml the print options start at
+    ' their first entries and the margins at 0; the empty defaults could not be indexes, the load
+    ' failed (conversion from "" to Integer) and left the options blank.
+    <Fact>
+    Public Sub TransfersFormLoadsWithoutSavedSettings()
+        Dim file As String = Lanlerix.Common.MyApplication.CurrentDirectory() & "KadrySettings.xml"
+        Dim saved As String = IO.File.ReadAllText(file)
+        Try
+            IO.File.WriteAllText(file, "<?xml version=""1.0"" encoding=""utf-8""?><sections />")
+            Using f As New frmPrzelewy
+                f.GetType().GetMethod("LoadSettings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+                For Each name As String In {"cmbWydrukROdzaj", "cmbIleBlankietow", "cmbNazwaROdzaj"}
+                    Assert.Equal(0, CType(f.Controls.Find(name, True)(0), Windows.Forms.ComboBox).SelectedIndex)
+                Next
+                Assert.Equal("0", f.Controls.Find("txtX", True)(0).Text)
+                Assert.Equal("0", f.Controls.Find("txtY", True)(0).Text)
+            End Using
+        Finally
+            IO.File.WriteAllText(file, saved)
+        End Try
+    End Sub
+
     ' place.analiza.roczna and the components picker: the group list draws each row with LineLimit,
     ' which leaves out a line taller than the row, so rows of 13 pixels opened blank.
     <Fact>

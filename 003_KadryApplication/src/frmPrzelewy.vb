@@ -1126,11 +1126,11 @@ Public Class frmPrzelewy
     End Sub
     Private Sub LoadSettings()
         Dim conf As New Lanlerix.Common.Xml.VariableInFile("KadrySettings.xml")
-        cmbWydrukROdzaj.SelectedIndex = conf.GetVariable("przelew", "wydruk.rodzaj", "")
-        txtX.Text = conf.GetVariable("przelew", "left", "")
-        txtY.Text = conf.GetVariable("przelew", "top", "")
-        cmbIleBlankietow.SelectedIndex = conf.GetVariable("przelew", "blankiety.typ", "")
-        cmbNazwaROdzaj.SelectedIndex = conf.GetVariable("przelew", "nazwa.typ", "")
+        cmbWydrukROdzaj.SelectedIndex = conf.GetVariable("przelew", "wydruk.rodzaj", "0")
+        txtX.Text = conf.GetVariable("przelew", "left", "0")
+        txtY.Text = conf.GetVariable("przelew", "top", "0")
+        cmbIleBlankietow.SelectedIndex = conf.GetVariable("przelew", "blankiety.typ", "0")
+        cmbNazwaROdzaj.SelectedIndex = conf.GetVariable("przelew", "nazwa.typ", "0")
 
         ' These defaults apply when the setting is absent.
         SymbolPIT4 = conf.GetVariable("przelew", "symbol.pit4", "PIT4R")

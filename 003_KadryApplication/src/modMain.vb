@@ -416,7 +416,8 @@ Module modMain
     ''' <summary>
     ''' These fields keep the frmPrint choices from the first print of a continuous series
     ''' (ContinuousParam = 1). Later prints in the series (ContinuousParam = 2) reuse them without
-    ''' showing the dialog. If no first print has run, they still hold their defaults, False and 0.
+    ''' showing the dialog, and print nothing when the first print's dialog was cancelled. If no
+    ''' first print has run, they still hold their defaults, False and 0.
     ''' </summary>
     Private TempPrType As Wydruki.Print.enPrintType
     Private tmpwydrukibezwypelnien As Boolean
@@ -424,6 +425,7 @@ Module modMain
     Private tmpwydrukistopbeforeeven As Boolean
     Private tmppracownicycriteria As Integer
     Private tmporientacjapionowa As Boolean
+    Private tmpseriaanulowana As Boolean
 
     ''' <summary>
     ''' ContinuousParam: 0 = single print, 1 = first of a continuous series, 2 = following prints of
@@ -772,6 +774,7 @@ Module modMain
             Select Case ContinuousParam
                 Case 0, 1
                     result = fPrint.ShowDialog()
+                    If ContinuousParam = 1 Then tmpseriaanulowana = (result <> Windows.Forms.DialogResult.OK)
                     ' The print type is read before the result is checked, but it is used only
                     ' after OK.
                     Dim prType As Wydruki.Print.enPrintType = fPrint.PrintType
@@ -797,6 +800,7 @@ Module modMain
                         GoTo KoniecBezUsunZawartosciParameters
                     End If
                 Case Else
+                    If tmpseriaanulowana Then GoTo KoniecBezUsunZawartosciParameters
                     Parameters.Add("wydruki.bez.wypelnien", tmpwydrukibezwypelnien)
                     Parameters.Add("wydruki.bez.ramek", tmpwydrukibezramek)
                     Parameters.Add("wydruki.stopbeforeeven", tmpwydrukistopbeforeeven)

@@ -29,6 +29,9 @@ Partial Public Class ZUS
             ' _Osoba must be set per row before the checks below, because TestRZAZeroweDlaUZ reads
             ' the field rather than taking a parameter.
             _Osoba = New Kadry.cPracownik(dr("ID"))
+            ' An identifier type other than P, N, R, 1 or 2 writes an empty number, not the
+            ' previous employee's.
+            PESEL = ""
             'oblicz umowy zlecenia
             ObliczUmowyZleceniaTylkoPodlegZdrow(dr("id"))
             'sprawdzanie czy dany kod ubezpieczenia nie jest juz zgloszony

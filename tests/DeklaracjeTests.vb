@@ -155,6 +155,21 @@ Public Class DeklaracjeTests
         Assert.Null(x.Item("p3", x.NamespaceURI))
     End Sub
 
+    ' ZUS KEDU job, ZCZA: a child registered at the employee's own address is written in a DOCRBA
+    ' block before the flags and the family row are reset. The employee's document kind is the
+    ' personal-data form's default (ID card).
+    <Fact>
+    Public Sub ZczaWritesTheFamilyMemberItResets()
+        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET dokrodz=1")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyrodzina (prac_id,nazwisko,imie1,pesel,nip,dataurodz,dokrodz,doknumer,pokrewienstwo,uprawniona_ubezp,upr_rodzaj,upr_datauzysk,wspolgosp,wylutrzymanie,niepelnosprawnosc_kod,innyadres) " &
+            "VALUES (1,'Nowak','Jan','15221512345','','2/15/2015',1,'','11',1,1,'11/1/2026',1,0,'0',0)")
+        Assert.True(New ZUS().GenerateDeclariationForPrac("ZCZA", "01", 1, #11/1/2026#, ""))
+        Dim kdu As String = System.IO.File.ReadAllText(Eksport & "2026_11_ZCZA.kdu", System.Text.Encoding.GetEncoding("ISO8859-2"))
+        Assert.Contains("<DOCRBA>", kdu)
+        Assert.Contains("15221512345", kdu)
+        Assert.Equal(0, CInt(ADONET.GetQuery(Cs, "SELECT upr_rodzaj FROM pracownicyrodzina").Rows(0)(0)))
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>

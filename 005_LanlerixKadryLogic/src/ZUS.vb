@@ -328,6 +328,8 @@ Partial Public Class ZUS
                             Fill_ZIUA()
                         Case ZCNA
                             Fill_ZCNA()
+                        Case ZCZA
+                            Fill_ZCZA()
                         Case ZWUA
                             Fill_ZWUA()
                     End Select
@@ -345,10 +347,10 @@ Partial Public Class ZUS
                 Next
                 Select Case Typ
                     Case ZCNA
-                        ' This update is not limited to the processed employees. It resets
-                        ' UPR_rodzaj for every family row with the given innyadres, which
+                        ' Like the ZCZA reset, this is limited to the processed employees. It
+                        ' resets UPR_rodzaj for their family rows with the given innyadres, which
                         ' takes them out of the UPR_rodzaj 1 or 2 filter in Fill_ZCNA.
-                        ADONET.ExecuteQuery(ConnectionString, "UPDATE pracownicyrodzina SET UPR_rodzaj=0 WHERE innyadres=1", False)
+                        ADONET.ExecuteQuery(ConnectionString, "UPDATE pracownicyrodzina SET UPR_rodzaj=0 WHERE innyadres=1 AND prac_id IN (" & PracIdSql & ")", False)
                     Case ZCZA
                         ADONET.ExecuteQuery(ConnectionString, "UPDATE pracownicyrodzina SET UPR_rodzaj=0 WHERE innyadres=0 AND prac_id IN (" & PracIdSql & ")", False)
                 End Select
@@ -497,6 +499,25 @@ Partial Public Class ZUS
 
         For Each rw As DataRow In tb.Rows
             FIllB_DaneROdzina(ZCNA, rw)
+        Next
+
+    End Sub
+
+    Private Sub Fill_ZCZA()
+        FillB_DaneOrganizacyjne(ZCZA)
+        FillB_DaneIdentPlatnika(2)
+        FIllB_DaneIdentOsoby(2)
+
+        Dim tb As DataTable
+        Dim Sql As String = "SELECT * FROM pracownicyRODZina "
+        Sql = Sql & "WHERE uprawniona_ubezp = 1 "
+        ' The family rows at the employee's own address (innyadres=0), the ones reset to
+        ' UPR_rodzaj 0 once the document is written. One block each.
+        Sql = Sql & "And (UPR_rodzaj = 1 Or UPR_rodzaj = 2) And innyadres = 0 And prac_id = @prac_id"
+        tb = LogicSql.Query(ConnectionString, Sql, LogicSql.P("@prac_id", _Osoba.ID))
+
+        For Each rw As DataRow In tb.Rows
+            FIllB_DaneROdzina(ZCZA, rw)
         Next
 
     End Sub

@@ -91,6 +91,23 @@ Public Class DeklaracjeTests
         Assert.Contains("<p4>6000.00</p4>", rca.DocumentElement.InnerXml)
     End Sub
 
+    ' ZUS RCA job: pension and disability contributions financed from the state budget go in p15 and
+    ' p16 only, not also in the payer's p11 and p12, and p28 counts them once.
+    <Fact>
+    Public Sub RcaWritesBudgetContributionsOnlyInP15AndP16()
+        For Each s As String() In New String()() {New String() {"Składka emerytalna (budżet)", "73", "100"}, New String() {"Składka rentowa (budżet)", "74", "40"}}
+            ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('" & s(0) & "'," & s(1) & ")")
+            ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) SELECT 1,1,MAX(id)," & s(2) & " FROM placeskladniki")
+        Next
+        Assert.True(New ZUS().GenerateDeclariationForPrac("RCA", "01", 1, #11/1/2026#, ""))
+        Dim b As System.Xml.XmlNode = Dokument("2026_11_RCA.xml").GetElementsByTagName("B")(0)
+        Assert.Equal("585.60", b.Item("p11", b.NamespaceURI).InnerText)
+        Assert.Equal("0.00", b.Item("p12", b.NamespaceURI).InnerText)
+        Assert.Equal("100.00", b.Item("p15", b.NamespaceURI).InnerText)
+        Assert.Equal("40.00", b.Item("p16", b.NamespaceURI).InnerText)
+        Assert.Equal("1311.20", b.Item("p28", b.NamespaceURI).InnerText)
+    End Sub
+
     ' PIT declarations job: a PIT-4 saved again for the same month replaces the one saved before,
     ' and reading it gives the new fields.
     <Fact>

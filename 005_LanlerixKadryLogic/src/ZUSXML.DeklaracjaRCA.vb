@@ -346,11 +346,9 @@ Partial Public Class ZUSXML
 
             EmerytalneSKL_UB = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklEmerytUB, Place.enTObliczOkres.Place, 0, 0) + _
                                GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklEmerytUBDodatkowa, Place.enTObliczOkres.Place, 0, 0)
-            EmerytalneSKL_PL = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklEmerytPL, Place.enTObliczOkres.Place, 0, 0) + _
-                               GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklEmerytBP, Place.enTObliczOkres.Place, 0, 0)
+            EmerytalneSKL_PL = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklEmerytPL, Place.enTObliczOkres.Place, 0, 0)
             RentoweSKL_UB = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklRentUB, Place.enTObliczOkres.Place, 0, 0)
-            RentoweSKL_PL = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklRentPL, Place.enTObliczOkres.Place, 0, 0) + _
-                            GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklRentBP, Place.enTObliczOkres.Place, 0, 0)
+            RentoweSKL_PL = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklRentPL, Place.enTObliczOkres.Place, 0, 0)
             ChoroboweSKL_UB = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklChorobUB, Place.enTObliczOkres.Place, 0, 0)
             WypadkoweSKL_UB = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklWypUB, Place.enTObliczOkres.Place, 0, 0)
             ChoroboweSKL_PL = GetObliczonaKwota(CPracownikID, Place.enSkladnikiTraktujJako.ZusSklChorobPL, Place.enTObliczOkres.Place, 0, 0)

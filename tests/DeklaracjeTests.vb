@@ -218,6 +218,16 @@ Public Class DeklaracjeTests
         Dokument("wnd6_11-2026.xml")
     End Sub
 
+    ' SODiR job, INF-U-P: an employee whose town-or-village field was never set is written as living
+    ' in a town ("M"), for a firm whose sheltered-employer status was never set, and the WNU follows.
+    <Fact>
+    Public Sub SodirInfupTakesAnUnsetTownOrVillageAsTown()
+        Call New SODiR().CreateSODIR("INFUP", False, 1, 2026, 11)
+        Dim inf As System.Xml.XmlDocument = Dokument("infup_11-2026_85031512344.xml")
+        Assert.Equal("M", inf.SelectSingleNode("//adres/@msceZamieszk").Value)
+        Dokument("wnu_11-2026.xml")
+    End Sub
+
     ' GUS Z-12 job: one line per employee employed in October, with October's and the year's pay.
     <Fact>
     Public Sub GusZ12LinesCarryOctoberPay()

@@ -294,8 +294,9 @@ Public Class SODiR
         Writer.WriteAttributeString("miejscowosc", Pracownik.Miasto)
 
         If TYP.ToLower <> "infdp" Then
-            ' A stored value of 0 gives "M". Any other value gives "W".
-            Writer.WriteAttributeString("msceZamieszk", IIf(Pracownik.DBValue("miastowies", "") = 0, "M", "W"))
+            ' A stored value of 0, or none, gives "M" (the form's default "Miasto"). Any other value
+            ' gives "W".
+            Writer.WriteAttributeString("msceZamieszk", IIf(Pracownik.DBValue("miastowies", 0) = 0, "M", "W"))
         End If
 
         Writer.WriteAttributeString("nrDomu", Pracownik.NumerDomu)
@@ -794,8 +795,8 @@ Public Class SODiR
 
         CreatePrac(PracID, "infup")
 
-        isPracownikiem = Firma.DBValue("PracChron_Status", "")
-        chronImp = P.DBValue("spec_schorzenie", "")
+        isPracownikiem = Firma.DBValue("PracChron_Status", False)
+        chronImp = P.DBValue("spec_schorzenie", False)
         KodUbezp = P.KodUbezpieczenia
 
         If KodUbezp.Length = 6 Then

@@ -91,6 +91,23 @@ Public Class DeklaracjeTests
         Assert.Contains("<p4>6000.00</p4>", rca.DocumentElement.InnerXml)
     End Sub
 
+    ' ZUS RCA job: pension and disability contributions financed from the state budget go in p15 and
+    ' p16 only, not also in the payer's p11 and p12, and p28 counts them once.
+    <Fact>
+    Public Sub RcaWritesBudgetContributionsOnlyInP15AndP16()
+        For Each s As String() In New String()() {New String() {"Składka emerytalna (budżet)", "73", "100"}, New String() {"Składka rentowa (budżet)", "74", "40"}}
+            ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('" & s(0) & "'," & s(1) & ")")
+            ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) SELECT 1,1,MAX(id)," & s(2) & " FROM placeskladniki")
+        Next
+        Assert.True(New ZUS().GenerateDeclariationForPrac("RCA", "01", 1, #11/1/2026#, ""))
+        Dim b As System.Xml.XmlNode = Dokument("2026_11_RCA.xml").GetElementsByTagName("B")(0)
+        Assert.Equal("585.60", b.Item("p11", b.NamespaceURI).InnerText)
+        Assert.Equal("0.00", b.Item("p12", b.NamespaceURI).InnerText)
+        Assert.Equal("100.00", b.Item("p15", b.NamespaceURI).InnerText)
+        Assert.Equal("40.00", b.Item("p16", b.NamespaceURI).InnerText)
+        Assert.Equal("1311.20", b.Item("p28", b.NamespaceURI).InnerText)
+    End Sub
+
     ' PIT declarations job: a PIT-4 saved again for the same month replaces the one saved before,
     ' and reading it gives the new fields.
     <Fact>
@@ -155,6 +172,21 @@ Public Class DeklaracjeTests
         Assert.Null(x.Item("p3", x.NamespaceURI))
     End Sub
 
+    ' ZUS KEDU job, ZCZA: a child registered at the employee's own address is written in a DOCRBA
+    ' block before the flags and the family row are reset. The employee's document kind is the
+    ' personal-data form's default (ID card).
+    <Fact>
+    Public Sub ZczaWritesTheFamilyMemberItResets()
+        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET dokrodz=1")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyrodzina (prac_id,nazwisko,imie1,pesel,nip,dataurodz,dokrodz,doknumer,pokrewienstwo,uprawniona_ubezp,upr_rodzaj,upr_datauzysk,wspolgosp,wylutrzymanie,niepelnosprawnosc_kod,innyadres) " &
+            "VALUES (1,'Nowak','Jan','15221512345','','2/15/2015',1,'','11',1,1,'11/1/2026',1,0,'0',0)")
+        Assert.True(New ZUS().GenerateDeclariationForPrac("ZCZA", "01", 1, #11/1/2026#, ""))
+        Dim kdu As String = System.IO.File.ReadAllText(Eksport & "2026_11_ZCZA.kdu", System.Text.Encoding.GetEncoding("ISO8859-2"))
+        Assert.Contains("<DOCRBA>", kdu)
+        Assert.Contains("15221512345", kdu)
+        Assert.Equal(0, CInt(ADONET.GetQuery(Cs, "SELECT upr_rodzaj FROM pracownicyrodzina").Rows(0)(0)))
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>
@@ -184,6 +216,16 @@ Public Class DeklaracjeTests
         Dim inf As System.Xml.XmlDocument = Dokument("infdp8_11-2026_85031512344.xml")
         Assert.Equal("Nowak", inf.SelectSingleNode("//daneEwidencyjne/@nazwisko").Value)
         Dokument("wnd6_11-2026.xml")
+    End Sub
+
+    ' SODiR job, INF-U-P: an employee whose town-or-village field was never set is written as living
+    ' in a town ("M"), for a firm whose sheltered-employer status was never set, and the WNU follows.
+    <Fact>
+    Public Sub SodirInfupTakesAnUnsetTownOrVillageAsTown()
+        Call New SODiR().CreateSODIR("INFUP", False, 1, 2026, 11)
+        Dim inf As System.Xml.XmlDocument = Dokument("infup_11-2026_85031512344.xml")
+        Assert.Equal("M", inf.SelectSingleNode("//adres/@msceZamieszk").Value)
+        Dokument("wnu_11-2026.xml")
     End Sub
 
     ' GUS Z-12 job: one line per employee employed in October, with October's and the year's pay.

@@ -187,6 +187,17 @@ Public Class DeklaracjeTests
         Assert.Equal(0, CInt(ADONET.GetQuery(Cs, "SELECT upr_rodzaj FROM pracownicyrodzina").Rows(0)(0)))
     End Sub
 
+    ' ZUS KEDU job, ZCNA for one employee: that employee's registered family member is reset once
+    ' exported; another employee's, not exported, stays pending.
+    <Fact>
+    Public Sub ZcnaResetsOnlyTheExportedEmployeesFamily()
+        ADONET.ExecuteQuery(Cs, "UPDATE pracownicy SET dokrodz=1")
+        ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicyrodzina (prac_id,nazwisko,imie1,pesel,nip,dataurodz,dokrodz,doknumer,pokrewienstwo,uprawniona_ubezp,upr_rodzaj,upr_datauzysk,wspolgosp,wylutrzymanie,niepelnosprawnosc_kod,innyadres) " &
+            "VALUES (1,'Nowak','Jan','15221512345','','2/15/2015',1,'','11',1,1,'11/1/2026',1,0,'0',1),(2,'Nowak','Ewa','15221512346','','2/15/2015',1,'','11',1,1,'11/1/2026',1,0,'0',1)")
+        Call New ZUS().GenerateDeclariationForPrac("ZCNA", "01", 1, #11/1/2026#, "")
+        Assert.Equal({0, 1}, ADONET.GetQuery(Cs, "SELECT upr_rodzaj FROM pracownicyrodzina ORDER BY prac_id").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))).ToArray)
+    End Sub
+
     ' With the export folder left empty in the settings, the exports write into "export" in the
     ' program's folder (the working directory), made as a real folder.
     <Fact>

@@ -144,12 +144,13 @@ Partial Public Class ZUSXML
                         Me.MessageZaawansowanie += MessageStep
                         Me.Message.ShowStatus(CInt(Me.MessageZaawansowanie))
                     Next
-                    ' These resets run after every ZCNA export, even when no employee produced data.
+                    ' These resets run after every ZCNA export, even when no employee produced data,
+                    ' and touch only the family rows of the exported employees.
                     If DocType = ZCNA Then
                         ADONET.ExecuteQuery(Me.ConnectionString, "UPDATE pracownicyrodzina SET " & _
-                         "UPR_rodzaj=0 WHERE uprawniona_ubezp = 1 and UPR_rodzaj = 1", False)
+                         "UPR_rodzaj=0 WHERE uprawniona_ubezp = 1 and UPR_rodzaj = 1 and prac_id IN " & Me._PracIDSql, False)
                         ADONET.ExecuteQuery(Me.ConnectionString, "UPDATE pracownicyrodzina SET " & _
-                         "UPR_rodzaj=3 WHERE uprawniona_ubezp = 1 and UPR_rodzaj = 2", False)
+                         "UPR_rodzaj=3 WHERE uprawniona_ubezp = 1 and UPR_rodzaj = 2 and prac_id IN " & Me._PracIDSql, False)
                     End If
 
                 Case ZAA

@@ -389,6 +389,51 @@ Public Class Part001DbTests
         Assert.True(CBool(kwoty.GetType().GetMethod("IsEmpty").Invoke(kwoty, Nothing)))
     End Sub
 
+    ' RMUA for everyone (prac.typ 0), monthly and yearly: an employee hired during the reported
+    ' year gets a page for 3/2026 beside the one hired years before; the list is not taken for
+    ' December of the year before. A month with all amounts zero and no absence table adds no page.
+    <Fact>
+    Public Sub RmuaCoversThoseHiredInTheReportedYear()
+        Dim cs As String = UseFirm("P001R")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,kod_ubezpieczenia,dataprzyjecia) VALUES ('Kowalski','Jan','011000','2020-01-01'),('Nowak','Anna','011000','2026-03-01')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,3,0,1,1,2026,3)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Podstawa emerytalno-rentowa',54)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,5000),(2,1,1,4000)")
+        For Each Typ As prRMUA.enTyp In {prRMUA.enTyp.rmuaMiesieczne, prRMUA.enTyp.rmuaRoczne}
+            Dim r As New prRMUA
+            r.Typ = Typ
+            r.ParametersSet(New Hashtable From {{"prac.typ", 0}, {"dek.rok", 2026}, {"dek.mies", 3}, {"pracid", 1L}, {"groupid", -1}, {"rok", 2026}, {"miesiac", 3}})
+            r.Init()
+            Assert.Equal(2, GetType(Print).GetField("MaxPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r))
+        Next
+        Dim kwoty As Object = Activator.CreateInstance(GetType(prRMUA).GetNestedType("sRMUAkwoty", Reflection.BindingFlags.NonPublic))
+        Assert.True(CBool(kwoty.GetType().GetMethod("IsEmpty").Invoke(kwoty, Nothing)))
+    End Sub
+
+    Private Class Zbiorowka
+        Inherits prPrzelewZbiorowka
+        Public ReadOnly Property Dane As DataTable
+            Get
+                Return ReportData
+            End Get
+        End Property
+    End Class
+
+    ' The bulk transfer list (przelew.zbiorowka) given its required parameters and the periods
+    ' but no bank.id lists the transfers to every bank.
+    <Fact>
+    Public Sub BulkTransferWithoutABankListsEveryBank()
+        Dim cs As String = UseFirm("P001Z")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,bank_id,bank_konto) VALUES ('Kowalski','Jan',1,'11'),('Nowak','Anna',2,'22')")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,12,0,1,1,2026,12)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Przelew na rachunek (ROR)',53)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,3000),(2,1,1,2000)")
+        Dim r As New Zbiorowka
+        r.ParametersSet(New Hashtable From {{"przelew.typ", 0}, {"rok", 2026}, {"miesiac", 12}, {"okresyid", "(1)"}})
+        r.Init()
+        Assert.Equal({3000D, 2000D}, r.Dane.Rows.Cast(Of DataRow).OrderBy(Function(x) CStr(x("name"))).Select(Function(x) CDec(x("kwota"))).ToArray)
+    End Sub
+
     ' A notice of termination (umowa.o.prace.rozwiazanie) and a notice changing the terms
     ' (umowa.o.prace.wypowiedzenie) print without the answer about the conciliation commission.
     <Fact>

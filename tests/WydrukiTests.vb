@@ -44,73 +44,9 @@ End Class
 <Collection("SqlServer")>
 Public Class WydrukiDbTests
     Private ReadOnly Cs As String
-    Private ReadOnly F As SqlServerFixture
-    Private ReadOnly Firma As String
 
     Public Sub New(ByVal Fixture As SqlServerFixture)
-        F = Fixture
-        Firma = "Wydr" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Cs = Fixture.CreateDatabase(Firma & "_Kadry", "kadry.sql")
-    End Sub
-
-    ''' <summary>Makes the firm's firma database beside Cs and points the program at both.</summary>
-    Private Sub UseFirm()
-        F.CreateDatabase(Firma & "_Firma", "firma.sql")
-        Lanlerix.Kadry.Logic.Zmienne.DBServerName = F.ServerName
-        Lanlerix.Kadry.Logic.Zmienne.DatabaseName = Firma & "_Kadry"
-        Lanlerix.Kadry.Logic.Zmienne.FirmaDatabaseName = Firma & "_Firma"
-        Lanlerix.Kadry.Logic.Zmienne.Authorization = 1
-        Lanlerix.Kadry.Logic.Zmienne.Login = SqlServerFixture.Login
-        Lanlerix.Kadry.Logic.Zmienne.Password = SqlServerFixture.Password
-    End Sub
-
-    Private Shared Function MaxPage(ByVal r As Lanlerix.Kadry.Wydruki.Print) As Integer
-        Return CInt(GetType(Lanlerix.Kadry.Wydruki.Print).GetField("MaxPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(r))
-    End Function
-
-    ' RMUA for everyone (prac.typ 0), monthly and yearly: an employee hired during the reported
-    ' year gets a page for 3/2026 beside the one hired years before; the list is not taken for
-    ' December of the year before. A month with all amounts zero and no absence table adds no page.
-    <Fact>
-    Public Sub RmuaCoversThoseHiredInTheReportedYear()
-        UseFirm()
-        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,kod_ubezpieczenia,dataprzyjecia) VALUES ('Kowalski','Jan','011000','2020-01-01'),('Nowak','Anna','011000','2026-03-01')")
-        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,3,0,1,1,2026,3)")
-        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Podstawa emerytalno-rentowa',54)")
-        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,5000),(2,1,1,4000)")
-        For Each Typ As Lanlerix.Kadry.Wydruki.prRMUA.enTyp In {Lanlerix.Kadry.Wydruki.prRMUA.enTyp.rmuaMiesieczne, Lanlerix.Kadry.Wydruki.prRMUA.enTyp.rmuaRoczne}
-            Dim r As New Lanlerix.Kadry.Wydruki.prRMUA
-            r.Typ = Typ
-            r.ParametersSet(New Hashtable From {{"prac.typ", 0}, {"dek.rok", 2026}, {"dek.mies", 3}, {"pracid", 1L}, {"groupid", -1}, {"rok", 2026}, {"miesiac", 3}})
-            r.Init()
-            Assert.Equal(2, MaxPage(r))
-        Next
-        Dim kwoty As Object = Activator.CreateInstance(GetType(Lanlerix.Kadry.Wydruki.prRMUA).GetNestedType("sRMUAkwoty", Reflection.BindingFlags.NonPublic))
-        Assert.True(CBool(kwoty.GetType().GetMethod("IsEmpty").Invoke(kwoty, Nothing)))
-    End Sub
-
-    Private Class Zbiorowka
-        Inherits Lanlerix.Kadry.Wydruki.prPrzelewZbiorowka
-        Public ReadOnly Property Dane As DataTable
-            Get
-                Return ReportData
-            End Get
-        End Property
-    End Class
-
-    ' The bulk transfer list (przelew.zbiorowka) given its required parameters and the periods
-    ' but no bank.id lists the transfers to every bank.
-    <Fact>
-    Public Sub BulkTransferWithoutABankListsEveryBank()
-        UseFirm()
-        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO pracownicy (nazwisko,imie1,bank_id,bank_konto) VALUES ('Kowalski','Jan',1,'11'),('Nowak','Anna',2,'22')")
-        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO placeokresy (rok_id,mies_id,typ,wyplata_nr,podstawowy,zus_rok,zus_miesiac) VALUES (2026,12,0,1,1,2026,12)")
-        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Przelew na rachunek (ROR)',53)")
-        Lanlerix.Common.ADONET.ExecuteQuery(Cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (1,1,1,3000),(2,1,1,2000)")
-        Dim r As New Zbiorowka
-        r.ParametersSet(New Hashtable From {{"przelew.typ", 0}, {"rok", 2026}, {"miesiac", 12}, {"okresyid", "(1)"}})
-        r.Init()
-        Assert.Equal({3000D, 2000D}, r.Dane.Rows.Cast(Of DataRow).OrderBy(Function(x) CStr(x("name"))).Select(Function(x) CDec(x("kwota"))).ToArray)
+        Cs = Fixture.CreateDatabase("Wydr" & Guid.NewGuid().ToString("N").Substring(0, 8) & "_Kadry", "kadry.sql")
     End Sub
 
     ' badania.pracownika.karta / szkolenia.pracownika.karta get the form's current row (currentid):

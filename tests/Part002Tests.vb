@@ -173,4 +173,33 @@ Public Class Part002Tests
             Assert.Equal("2", Lista.Value)
         End Using
     End Sub
+
+    ' A number or date combo holding text that is no number or date fails the check (it passed and the
+    ' save failed); a number, a list's numeric ID, any text in a text combo and a yes/no combo pass.
+    <Fact>
+    Public Sub TypedComboWithTextOfAnotherTypeIsInvalid()
+        Using f As New System.Windows.Forms.Form, Kwota As New Lanlerix.Controls.dsComboBox, Data As New Lanlerix.Controls.dsComboBox,
+              Lista As New Lanlerix.Controls.dsComboBox, Wpis As New Lanlerix.Controls.dsComboBox, TakNie As New Lanlerix.Controls.dsComboBoxBool
+            f.Controls.AddRange(New System.Windows.Forms.Control() {Kwota, Data, Lista, Wpis, TakNie})
+            Kwota.Type = GetType(Decimal) : Data.Type = GetType(Date)
+            Kwota.Text = "abc" : Kwota.Validate()
+            Assert.False(Kwota.IsValid)
+            Assert.Equal("To nie jest liczba!", Kwota.ErrorMessage)
+            Data.Text = "jutro" : Data.Validate()
+            Assert.False(Data.IsValid)
+            Kwota.Text = "1 234,50" : Kwota.Validate()
+            Assert.True(Kwota.IsValid)
+            Data.Text = "2026-12-01" : Data.Validate()
+            Assert.True(Data.IsValid)
+            Lista.Type = GetType(Integer)
+            Lista.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+            Lista.SetData(New String() {"Biuro", "Produkcja"}, New String() {"1", "5"})
+            Lista.Value = "5" : Lista.Validate()
+            Assert.True(Lista.IsValid)
+            Wpis.Text = "Kierownik" : Wpis.Validate()
+            Assert.True(Wpis.IsValid)
+            TakNie.Value = False : TakNie.Validate()
+            Assert.True(TakNie.IsValid)
+        End Using
+    End Sub
 End Class

@@ -562,7 +562,8 @@ Namespace Controls
             End If
             If Text.Trim.Length > 0 Then
                 Try
-                    Dim test = Value
+                    ' Value gives the text or the item's value as it is; it must convert to the control's type.
+                    Dim test = Convert.ChangeType(ControlHelp.TextUnformat(Me.Type.Name, CStr(Value)), Me.Type)
                 Catch
                     ErrorMessage = ControlHelp.GetErrorMessageForType(Me.Type.Name)
                     prot_IsValid = False

@@ -53,7 +53,8 @@ ByRef Cancel As Boolean)
         ' about to store.
         Dim zmianaDanych As Boolean = Me.IsZmianaDanychIdentyfikacyjnych
         MyBase.CommandClick(Command, OptionalParameter, Cancel)
-        If Command = Lanlerix.Controls.Stale.CommandType.OK Then
+        ' A save cancelled by the base handler (failed validation or update) stored nothing to declare.
+        If Command = Lanlerix.Controls.Stale.CommandType.OK AndAlso Not Cancel Then
             Dim TrybZmian As ZusZmiany = New ZusZmiany
             Dim dec As ZUS = New ZUS
 

@@ -265,3 +265,91 @@ Public Class Part003Tests
         Assert.True(enabled)
     End Sub
 End Class
+
+' Płace → Przelewy (przelewy) on a firm's databases made by the program's scripts, through the SQL
+' Server stand-in: the PKO BP file of the wage transfers of 12/2026, single transfers.
+<Collection("SqlServer")>
+Public Class Part003DbTests
+    Private ReadOnly F As SqlServerFixture
+
+    Public Sub New(ByVal Fixture As SqlServerFixture)
+        F = Fixture
+    End Sub
+
+    ''' <summary>Exports one wage transfer per amount of Kwoty (employees in name order, no bank
+    ''' chosen) as the form's "Przelewy pojedyńcze" command does; returns the file's lines.</summary>
+    Private Function PkoBP(ByVal Firma As String, ByVal ParamArray Kwoty() As Decimal) As String()
+        Dim cs As String = F.CreateDatabase(Firma & "_Kadry", "kadry.sql")
+        F.CreateDatabase(Firma & "_Firma", "firma.sql")
+        F.CreateDatabase(Firma & "_Common", "calritixcommon.sql")
+        Lanlerix.Kadry.Logic.Zmienne.DBServerName = F.ServerName
+        Lanlerix.Kadry.Logic.Zmienne.DatabaseName = Firma & "_Kadry"
+        Lanlerix.Kadry.Logic.Zmienne.FirmaDatabaseName = Firma & "_Firma"
+        Lanlerix.Kadry.Logic.Zmienne.CalritixCommonDatabaseName = Firma & "_Common"
+        Lanlerix.Kadry.Logic.Zmienne.Authorization = 1
+        Lanlerix.Kadry.Logic.Zmienne.Login = SqlServerFixture.Login
+        Lanlerix.Kadry.Logic.Zmienne.Password = SqlServerFixture.Password
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeokresy (nazwa,rok_id,mies_id,typ,wyplata_nr,podstawowy,zamkniety,wyp_dzien,wyp_miesiac,wyp_rok,zus_rok,zus_miesiac,us_rok,us_miesiac) VALUES ('12/2026',2026,12,0,1,1,0,31,12,2026,2026,12,2026,12)")
+        Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO placeskladniki (nazwa,traktuj_jako) VALUES ('Przelew na rachunek (ROR)',53)")
+        For i As Integer = 1 To Kwoty.Length
+            Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pracownicy (nazwisko,imie1,bank_konto) VALUES ('Osoba" & i & "','A','" & i & "1102010260000042270201111')")
+            Lanlerix.Common.ADONET.ExecuteQuery(cs, "INSERT INTO pl_obliczone (prac_id,okres_id,skl_id,skl_wartosc) VALUES (" & i & ",1,1," & Str(Kwoty(i - 1)) & ")")
+        Next
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), Firma) & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(dir)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        ' The form takes its month from the main window, as when opened from the menu.
+        Dim fMain As Reflection.FieldInfo = GetType(frmMain).Assembly.GetType("KadryApplication.modMain").GetField("fMain")
+        Using main As New frmMain, f As New frmPrzelewy, t As New Windows.Forms.Timer With {.Interval = 200}
+            fMain.SetValue(Nothing, main)
+            CType(main.Controls.Find("DateTimePicker1", True)(0), Windows.Forms.DateTimePicker).Value = #12/31/2026#
+            ' The message "Zapisano plik" is answered.
+            AddHandler t.Tick, Sub() Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Where(Function(x) x.Modal).ToList.ForEach(Sub(x) x.Close())
+            Dim c = Function(name As String) f.Controls.Find(name, True)(0)
+            Try
+                f.Show()
+                CType(c("lstDokumenty"), Windows.Forms.ListBox).SetSelected(0, True)
+                CType(c("cmbRodzaj"), Windows.Forms.ComboBox).SelectedIndex = 2
+                CType(c("cmbStronaKodowa"), Windows.Forms.ComboBox).SelectedIndex = 1
+                c("lblPath").Text = dir
+                c("txtDataPrzelwu").Text = CStr(#12/31/2026#)
+                t.Start()
+                Dim polecenie As Type = f.GetType().GetNestedType("enPrzelew", flags)
+                f.GetType().GetMethod("GenerujPrzelew", flags, Nothing, {polecenie}, Nothing).Invoke(f, {[Enum].Parse(polecenie, "PrzelewyPojedyncze")})
+                t.Stop()
+                Using r As New IO.StreamReader(New IO.FileStream(dir & c("txtPlik").Text, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite), Text.Encoding.GetEncoding(1250))
+                    Return r.ReadToEnd().Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                End Using
+            Finally
+                fMain.SetValue(Nothing, Nothing)
+                IO.Directory.Delete(dir, True)
+            End Try
+        End Using
+    End Function
+
+    ' Two transfers give one header and one debit line of their total, and the trailer counts the
+    ' debit and the two transfers (find 28: the header and debit were written again before each
+    ' transfer). When the last employee's amount is 0 the file still ends with its trailer and is
+    ' closed (find 31: the End step never ran, and the file stayed open and empty).
+    <Fact>
+    Public Sub PkoBPFileHasOneHeaderAndItsTrailer()
+        Dim kultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+        Try
+            Dim l As String() = PkoBP("P003P", 3000D, 2000D)
+            Assert.Equal(5, l.Length)
+            Assert.StartsWith(":ITZB:6.1::20261231:", l(0))
+            Assert.StartsWith("ID:SO593:KO500000:", l(1))
+            Assert.StartsWith("ID11102010260000042270201111:SO60:KO300000:", l(2))
+            Assert.StartsWith("ID21102010260000042270201111:SO60:KO200000:", l(3))
+            Assert.Equal(":3:1000000:", l(4))
+
+            l = PkoBP("P003Q", 3000D, 0D)
+            Assert.Equal(4, l.Length)
+            Assert.StartsWith("ID11102010260000042270201111:SO60:KO300000:", l(2))
+            Assert.Equal(":2:600000:", l(3))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = kultura
+        End Try
+    End Sub
+End Class

@@ -473,7 +473,7 @@ Public Class frmPrzelewy
                                 prz.OdbiorcaRachunek = Me.DokumentUS(DokumentID).Konto
                         End Select
                         ' Last is raised only for the final selected document and only inside the
-                        ' positive-amount branch; the electronic End step runs only after Last.
+                        ' positive-amount branch; a file still open after the loops is ended below.
                         If i = lstDokumenty.SelectedItems.Count - 1 Then
                             Me.RecordInfo.Last = True
                         End If
@@ -536,6 +536,10 @@ Public Class frmPrzelewy
                 Next
 
         End Select
+        ' A final amount of 0 skips the call that would run the End step, so it runs here.
+        If Me.FilePrzelew IsNot Nothing Then
+            If Me.Rodzaj = enRodzaj.PkoBP Then Me.PKOBPEnd(prz) Else Me.ElixirEnd(prz)
+        End If
 
         Exit Sub
     End Sub
@@ -981,8 +985,8 @@ Public Class frmPrzelewy
 
     ''' <summary>
     ''' Writes a header with the date and time of Przelew.Data, then a debit line for
-    ''' KwotaObciazenia. The debit counts toward RecordCount and RecordSUM, so the trailer totals
-    ''' include it.
+    ''' KwotaObciazenia, once per run. The debit counts toward RecordCount and RecordSUM, so the
+    ''' trailer totals include it.
     ''' </summary>
     Private Function PKOBPStart(ByVal Przelew As Place.sPrzelew) As Boolean
         Dim s As String
@@ -1017,6 +1021,7 @@ Public Class frmPrzelewy
 
         Me.ElectronicVar.RecordCount += 1
         Me.ElectronicVar.RecordSUM += Me.ElectronicVar.KwotaObciazenia
+        Me.RecordInfo.First = False
 
         Return True
     End Function
@@ -1057,8 +1062,8 @@ Public Class frmPrzelewy
         If FileOpen() = False Then Return False
         s = "4120414|2"
         FilePrzelew.WriteLine(s)
-        ' Only this Start clears RecordInfo.First, so its header is written once per run; the
-        ' other formats leave First set and call their Start again for every record.
+        ' This Start and PKOBPStart clear RecordInfo.First, so their header is written once per
+        ' run; the other formats leave First set and call their Start again for every record.
         Me.RecordInfo.First = False
         Return True
     End Function

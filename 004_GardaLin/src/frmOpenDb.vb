@@ -1098,6 +1098,8 @@ Public Class frmOpenDb
         If opis = "" Then opis = SymbolFirmy(CurrentDbFirma)
 
         opis = InputBox("Wprowadź symbol dla firmy", "Symbol", opis)
+        ' Cancel gives an empty answer; the stored description is then kept.
+        If opis = "" Then Exit Sub
 
         ' executeQuery closes the connection in its Finally block, so it has to be reopened and
         ' pointed at the common database again before the UPDATE.

@@ -125,6 +125,9 @@ Partial Public Class frmKreatorKalendarzaOsoby
 
                 Select Case KeyCommand
                     Case Add
+                        ' No calendar selected on the list (CurrentID -1): nothing is saved and no
+                        ' OK is shown.
+                        If KalendarzID = -1 Then Exit Sub
                         k.SetKalID(PracownicyTyp, OsobaID, KalendarzID)
                     Case Change
                         k.SetLimitNagdzin(PracownicyTyp, OsobaID, LimitNadgodzin)

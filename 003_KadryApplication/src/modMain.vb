@@ -563,10 +563,16 @@ Module modMain
             Case "md.zblizajace"
                 If Not Parameters.ContainsKey("datawaznosci") Then
                     Dim d As Date = CType(Parameters("data"), Date)
-                    Dim f As Integer = InputBox("Na ile miesięcy do przodu sprawdzać terminy:", "Termin", "1")
-                    ' The result is the day before the same day n months on: with n = 1 the 15th
-                    ' gives the 14th of the next month. AddMonths clamps to the month's last day,
-                    ' so the 31st followed by a 30-day month gives the 29th.
+                    Dim f As Integer = 0
+                    Try
+                        f = InputBox("Na ile miesięcy do przodu sprawdzać terminy:", "Termin", "1")
+                    Catch ex As Exception
+
+                    End Try
+                    ' Cancel or text that is not a number leaves f at 0. The result is the day before
+                    ' the same day n months on: with n = 1 the 15th gives the 14th of the next month.
+                    ' AddMonths clamps to the month's last day, so the 31st followed by a 30-day
+                    ' month gives the 29th.
                     d = d.AddMonths(f)
                     d = d.AddDays(-1)
                     Parameters.Add("datawaznosci", d)
@@ -640,7 +646,13 @@ Module modMain
                 End If
 
             Case "zaswiadczenie.o.zarobkach.7"
-                Dim f As Integer = InputBox("Z ilu miesięcy zliczać wynagrodzenie:", "Termin", "3")
+                Dim f As Integer = 3
+                Try
+                    ' An empty or non-numeric answer keeps the default of 3 months.
+                    f = InputBox("Z ilu miesięcy zliczać wynagrodzenie:", "Termin", "3")
+                Catch ex As Exception
+
+                End Try
                 Parameters.Add("ile.mies", f)
                 Dim pl As New Logic.Place
                 Dim fslownik As New frmSlownik
@@ -653,7 +665,13 @@ Module modMain
                 fslownik = Nothing
 
             Case "zaswiadczenie.o.zarobkach.9"
-                Dim rok As Integer = InputBox("Za rok", "Kryteria", CStr(fMain.DateTimePicker1.Value.Year - 1))
+                Dim rok As Integer = fMain.DateTimePicker1.Value.Year - 1
+                Try
+                    ' An empty or non-numeric answer keeps the year offered, the one before.
+                    rok = InputBox("Za rok", "Kryteria", CStr(rok))
+                Catch ex As Exception
+
+                End Try
                 Parameters.Add("za.rok", rok)
 
             Case "zus.iwa"
@@ -663,7 +681,13 @@ Module modMain
                           "Czy kontynuować ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                     GoTo KoniecBezUsunZawartosciParameters
                 End If
-                Dim rok As Integer = InputBox("Za rok", "Kryteria", CStr(fMain.DateTimePicker1.Value.Year - 1))
+                Dim rok As Integer = fMain.DateTimePicker1.Value.Year - 1
+                Try
+                    ' An empty or non-numeric answer keeps the year offered, the one before.
+                    rok = InputBox("Za rok", "Kryteria", CStr(rok))
+                Catch ex As Exception
+
+                End Try
                 Parameters.Add("za.rok", rok)
 
             Case "lista.obecnosci.czysta", "lista.obecnosci.czysta2", "lista.obecnosci.czysta.poj", "lista.obecnosci.czysta.poj.not"

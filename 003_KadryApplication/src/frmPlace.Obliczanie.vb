@@ -140,14 +140,15 @@ Partial Public Class frmPlaceObliczanie
                     ' With no worked days and leave plus sickness short of the working days, the
                     ' user enters worked days. The suggestion is working days minus absence days.
                     ' Hours are days * 8 * the post fraction, e.g. 20 * 8 * 0.5 = 80, and are
-                    ' saved for the month.
+                    ' saved for the month; Cancel or an empty answer saves nothing.
                     If PracObecnosci.DniPrzepracowane = 0.0 Then
                         If (PracNieobecnosci.DniUrlopu + PracNieobecnosci.DniChoroby) < Kalendarz(Pracownik.ID).DniRobocze Then
-                            MyInputBox("Pracownik: " & Pracownik.Name & vbNewLine & "Nie znaleziono dni przepracowanych." & vbNewLine & "Możesz je wprowadzić teraz: ", DniDoZmniejszenia, Kalendarz(Pracownik.ID).DniRobocze - PracNieobecnosci.DniNieobecnosciRobocze, "Wprowadź liczbę dni przepracowanych")
-                            PracObecnosci.DniPrzepracowane = DniDoZmniejszenia
-                            PracObecnosci.GodzinyRazem = DniDoZmniejszenia * 8 * Pracownik.WymiarEtatu
-                            PracObecnosci.GodzinyNormalne = DniDoZmniejszenia * 8 * Pracownik.WymiarEtatu
-                            CzasPracyLogic.ObecnoscSetInMonth(Jeden, tmp_objp, _CurrentRok, _CurrentMies, PracObecnosci)
+                            If MyInputBox("Pracownik: " & Pracownik.Name & vbNewLine & "Nie znaleziono dni przepracowanych." & vbNewLine & "Możesz je wprowadzić teraz: ", DniDoZmniejszenia, Kalendarz(Pracownik.ID).DniRobocze - PracNieobecnosci.DniNieobecnosciRobocze, "Wprowadź liczbę dni przepracowanych") Then
+                                PracObecnosci.DniPrzepracowane = DniDoZmniejszenia
+                                PracObecnosci.GodzinyRazem = DniDoZmniejszenia * 8 * Pracownik.WymiarEtatu
+                                PracObecnosci.GodzinyNormalne = DniDoZmniejszenia * 8 * Pracownik.WymiarEtatu
+                                CzasPracyLogic.ObecnoscSetInMonth(Jeden, tmp_objp, _CurrentRok, _CurrentMies, PracObecnosci)
+                            End If
                         End If
                     End If
 
